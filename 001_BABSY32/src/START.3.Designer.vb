@@ -1,0 +1,56 @@
+Partial Class START
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CB2_4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CB2_3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CB2_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CB2_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CB2_0 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents CH14 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHa14 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents DatenordnerLB1 As System.Windows.Forms.ListBox
+    Friend WithEvents RB1_0 As System.Windows.Forms.RadioButton
+    Friend WithEvents RB1_1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents CB2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ImageList4 As System.Windows.Forms.ImageList
+    Friend WithEvents CB13 As System.Windows.Forms.CheckBox
+    Friend WithEvents ImageList5 As System.Windows.Forms.ImageList
+    Friend WithEvents ButtonAModus As System.Windows.Forms.Button
+    Friend WithEvents InfoLabel4 As System.Windows.Forms.Label
+    Friend WithEvents LabelAusgabesprache2 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents InfoLabel6 As System.Windows.Forms.Label
+    Friend WithEvents InfoLabel5 As System.Windows.Forms.Label
+    Friend WithEvents InfoLabel7 As System.Windows.Forms.Label
+    Friend WithEvents TBSuchText As System.Windows.Forms.TextBox
+    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents InfoLB8_2 As System.Windows.Forms.ListBox
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LV1 As System.Windows.Forms.ListView
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents RTB5 As System.Windows.Forms.RichTextBox
+    Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents CHVS1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHVS2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHVS3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHVS4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHVS5 As System.Windows.Forms.ColumnHeader
+End Class

@@ -1,0 +1,4 @@
+Partial Class START
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class START
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class SDINSpezialVentil
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class START
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ButtonErgGross As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label1_0 As System.Windows.Forms.Label
+    Friend WithEvents Label1_10 As System.Windows.Forms.Label
+    Friend WithEvents Label1_9 As System.Windows.Forms.Label
+    Friend WithEvents Label1_8 As System.Windows.Forms.Label
+    Friend WithEvents Label1_7 As System.Windows.Forms.Label
+    Friend WithEvents Label1_6 As System.Windows.Forms.Label
+    Friend WithEvents Label1_5 As System.Windows.Forms.Label
+    Friend WithEvents Label1_4 As System.Windows.Forms.Label
+    Friend WithEvents Label1_3 As System.Windows.Forms.Label
+    Friend WithEvents Label1_2 As System.Windows.Forms.Label
+    Friend WithEvents Label1_1 As System.Windows.Forms.Label
+    Friend WithEvents Text1_1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_0 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_10 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_9 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_8 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_7 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_6 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_5 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_4 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_2 As System.Windows.Forms.TextBox
+    Friend WithEvents PUVStamp As System.Windows.Forms.PictureBox
+    Friend WithEvents PanelWord1 As System.Windows.Forms.Panel
+    Friend WithEvents LabelWord As System.Windows.Forms.Label
+    Friend WithEvents PBWord As System.Windows.Forms.PictureBox
+    Friend WithEvents GBWord As System.Windows.Forms.GroupBox
+    Friend WithEvents GBWordBlatt5 As System.Windows.Forms.GroupBox
+    Friend WithEvents PBWord5 As System.Windows.Forms.ProgressBar
+    Friend WithEvents GBWordBlatt4 As System.Windows.Forms.GroupBox
+    Friend WithEvents PBWord4 As System.Windows.Forms.ProgressBar
+    Friend WithEvents GBWordBlatt3 As System.Windows.Forms.GroupBox
+    Friend WithEvents PBWord3 As System.Windows.Forms.ProgressBar
+    Friend WithEvents GBWordBlatt2 As System.Windows.Forms.GroupBox
+    Friend WithEvents PBWord2 As System.Windows.Forms.ProgressBar
+    Friend WithEvents GBWordBlatt1 As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripEXIT As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripOPTIONEN As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripMODULGRUNDLAGEN As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLOAD As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSAVE As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripWORDNEU1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripWORDNEU As System.Windows.Forms.ToolStripButton
+End Class

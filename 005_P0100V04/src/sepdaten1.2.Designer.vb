@@ -1,0 +1,53 @@
+Partial Class sepdaten1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabelMatcodeMark As System.Windows.Forms.Label
+    Friend WithEvents LabelMatCode As System.Windows.Forms.Label
+    Friend WithEvents LabelStueckzahl As System.Windows.Forms.Label
+    Friend WithEvents LabelSKB As System.Windows.Forms.Label
+    Friend WithEvents LabelDSE As System.Windows.Forms.Label
+    Friend WithEvents LabelSerie As System.Windows.Forms.Label
+    Friend WithEvents PanelInfo As System.Windows.Forms.Panel
+    Friend WithEvents ButtonInfo As System.Windows.Forms.Button
+    Friend WithEvents RTB1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents GroupBoxErgebnis As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelErgebnisOK1 As System.Windows.Forms.Label
+    Friend WithEvents PBergebnisOK1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PBErgebnisNO As System.Windows.Forms.PictureBox
+    Friend WithEvents LabelErgebnisOK As System.Windows.Forms.Label
+    Friend WithEvents LabelErgebnisWARN As System.Windows.Forms.Label
+    Friend WithEvents PBergebnisWARN As System.Windows.Forms.PictureBox
+    Friend WithEvents PBErgebnisOK As System.Windows.Forms.PictureBox
+    Friend WithEvents LabelErgebnisINFO As System.Windows.Forms.Label
+    Friend WithEvents PBErgebnisINFO As System.Windows.Forms.PictureBox
+    Friend WithEvents LabelErgebnisNO As System.Windows.Forms.Label
+    Friend WithEvents GBEFlansch As System.Windows.Forms.GroupBox
+    Friend WithEvents List1_2 As System.Windows.Forms.ListBox
+    Friend WithEvents GBKappe As System.Windows.Forms.GroupBox
+    Friend WithEvents List1_1 As System.Windows.Forms.ListBox
+    Friend WithEvents GBSitz As System.Windows.Forms.GroupBox
+    Friend WithEvents List1_0 As System.Windows.Forms.ListBox
+    Friend WithEvents GBZube As System.Windows.Forms.GroupBox
+    Friend WithEvents List2_1a As System.Windows.Forms.ListBox
+    Friend WithEvents C2_0 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_0 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_1 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_2 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_3 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_3 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_4 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_4 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_5 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_5 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_6 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_6 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_7 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_7 As System.Windows.Forms.TextBox
+    Friend WithEvents List2_1 As System.Windows.Forms.ListBox
+    Friend WithEvents GBMaterial As System.Windows.Forms.GroupBox
+    Friend WithEvents List2_0a As System.Windows.Forms.ListBox
+    Friend WithEvents Check1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text1_2 As System.Windows.Forms.TextBox
+End Class

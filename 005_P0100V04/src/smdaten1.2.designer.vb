@@ -1,0 +1,56 @@
+Partial Class smdaten1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ButtonInfoAN As System.Windows.Forms.Button
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents List2_1 As System.Windows.Forms.ListBox
+    Friend WithEvents LabelM1 As ActiveDev.ADLabelEx
+    Friend WithEvents LabelM2 As ActiveDev.ADLabelEx
+    Friend WithEvents LabelM7 As ActiveDev.ADLabelEx
+    Friend WithEvents LabelM6 As ActiveDev.ADLabelEx
+    Friend WithEvents LabelM5 As ActiveDev.ADLabelEx
+    Friend WithEvents LabelM4 As ActiveDev.ADLabelEx
+    Friend WithEvents LabelM3 As ActiveDev.ADLabelEx
+    Friend WithEvents Check1 As System.Windows.Forms.CheckBox
+    Friend WithEvents C2_0 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_0 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_1 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_2 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_3 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_3 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_4 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_4 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_5 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_5 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_6 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_6 As System.Windows.Forms.TextBox
+    Friend WithEvents C2_7 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text2_7 As System.Windows.Forms.TextBox
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents LabelZube1 As System.Windows.Forms.Label
+    Friend WithEvents LabelZube2 As System.Windows.Forms.Label
+    Friend WithEvents LabelZube3 As System.Windows.Forms.Label
+    Friend WithEvents LabelZube4 As System.Windows.Forms.Label
+    Friend WithEvents LabelZube5 As System.Windows.Forms.Label
+    Friend WithEvents LabelZube6 As System.Windows.Forms.Label
+    Friend WithEvents LabelZube7 As System.Windows.Forms.Label
+    Friend WithEvents LabelZube8 As System.Windows.Forms.Label
+    Friend WithEvents LabelSeat As System.Windows.Forms.Label
+    Friend WithEvents LabelCap As System.Windows.Forms.Label
+    Friend WithEvents LabelFlangeE As System.Windows.Forms.Label
+    Friend WithEvents LabelMatCode As System.Windows.Forms.Label
+    Friend WithEvents LabelMatCodeM As System.Windows.Forms.Label
+    Friend WithEvents LabelSerie As System.Windows.Forms.Label
+    Friend WithEvents LabelHaube As System.Windows.Forms.Label
+    Friend WithEvents LabelDS As System.Windows.Forms.Label
+    Friend WithEvents LabelSKB As System.Windows.Forms.Label
+    Friend WithEvents LabelMatcodeMark As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LabelDNE As System.Windows.Forms.Label
+    Friend WithEvents LabelDNA As System.Windows.Forms.Label
+    Friend WithEvents LabelStueckzahl As System.Windows.Forms.Label
+End Class

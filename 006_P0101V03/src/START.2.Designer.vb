@@ -1,0 +1,52 @@
+Partial Class START
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CBAbmessung802 As CheckBox
+    Friend WithEvents GBAbmessung802 As GroupBox
+    Friend WithEvents Label96 As Label
+    Friend WithEvents Text5_21 As TextBox
+    Friend WithEvents Label97 As Label
+    Friend WithEvents Label98 As Label
+    Friend WithEvents Text5_20 As TextBox
+    Friend WithEvents Label99 As Label
+    Friend WithEvents Label108 As Label
+    Friend WithEvents Text5_19 As TextBox
+    Friend WithEvents Label111 As Label
+    Friend WithEvents Label112 As Label
+    Friend WithEvents Text5_18 As TextBox
+    Friend WithEvents Label113 As Label
+    Friend WithEvents Label114 As Label
+    Friend WithEvents Text5_17 As TextBox
+    Friend WithEvents Label115 As Label
+    Friend WithEvents Label116 As Label
+    Friend WithEvents Text5_16 As TextBox
+    Friend WithEvents Label117 As Label
+    Friend WithEvents Label118 As Label
+    Friend WithEvents Text5_15 As TextBox
+    Friend WithEvents Label119 As Label
+    Friend WithEvents Label120 As Label
+    Friend WithEvents Text5_14 As TextBox
+    Friend WithEvents Label121 As Label
+    Friend WithEvents Label122 As Label
+    Friend WithEvents Text5_13 As TextBox
+    Friend WithEvents Label123 As Label
+    Friend WithEvents Label124 As Label
+    Friend WithEvents Text5_12 As TextBox
+    Friend WithEvents Label125 As Label
+    Friend WithEvents Label126 As Label
+    Friend WithEvents Text5_11 As TextBox
+    Friend WithEvents Label127 As Label
+    Friend WithEvents Label128 As Label
+    Friend WithEvents Text5_10 As TextBox
+    Friend WithEvents Label129 As Label
+    Friend WithEvents Label130 As Label
+    Friend WithEvents Text5_9 As TextBox
+    Friend WithEvents Label131 As Label
+    Friend WithEvents Label132 As Label
+    Friend WithEvents Text5_8 As TextBox
+    Friend WithEvents Label133 As Label
+    Friend WithEvents Label134 As Label
+    Friend WithEvents Text5_7 As TextBox
+    Friend WithEvents Label135 As Label
+    Friend WithEvents Label136 As Label
+End Class

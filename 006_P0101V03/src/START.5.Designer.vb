@@ -1,0 +1,54 @@
+Partial Class START
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text1_11 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1_11 As System.Windows.Forms.Label
+    Friend WithEvents Text1_10 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1_10 As System.Windows.Forms.Label
+    Friend WithEvents Text1_9 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1_9 As System.Windows.Forms.Label
+    Friend WithEvents Label1_8 As System.Windows.Forms.Label
+    Friend WithEvents Text1_8 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1_7 As System.Windows.Forms.Label
+    Friend WithEvents Text1_7 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelTypBezeichnung As System.Windows.Forms.Label
+    Friend WithEvents LabelInfo1 As System.Windows.Forms.Label
+    Friend WithEvents Combo1_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents RTB2 As System.Windows.Forms.RichTextBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents LB1 As System.Windows.Forms.ListBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextA_bez As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit2_1 As System.Windows.Forms.Label
+    Friend WithEvents ButtonUnit2_1 As System.Windows.Forms.Button
+    Friend WithEvents Label2_1 As System.Windows.Forms.Label
+    Friend WithEvents Label2_2 As System.Windows.Forms.Label
+    Friend WithEvents TextA_pb As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit2_2 As System.Windows.Forms.Label
+    Friend WithEvents ButtonUnit2_2 As System.Windows.Forms.Button
+    Friend WithEvents Label2_3 As System.Windows.Forms.Label
+    Friend WithEvents TextA_tb As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit2_3 As System.Windows.Forms.Label
+    Friend WithEvents ButtonUnit2_3 As System.Windows.Forms.Button
+    Friend WithEvents CH9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CH159 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CH109 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CH59 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents PBSkizze As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2_4 As System.Windows.Forms.Label
+    Friend WithEvents Text2_4 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit2_4 As System.Windows.Forms.Label
+    Friend WithEvents Label2_5 As System.Windows.Forms.Label
+    Friend WithEvents Text2_5 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit2_5 As System.Windows.Forms.Label
+    Friend WithEvents Label2_7 As System.Windows.Forms.Label
+    Friend WithEvents Text2_7 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit2_7 As System.Windows.Forms.Label
+    Friend WithEvents Label2_6 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,60 @@
+Partial Class START
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text0_8 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_6 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_5 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelInfo As System.Windows.Forms.Label
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents Text0_3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_4 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label2_3 As System.Windows.Forms.Label
+    Friend WithEvents Label2_2 As System.Windows.Forms.Label
+    Friend WithEvents Label2_1 As System.Windows.Forms.Label
+    Friend WithEvents Label2_0 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text0_11 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_12 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_10 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_9 As System.Windows.Forms.TextBox
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents LVDUMMY As System.Windows.Forms.ListView
+    Friend WithEvents CHAUMA_0 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_13 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_14 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_15 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_16 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_17 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_18 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_19 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_20 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_21 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_22 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_23 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_24 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_25 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_26 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_27 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_28 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_29 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_30 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_31 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_32 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHAUMA_33 As System.Windows.Forms.ColumnHeader
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class daten2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LBGetriebeHR As System.Windows.Forms.ListBox
+    Friend WithEvents LBAntriebHR As System.Windows.Forms.ListBox
+    Friend WithEvents LBAntriebskopfHR As System.Windows.Forms.ListBox
+    Friend WithEvents LBMediumHR As System.Windows.Forms.ListBox
+    Friend WithEvents LBMediumAUMA As System.Windows.Forms.ListBox
+    Friend WithEvents LBMediumEMG As System.Windows.Forms.ListBox
+    Friend WithEvents LBAntriebskopfAUMA As System.Windows.Forms.ListBox
+    Friend WithEvents LBAntriebskopfEMG As System.Windows.Forms.ListBox
+    Friend WithEvents LBAntriebAUMA As System.Windows.Forms.ListBox
+    Friend WithEvents LBAntriebEMG As System.Windows.Forms.ListBox
+    Friend WithEvents LBGetriebeTypAUMA As System.Windows.Forms.ListBox
+    Friend WithEvents LBGetriebeAUMA As System.Windows.Forms.ListBox
+    Friend WithEvents LBGetriebeTypEMG As System.Windows.Forms.ListBox
+    Friend WithEvents LBGetriebeEMG As System.Windows.Forms.ListBox
+    Friend WithEvents Text0_5 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_4 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_0 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit0_5 As System.Windows.Forms.Label
+    Friend WithEvents Label0_5 As System.Windows.Forms.Label
+    Friend WithEvents LabelUnit0_4 As System.Windows.Forms.Label
+    Friend WithEvents Label0_4 As System.Windows.Forms.Label
+    Friend WithEvents LabelUnit0_3 As System.Windows.Forms.Label
+    Friend WithEvents Label0_3 As System.Windows.Forms.Label
+    Friend WithEvents LabelUnit0_2 As System.Windows.Forms.Label
+    Friend WithEvents Label0_2 As System.Windows.Forms.Label
+    Friend WithEvents LabelUnit0_1 As System.Windows.Forms.Label
+    Friend WithEvents LabelUnit0_0 As System.Windows.Forms.Label
+    Friend WithEvents Label0_1 As System.Windows.Forms.Label
+    Friend WithEvents Label0_0 As System.Windows.Forms.Label
+    Friend WithEvents Label2_5 As System.Windows.Forms.Label
+    Friend WithEvents Text2_5 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit2_4 As System.Windows.Forms.Label
+    Friend WithEvents Label2_4 As System.Windows.Forms.Label
+    Friend WithEvents Text2_4 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit2_3 As System.Windows.Forms.Label
+    Friend WithEvents Label2_3 As System.Windows.Forms.Label
+    Friend WithEvents Text2_3 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit2_2 As System.Windows.Forms.Label
+    Friend WithEvents Label2_2 As System.Windows.Forms.Label
+    Friend WithEvents Text2_2 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelUnit2_1 As System.Windows.Forms.Label
+    Friend WithEvents LabelUnit2_0 As System.Windows.Forms.Label
+    Friend WithEvents Label2_1 As System.Windows.Forms.Label
+    Friend WithEvents Label2_0 As System.Windows.Forms.Label
+End Class

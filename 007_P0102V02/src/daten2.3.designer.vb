@@ -1,0 +1,55 @@
+Partial Class daten2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text2_1 As TextBox
+    Friend WithEvents Text2_0 As TextBox
+    Friend WithEvents LabelUnit3_5 As Label
+    Friend WithEvents Label3_5 As Label
+    Friend WithEvents Text3_5 As TextBox
+    Friend WithEvents LabelUnit3_4 As Label
+    Friend WithEvents Label3_4 As Label
+    Friend WithEvents Text3_4 As TextBox
+    Friend WithEvents LabelUnit3_3 As Label
+    Friend WithEvents Label3_3 As Label
+    Friend WithEvents Text3_3 As TextBox
+    Friend WithEvents LabelUnit3_2 As Label
+    Friend WithEvents Label3_2 As Label
+    Friend WithEvents Text3_2 As TextBox
+    Friend WithEvents LabelUnit3_1 As Label
+    Friend WithEvents LabelUnit3_0 As Label
+    Friend WithEvents Label3_1 As Label
+    Friend WithEvents Label3_0 As Label
+    Friend WithEvents Text3_1 As TextBox
+    Friend WithEvents Text3_0 As TextBox
+    Friend WithEvents Text2_6 As TextBox
+    Friend WithEvents LabelUnit2_6 As Label
+    Friend WithEvents Label2_6 As Label
+    Friend WithEvents Text2_7 As TextBox
+    Friend WithEvents LabelUnit2_7 As Label
+    Friend WithEvents Label2_7 As Label
+    Friend WithEvents Text3_7 As TextBox
+    Friend WithEvents LabelUnit3_7 As Label
+    Friend WithEvents Label3_7 As Label
+    Friend WithEvents Text3_6 As TextBox
+    Friend WithEvents LabelUnit3_6 As Label
+    Friend WithEvents Label3_6 As Label
+    Friend WithEvents LabelUnit2_5 As Label
+    Friend WithEvents LabelErgUnit1_4 As Label
+    Friend WithEvents LabelErg1_3 As Label
+    Friend WithEvents LabelErg1_4 As Label
+    Friend WithEvents LabelErgText1_4 As Label
+    Friend WithEvents LabelErgText1_3 As Label
+    Friend WithEvents LabelErgUnit1_2 As Label
+    Friend WithEvents LabelErgUnit1_1 As Label
+    Friend WithEvents LabelErg1_0 As Label
+    Friend WithEvents LabelErgUnit1_0 As Label
+    Friend WithEvents LabelErg1_2 As Label
+    Friend WithEvents LabelErg1_1 As Label
+    Friend WithEvents LabelErgText1_1 As Label
+    Friend WithEvents LabelErgText1_0 As Label
+    Friend WithEvents LabelErgText1_2 As Label
+    Friend WithEvents GB9 As GroupBox
+    Friend WithEvents LBMediumKraft As ListBox
+    Friend WithEvents LBAntriebsOptionAUMA As ListBox
+    Friend WithEvents LBAntriebsOptionEMG As ListBox
+End Class
