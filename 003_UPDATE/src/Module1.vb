@@ -171,7 +171,7 @@ Module Module1
             '---------------------------------------- UPDATE - "TEST"
             Utility_ErrPos = "07:MAIN"
             LeseVBREG("", "UPDATE", "LogDatei", "", ArbeitsString)
-            Utility_LogDatei = ArbeitsString.ToUpper
+            Utility_LogDatei = ArbeitsString
             ' This value is also consumed on read. If it was missing, the log path is empty and
             ' every log open fails. The retry loop below then ends with a message after nine
             ' seconds.
@@ -186,9 +186,9 @@ Module Module1
             Dim p As Integer
             Utility_ProgPfad = Application.ExecutablePath
             Utility_ProgPfad = Trim(Utility_ProgPfad.ToUpper)
-            ' The path is split after the last backslash, and the folder part keeps its trailing
+            ' The path is split after the last backslash (or slash), and the folder part keeps its trailing
             ' backslash. C:\APP\UPDATE.EXE gives ProgPfad C:\APP\ and ProgName UPDATE.EXE.
-            p = Utility_ProgPfad.LastIndexOf("\")
+            p = Utility_ProgPfad.LastIndexOfAny("\/".ToCharArray)
             Utility_ProgName = Trim(Utility_ProgPfad.Substring(p + 1))
             Utility_ProgPfad = Trim(Utility_ProgPfad.Substring(0, p + 1))
             '------------------------ Versionsermittlung
@@ -290,15 +290,15 @@ Module Module1
                 '------------------------ Informationen sammeln
                 Utility_ErrPos = "13:MAIN"
                 Call LeseVBREG("", "UPDATE", "NeuStart", "", ArbeitsString)
-                Dim KopiereNeuStart As String = ArbeitsString.ToUpper
+                Dim KopiereNeuStart As String = ArbeitsString
                 Call LeseVBREG("", "UPDATE", "Parameter", "", ArbeitsString)
-                Dim KopiereParameter As String = Trim(ArbeitsString.ToUpper)
+                Dim KopiereParameter As String = Trim(ArbeitsString)
                 Call LeseVBREG("", "UPDATE", "ProgNeu", "", ArbeitsString)
-                Dim KopiereNeu As String = ArbeitsString.ToUpper
+                Dim KopiereNeu As String = ArbeitsString
                 Call LeseVBREG("", "UPDATE", "ProgAlt", "", ArbeitsString)
-                Dim KopiereAlt As String = ArbeitsString.ToUpper
+                Dim KopiereAlt As String = ArbeitsString
                 Call LeseVBREG("", "UPDATE", "Datei", "", ArbeitsString)
-                Dim KopiereDatei As String = ArbeitsString.ToUpper
+                Dim KopiereDatei As String = ArbeitsString
                 '------------------------ Informationen löschen
                 Utility_ErrPos = "14:MAIN"
                 ' All instructions are read first and cleared before any copying. A failed or
@@ -355,7 +355,7 @@ Module Module1
                 MyWait.Close()
                 Try '--- TRY 1
                     Utility_ErrPos = "19:MAIN"
-                    ' Path and parameters were uppercased when read. An empty restart path makes
+                    ' An empty restart path makes
                     ' Process.Start throw, which lands in the handler below.
                     Process.Start(KopiereNeuStart, KopiereParameter)
                     End
@@ -683,7 +683,7 @@ Module Module1
             Utility_ErrPos = "09:KopiereModul"
             Dim FileNach As String
             Dim ArbeitsString As String
-            Dim x As Integer = nach.LastIndexOf("\")
+            Dim x As Integer = nach.LastIndexOfAny("\/".ToCharArray)
             FileNach = UCase(Trim(nach.Substring(x + 1)))
             StringReplace(".EXE", "", FileNach)
             ' 1.2.2.0: Sicherheitschleife
