@@ -61,8 +61,8 @@ Partial Public Class GesammelteDaten
 
         Dim xmlDatei As String = ""
 
-        ' The return value and Fehler are set to 0 here and no later line changes them, so a
-        ' caller gets 0 whichever reader ran.
+        ' Fehler is cleared first; the reader that runs sets it to its error number, and the
+        ' return value carries the same number. An unknown code runs no reader and gives 0.
         functionReturnValue = 0
         Fehler = 0
 
@@ -70,190 +70,191 @@ Partial Public Class GesammelteDaten
         ' code of Nothing throws here.
         was = was.ToUpper()
         ' Folder and file are joined without a separator, so Ordner must end with one, e.g.
-        ' "C:\Daten\" & "x.xml" gives "C:\DATEN\X.XML". The reader receives the whole path
-        ' upper-cased.
-        xmlDatei = UCase(Ordner & Datei)
+        ' "C:\Daten\" & "x.xml" gives "C:\Daten\X.XML". Only the file name is upper-cased, so
+        ' the folder is also found where the file system tells case apart.
+        xmlDatei = Ordner & UCase(Datei)
 
         ' These are separate If blocks rather than ElseIf, and their order does not matter because
-        ' each code matches only one block. Each reader gets its own status variable.
+        ' each code matches only one block. Each reader writes its status into Fehler.
         If was = "AUMA" Then
-            OriVendat_AntriebAUMA(xmlDatei, ModulVersionIntern, i20)
+            OriVendat_AntriebAUMA(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "EMG" Then
-            OriVendat_AntriebEMG(xmlDatei, ModulVersionIntern, i21)
+            OriVendat_AntriebEMG(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "STI" Then
-            OriVendat_AntriebSTI(xmlDatei, ModulVersionIntern, i23)
+            OriVendat_AntriebSTI(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "STI-OH" Then
-            OriVendat_AntriebSTI_OH(xmlDatei, ModulVersionIntern, i25)
+            OriVendat_AntriebSTI_OH(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "STI-MH" Then
-            OriVendat_AntriebSTI_MH(xmlDatei, ModulVersionIntern, i24)
+            OriVendat_AntriebSTI_MH(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "NIWATEC" Then
-            OriVendat_AntriebNIWATEC(xmlDatei, ModulVersionIntern, i22)
+            OriVendat_AntriebNIWATEC(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "GETRIEBEKG" Then
-            OriVendat_GetriebeKG(xmlDatei, ModulVersionIntern, i26)
+            OriVendat_GetriebeKG(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "GETRIEBESG" Then
-            OriVendat_GetriebeSG(xmlDatei, ModulVersionIntern, i28)
+            OriVendat_GetriebeSG(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "MASTERGEAR" Then
-            OriVendat_GetriebeMG(xmlDatei, ModulVersionIntern, i27)
+            OriVendat_GetriebeMG(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "MAXEB1" Then
-            OriVendat_Maxeb1(xmlDatei, ModulVersionIntern, i29)
+            OriVendat_Maxeb1(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "MAXEB2" Then
-            OriVendat_Maxeb2(xmlDatei, ModulVersionIntern, i31)
+            OriVendat_Maxeb2(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "MAXEB3" Then
-            OriVendat_Maxeb3(xmlDatei, ModulVersionIntern, i32)
+            OriVendat_Maxeb3(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "MAXEB4" Then
-            OriVendat_Maxeb4(xmlDatei, ModulVersionIntern, i33)
+            OriVendat_Maxeb4(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "MAXEB5" Then
-            OriVendat_Maxeb5(xmlDatei, ModulVersionIntern, i34)
+            OriVendat_Maxeb5(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "MAXEB6" Then
-            OriVendat_Maxeb6(xmlDatei, ModulVersionIntern, i35)
+            OriVendat_Maxeb6(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "MAXEB7" Then
-            OriVendat_Maxeb7(xmlDatei, ModulVersionIntern, i36)
+            OriVendat_Maxeb7(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "MAXEB8" Then
-            OriVendat_Maxeb8(xmlDatei, ModulVersionIntern, i37)
+            OriVendat_Maxeb8(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "MAXEB9" Then
-            OriVendat_Maxeb9(xmlDatei, ModulVersionIntern, i38)
+            OriVendat_Maxeb9(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         ' Codes are compared as whole strings, so MAXEB10 does not also match the MAXEB1 block
         ' above.
         If was = "MAXEB10" Then
-            OriVendat_Maxeb10(xmlDatei, ModulVersionIntern, i30)
+            OriVendat_Maxeb10(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0101" Then
-            OriVendat_A0101(xmlDatei, ModulVersionIntern, i1)
+            OriVendat_A0101(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0102" Then
-            OriVendat_A0102(xmlDatei, ModulVersionIntern, i2)
+            OriVendat_A0102(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0201" Then
-            OriVendat_A0201(xmlDatei, ModulVersionIntern, i3)
+            OriVendat_A0201(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0202" Then
-            OriVendat_A0202(xmlDatei, ModulVersionIntern, i4)
+            OriVendat_A0202(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0301" Then
-            OriVendat_A0301(xmlDatei, ModulVersionIntern, i5)
+            OriVendat_A0301(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0302" Then
-            OriVendat_A0302(xmlDatei, ModulVersionIntern, i6)
+            OriVendat_A0302(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0601" Then
-            OriVendat_A0601(xmlDatei, ModulVersionIntern, i7)
+            OriVendat_A0601(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0602" Then
-            OriVendat_A0602(xmlDatei, ModulVersionIntern, i8)
+            OriVendat_A0602(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0602MOM" Then
-            OriVendat_A0602MOM(xmlDatei, ModulVersionIntern, i9)
+            OriVendat_A0602MOM(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0701" Then
-            OriVendat_A0701(xmlDatei, ModulVersionIntern, i10)
+            OriVendat_A0701(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0702" Then
-            OriVendat_A0702(xmlDatei, ModulVersionIntern, i11)
+            OriVendat_A0702(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0801" Then
-            OriVendat_A0801(xmlDatei, ModulVersionIntern, i12)
+            OriVendat_A0801(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0802" Then
-            OriVendat_A0802(xmlDatei, ModulVersionIntern, i13)
+            OriVendat_A0802(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0901" Then
-            OriVendat_A0901(xmlDatei, ModulVersionIntern, i14)
+            OriVendat_A0901(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A0902" Then
-            OriVendat_A0902(xmlDatei, ModulVersionIntern, i15)
+            OriVendat_A0902(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A1001" Then
-            OriVendat_A1001(xmlDatei, ModulVersionIntern, i16)
+            OriVendat_A1001(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A1002" Then
-            OriVendat_A1002(xmlDatei, ModulVersionIntern, i17)
+            OriVendat_A1002(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A1101" Then
-            OriVendat_A1101(xmlDatei, ModulVersionIntern, i18)
+            OriVendat_A1101(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A1102" Then
-            OriVendat_A1102(xmlDatei, ModulVersionIntern, i19)
+            OriVendat_A1102(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A1201" Then
-            OriVendat_A1201(xmlDatei, ModulVersionIntern, i39)
+            OriVendat_A1201(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A1202" Then
-            OriVendat_A1202(xmlDatei, ModulVersionIntern, ii20)
+            OriVendat_A1202(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A1301" Then
-            OriVendat_A1301(xmlDatei, ModulVersionIntern, i40)
+            OriVendat_A1301(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A1302" Then
-            OriVendat_A1302(xmlDatei, ModulVersionIntern, i41)
+            OriVendat_A1302(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A1401" Then
-            OriVendat_A1401(xmlDatei, ModulVersionIntern, i42)
+            OriVendat_A1401(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
         If was = "A1402" Then
-            OriVendat_A1402(xmlDatei, ModulVersionIntern, i43)
+            OriVendat_A1402(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
+        functionReturnValue = Fehler
         Return functionReturnValue
     End Function
 
