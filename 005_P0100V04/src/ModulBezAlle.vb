@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' Dialog that edits twenty 80-character name slots, one per text box Text1_1 to Text1_20. The
-''' slots are held together in GlobalBufferV4.bau.ModulBezeichnungAlle and its Unicode byte copy.
+''' slots are held together in bau.ModulBezeichnungAlle and its Unicode byte copy.
 ''' </summary>
 Public Class ModulBezAlle
     Inherits System.Windows.Forms.Form
@@ -121,28 +121,28 @@ Public Class ModulBezAlle
         ' The byte buffer is turned back into the string first, so the slices below read what was
         ' last stored. Slot n starts at character (n-1)*80+1: slot 1 at 1, slot 20 at 1521, ending
         ' at 1600.
-        Utility.UTILITYUnicode_AufString(GlobalBufferV4.bau.ModulBezeichnungAlleUnicode, GlobalBufferV4.bau.ModulBezeichnungAlle)
+        Utility.UTILITYUnicode_AufString(bau.ModulBezeichnungAlleUnicode, bau.ModulBezeichnungAlle)
 
-        i1 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 1, 80) ' 1
-        i2 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 81, 80) ' 2
-        i3 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 161, 80) ' 3
-        i4 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 241, 80) ' 4
-        i5 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 321, 80) ' 5
-        i6 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 401, 80) ' 6
-        i7 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 481, 80) ' 7
-        i8 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 561, 80) ' 8
-        i9 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 641, 80) ' 9
-        i10 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 721, 80) ' 10
-        i11 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 801, 80) ' 11
-        i12 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 881, 80) ' 12
-        i13 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 961, 80) ' 13
-        i14 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 1041, 80) ' 14
-        i15 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 1121, 80) ' 15
-        i16 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 1201, 80) ' 16
-        i17 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 1281, 80) ' 17
-        i18 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 1361, 80) ' 18
-        i19 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 1441, 80) ' 19
-        i20 = Mid(GlobalBufferV4.bau.ModulBezeichnungAlle, 1521, 80) ' 20
+        i1 = Mid(bau.ModulBezeichnungAlle, 1, 80) ' 1
+        i2 = Mid(bau.ModulBezeichnungAlle, 81, 80) ' 2
+        i3 = Mid(bau.ModulBezeichnungAlle, 161, 80) ' 3
+        i4 = Mid(bau.ModulBezeichnungAlle, 241, 80) ' 4
+        i5 = Mid(bau.ModulBezeichnungAlle, 321, 80) ' 5
+        i6 = Mid(bau.ModulBezeichnungAlle, 401, 80) ' 6
+        i7 = Mid(bau.ModulBezeichnungAlle, 481, 80) ' 7
+        i8 = Mid(bau.ModulBezeichnungAlle, 561, 80) ' 8
+        i9 = Mid(bau.ModulBezeichnungAlle, 641, 80) ' 9
+        i10 = Mid(bau.ModulBezeichnungAlle, 721, 80) ' 10
+        i11 = Mid(bau.ModulBezeichnungAlle, 801, 80) ' 11
+        i12 = Mid(bau.ModulBezeichnungAlle, 881, 80) ' 12
+        i13 = Mid(bau.ModulBezeichnungAlle, 961, 80) ' 13
+        i14 = Mid(bau.ModulBezeichnungAlle, 1041, 80) ' 14
+        i15 = Mid(bau.ModulBezeichnungAlle, 1121, 80) ' 15
+        i16 = Mid(bau.ModulBezeichnungAlle, 1201, 80) ' 16
+        i17 = Mid(bau.ModulBezeichnungAlle, 1281, 80) ' 17
+        i18 = Mid(bau.ModulBezeichnungAlle, 1361, 80) ' 18
+        i19 = Mid(bau.ModulBezeichnungAlle, 1441, 80) ' 19
+        i20 = Mid(bau.ModulBezeichnungAlle, 1521, 80) ' 20
 
         ' Trim drops the padding Auslesen adds, and also any leading blanks a name was stored
         ' with.
@@ -334,12 +334,12 @@ Public Class ModulBezAlle
         l20 = Mid(Trim(Text1_20.Text) & Space(80), 1, 80) ' 20 Text1_20
 
         eck = l1 & l2 & l3 & l4 & l5 & l6 & l7 & l8 & l9 & l10 & l11 & l12 & l13 & l14 & l15 & l16 & l17 & l18 & l19 & l20
-        GlobalBufferV4.bau.ModulBezeichnungAlle = eck
+        bau.ModulBezeichnungAlle = eck
         Dim nUTF8 As New System.Text.UnicodeEncoding()
-        ReDim GlobalBufferV4.bau.ModulBezeichnungUnicode(3200)
+        ReDim bau.ModulBezeichnungUnicode(3200)
         ' UnicodeEncoding gives two bytes per character and GetBytes adds no byte order mark, so
         ' the 1600 characters become 3200 bytes. The byte array is replaced, not filled in place.
-        GlobalBufferV4.bau.ModulBezeichnungAlleUnicode = nUTF8.GetBytes(GlobalBufferV4.bau.ModulBezeichnungAlle)
+        bau.ModulBezeichnungAlleUnicode = nUTF8.GetBytes(bau.ModulBezeichnungAlle)
 
     End Sub
 

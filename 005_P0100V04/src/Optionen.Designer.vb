@@ -70,4 +70,34 @@ Partial Class Optionen
     Friend WithEvents CB13 As System.Windows.Forms.CheckBox
     Friend WithEvents ImageList3 As System.Windows.Forms.ImageList
     Friend WithEvents CB3 As System.Windows.Forms.CheckBox
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents LB1 As System.Windows.Forms.ListBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox10 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox11 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox12 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox13 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox14 As System.Windows.Forms.PictureBox
+    Friend WithEvents Text0_1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text0_3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1_3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text2_0 As System.Windows.Forms.TextBox
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
 End Class

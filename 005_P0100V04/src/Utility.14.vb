@@ -5,61 +5,6 @@ Imports System.Security.Principal
 
 Partial Public Module Utility
 
-#Region "Konstanten"
-    'INI-Datei: BABSY32.INI / AliasIni-Datei: Eigener Name.INI ===>
-    Public Const cCode As String = "s+b3G9kr8MjStYqI7DaLiR6-zgNufX2HpW]h0TlBdoZvKFcCwQn4UmOAx1JEy[P5Ve"
-    Public Const cSpaceCode As String = "*;æ@\^:%&/'|`"
-    Public Const cCode1 As String = "s+b3G9kr8MjS[tYqI7DaLiR6-zgNufX2HpWh0TlBdoZ]vKFcCwQn4UmOAx1JEyP5Ve"
-    Public Const cSpaceCode1 As String = "æ\^:%&/'|`"
-    'EXCEL-VBA heißt dort cCodex.
-    Public Const cNormal2 As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz1234567890+-*'|:[]"
-    Public Const cCode2 As String = "s+b3[G9kr8MjStYqI7]D*aLiR6-zgNufX2HpW'h0|TlBdoZvKFcCwQn:4UmOAx1JEyP5Ve"
-    Public Const cSpaceCode2 As String = "æ§Ñ¢ãÃÊËÈÍ"
-
-#End Region
-
-    'số thứ tự version của hệ điều hành
-    Public Utility_OSVersion_major As Integer
-    Public Utility_OSVersion_minor As Integer
-    Public Utility_OSVersion_build As Integer
-
-    'chuỗi tên của operating system
-    Public Utility_REGOSVersion As String
-    Public Utility_REGOSVersion_major As String
-    Public Utility_REGOSVersion_minor As String
-    Public Utility_REGOSVersion_build As String
-    Public Utility_REGOSVersion_ProductName As String
-
-    'biết rằng Word có xuất hiện và chạy được
-    Public Utility_WORDVorhanden As Integer
-
-    'biết rằng Excel có xuất hiện và chạy được
-    Public Utility_EXCELVorhanden As Integer
-
-
-    Public UTILITY_VBREG_BABSY32_Init As String
-    Public UDIALOG(,) As String
-
-    Public Utility_NL As String
-    Public Utility_ProgPfadDaten As String
-    Public Utility_ProgName As String
-    Public Utility_UserName As String
-    Public Utility_ENummer As String
-    Public Utility_NWUserName As String
-    Public Utility_UserEMail As String
-    Public Utility_ModulVersionKomplett As String
-    Public Utility_WelvenorNetz_ProgPfadSystem As String
-    Public Utility_BABSY32_DLL_Datentext As String
-
-    Public Utility_UserVorname As String
-    Public Utility_UserNachname As String
-
-    Public Utility_WORDVersionAusWORD As String
-    Public Utility_EXCELVersionAusEXCEL As String
-
-    Public Utility_ErrPos As String
-    Public Utility_Titel As String
-    Public Utility_Meldung As String
 
 
 #Region "Emailfunktionen"

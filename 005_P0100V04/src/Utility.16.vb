@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Data.OleDb
-Imports System.String
 Imports System.Math
 
 Imports ADLabelEx

@@ -269,7 +269,6 @@ Rueckabwicklung:
         End If
 
     End Function
-    Private Declare Function FindExecutable Lib "shell32.dll" Alias "FindExecutableA" (ByVal lpFile As String, ByVal lpDirectory As String, ByVal lpResult As String) As Integer
 
     Public Function GetShortName(ByVal langername As String) As String
         Dim RtnValue As Integer
@@ -282,7 +281,6 @@ Rueckabwicklung:
         ' giving an empty string, which UTILITYFindeAnwendung turns into "???".
         GetShortName = Left(OutPutShortName, RtnValue)
     End Function
-    Private Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Integer) As Integer
 
 #End Region
 End Module

@@ -338,10 +338,10 @@ Partial Public Module Utility
             Utility_ErrPos = "06:UtilityVorbelegung"
             Utility_ProgPfad = Application.ExecutablePath 'ganzer Pfad einschl.
             Utility_ProgPfad = Trim$(Utility_ProgPfad.ToUpper)
-            ' The path was uppercased first, so every name derived from it is uppercase. Example:
+            ' The path was uppercased first, so every name derived from it is uppercase (the folder only where the file system ignores case, UTILITYPfadUCase). Example:
             ' C:\PROG\P0100V04.EXE gives Utility_ProgName P0100V04.EXE and later Utility_ProgPfad
             ' C:\PROG\.
-            h = Utility_ProgPfad.LastIndexOf("\") 'sprich Position des letzten \
+            h = Utility_ProgPfad.LastIndexOfAny("\/".ToCharArray) 'sprich Position des letzten \ (oder /)
 
             'Modulnamen ermitteln
             Utility_ErrPos = "07:UtilityVorbelegung"
@@ -385,7 +385,7 @@ Partial Public Module Utility
             Utility_ErrPos = "12:UtilityVorbelegung"
             ' The trailing backslash is kept, because every folder and file name below is built by
             ' plain concatenation.
-            Utility_ProgPfad = Trim$(Utility_ProgPfad.Substring(0, h + 1)) 'Nur den Pfad
+            Utility_ProgPfad = Trim$(UTILITYPfadUCase(Trim$(Application.ExecutablePath)).Substring(0, h + 1)) 'Nur den Pfad
 
             Utility_BitFunktionen = Utility_ProgPfad & "BITFUNKTIONEN.DLL"
             Utility_Gewindedaten = Utility_ProgPfad & "SCHRAUBENGEWINDE.DLL"
@@ -433,8 +433,8 @@ Partial Public Module Utility
             '-----------------
             Utility_ErrPos = "20:UtilityVorbelegung"
 
-            Dim First1 As String = Mid(Utility_ProgPfad, 1, 1)
-            DL = My.Computer.FileSystem.GetDriveInfo(First1 & ":\")
+            Dim First1 As String = IO.Path.GetPathRoot(Utility_ProgPfad)
+            DL = My.Computer.FileSystem.GetDriveInfo(First1)
             Dim idriveType As Integer = DL.DriveType
 
             If idriveType = DriveType.Removable Then
@@ -919,7 +919,7 @@ Partial Public Module Utility
                     If ergebnis Then
                         w = fs1.GetDrive(fs1.GetDriveName(fs1.GetAbsolutePathName(drv)))
 
-                        DL = My.Computer.FileSystem.GetDriveInfo(w.DriveLetter & ":\")
+                        DL = My.Computer.FileSystem.GetDriveInfo(drv)
 
                         ' Serial numbers are read only from ready drives, and the others are
                         ' logged as n.v.
@@ -1092,7 +1092,7 @@ Partial Public Module Utility
             Utility_ErrPos = "61:UtilityVorbelegung"
             ' In network mode data, system and material paths point to the network. The material
             ' index files are read from the local copy and rebuilt in the network folder.
-            UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, "ProgPfad", Utility_WelvenorNetz_ProgPfad.ToUpper)
+            UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, "ProgPfad", UTILITYPfadUCase(Utility_WelvenorNetz_ProgPfad))
             Utility_ProgPfadDaten = Utility_WelvenorNetz_ProgPfadDaten
             Utility_DefaultKomPfadDaten = Utility_WelvenorNetz_KomPfadDaten
             UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, UTILITY_VBREG_DefaultDir, Utility_DefaultKomPfadDaten)
@@ -1123,7 +1123,7 @@ Partial Public Module Utility
             ' changed path.
             If InStr(Utility_ProgPfad, EntwicklungsOrdner) > 0 Then
                 UTILITYStringReplace("\BABSY32\", EntwicklungsOrdner, Utility_WelvenorNetz_ProgPfad)
-                UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, "ProgPfad", Utility_WelvenorNetz_ProgPfad.ToUpper)
+                UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, "ProgPfad", UTILITYPfadUCase(Utility_WelvenorNetz_ProgPfad))
                 UTILITYStringReplace("\BABSY32\", EntwicklungsOrdner, Utility_ProgPfadSystem)
                 Utility_ProgPfadSystemVorlagen = Utility_ProgPfadSystem & "VORLAGEN\"
                 Utility_DatenbankBabsy32Prg = Utility_ProgPfadSystem & "BABSY32.PRG"
@@ -1168,7 +1168,7 @@ Partial Public Module Utility
             If Trim(UCase(Buffer)) = "TRUE" Then Utility_VorhandeneDatenSort = True
         Else
             Utility_ErrPos = "62:UtilityVorbelegung"
-            UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, "ProgPfad", Utility_ProgPfad.ToUpper)
+            UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, "ProgPfad", UTILITYPfadUCase(Utility_ProgPfad))
             Utility_ProgPfadDaten = Utility_Lokal_ProgPfadDaten
             Utility_DefaultKomPfadDaten = Utility_Lokal_KomPfadDaten
             ' Outside network mode, a saved default folder overrides the local KOMDATEN folder. If
@@ -1176,7 +1176,7 @@ Partial Public Module Utility
             ' and saved instead.
             UTILITYLeseVBREG("", UTILITY_VBREG_BABSY32_Init, UTILITY_VBREG_DefaultDir, "", Buffer)
             If Trim(Buffer) <> "" Then
-                Utility_DefaultKomPfadDaten = Buffer.ToUpper
+                Utility_DefaultKomPfadDaten = UTILITYPfadUCase(Buffer)
                 If Right(Utility_DefaultKomPfadDaten, 1) <> "\" Then Utility_DefaultKomPfadDaten = Utility_DefaultKomPfadDaten & "\"
             End If
             If Not System.IO.Directory.Exists(Utility_DefaultKomPfadDaten) Then
@@ -1236,7 +1236,7 @@ Partial Public Module Utility
             UTILITYSchreibeINIT(wertIniFile, IniSektion, "WMIGetInfo", "TRUE")
             UTILITYLeseVBREG("", UTILITY_VBREG_BABSY32_Init, "MaterialQuellenPfad", "", Buffer)
             If Trim(Buffer) <> "" Then
-                Buffer = Trim(Buffer.ToUpper)
+                Buffer = Trim(UTILITYPfadUCase(Buffer))
                 If Right(Buffer, 1) <> "\" Then Buffer = Buffer & "\"
                 Utility_WerkstoffDatenQuellenPfad = Buffer
             End If
@@ -1313,14 +1313,14 @@ Partial Public Module Utility
         Utility_KomPfadDaten = Utility_DefaultKomPfadDaten
         UTILITYLeseVBREG("", UTILITY_VBREG_BABSY32_Init, UTILITY_VBREG_LastDir, "", Buffer)
         If Trim(Buffer) <> "" Then
-            Utility_KomPfadDaten = Buffer.ToUpper
+            Utility_KomPfadDaten = UTILITYPfadUCase(Buffer)
             If Right(Utility_KomPfadDaten, 1) <> "\" Then Utility_KomPfadDaten = Utility_KomPfadDaten & "\"
         End If
 
         Utility_ErrPos = "69:UtilityVorbelegung"
         HomePfad = ""
         If Utility_WelvenorNetz Then
-            HomePfad = UCase(Trim(Utility_DefaultKomPfadDaten & "Home_" & Utility_NWUserName))
+            HomePfad = UTILITYPfadUCase(Trim(Utility_DefaultKomPfadDaten & "Home_" & Utility_NWUserName))
             If Right(HomePfad, 1) <> "\" Then HomePfad = HomePfad & "\"
             Utility_HomeKomPfadDaten = HomePfad
             ' In network mode, a last folder equal to the default folder is moved to the user's
@@ -1328,7 +1328,7 @@ Partial Public Module Utility
             If UCase(Utility_KomPfadDaten) = UCase(Utility_DefaultKomPfadDaten) Then Utility_KomPfadDaten = HomePfad
         End If
         If Not Utility_WelvenorNetz Then
-            HomePfad = UCase(Trim(Utility_DefaultKomPfadDaten & "Home_" & Utility_UserName))
+            HomePfad = UTILITYPfadUCase(Trim(Utility_DefaultKomPfadDaten & "Home_" & Utility_UserName))
             If Right(HomePfad, 1) <> "\" Then HomePfad = HomePfad & "\"
             Utility_HomeKomPfadDaten = HomePfad
         End If
@@ -1667,6 +1667,105 @@ Partial Public Module Utility
 EndeUtilityVorbelegung:
         Utility_ErrPos = "99:UtilityVorbelegung"
         Return m
+    End Function
+
+    '----------------------------------------------------------------------------------------------------
+    ' Installierte Version eines .NET-Frameworks (z.B. "v2.0", "v4.5") aus der Registry;
+    ' "-/-", wenn es nicht eingetragen ist. Ab v4.5 steht die Version unter v4\Full.
+    '----------------------------------------------------------------------------------------------------
+    Public Sub UTILITYLeseFrameworkVersion(ByVal Version As String, ByRef Gefunden As String)
+        Dim Schluessel As String = "SOFTWARE\Microsoft\NET Framework Setup\NDP\" & Version
+        If Version.StartsWith("v4.") And Version <> "v4.0" Then Schluessel = "SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full"
+        Gefunden = "-/-"
+        Try
+            Using rk As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Schluessel)
+                If rk IsNot Nothing Then Gefunden = CStr(rk.GetValue("Version", "-/-"))
+            End Using
+        Catch
+        End Try
+    End Sub
+
+    '----------------------------------------------------------------------------------------------------
+    ' Schalter für die Debug-Ausgabe (UTILITYDebugAusgabe) aus VBREG ENTWICKLUNG/<Schluessel> lesen
+    '----------------------------------------------------------------------------------------------------
+    Public Sub UtilityDebugLogAndErweiterterlaubt(ByVal Schluessel As String, ByVal Vorgabe As Integer, ByVal progname As String)
+        Dim Buffer As String = ""
+        UTILITYLeseVBREG(progname, "ENTWICKLUNG", Schluessel, CStr(Vorgabe), Buffer)
+        Utility_DebugLog = CInt(Val(Buffer))
+    End Sub
+
+    '----------------------------------------------------------------------------------------------------
+    ' MAC-Adressen der Netzwerkkarten in Utility_MACAdresse(1..10)
+    '----------------------------------------------------------------------------------------------------
+    Public Sub UTILITYMACAdresse()
+        Dim j As Integer = 0
+        Try
+            For Each nic As System.Net.NetworkInformation.NetworkInterface In System.Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces()
+                Dim mac As Byte() = nic.GetPhysicalAddress().GetAddressBytes()
+                If mac.Length = 0 Or j >= UBound(Utility_MACAdresse) Then Continue For
+                j = j + 1
+                Utility_MACAdresse(j) = BitConverter.ToString(mac)
+            Next
+        Catch
+        End Try
+    End Sub
+
+    '----------------------------------------------------------------------------------------------------
+    ' WORD-Fussfeld (erstellt, geprüft, Kommission, Dokument-Nr.) aus VBREG WORD/00..03 lesen;
+    ' ohne Eintrag bleibt der bisherige Wert
+    '----------------------------------------------------------------------------------------------------
+    Public Sub UTILITYLeseWORDFussFeld(ByVal woher As String)
+        Dim i As Integer
+        Dim Buffer As String = ""
+        Utility_ErrPos = "01:UTILITYLeseWORDFussFeld " & woher
+        For i = 0 To 3
+            UTILITYLeseVBREG("", "WORD", Format(i, "00"), Utility_WORDFussFeld(i), Buffer)
+            Utility_WORDFussFeld(i) = Buffer
+        Next i
+    End Sub
+
+    '----------------------------------------------------------------------------------------------------
+    ' Erweitertes Update über das WelvenorNetz: freien Namen der Logdatei
+    ' <UNC>DATEN\<User>_<PC>_UPENetzX_nnnnn.LOG in Utility_LogDateiWelvenorNetz ermitteln
+    '----------------------------------------------------------------------------------------------------
+    Public Sub UTILITYErweitertesUpdateNetzwerkBABSY32(Optional ByVal woher As String = "")
+        Dim LeseDatei As String = ""
+        Dim SuchDatei As String = ""
+
+        If Utility_WelvenorNetz = True Then
+            If InStr(Utility_ProgPfad, EntwicklungsOrdner) > 0 Then Exit Sub
+        End If
+
+        Utility_ErrPos = "01:UTILITYErweitertesUpdateNetzwerkBABSY32"
+        LeseDatei = UCase(Utility_BABSY32_UNC_WelvenorNetz & "DATEN\" & Utility_UserName & "_" & Utility_PCName & "_UPENetzX_?????.LOG")
+        For i As Integer = 0 To 99999
+            SuchDatei = LeseDatei
+            UTILITYStringReplace("?????", Format(i, "00000"), SuchDatei)
+            If UTILITYFindeDatei(SuchDatei) = False Then
+                LeseDatei = SuchDatei
+                Exit For
+            End If
+        Next
+
+        Utility_ErrPos = "99:UTILITYErweitertesUpdateNetzwerkBABSY32"
+        Utility_LogDateiWelvenorNetz = LeseDatei
+    End Sub
+
+    '----------------------------------------------------------------------------------------------------
+    ' Eine Zeile [LAUFWERKE] der ALLINFO-Datei n: Laufwerk=Typ|Freigabe (Laufwerk: Buchstabe oder Wurzelpfad)
+    '----------------------------------------------------------------------------------------------------
+    Public Sub UTILITYDriveInfo(ByVal n As Integer, ByVal Laufwerk As String, ByVal Freigabe As String)
+        Dim DL As New System.IO.DriveInfo(Laufwerk)
+        PrintLine(n, Laufwerk & "=" & DL.DriveType.ToString & "|" & Freigabe)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------------
+    ' Pfad in Großbuchstaben, wo das Dateisystem die Schreibweise nicht unterscheidet (Windows);
+    ' unter Mono/Linux bleibt er, wie er ist, sonst fände ihn das Dateisystem nicht mehr
+    '----------------------------------------------------------------------------------------------------
+    Public Function UTILITYPfadUCase(ByVal Pfad As String) As String
+        If IO.Path.DirectorySeparatorChar = "\"c Then Return UCase(Pfad)
+        Return Pfad
     End Function
 
 End Module

@@ -10,11 +10,6 @@ Partial Module Utility
 
 #Region "Deklarationen"
 
-    ''' <summary>
-    ''' The ANSI entry point is used. It returns 0 on success and fills remoteName up to the length
-    ''' passed in.
-    ''' </summary>
-    Public Declare Function WNetGetConnection Lib "mpr.dll" Alias "WNetGetConnectionA" (ByVal localName As String, ByVal remoteName As System.Text.StringBuilder, ByRef length As Integer) As Integer
 
     ' POPUP'S
 
@@ -189,7 +184,7 @@ Partial Module Utility
 
 #Region "DEBUGGER-Ausgabe mit Einzug oder Rückzug"
 
-    Public Sub UTILITYDebugAusgabe(ByVal TW As TextWriterTraceListener, ByVal Ausgabe As String, ByVal EinzugVorAusgabe As Integer, ByVal RueckzugNachAusgabe As Integer, ByVal BufferSchreiben As Integer)
+    Public Sub UTILITYDebugAusgabe(ByVal TW As TextWriterTraceListener, ByVal Ausgabe As String, Optional ByVal EinzugVorAusgabe As Integer = 0, Optional ByVal RueckzugNachAusgabe As Integer = 0, Optional ByVal BufferSchreiben As Integer = 0)
 
         '/////// INPUT PARAMETER //////////////////
 
@@ -1066,8 +1061,8 @@ LabelEndeEinlesen:
             ' FileMode.OpenOrCreate does not truncate. The delete above is what stops a shorter
             ' new XML from leaving bytes of an older, longer file behind.
             XMLwriter = New IO.FileStream(Datei, IO.FileMode.OpenOrCreate)
-            XMLDatei = New System.Xml.Serialization.XmlSerializer(GlobalBufferV4.bau.GetType())
-            XMLDatei.Serialize(XMLwriter, GlobalBufferV4.bau)
+            XMLDatei = New System.Xml.Serialization.XmlSerializer(bau.GetType())
+            XMLDatei.Serialize(XMLwriter, bau)
             XMLwriter.Close()
 
         Catch ex As Exception

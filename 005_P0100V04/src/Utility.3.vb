@@ -26,7 +26,7 @@ Partial Public Module Utility
 	''' Prozedur zur Kapselung einer Programmbeendigung
 	''' </summary>
 	''' <param name="woher">aufrufendes Programm (Klassifikation zum eigentlichen Ziel)</param>
-	Public Sub UTILITYModulBeenden(ByVal woher As String)
+	Public Sub UTILITYModulBeenden(Optional ByVal woher As String = "")
 
 		Dim strINISection As String = ""    ' Sektionseintrag innerhalb der INI-Datei
 		Dim strINIItem As String = ""       ' Eintrag innerhalb der INI-Datei

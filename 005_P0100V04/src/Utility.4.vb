@@ -45,7 +45,7 @@ Partial Public Module Utility
 		On Error Resume Next
 		' Only the text before the first Chr(0) is returned, trimmed. The input is expected to
 		' contain one.
-		UTILITYNullTrim = Trim(Left$(strTemp, InStr(strTemp, Chr$(0)) - 1))
+		UTILITYNullTrim = Trim(Left$(strTemp, InStr(strTemp, Chr(0)) - 1))
 
 	End Function
 

@@ -56,12 +56,12 @@ Partial Public Module Utility
             SFDialog.FileName = LocalDatendatei
         Else
             SFDialog.InitialDirectory = Utility_KomPfadDaten
-            If Trim(GlobalBufferV4.bau.ModulBezeichnung) = "" Then
+            If Trim(bau.ModulBezeichnung) = "" Then
                 SFDialog.FileName = ""
             Else
                 ' Characters not valid in a file name are removed. Padding with 80 spaces and
                 ' cutting at 80 limits the proposed name to 80 characters.
-                KomPfad = UTILITYKontrolleTexteingabe("DateiName", GlobalBufferV4.bau.ModulBezeichnung) 'Ungültige Zeichen
+                KomPfad = UTILITYKontrolleTexteingabe("DateiName", bau.ModulBezeichnung) 'Ungültige Zeichen
                 KomPfad = Trim(KomPfad) & Space(80)
                 KomPfad = Trim(Mid(KomPfad, 1, 80))
                 SFDialog.FileName = KomPfad
@@ -150,10 +150,10 @@ Partial Public Module Utility
                 Call UTILITYLoescheDatei(LocalDatendatei, True, False, "")  'Datei im Fileserver löschen
 
                 ' The user name is set before the write so that it is stored in the saved record.
-                GlobalBufferV4.bau.Benutzer = Utility_NWUserName
+                bau.Benutzer = Utility_NWUserName
                 SPI = FreeFile()
                 FileOpen(SPI, LocalDatendatei, OpenMode.Binary)
-                FilePut(SPI, GlobalBufferV4.bau)
+                FilePut(SPI, bau)
                 FileClose(SPI)
 
                 ' The saved state and the current name are only updated after FileClose has
@@ -276,10 +276,10 @@ Partial Public Module Utility
                     Utility_ErrPos = "15:UTILITYDatenSpeichernX"
                     Call UTILITYLoescheDatei(LocalDatendatei, True, False, "") 'Datei im Fileserver löschen
 
-                    GlobalBufferV4.bau.Benutzer = Utility_NWUserName
+                    bau.Benutzer = Utility_NWUserName
                     SPI = FreeFile()
                     FileOpen(SPI, LocalDatendatei, OpenMode.Binary)
-                    FilePut(SPI, GlobalBufferV4.bau)
+                    FilePut(SPI, bau)
                     FileClose(SPI)
 
                     Utility_MussModulGespeichertWerden = 0

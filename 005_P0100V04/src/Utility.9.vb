@@ -472,7 +472,7 @@ Partial Public Module Utility
         ' The user name is trimmed and uppercased, but the owner from the loaded record is
         ' compared as stored.
         EigentümerName = UCase(Trim(Utility_NWUserName))
-        Eigentümer = GlobalBufferV4.bau.Benutzer
+        Eigentümer = bau.Benutzer
 
         If EigentümerInfo = "0" Then
 

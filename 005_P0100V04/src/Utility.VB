@@ -64,7 +64,7 @@ Partial Public Module Utility
         Dateinummer = 0
         Dateiname = ""
 
-        Datei = UCase(Utility_Lokal_Babsy32TempDir & "ALLINFO.LOG")
+        Datei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir & "ALLINFO.LOG")
         Dateiname = Utility_ProgName
         Call UTILITYStringReplace(".EXE", "", Dateiname)
 
@@ -148,7 +148,7 @@ Partial Public Module Utility
 
         ' Beim Start Das UPDATE.LOG Anlegen mit Startherzdaten
 
-        logdatei = UCase(Utility_Lokal_Babsy32TempDir & "UPDATE.LOG")
+        logdatei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir & "UPDATE.LOG")
         If (UTILITYFindeDatei(logdatei, "") = False) Then
 
             dateinummer = FreeFile()
@@ -214,8 +214,8 @@ Partial Public Module Utility
 
         Try
 
-            dsource = UCase(Utility_SourcePfad & Utility_ProgName)
-            dtarget = UCase(Utility_ProgPfad & Utility_ProgName)
+            dsource = UTILITYPfadUCase(Utility_SourcePfad & Utility_ProgName)
+            dtarget = UTILITYPfadUCase(Utility_ProgPfad & Utility_ProgName)
 
             Call UTILITYSchreibeINIT(userinifile, updatesektion, "DateiNeu", dsource & " - noch nicht kopiert")
             Call UTILITYSchreibeINIT(userinifile, updatesektion, "DateiAlt", dtarget & " - noch nicht kopiert")

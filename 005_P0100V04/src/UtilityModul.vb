@@ -275,6 +275,7 @@ Partial Public Module Utility
     Public Utility_UserDarfMaterialDBBearbeiten As Boolean = False
 
     Public Utility_BABSY32_UNC_WelvenorNetz As String = ""
+    Public Utility_LogDateiWelvenorNetz As String = ""
 
     Public Utility_Statistik_Datentext As String = ""
     Public Utility_WORDVersionAusWORD As String = ""
@@ -583,42 +584,6 @@ Partial Public Module Utility
     Private Declare Function SetCapture Lib "user32" (ByVal hwnd As Long) As Long
     Private Declare Function ReleaseCapture Lib "user32" () As Long
 
-    Private Declare Function WritePrivateProfileString Lib _
-    "kernel32" Alias "WritePrivateProfileStringA" _
-    (ByVal lpApplicationName As String, _
-    ByVal lpKeyName As String, ByVal lpString As String, _
-    ByVal lpFileName As String) As Integer
-
-    ''' <summary>
-    ''' ANSI version. lpReturnedString must be passed as a string already nSize characters long,
-    ''' since the function writes into that buffer. The return value is the number of characters
-    ''' copied, without the terminating null.
-    ''' </summary>
-    Private Declare Function GetPrivateProfileString Lib "kernel32" _
-    Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, _
-    ByVal lpKeyName As String, _
-    ByVal lpDefault As String, _
-    ByVal lpReturnedString As String, _
-    ByVal nSize As Integer, _
-    ByVal lpFileName As String) As Integer
-
-    ''' <summary>
-    ''' Fields are laid out in declared order for SHFileOperationA. pFrom and pTo take file lists
-    ''' that end in two null characters.
-    ''' </summary>
-    Public Structure SHFILEOPSTRUCT
-        Dim hwnd As Integer
-        Dim wFunc As Integer
-        Dim pFrom As String
-        Dim pTo As String
-        Dim fFlags As Short
-        Dim fAnyOperationsAborted As Integer
-        Dim hNameMappings As Integer
-        Dim lpszProgressTitle As String
-    End Structure
-
-    Private Declare Function SHFileOperation Lib "Shell32.dll" Alias "SHFileOperationA" (ByRef lpFileOp As SHFILEOPSTRUCT) As Integer
-
     ''' <summary>
     ''' Passed by reference to GEWDATEN, which reads the fields in declared order, so fields must
     ''' not be reordered, added or retyped. Inside a Structure, Dim and Public mean the same thing:
@@ -856,36 +821,11 @@ Partial Public Module Utility
     '   hier beginnen die toolbox-call-routinen .   
     ' Dies sind dll-Funktionen, welche einen externen Zugriff gewähren --------------------------------------
     '   hier beginnen die eigene  windows api funktionen   
-    Private Declare Function GetDesktopWindow Lib "user32" () As Integer
-    Private Declare Function GetDC Lib "user32" (ByVal hWnd As Integer) As Integer
-    Private Declare Function GetDeviceCaps Lib "gdi32" (ByVal hdc As Integer, ByVal nIndex As Integer) As Integer
-    Private Declare Function ReleaseDC Lib "user32" (ByVal hWnd As Integer, ByVal hdc As Integer) As Integer
-
-    Private Declare Function FindExecutable Lib "shell32.dll" Alias "FindExecutableA" (ByVal lpFile As String, ByVal lpDirectory As String, ByVal lpResult As String) As Integer
-    ''' <summary>
-    ''' cchBuffer is the length of the lpszShortPath string passed in, which must already be that
-    ''' long; a return value larger than cchBuffer is the size needed.
-    ''' </summary>
-    Private Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, _
-                                                                                      ByVal lpszShortPath As String, _
-                                                                                      ByVal cchBuffer As Integer) As Integer
-
-    Public Declare Function GetSystemMetrics Lib "user32.dll" (ByVal nIndex As Integer) As Integer
-    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-
-    ''' <summary>
-    ''' length is both in and out: pass the StringBuilder's capacity. The return value is 0 on
-    ''' success and a Windows error code otherwise.
-    ''' </summary>
-    Public Declare Function WNetGetConnection Lib "mpr.dll" Alias "WNetGetConnectionA" _
-           (ByVal localName As String, ByVal remoteName As System.Text.StringBuilder, _
-            ByRef length As Integer) As Integer
 
     ''' <summary>
     ''' bittest takes a 16-bit value and the variants ending in 1 take a 32-bit Integer; value and
     ''' bit position are both passed by reference.
     ''' </summary>
-    Public Declare Function bittest Lib "BITFUNKTIONEN.DLL" (ByRef wert As Int16, ByRef pos As Int16) As Int16
     Public Declare Function bittest1 Lib "BITFUNKTIONEN.DLL" (ByRef wert As Integer, ByRef pos As Int16) As Int16
     Public Declare Function bitset1 Lib "BITFUNKTIONEN.DLL" (ByRef wert As Integer, ByRef pos As Int16) As Int16
     Public Declare Function bitclear1 Lib "BITFUNKTIONEN.DLL" (ByRef wert As Integer, ByRef pos As Int16) As Int16
@@ -908,19 +848,6 @@ Partial Public Module Utility
 
     Public Utility_Form1Sichtbar As Integer = -1
 
-
-    ''' <summary>
-    ''' lpBuffer must already hold nSize characters. The return value is the length written, or the
-    ''' size needed when the buffer is too small; GetTempPath below follows the same rule.
-    ''' </summary>
-    Private Declare Function GetWindowsDirectory Lib "kernel32" _
-              Alias "GetWindowsDirectoryA" _
-              (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
-
-    Private Declare Function GetTempPath Lib "kernel32" _
-     Alias "GetTempPathA" _
-     (ByVal nBufferLength As Integer, _
-     ByVal lpBuffer As String) As Integer
 
 
     Public Utility_ErrPos As String = ""

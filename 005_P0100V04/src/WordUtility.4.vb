@@ -114,5 +114,92 @@ ErrorHandler:
 
     End Sub
 
+    '''************************************************************
+    ''' <summary>
+    ''' Einsetzen einer Bilddatei in ein vorgegebenes Rechteck (wie WORDGrafikBoxBild_Diagramm)
+    ''' </summary>
+    Public Sub WORDGrafikBoxBild(DOCVentil As Object, BildDatei As String, _
+                     ByVal links As Single, ByVal oben As Single, ByVal breite As Single, ByVal hoehe As Single, _
+                     Optional ByVal rotation As Single = 0)
+        WORDGrafikBoxBild_Diagramm(DOCVentil, BildDatei, links, oben, breite, hoehe, rotation)
+    End Sub
+
+    '''************************************************************
+    ''' <summary>
+    ''' Textfeld mit Text in ein vorgegebenes Rechteck (Millimeter) des aktiven Dokuments setzen;
+    ''' mit Name kann es später über Shapes(Name) wieder gewählt werden.
+    ''' </summary>
+    Public Sub WORDTextBox(DOCVentil As Object, ByVal links As Single, ByVal oben As Single, ByVal breite As Single, ByVal hoehe As Single, _
+                     ByVal Text As String, Optional ByVal Schrift As String = "Arial", Optional ByVal Fett As Integer = 0, _
+                     Optional ByVal Groesse As Single = 7, Optional ByVal Ausrichtung As Integer = 0, _
+                     Optional ByVal rotation As Single = 0, Optional ByVal Name As String = "")
+
+        Dim TB As Object
+        Dim intFNR As Integer
+
+        On Error GoTo ErrorHandler
+        Utility_ErrPos = "01:TextBox"
+
+        ' Millimeter -> Zentimeter -> Punkte, wie in WORDGrafikBoxBild_Diagramm
+        TB = DOCVentil.ActiveDocument.Shapes.AddTextbox(1, DOCVentil.Application.CentimetersToPoints(links / 10), _
+                     DOCVentil.Application.CentimetersToPoints(oben / 10), DOCVentil.Application.CentimetersToPoints(breite / 10), _
+                     DOCVentil.Application.CentimetersToPoints(hoehe / 10))
+
+        Utility_ErrPos = "02:TextBox"
+        If Name <> "" Then TB.Name = Name
+        TB.TextFrame.TextRange.Text = Text
+        TB.TextFrame.TextRange.Font.Name = Schrift
+        TB.TextFrame.TextRange.Font.Size = Groesse
+        TB.TextFrame.TextRange.Font.Bold = Fett
+        TB.TextFrame.TextRange.ParagraphFormat.Alignment = Ausrichtung
+        TB.Rotation = rotation
+
+        Utility_ErrPos = "99:TextBox"
+        On Error GoTo 0
+        Exit Sub
+
+ErrorHandler:
+        Utility_WordLogDateiGeschrieben = True
+        intFNR = FreeFile()
+        FileOpen(intFNR, Utility_WordLogDatei, OpenMode.Append, OpenAccess.Write)
+        PrintLine(intFNR, Utility_ErrPos)
+        PrintLine(intFNR, LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number))
+        FileClose(intFNR)
+        Resume Next
+
+    End Sub
+
+    '''************************************************************
+    ''' <summary>
+    ''' Dokumentvariable Name mit Wert in das aktive Dokument schreiben. Ueberschreiben = "TRUE"
+    ''' setzt eine vorhandene Variable neu, sonst wird sie angelegt.
+    ''' </summary>
+    Public Sub WORDSchreibeVariable(DOCVentil As Object, ByVal Name As String, ByVal Wert As String, Optional ByVal Ueberschreiben As String = "FALSE")
+
+        Dim intFNR As Integer
+
+        On Error GoTo ErrorHandler
+        Utility_ErrPos = "01:SchreibeVariable " & Name
+
+        If UCase(Trim(Ueberschreiben)) = "TRUE" Then
+            DOCVentil.ActiveDocument.Variables(Name).Value = Wert
+        Else
+            DOCVentil.ActiveDocument.Variables.Add(Name, Wert)
+        End If
+
+        Utility_ErrPos = "99:SchreibeVariable"
+        On Error GoTo 0
+        Exit Sub
+
+ErrorHandler:
+        Utility_WordLogDateiGeschrieben = True
+        intFNR = FreeFile()
+        FileOpen(intFNR, Utility_WordLogDatei, OpenMode.Append, OpenAccess.Write)
+        PrintLine(intFNR, Utility_ErrPos)
+        PrintLine(intFNR, LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number))
+        FileClose(intFNR)
+        Resume Next
+
+    End Sub
 
 End Module

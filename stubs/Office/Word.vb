@@ -502,6 +502,23 @@ Namespace Microsoft.Office.Interop.Word
         Public Sub [Select]()
             m_Doc.m_Auswahl.Setzen(m_Start, m_Ende)
         End Sub
+
+        '---- Text des Bereichs (Textrahmen): Lesen und Ersetzen
+        Public Property Text As String
+            Get
+                Return m_Doc.m_Text.Substring(m_Start, m_Ende - m_Start)
+            End Get
+            Set(value As String)
+                m_Doc.Aendern(m_Start, m_Ende, value)
+            End Set
+        End Property
+
+        Public ReadOnly Property Font As New Font
+        Public ReadOnly Property ParagraphFormat As New ParagraphFormat
+    End Class
+
+    Public Class ParagraphFormat
+        Public Property Alignment As Integer
     End Class
 
     Public Class Bookmarks
@@ -547,6 +564,15 @@ Namespace Microsoft.Office.Interop.Word
                 Return mk.Form
             End Get
         End Property
+
+        '---- Textrahmen am Ende des Textes; was in ihn geschrieben wird, steht dort
+        Public Function AddTextbox(ByVal Orientation As Integer, ByVal Left As Single, ByVal Top As Single, ByVal Width As Single, ByVal Height As Single, Optional ByVal Anchor As Object = Nothing) As Shape
+            Dim mk As New Marke With {.Start = m_Doc.m_Text.Length, .Ende = m_Doc.m_Text.Length}
+            mk.Name = "Textfeld" & (m_Doc.m_Marken.Count + 1)
+            mk.Form = New Shape(m_Doc, mk) With {.Left = Left, .Top = Top, .Width = Width, .Height = Height}
+            m_Doc.m_Marken.Add(mk)
+            Return mk.Form
+        End Function
 
         '---- Bild am Anker (sonst an der Auswahl) in den Text setzen
         Public Function AddPicture(ByVal FileName As String, Optional ByVal LinkToFile As Object = Nothing, Optional ByVal SaveWithDocument As Object = Nothing, Optional ByVal Anchor As Object = Nothing) As Shape
@@ -599,6 +625,15 @@ Namespace Microsoft.Office.Interop.Word
         Public Property Width As Single
         Public Property LockAspectRatio As Integer = -1
         Public Property Rotation As Single
+
+        Public Property Name As String
+            Get
+                Return m_Marke.Name
+            End Get
+            Set(value As String)
+                m_Marke.Name = value
+            End Set
+        End Property
         Public ReadOnly Property PictureFormat As New PictureFormat
         Public ReadOnly Property TextFrame As TextFrame
         Private m_ZOrder As Integer
@@ -644,6 +679,7 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     Public Class Font
+        Public Property Name As String = "Arial"
         Public Property Bold As Integer
         Public Property ColorIndex As Integer
         Public Property Italic As Integer
