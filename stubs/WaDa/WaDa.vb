@@ -132,6 +132,13 @@ Public Module WaDa
     End Function
 
     ''' <summary>
+    ''' IF97 region at p [MPa] and T [K]: 1 liquid, 2 steam, 3 near the critical point, 4 saturation, 0 outside.
+    ''' </summary>
+    Public Function region_pT(ByVal p As Double, ByVal T As Double) As Integer
+        Return Bereich(p, T)
+    End Function
+
+    ''' <summary>
     ''' Specific heat capacity cp [kJ/(kg K)] at p [bar abs] and t [°C].
     ''' </summary>
     Public Function Cp_pT(ByVal p As Double, ByVal t As Double) As Double
