@@ -5,7 +5,6 @@ Imports System
 
 Partial Module Module1
 
-    Public Const Const_Hubblock30Prozent As Integer = 30
     Public MyWaitGlobal As New WAIT
     Public Global_NeuRechnen As Integer = 0             '0=Wird neu Gerechnet -> Maxdruck sowie Masternenge wird angepasst
     '1=NICHT Neu Rechnen 

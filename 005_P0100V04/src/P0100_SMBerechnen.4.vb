@@ -380,17 +380,17 @@ Partial Module P0100_SMBerechnen
 			
             If ergebnis = 0 Then
                 pamax = pb + 1
-                VP_SM(1).pmax_din_pamax_barg(iWerkstoff) = pamax - 1
+                VP_SM(1).pmax_din_pamax_barg(iWerkstoff - 1) = pamax - 1
                 ' The outlet limit includes the short-time factor. Example: pb 10 barg with factor
                 ' 1.5 gives pamax 16 bara. Only this scaled value is compared with pa.
                 pamax = pb * dKurzzeitfaktor + 1
-                VP_SM(1).pmax_din_pamax_faktor_barg(iWerkstoff) = pamax - 1
+                VP_SM(1).pmax_din_pamax_faktor_barg(iWerkstoff - 1) = pamax - 1
             Else
                 pamax = 0
-                VP_SM(1).pmax_din_pamax_barg(iWerkstoff) = pamax - 1
+                VP_SM(1).pmax_din_pamax_barg(iWerkstoff - 1) = pamax - 1
             End If
 
-            VP_SM(1).pmax_din_pamax_faktor(iWerkstoff) = dKurzzeitfaktor
+            VP_SM(1).pmax_din_pamax_faktor(iWerkstoff - 1) = dKurzzeitfaktor
 
             UTILITYDebugAusgabe(TW, "wstnr_a                 : " & wstnr_a2_o, 2, 2, 0)
             UTILITYDebugAusgabe(TW, "pn_a                    : " & UTILITYMyFormat(pn_a, 20) & " |Druckstufe, Uebergabe an ENDSBestimmen", 3, 3, 0)

@@ -1,4 +1,3 @@
-Imports System.String
 
 Partial Public Class sdaten8
     Inherits System.Windows.Forms.Form
