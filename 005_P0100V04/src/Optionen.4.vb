@@ -523,7 +523,7 @@ Partial Public Class Optionen
         Dim t$
         t$ = sender.name
         t$ = t$.ToUpper
-        If t$ = "CB2" Then
+        If t$ = "CBDOKUMENTEDRUCKEN" Then
             If CB2.Checked = True Then CB3.Checked = True
             If CB2.Checked = False Then CB3.Checked = False
         End If
