@@ -249,21 +249,21 @@ Partial Class smdaten1
 
                 ' The first accessory check that returns 0 stops here, before the special-valve
                 ' dialog opens.
-                index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit1, bau.EndAus_sdin_iSonderheit1, "")
+                index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit1, bau.EndAus_sm_iSonderheit1, "")
                 If index1 = 0 Then Exit Sub
-                index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit2, bau.EndAus_sdin_iSonderheit2, "")
+                index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit2, bau.EndAus_sm_iSonderheit2, "")
                 If index1 = 0 Then Exit Sub
-                index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit3, bau.EndAus_sdin_iSonderheit3, "")
+                index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit3, bau.EndAus_sm_iSonderheit3, "")
                 If index1 = 0 Then Exit Sub
-                index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit4, bau.EndAus_sdin_iSonderheit4, "")
+                index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit4, bau.EndAus_sm_iSonderheit4, "")
                 If index1 = 0 Then Exit Sub
-                index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit5, bau.EndAus_sdin_iSonderheit5, "")
+                index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit5, bau.EndAus_sm_iSonderheit5, "")
                 If index1 = 0 Then Exit Sub
-                index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit6, bau.EndAus_sdin_iSonderheit6, "")
+                index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit6, bau.EndAus_sm_iSonderheit6, "")
                 If index1 = 0 Then Exit Sub
-                index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit7, bau.EndAus_sdin_iSonderheit7, "")
+                index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit7, bau.EndAus_sm_iSonderheit7, "")
                 If index1 = 0 Then Exit Sub
-                index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit8, bau.EndAus_sdin_iSonderheit8, "")
+                index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit8, bau.EndAus_sm_iSonderheit8, "")
                 If index1 = 0 Then Exit Sub
 
 
@@ -333,44 +333,44 @@ Partial Class smdaten1
         End If
 
         ' The eight accessory checks run in order, and the first one that returns 0 rejects.
-        index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit1, bau.EndAus_sdin_iSonderheit1)
+        index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit1, bau.EndAus_sm_iSonderheit1)
         If index1 = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit2, bau.EndAus_sdin_iSonderheit2)
+        index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit2, bau.EndAus_sm_iSonderheit2)
         If index1 = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit3, bau.EndAus_sdin_iSonderheit3)
+        index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit3, bau.EndAus_sm_iSonderheit3)
         If index1 = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit4, bau.EndAus_sdin_iSonderheit4)
+        index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit4, bau.EndAus_sm_iSonderheit4)
         If index1 = 0 Then
             abbruch = -1
             Exit Sub
         End If
 
 
-        index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit5, bau.EndAus_sdin_iSonderheit5)
+        index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit5, bau.EndAus_sm_iSonderheit5)
         If index1 = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit6, bau.EndAus_sdin_iSonderheit6)
+        index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit6, bau.EndAus_sm_iSonderheit6)
         If index1 = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit7, bau.EndAus_sdin_iSonderheit7)
+        index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit7, bau.EndAus_sm_iSonderheit7)
         If index1 = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        index1 = AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit8, bau.EndAus_sdin_iSonderheit8)
+        index1 = AuswertenManuellesZubehoer(bau.EndAus_sm_Sonderheit8, bau.EndAus_sm_iSonderheit8)
         If index1 = 0 Then
             abbruch = -1
             Exit Sub

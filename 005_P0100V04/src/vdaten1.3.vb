@@ -202,28 +202,28 @@ Partial Public Class vdaten1
                 Call Auslesen("")
                 ' Same order as in EndKontrolle, stopping at the first entry that returns 0. The
                 ' info panel is hidden only when all eight pass.
-                If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit1, bau.EndAus_sdin_iSonderheit1, "") = 0 Then
+                If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit1, bau.EndAus_vse_iSonderheit1, "") = 0 Then
                     Exit Sub
                 End If
-                If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit2, bau.EndAus_sdin_iSonderheit2, "") = 0 Then
+                If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit2, bau.EndAus_vse_iSonderheit2, "") = 0 Then
                     Exit Sub
                 End If
-                If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit3, bau.EndAus_sdin_iSonderheit3, "") = 0 Then
+                If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit3, bau.EndAus_vse_iSonderheit3, "") = 0 Then
                     Exit Sub
                 End If
-                If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit4, bau.EndAus_sdin_iSonderheit4, "") = 0 Then
+                If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit4, bau.EndAus_vse_iSonderheit4, "") = 0 Then
                     Exit Sub
                 End If
-                If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit5, bau.EndAus_sdin_iSonderheit5, "") = 0 Then
+                If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit5, bau.EndAus_vse_iSonderheit5, "") = 0 Then
                     Exit Sub
                 End If
-                If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit6, bau.EndAus_sdin_iSonderheit6, "") = 0 Then
+                If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit6, bau.EndAus_vse_iSonderheit6, "") = 0 Then
                     Exit Sub
                 End If
-                If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit7, bau.EndAus_sdin_iSonderheit7, "") = 0 Then
+                If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit7, bau.EndAus_vse_iSonderheit7, "") = 0 Then
                     Exit Sub
                 End If
-                If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit8, bau.EndAus_sdin_iSonderheit8, "") = 0 Then
+                If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit8, bau.EndAus_vse_iSonderheit8, "") = 0 Then
                     Exit Sub
                 End If
                 PanelInfo.Visible = False
@@ -264,35 +264,35 @@ Partial Public Class vdaten1
 
         ' The eight accessory entries are checked in order. The first one that returns 0 ends the
         ' check with abbruch -1, and the entries after it are not evaluated.
-        If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit1, bau.EndAus_sdin_iSonderheit1, "") = 0 Then
+        If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit1, bau.EndAus_vse_iSonderheit1, "") = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit2, bau.EndAus_sdin_iSonderheit2, "") = 0 Then
+        If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit2, bau.EndAus_vse_iSonderheit2, "") = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit3, bau.EndAus_sdin_iSonderheit3, "") = 0 Then
+        If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit3, bau.EndAus_vse_iSonderheit3, "") = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit4, bau.EndAus_sdin_iSonderheit4, "") = 0 Then
+        If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit4, bau.EndAus_vse_iSonderheit4, "") = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit5, bau.EndAus_sdin_iSonderheit5, "") = 0 Then
+        If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit5, bau.EndAus_vse_iSonderheit5, "") = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit6, bau.EndAus_sdin_iSonderheit6, "") = 0 Then
+        If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit6, bau.EndAus_vse_iSonderheit6, "") = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit7, bau.EndAus_sdin_iSonderheit7, "") = 0 Then
+        If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit7, bau.EndAus_vse_iSonderheit7, "") = 0 Then
             abbruch = -1
             Exit Sub
         End If
-        If AuswertenManuellesZubehoer(bau.EndAus_sdin_Sonderheit8, bau.EndAus_sdin_iSonderheit8, "") = 0 Then
+        If AuswertenManuellesZubehoer(bau.EndAus_vse_Sonderheit8, bau.EndAus_vse_iSonderheit8, "") = 0 Then
             abbruch = -1
             Exit Sub
         End If
