@@ -326,19 +326,19 @@ ERRORHANDLING:
         Utility_ErrPos = "01:ArmaturenDateien"
         If UCase(armaturenserie) = "VA500" Then
             If UCase(norm) = "DIN" Then
-                datei = UCase(Utility_Lokal_Babsy32TempDir + VA500DINDaten)
-                datei1 = UCase(Utility_Lokal_Babsy32TempDir + VA500DINGeo)
+                datei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + VA500DINDaten)
+                datei1 = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + VA500DINGeo)
             ElseIf UCase(norm) = "ASTM" Then
-                datei = UCase(Utility_Lokal_Babsy32TempDir + VA500ASTMDaten)
-                datei1 = UCase(Utility_Lokal_Babsy32TempDir + VA500ASTMGeo)
+                datei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + VA500ASTMDaten)
+                datei1 = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + VA500ASTMGeo)
             End If
         ElseIf UCase(armaturenserie) = "VA510" Then
             If UCase(norm) = "DIN" Then
-                datei = UCase(Utility_Lokal_Babsy32TempDir + VA510DINDaten)
-                datei1 = UCase(Utility_Lokal_Babsy32TempDir + VA510DINGeo)
+                datei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + VA510DINDaten)
+                datei1 = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + VA510DINGeo)
             ElseIf UCase(norm) = "ASTM" Then
-                datei = UCase(Utility_Lokal_Babsy32TempDir + VA510ASTMDaten)
-                datei1 = UCase(Utility_Lokal_Babsy32TempDir + VA510ASTMGeo)
+                datei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + VA510ASTMDaten)
+                datei1 = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + VA510ASTMGeo)
             End If
         End If
     End Sub
@@ -354,15 +354,15 @@ ERRORHANDLING:
         datei1 = ""
         If UCase(armaturenserie) = "VA500" Then
             If norm = "DIN" Then
-                datei = UCase(Utility_Lokal_Babsy32TempDir + "\" + VA500DINDatenTmp)
+                datei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + "\" + VA500DINDatenTmp)
             ElseIf norm = "ASTM" Then
-                datei = UCase(Utility_Lokal_Babsy32TempDir + "\" + VA500ASTMDatenTmp)
+                datei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + "\" + VA500ASTMDatenTmp)
             End If
         ElseIf UCase(armaturenserie) = "VA510" Then
             If norm = "DIN" Then
-                datei = UCase(Utility_Lokal_Babsy32TempDir + "\" + VA510DINDatenTmp)
+                datei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + "\" + VA510DINDatenTmp)
             ElseIf norm = "ASTM" Then
-                datei = UCase(Utility_Lokal_Babsy32TempDir + "\" + VA510ASTMDatenTmp)
+                datei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir + "\" + VA510ASTMDatenTmp)
             End If
         End If
     End Sub

@@ -369,7 +369,8 @@ Partial Module Module1
     Public Sub EingabeKontrolle(ByRef fehler As Integer, ByRef Meldung As String, _
                             ByVal efeld As String, ByVal EingabeWert As String, _
                             ByRef AusgabeWert As String, _
-                            ByVal ZusatzNachkommaStelle As Integer)
+                            ByVal ZusatzNachkommaStelle As Integer, _
+                            Optional ByVal Umrechnen As Integer = -1)
         ' Reset first so that every early exit reports success unless a check sets them.
         Meldung = ""
         fehler = 0
@@ -418,9 +419,14 @@ Partial Module Module1
                 ' CSng reads the input with the current culture's decimal separator, while the
                 ' limits above were read with Val.
                 minimum = CSng(EingabeWert)
-                ' The comparison uses the limits UnitRange returns for this group and unit, not
+                ' By default the comparison uses the limits UnitRange returns for this group and unit, not
                 ' the raw efeld values. Both ends are inclusive.
-                ret = UnitRange(EF_Einheitgruppe, EF_Einheit, EF_von, EF_Bis, EF_von_Akt, EF_Bis_Akt)
+                ' With Umrechnen = 0 the raw efeld limits are compared as they stand.
+                If Umrechnen = 0 Then
+                    EF_von_Akt = EF_von : EF_Bis_Akt = EF_Bis
+                Else
+                    ret = UnitRange(EF_Einheitgruppe, EF_Einheit, EF_von, EF_Bis, EF_von_Akt, EF_Bis_Akt)
+                End If
                 If minimum < EF_von_Akt Or minimum > EF_Bis_Akt Then
                     fehler = 2
                     ' Entering 0 where the lower limit is positive gets its own message instead of

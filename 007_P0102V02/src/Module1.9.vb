@@ -33,8 +33,8 @@ Partial Module Module1
         Tmp = Getriebeart
         ' Any gear type other than "ST" or "KG" leaves WelvenorFile unset before it is passed on
         ' to read the data pool.
-        If Tmp = "ST" Then WelvenorFile = Utility_Lokal_Babsy32TempDir & WELVENORST
-        If Tmp = "KG" Then WelvenorFile = Utility_Lokal_Babsy32TempDir & WELVENORKG
+        If Tmp = "ST" Then WelvenorFile = Utility_Lokal_Babsy32TempDir & SEMPELLST
+        If Tmp = "KG" Then WelvenorFile = Utility_Lokal_Babsy32TempDir & SEMPELLKG
 
         Utility_ErrPos = "02:Ausgabe_sonderheitgetriebe"
         'Prüfen ob die Sonderheiten des Getriebes gefunden wurden, FLAG stehen die Sonderheiten nicht zur Auswahl nur in der HS!!!!!!

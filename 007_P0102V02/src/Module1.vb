@@ -212,7 +212,7 @@ Partial Module Module1
             Utility.Utility_ErrPos = "97:MAIN"
             ' DAMPFTAFEL.DLL
             Try
-                dateipfadUpdate = UCase(Utility.Utility_Lokal_Babsy32TempDir & "UPDATE.LOG")
+                dateipfadUpdate = Utility.UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "UPDATE.LOG")
                 FileNr = FreeFile()
                 ' UPDATE.LOG is opened for append, so entries from earlier runs are kept.
                 FileOpen(FileNr, dateipfadUpdate, OpenMode.Append, OpenAccess.Write)
@@ -237,7 +237,7 @@ Partial Module Module1
             End Try
             ' DATENLIBRARY.DLL
             Try
-                dateipfadUpdate = UCase(Utility.Utility_Lokal_Babsy32TempDir & "UPDATE.LOG")
+                dateipfadUpdate = Utility.UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "UPDATE.LOG")
                 FileNr = FreeFile()
                 FileOpen(FileNr, dateipfadUpdate, OpenMode.Append, OpenAccess.Write)
                 BlattPfad = Utility.Utility_ProgPfad & "DATENLIBRARY.DLL"

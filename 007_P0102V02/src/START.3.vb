@@ -278,15 +278,15 @@ lMember:
         Utility_ErrPos = "04:FormMitWertenBelegen"
         ' Allowed keys are digits 0 to 9, space, the decimal separator and backspace (Chr 8), so a
         ' box can be cleared back to blank.
-        erlaubt1(0) = Chr$(48) & Chr$(49) & Chr$(50) & Chr$(51) & Chr$(52) & Chr$(53) & Chr$(54) & Chr$(55) & Chr$(56) & Chr$(57) & Chr$(32) & Utility_sdecimal & Chr$(8)
-        erlaubt1(1) = Chr$(48) & Chr$(49) & Chr$(50) & Chr$(51) & Chr$(52) & Chr$(53) & Chr$(54) & Chr$(55) & Chr$(56) & Chr$(57) & Chr$(32) & Utility_sdecimal & Chr$(8)
-        erlaubt1(2) = Chr$(48) & Chr$(49) & Chr$(50) & Chr$(51) & Chr$(52) & Chr$(53) & Chr$(54) & Chr$(55) & Chr$(56) & Chr$(57) & Chr$(32) & Utility_sdecimal & Chr$(8)
-        erlaubt1(3) = Chr$(48) & Chr$(49) & Chr$(50) & Chr$(51) & Chr$(52) & Chr$(53) & Chr$(54) & Chr$(55) & Chr$(56) & Chr$(57) & Chr$(32) & Utility_sdecimal & Chr$(8)
-        erlaubt1(4) = Chr$(48) & Chr$(49) & Chr$(50) & Chr$(51) & Chr$(52) & Chr$(53) & Chr$(54) & Chr$(55) & Chr$(56) & Chr$(57) & Chr$(32) & Utility_sdecimal & Chr$(8)
-        erlaubt1(5) = Chr$(48) & Chr$(49) & Chr$(50) & Chr$(51) & Chr$(52) & Chr$(53) & Chr$(54) & Chr$(55) & Chr$(56) & Chr$(57) & Chr$(32) & Utility_sdecimal & Chr$(8)
-        erlaubt1(6) = Chr$(48) & Chr$(49) & Chr$(50) & Chr$(51) & Chr$(52) & Chr$(53) & Chr$(54) & Chr$(55) & Chr$(56) & Chr$(57) & Chr$(32) & Utility_sdecimal & Chr$(8)
-        erlaubt1(7) = Chr$(48) & Chr$(49) & Chr$(50) & Chr$(51) & Chr$(52) & Chr$(53) & Chr$(54) & Chr$(55) & Chr$(56) & Chr$(57) & Chr$(32) & Utility_sdecimal & Chr$(8)
-        erlaubt1(8) = Chr$(48) & Chr$(49) & Chr$(50) & Chr$(51) & Chr$(52) & Chr$(53) & Chr$(54) & Chr$(55) & Chr$(56) & Chr$(57) & Chr$(32) & Utility_sdecimal & Chr$(8)
+        erlaubt1(0) = Chr(48) & Chr(49) & Chr(50) & Chr(51) & Chr(52) & Chr(53) & Chr(54) & Chr(55) & Chr(56) & Chr(57) & Chr(32) & Utility_sdecimal & Chr(8)
+        erlaubt1(1) = Chr(48) & Chr(49) & Chr(50) & Chr(51) & Chr(52) & Chr(53) & Chr(54) & Chr(55) & Chr(56) & Chr(57) & Chr(32) & Utility_sdecimal & Chr(8)
+        erlaubt1(2) = Chr(48) & Chr(49) & Chr(50) & Chr(51) & Chr(52) & Chr(53) & Chr(54) & Chr(55) & Chr(56) & Chr(57) & Chr(32) & Utility_sdecimal & Chr(8)
+        erlaubt1(3) = Chr(48) & Chr(49) & Chr(50) & Chr(51) & Chr(52) & Chr(53) & Chr(54) & Chr(55) & Chr(56) & Chr(57) & Chr(32) & Utility_sdecimal & Chr(8)
+        erlaubt1(4) = Chr(48) & Chr(49) & Chr(50) & Chr(51) & Chr(52) & Chr(53) & Chr(54) & Chr(55) & Chr(56) & Chr(57) & Chr(32) & Utility_sdecimal & Chr(8)
+        erlaubt1(5) = Chr(48) & Chr(49) & Chr(50) & Chr(51) & Chr(52) & Chr(53) & Chr(54) & Chr(55) & Chr(56) & Chr(57) & Chr(32) & Utility_sdecimal & Chr(8)
+        erlaubt1(6) = Chr(48) & Chr(49) & Chr(50) & Chr(51) & Chr(52) & Chr(53) & Chr(54) & Chr(55) & Chr(56) & Chr(57) & Chr(32) & Utility_sdecimal & Chr(8)
+        erlaubt1(7) = Chr(48) & Chr(49) & Chr(50) & Chr(51) & Chr(52) & Chr(53) & Chr(54) & Chr(55) & Chr(56) & Chr(57) & Chr(32) & Utility_sdecimal & Chr(8)
+        erlaubt1(8) = Chr(48) & Chr(49) & Chr(50) & Chr(51) & Chr(52) & Chr(53) & Chr(54) & Chr(55) & Chr(56) & Chr(57) & Chr(32) & Utility_sdecimal & Chr(8)
         Utility_ErrPos = "05:FormMitWertenBelegen"
         erlaubt0(0) = ""
         erlaubt0(1) = ""

@@ -7,10 +7,10 @@ Partial Module UtilityASMEDruckstufen
     ''' The path is built when the module fields are initialized, from the temp directory and
     ''' program name at that moment.
     ''' </summary>
-    Public ASMEDruckstufenDatenbank = UCase(Utility_Lokal_Babsy32TempDir & Utility_ProgName_OhneEndung & "ASMEDS.DAT")
+    Public ASMEDruckstufenDatenbank = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir & Utility_ProgName_OhneEndung & "ASMEDS.DAT")
     '*******************************************************************************************
     Public ANSISE_MSchweissendenError As Integer
-    Public ANSISE_MSchweissendenDatenbank = UCase(Utility_Lokal_Babsy32TempDir & Utility_ProgName_OhneEndung & "ANSISE_M.DAT")
+    Public ANSISE_MSchweissendenDatenbank = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir & Utility_ProgName_OhneEndung & "ANSISE_M.DAT")
 
     '*******************************************************************************************
     Public Function ASMEDSBestimmen(ByVal woher As String, _

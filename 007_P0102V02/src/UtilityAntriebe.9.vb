@@ -5,13 +5,6 @@ Partial Module UtilityAntriebe
     '
     '   UTILITYAntriebe:  Einzelne VA5xx-Programme
     '
-    Const ConstFestigkeitToleranz As Single = 0.9!
-    ''' <summary>
-    ''' Both factors are passed on by value. ConstFestigkeitToleranz becomes V3o2MindFaktor for the
-    ''' strength check. ConstMomentToleranz becomes FlaecheFaktorArmatur for the handwheel and drive
-    ''' selection.
-    ''' </summary>
-    Const ConstMomentToleranz As Single = 0.95!
 
     '##########################################################################################
     '

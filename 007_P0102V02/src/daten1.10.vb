@@ -1248,4 +1248,12 @@ BERECHGLOBAL_WEITER:
         Utility_ErrPos = "99:BerechGlobal"
         UTILITYDebugAusgabe(TW, "[" & Utility_ErrPos & "]")
     End Sub
+    ''' <summary>
+    ''' Sizing for the second layout (RB2_1, form2_iausleg(1) = -1): the same run as BerechGlobal; the
+    ''' steps after it take the given pressure stage (form2_ds_druckstufe / form2_ds_class) where
+    ''' form2_iausleg(1) is set.
+    ''' </summary>
+    Private Sub BerechGlobal1(TW As TextWriterTraceListener, ByRef BerechFehler As Integer)
+        BerechGlobal(TW, BerechFehler)
+    End Sub
 End Class

@@ -219,7 +219,7 @@ ERR_DREHPI:
     ''' Writes one line into RTB1. It inserts einzug blank bitmaps, then the icon datei, then text
     ''' plus zusatz1 in the chosen colour and font.
     ''' </summary>
-    Private Sub FehlerInfoText(ByVal einzug As Integer, ByVal datei As String, ByVal text As String, ByVal zusatz1 As String, _
+    Private Sub FehlerInfoText(ByVal einzug As Integer, ByVal datei As String, ByVal text As String, Optional ByVal zusatz1 As String = "", _
     Optional ByVal zeichensatz As String = "", _
     Optional ByVal groesse As Integer = 0, _
     Optional ByVal farbe As String = "", _

@@ -32,36 +32,36 @@ Partial Public Class daten2
         ' adding steps.
         Utility.Utility_ErrPos = "01:AlleEingabeFelderBelegen"
         'Values
-        WertAufbereiten1(form7_werte1_0, efelder1(0), Me.Text0_0)
-        WertAufbereiten1(form7_werte1_1, efelder1(1), Me.Text0_1)
-        WertAufbereiten1(form7_werte1_2, efelder1(2), Me.Text0_2)
-        WertAufbereiten1(form7_werte1_3, efelder1(3), Me.Text0_3)
+        WertAufbereiten1(bau.form7_werte1_0, efelder1(0), Me.Text0_0)
+        WertAufbereiten1(bau.form7_werte1_1, efelder1(1), Me.Text0_1)
+        WertAufbereiten1(bau.form7_werte1_2, efelder1(2), Me.Text0_2)
+        WertAufbereiten1(bau.form7_werte1_3, efelder1(3), Me.Text0_3)
         ' Fields 4 and 5 get one extra decimal on every tab; keep the four blocks identical so the
         ' tabs agree.
-        WertAufbereiten1(form7_werte1_4, efelder1(4), Me.Text0_4, 1)
-        WertAufbereiten1(form7_werte1_5, efelder1(5), Me.Text0_5, 1)
+        WertAufbereiten1(bau.form7_werte1_4, efelder1(4), Me.Text0_4, 1)
+        WertAufbereiten1(bau.form7_werte1_5, efelder1(5), Me.Text0_5, 1)
         '
-        WertAufbereiten1(form7_werte1_0, efelder1(0), Me.Text1_0)
-        WertAufbereiten1(form7_werte1_1, efelder1(1), Me.Text1_1)
-        WertAufbereiten1(form7_werte1_2, efelder1(2), Me.Text1_2)
-        WertAufbereiten1(form7_werte1_3, efelder1(3), Me.Text1_3)
-        WertAufbereiten1(form7_werte1_4, efelder1(4), Me.Text1_4, 1)
-        WertAufbereiten1(form7_werte1_5, efelder1(5), Me.Text1_5, 1)
-        WertAufbereiten1(form7_werte1_8, efelder1(8), Me.Text1_8)
+        WertAufbereiten1(bau.form7_werte1_0, efelder1(0), Me.Text1_0)
+        WertAufbereiten1(bau.form7_werte1_1, efelder1(1), Me.Text1_1)
+        WertAufbereiten1(bau.form7_werte1_2, efelder1(2), Me.Text1_2)
+        WertAufbereiten1(bau.form7_werte1_3, efelder1(3), Me.Text1_3)
+        WertAufbereiten1(bau.form7_werte1_4, efelder1(4), Me.Text1_4, 1)
+        WertAufbereiten1(bau.form7_werte1_5, efelder1(5), Me.Text1_5, 1)
+        WertAufbereiten1(bau.form7_werte1_8, efelder1(8), Me.Text1_8)
         '
-        WertAufbereiten1(form7_werte1_0, efelder1(0), Me.Text2_0)
-        WertAufbereiten1(form7_werte1_1, efelder1(1), Me.Text2_1)
-        WertAufbereiten1(form7_werte1_2, efelder1(2), Me.Text2_2)
-        WertAufbereiten1(form7_werte1_3, efelder1(3), Me.Text2_3)
-        WertAufbereiten1(form7_werte1_4, efelder1(4), Me.Text2_4, 1)
-        WertAufbereiten1(form7_werte1_5, efelder1(5), Me.Text2_5, 1)
+        WertAufbereiten1(bau.form7_werte1_0, efelder1(0), Me.Text2_0)
+        WertAufbereiten1(bau.form7_werte1_1, efelder1(1), Me.Text2_1)
+        WertAufbereiten1(bau.form7_werte1_2, efelder1(2), Me.Text2_2)
+        WertAufbereiten1(bau.form7_werte1_3, efelder1(3), Me.Text2_3)
+        WertAufbereiten1(bau.form7_werte1_4, efelder1(4), Me.Text2_4, 1)
+        WertAufbereiten1(bau.form7_werte1_5, efelder1(5), Me.Text2_5, 1)
         '
-        WertAufbereiten1(form7_werte1_0, efelder1(0), Me.Text3_0)
-        WertAufbereiten1(form7_werte1_1, efelder1(1), Me.Text3_1)
-        WertAufbereiten1(form7_werte1_2, efelder1(2), Me.Text3_2)
-        WertAufbereiten1(form7_werte1_3, efelder1(3), Me.Text3_3)
-        WertAufbereiten1(form7_werte1_4, efelder1(4), Me.Text3_4, 1)
-        WertAufbereiten1(form7_werte1_5, efelder1(5), Me.Text3_5, 1)
+        WertAufbereiten1(bau.form7_werte1_0, efelder1(0), Me.Text3_0)
+        WertAufbereiten1(bau.form7_werte1_1, efelder1(1), Me.Text3_1)
+        WertAufbereiten1(bau.form7_werte1_2, efelder1(2), Me.Text3_2)
+        WertAufbereiten1(bau.form7_werte1_3, efelder1(3), Me.Text3_3)
+        WertAufbereiten1(bau.form7_werte1_4, efelder1(4), Me.Text3_4, 1)
+        WertAufbereiten1(bau.form7_werte1_5, efelder1(5), Me.Text3_5, 1)
 
         Utility.Utility_ErrPos = "02:AlleEingabeFelderBelegen"
         AZ("STELLZEIT")
@@ -81,21 +81,21 @@ Partial Public Class daten2
         If was = "STELLZEIT" Then
             ' A missing value is replaced by the default and written back to the shared variable,
             ' so later readers see the default, not the sentinel.
-            If form7_werte1_6 = 3.0E+33F Then
-                form7_werte1_6 = defaultstellzeit
+            If bau.form7_werte1_6 = 3.0E+33F Then
+                bau.form7_werte1_6 = defaultstellzeit
             End If
             'Parameter [7]
-            WertAufbereiten1(form7_werte1_6, efelder1(6), Me.Text2_6)
-            WertAufbereiten1(form7_werte1_6, efelder1(6), Me.Text3_6)
+            WertAufbereiten1(bau.form7_werte1_6, efelder1(6), Me.Text2_6)
+            WertAufbereiten1(bau.form7_werte1_6, efelder1(6), Me.Text3_6)
         End If
 
         If was = "NENNSPANNUNG" Then
-            If form7_werte1_7 = 3.0E+33F Then
-                form7_werte1_7 = defaultnennspannung
+            If bau.form7_werte1_7 = 3.0E+33F Then
+                bau.form7_werte1_7 = defaultnennspannung
             End If
             'Parameter [8]
-            WertAufbereiten1(form7_werte1_7, efelder1(7), Me.Text2_7)
-            WertAufbereiten1(form7_werte1_7, efelder1(7), Me.Text3_7)
+            WertAufbereiten1(bau.form7_werte1_7, efelder1(7), Me.Text2_7)
+            WertAufbereiten1(bau.form7_werte1_7, efelder1(7), Me.Text3_7)
         End If
 
     End Sub
@@ -377,13 +377,13 @@ Partial Public Class daten2
 
         Utility.Utility_ErrPos = "02:Berechnen"
         'Aktuellen Tab auf Berechnungstab setzen
-        If form7_Agew = 5 Then
+        If bau.form7_Agew = 5 Then
             TabControl1.SelectedIndex = 0 'Drehmomentkennlinie
-        ElseIf form7_Agew = 0 Then
+        ElseIf bau.form7_Agew = 0 Then
             TabControl1.SelectedIndex = 1 'Handrad
-        ElseIf form7_Agew = 1 Then
+        ElseIf bau.form7_Agew = 1 Then
             TabControl1.SelectedIndex = 2 'AUMA
-        ElseIf form7_Agew = 2 Then
+        ElseIf bau.form7_Agew = 2 Then
             TabControl1.SelectedIndex = 3 'EMG
         End If
 
@@ -402,8 +402,8 @@ Partial Public Class daten2
         Else
             Utility.Utility_ErrPos = "04:Berechnen"
             Berechnen = True
-            TeilBerechnet_3 = 2
-            BlattzahlAusdruck = 2
+            bau.TeilBerechnet_3 = 2
+            bau.BlattzahlAusdruck = 2
         End If
 
         Utility.Utility_ErrPos = "99:Berechnen"

@@ -102,8 +102,8 @@ Partial Public Class daten2
         Utility_ErrPos = "04:BerechGlobal"
         dateiantriebe2 = ("-/-")
         If bau.form7_Ggew > 0 Then
-            If bau.form7_Ggew = 1 Then dateiantriebe2 = Utility_Lokal_Babsy32TempDir & WELVENORST
-            If bau.form7_Ggew = 2 Then dateiantriebe2 = Utility_Lokal_Babsy32TempDir & WELVENORKG
+            If bau.form7_Ggew = 1 Then dateiantriebe2 = Utility_Lokal_Babsy32TempDir & SEMPELLST
+            If bau.form7_Ggew = 2 Then dateiantriebe2 = Utility_Lokal_Babsy32TempDir & SEMPELLKG
 
             If UTILITYFindeDatei(dateiantriebe2, "") = False Then
                 BerechFehler = 1006
@@ -113,7 +113,7 @@ Partial Public Class daten2
                 GoTo BerechGlobalEND
             End If
             ' Only informs the user for gearbox selection 1, and the calculation continues.
-            If UCase(dateiantriebe2) = UCase(Utility_Lokal_Babsy32TempDir & WELVENORST) Then
+            If UCase(dateiantriebe2) = UCase(Utility_Lokal_Babsy32TempDir & SEMPELLST) Then
                 Utility_Titel = UDIALOG(0, 1)
                 Utility_Meldung = MDIALOG(7, 103)
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Information, Utility_Titel)

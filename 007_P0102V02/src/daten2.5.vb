@@ -336,14 +336,14 @@ Partial Public Class daten2
         If st = -1 Then
             MyWait.LabelInfo.Text = "Datenpool : Welvenor ST"
             MyWait.LabelInfo.Refresh()
-            Datei = Utility_Lokal_Babsy32TempDir & WELVENORST
+            Datei = Utility_Lokal_Babsy32TempDir & SEMPELLST
             DatenpoolArmaturAntriebGetriebeDATEN(i, fehler, Datei, LVST)
             If Not fehler = 0 Then GoTo end_proc
         End If
         If kg = -1 Then
             MyWait.LabelInfo.Text = "Datenpool : Welvenor KG"
             MyWait.LabelInfo.Refresh()
-            Datei = Utility_Lokal_Babsy32TempDir & WELVENORKG
+            Datei = Utility_Lokal_Babsy32TempDir & SEMPELLKG
             DatenpoolArmaturAntriebGetriebeDATEN(i, fehler, Datei, LVKG)
             If Not fehler = 0 Then GoTo end_proc
         End If

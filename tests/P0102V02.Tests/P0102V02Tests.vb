@@ -1,0 +1,80 @@
+Imports System.IO
+Imports Xunit
+Imports P0102V02
+
+''' <summary>
+''' P0102 started behind its licence check: Main's steps after UTILITYModulErlaubt, then START; and
+''' the pressure-rating look-ups (EN, DIN, ASME) on the sample tables the start writes.
+''' </summary>
+Public Class P0102V02Tests
+    Private Shared ReadOnly Ordner As String = Vorbereiten()
+
+    '-- einmal je Lauf: Temp-Ordner, Texte, Dateinamen (OriVendat_DatenbankNamen darf nur einmal laufen)
+    Private Shared Function Vorbereiten() As String
+        Dim o As String = Path.Combine(Path.GetTempPath(), "P0102V02.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(o)
+        Utility_Lokal_Babsy32TempDir = o
+        Utility_ProgName = "P0102V02.EXE"
+        Utility_ProgName_OhneEndung = "P0102V02"
+        Utility_Sprache = 1
+        UTILITYDialogBelegen(Utility_Sprache)
+        DiaText.Dialogbelegen()
+        VenDat.OriVendat_DatenbankNamen()
+        UtilityENDruckstufen.ENDruckstufenDaten_EN1092_1_2008_09()
+        UtilityASMEDruckstufen.ASMEDruckstufenDaten_B1634_2013()
+        UtilityASMEDruckstufen.ANSISE_MSchweissendenDaten()
+        UtilityDINDruckstufen.DINDruckstufenDaten()
+        UtilityDINDruckstufen.DINSESchweissendenDaten()
+        Return o
+    End Function
+
+    <Fact>
+    Public Sub Start_HinterDerLizenz()
+        Einheiten.UnitDatenBelegen()
+        ModulUnitDatenBelegen()
+        UnitLesen(2)
+        BauBlank("SOLO")
+        UTILITYBauteilRecordBelegen("MAIN")
+        VenDat.OriVendat_P0102()
+        For Each d As String In {ANTRIEB_AUMA, ANTRIEB_EMG, SEMPELLKG, SEMPELLST, VA500DINDaten, VA500ASTMDaten, VA510DINDaten, VA510ASTMDaten}
+            Assert.True(File.Exists(Path.Combine(Ordner, d)), d)
+        Next
+        VDATENKontrolle()
+        For Each d As String In {VA500DINDatenTmp, VA500ASTMDatenTmp, VA510DINDatenTmp, VA510ASTMDatenTmp}
+            Assert.True(File.Exists(Path.Combine(Ordner, d)), d)
+        Next
+        VDATENNeubelegen()
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(UDIALOG(0, 17), f.StatusBarPanelBerechnungsstatus.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EN_KleinsteDruckstufeUndTemperaturAusserhalb()
+        Dim klass As String = "", vorher As String = "", m As String = "", code As Integer, w As Single
+        Assert.Equal(0, ENDSBestimmen("P0102", 2, "1.0460", 20.0F, 100.0F, 500, klass, vorher, w, w, w, w, m, code))
+        Assert.Equal("25", klass)
+        Assert.Equal("16", vorher)
+        Assert.Equal(3, ENDSBestimmen("P0102", 2, "1.0460", 20.0F, 450.0F, 500, klass, vorher, w, w, w, w, m, code))
+        Assert.StartsWith("E:", m)
+    End Sub
+
+    <Fact>
+    Public Sub DIN_DruckDerStufeUndUnbekannterWerkstoff()
+        Dim klass As String = "40", vorher As String = "", m As String = "", code As Integer, w As Single
+        Dim druck As Single = 3.0E+33F
+        Assert.Equal(0, DINDSBestimmen("P0102", 4, "1.4541", druck, 200.0F, klass, vorher, w, w, w, w, m, code))
+        Assert.Equal(29.6F, druck, 1)
+        Assert.Equal(1, DINDSBestimmen("P0102", 2, "9.9999", druck, 200.0F, klass, vorher, w, w, w, w, m, code))
+    End Sub
+
+    <Fact>
+    Public Sub ASME_KlasseUndTemperaturAusserhalb()
+        Dim klass As String = "", vorher As String = "", inter As String = "", m As String = "", code As Integer, w As Single
+        Assert.Equal(0, ASMEDSBestimmen("P0102", 2, "1.1A", 40.0F, 100.0F, klass, vorher, inter, w, w, m, code, w, w, w, w, w))
+        Assert.Equal("300", klass)
+        Assert.Equal(3, ASMEDSBestimmen("P0102", 2, "1.1A", 40.0F, 600.0F, klass, vorher, inter, w, w, m, code, w, w, w, w, w))
+    End Sub
+End Class
