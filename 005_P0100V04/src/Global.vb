@@ -23,7 +23,7 @@ Partial Public Module [Global]
     Public Global_Ta_GrdK As Single
     Public Global_alpha_gas_ist As Single
     Public Global_alpha_fluess_ist As Single
-    Public Global_DruckverlustAmEintritt As Integer
+    Public Global_DruckverlustAmEintritt As Integer = 3 '-- % Druckverlust am Eintritt (3 % Regel; SEP: 50)
     Public Global_Druckabfall_prozent_ansi_SAPI As Single
     Public Global_Druckabfall_prozent_din_SAPI As Single
     Public Global_Druckabfall_prozent_ansi_SDIN As Single
