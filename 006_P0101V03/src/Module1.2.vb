@@ -360,7 +360,8 @@ Partial Public Module Module1
                                 ByVal efeld As String,
                                 ByVal EingabeWert As String,
                                 ByRef AusgabeWert As String,
-                                ByVal ZusatzNachkommaStelle As Integer)
+                                ByVal ZusatzNachkommaStelle As Integer,
+                                Optional ByVal Umrechnen As Integer = -1)
         '
         '
         Dim Typ As String

@@ -566,14 +566,14 @@ Partial Public Class START
                 If bau.form1_Lastfall(a1) = -1 Then
                     ' 3.0E+33 is the value this code treats as an unfilled field. Any one such
                     ' field in an active case stops the run.
-                    If bau.form1_Lastfall_pb(a1) = 3.0E+33 Then
+                    If bau.form1_Lastfall_pb(a1) = 3.0E+33F Then
                         lfd = -1
                     End If
-                    If bau.form1_Lastfall_tb(a1) = 3.0E+33 Then
+                    If bau.form1_Lastfall_tb(a1) = 3.0E+33F Then
                         lfd = -1
                     End If
 
-                    If bau.form1_Lastfall_qm(a1) = 3.0E+33 Then
+                    If bau.form1_Lastfall_qm(a1) = 3.0E+33F Then
                         lfd = -1
                     End If
                     ' text is set only for active cases. Chr(a1 + 64) gives "A" for case 1 and "F"
@@ -667,7 +667,7 @@ Partial Public Class START
                     UNITEinheit = bau.form1_unit(1)
                     UNITWert = bau.form1_Lastfall_pb(i)
                     UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-                    If UNITErgebnis = 3.0E+33 Then
+                    If UNITErgebnis = 3.0E+33F Then
                         UNITErgebnis = 0
                     End If
                     ' The value is turned into text and read back with CSng. The calculation
@@ -688,7 +688,7 @@ Partial Public Class START
                     UNITEinheit = bau.form1_unit(2)
                     UNITWert = bau.form1_Lastfall_tb(i)
                     UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-                    If UNITErgebnis = 3.0E+33 Then
+                    If UNITErgebnis = 3.0E+33F Then
                         UNITErgebnis = 0
                     End If
                     UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 2)
@@ -705,7 +705,7 @@ Partial Public Class START
                     UNITEinheit = bau.form1_unit(3)
                     UNITWert = bau.form1_Lastfall_qm(i)
                     UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-                    If UNITErgebnis = 3.0E+33 Then
+                    If UNITErgebnis = 3.0E+33F Then
                         UNITErgebnis = 0
                     End If
                     UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)

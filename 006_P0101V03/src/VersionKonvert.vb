@@ -32,7 +32,7 @@ Module VersionKonvert
         '################################################################################
         'woher = Datei aus dem EASY-Baueteil oder aus der BAUTEILBUFFER-Datei
         woher = Trim(UCase(woher))
-        DatenDatei = Trim(UCase(Datei))
+        DatenDatei = Trim(P0101V03.UTILITYPfadUCase(Datei))
         ' Path.GetExtension keeps the leading dot and returns an empty string when the name has no
         ' extension.
         DatenDateiEndung = Path.GetExtension(DatenDatei)
@@ -137,7 +137,7 @@ lblVERSIONEND:
         '################################################################################
         'woher = Datei aus dem EASY-Baueteil oder aus der BAUTEILBUFFER-Datei
         woher = Trim(UCase(woher))
-        DatenDatei = Trim(UCase(DatenDatei))
+        DatenDatei = Trim(P0101V03.UTILITYPfadUCase(DatenDatei))
 
         '################################################################################
         '###  Datei lesen                                                             ###
@@ -490,7 +490,7 @@ lblBAUTEILBUFFERKONVERT_V1_AUF_V2_Ende:
         '################################################################################
         'woher = Datei aus dem EASY-Baueteil oder aus der BAUTEILBUFFER-Datei
         woher = Trim(UCase(woher))
-        DatenDatei = Trim(UCase(DatenDatei))
+        DatenDatei = Trim(P0101V03.UTILITYPfadUCase(DatenDatei))
 
         '################################################################################
         '###  Datei lesen                                                             ###

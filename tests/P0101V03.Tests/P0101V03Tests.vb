@@ -1,0 +1,186 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+Imports P0101V03
+
+''' <summary>
+''' P0101 hinter der Lizenzregel: die Schritte von Sub Main nach UTILITYModulErlaubt (Einheiten,
+''' BauBlank, Make_Datenbelegen, UTILITYBauteilRecordBelegen) und START; die Berechnung eines
+''' Lastfalls einer 803-Musterklappe nach jeder Methode; Ausdehnung; ein Satz der Version 2.
+''' </summary>
+Public Class P0101V03Tests
+    Private ReadOnly Ordner As String
+
+    Public Sub New()
+        Ordner = Path.Combine(Path.GetTempPath(), "P0101V03.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Ordner)
+        Utility_Sprache = 1
+        Utility_Lokal_Babsy32TempDir = Ordner
+        Utility_KannModulBerechnetWerden = True                             '-- wie UTILITYVorbelegung
+        Global_Form1_Berechnen = Ordner & "DEBUG_P0101_Form2_Berechnen.LOG"
+        UTILITYDialogBelegen(Utility_Sprache)
+        DiaText.Dialogbelegen()
+        '-- Sub Main hinter UTILITYModulErlaubt
+        Einheiten.UnitDatenBelegen()
+        ModulUnitDatenBelegen()
+        BauBlank("SOLO")
+        Make_Datenbelegen()
+        UTILITYBauteilRecordBelegen("MAIN")
+    End Sub
+
+    '-- START geladen, Lastfall A: 10 bar, 250 °C, 10 kg/s, Klappe 803-330 (S) DN 250 / d0 200
+    Private Function Berechne(ByVal NachPetkovic As Integer, ByVal Methode As Integer) As Boolean
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(3, f.LB1.Items.Count)
+            f.LB1.SelectedIndex = 0
+            f.CB_A.Checked = True
+            f.TextA_pb.Text = "10"
+            f.TextA_tb.Text = "250"
+            f.TextA_qm.Text = "10"
+            f.Auslesen("")
+            Assert.Equal("S", bau.form1_GewaehlterAnschluss803neu)
+            Assert.Equal(250.0F, bau.form1_dn)
+            bau.form1_NachPetkovic = NachPetkovic
+            bau.form1_Berechnungsmethode = Methode
+            Berechne = f.Berechnen()
+            Utility_MussModulGespeichertWerden = False
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub Start_HinterDerLizenz_STARTzeigtDieNennweitenDerSerie()
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(New Object() {"250           200  |0", "400           350  |1", "600           500  |2"}, f.LB1.Items.Cast(Of Object).ToArray())
+            Assert.Equal(0, f.LB1.SelectedIndex)
+            Assert.Equal("250", f.Text3_0.Text.Trim())                      '-- Abmessungen aus der Tabelle
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    Public Sub Berechnen_Lastfall803_nachMethode(ByVal Methode As Integer)
+        Assert.True(Berechne(0, Methode))
+        Assert.Equal(4, bau.form1_medium_art(1))                            '-- überhitzter Dampf
+        Assert.InRange(bau.form1_dichte(1), 4.0F, 5.5F)
+        Assert.InRange(bau.form1_alpha(1), 3.0F, 60.0F)
+        Assert.InRange(bau.form1_v_d0(1), 65.0F, 80.0F)                      '-- 10 kg/s durch 200 mm
+        Assert.Equal(bau.form1_zeta_d0(1) * (250.0F / 200.0F) ^ 4, bau.form1_zeta_dn(1), 3)
+        Assert.True(bau.form1_pv(1) > 0)
+        Assert.Equal(2, bau.Berechnet)
+    End Sub
+
+    <Fact>
+    Public Sub Berechnen_MessdatenUndKennlinieGebenVerschiedeneWinkel()
+        Berechne(0, 0)
+        Dim Kennlinie As Single = bau.form1_alpha(1)
+        Berechne(0, 1)
+        Assert.NotEqual(Kennlinie, bau.form1_alpha(1))
+    End Sub
+
+    <Fact>
+    Public Sub Berechnen_NachPetkovicMitDiagrammen()
+        Assert.True(Berechne(1, 0))
+        Assert.Equal(1, bau.form1_NachPetkovic)
+        Assert.InRange(bau.form1_alpha(1), 3.0F, 60.0F)
+        Assert.True(bau.form1_m10Grad(1) > 0 And bau.form1_m10Grad(1) < 3.0E+33)
+        Assert.Equal(10.0, bau.form1_DXdia1(1, 10))
+        Assert.True(bau.form1_DYdia3(1, 30) > 0)                             '-- Tm bei 30°
+    End Sub
+
+    <Fact>
+    Public Sub Ausdehnung_WaermedehnungUndFederkonstante()
+        Dim dL, c As Single
+        Assert.Equal(0, P0101_Berechnung.P0101BerechnenAusdehnung(1, 300, 350, 270, 20, dL, c))
+        Assert.Equal(0.9F, dL, 4)                                           '-- 12e-6 * 300 * 250
+        Assert.Equal(14.0F, c, 4)                                          '-- 210 * 20 / 300
+        Assert.Equal(1, P0101_Berechnung.P0101BerechnenAusdehnung(2, 3.0E+33, 3.0E+33, 270, 20, dL, c))
+    End Sub
+
+    <Fact>
+    Public Sub VersionKonvert_liestSatzDerVersion2()
+        Dim alt As New GlobalBufferV2.gurkeV2
+        alt.Initialize()
+        alt.ProgName = "P0101V02.EXE"
+        alt.form1_GewaehlteSerie = 4
+        alt.form1_dn = 570 : alt.form1_d0 = 570
+        alt.form1_Lastfall(2) = -1
+        alt.form1_Lastfall_pb(2) = 12.5F
+        alt.form1_typbez802 = "802-100"
+        Dim Datei As String = Ordner & "KLAPPE.P0101V02"
+        Dim fn As Integer = FreeFile()
+        FileOpen(fn, Datei, OpenMode.Binary)
+        FilePut(fn, alt)
+        FileClose(fn)
+        Utility_DatenDateiEndung = "P0101V03"
+
+        Assert.True(BauteilbufferKonvert("", Datei))
+        Assert.Equal(4, bau.form1_GewaehlteSerie)
+        Assert.Equal(570.0F, bau.form1_d0)
+        Assert.Equal(-1, bau.form1_Lastfall(2))
+        Assert.Equal(12.5F, bau.form1_Lastfall_pb(2))
+        Assert.Equal("802-100", bau.form1_typbez802)
+    End Sub
+
+    <Fact>
+    Public Sub MakeEXCELDatenbelegen_liestTabellenAusDerKlappenmappe()
+        Dim Zeile As String = Typ802bauformen0(1).Replace("750    ", "700    ")
+        File.WriteAllText(Ordner & "P0101KLAPPEN.XLS", "[Typ802bauformen0]" & vbLf & Typ802bauformen0(0) & vbLf & Zeile & vbLf & "{EOB}" & vbLf)
+        Utility_ProgPfadSystemVorlagen = Ordner
+        GlobalXLS = New Microsoft.Office.Interop.Excel.Application
+        GlobalXLSstatus = -1
+
+        Make_EXCEL_Datenbelegen(0)
+        Assert.Equal(1, Typ802bauformen0_anz)
+        Assert.Equal(700, Val(Mid(Typ802bauformen0(1), 1, 7)))
+        Assert.Equal(2, Typ803bauformen0_anz)                               '-- ohne Blatt bleibt die Tabelle
+        GlobalXLSstatus = 0
+    End Sub
+
+    <Fact>
+    Public Sub WordDokumentErstellen_fuelltDasBlattMitDenErgebnissen()
+        Assert.True(Berechne(0, 0))
+        Dim Dokument As String = Ordner & "KLAPPE_P0101V03.DOC"
+        Dim Blatt1 As String = Ordner & "TEMP_SEITE1.DOC"
+        File.WriteAllText(Dokument, "")
+        File.WriteAllText(Blatt1, "Schweissende #schweissende# Lastfall #ABez# Winkel #A3# #info2# {{dateiname_1}}#MKennung#{{/dateiname_1}}")
+        Utility_WordLogDatei = Ordner & "WORD.LOG"
+        bau.form1_Schweissende = "DIN 2559"
+        Using f As New START
+            Assert.True(Word_Dokument_Erstellen(f, f.PanelWord, f.PBWord1, f.PBWord2, f.PBWord3, f.PBWord4, f.PBWord5,
+                                                Dokument, Blatt1, "", "", "", "", f.Chart1, f.Chart2))
+        End Using
+        Dim Text As String = File.ReadAllText(Dokument)
+        Assert.Contains("Schweissende DIN 2559", Text)
+        Assert.DoesNotContain("#A3#", Text)
+        Assert.DoesNotContain("#schweissende#", Text)
+    End Sub
+
+    <Fact>
+    Public Sub VersionKonvert_liestSatzDerVersion1UeberVersion2()
+        Dim alt As New GlobalBufferV1.gurkeV1
+        ReDim alt.AusgabeUnit(51), alt.form1_unit(15), alt.form1_werte1(15), alt.form1_werte3(21), alt.form1_werte4(21), alt.form1_werte5(21), alt.form1_werte6(20)
+        ReDim alt.SingleDummy(1000), alt.IntegerDummy(1000), alt.StringDummy(1000), alt.ModulBezeichnungUnicode(160), alt.ModulBezeichnungAlleUnicode(3200)
+        alt.form1_GewaehlteSerie = 3
+        alt.form1_werte1(0) = 8.5F                                          '-- V1: Lastfall A in werte1(0..2)
+        alt.form1_alpha = 42.0F                                             '-- V1: ein Winkel
+        Dim Datei As String = Ordner & "ALT.P0101V01"
+        Dim fn As Integer = FreeFile()
+        FileOpen(fn, Datei, OpenMode.Binary)
+        FilePut(fn, alt)
+        FileClose(fn)
+        Utility_DatenDateiEndung = "P0101V03"
+        Utility_ProgName = "P0101V03.EXE"
+
+        Assert.True(BauteilbufferKonvert("", Datei))
+        Assert.Equal(3, bau.form1_GewaehlteSerie)
+        Assert.Equal(8.5F, bau.form1_Lastfall_pb(1))
+        Assert.Equal(42.0F, bau.form1_alpha(1))
+        Assert.True(File.Exists(Datei))                                     '-- nur die Zwischendatei wird gelöscht
+        Assert.Empty(Directory.GetFiles(Ordner, "BauteilBuffer_*"))
+    End Sub
+End Class
