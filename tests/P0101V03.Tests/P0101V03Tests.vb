@@ -183,4 +183,13 @@ Public Class P0101V03Tests
         Assert.True(File.Exists(Datei))                                     '-- nur die Zwischendatei wird gelöscht
         Assert.Empty(Directory.GetFiles(Ordner, "BauteilBuffer_*"))
     End Sub
+    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    <Fact>
+    Public Sub JedeFormLaesstSichBauen()
+        For Each t As Type In GetType(START).Assembly.GetTypes()
+            If GetType(Form).IsAssignableFrom(t) AndAlso t.GetConstructor(Type.EmptyTypes) IsNot Nothing Then
+                CType(Activator.CreateInstance(t), Form).Dispose()
+            End If
+        Next
+    End Sub
 End Class
