@@ -227,8 +227,8 @@ Partial Public Class START
                         bemerkungen = BauDeckblatt.form1_kommission1
                         UTILITYUnicode_AufString(BauDeckblatt.form1_dokunr_unicode, BauDeckblatt.form1_dokunr)
                         statusbit1 = BauDeckblatt.form1_dokunr
-                        UTILITYUnicode_AufString(BauDeckblatt.form1_sempelltyp_unicode, BauDeckblatt.form1_sempelltyp)
-                        statusbit2 = BauDeckblatt.form1_sempelltyp
+                        UTILITYUnicode_AufString(BauDeckblatt.form1_welvenortyp_unicode, BauDeckblatt.form1_welvenortyp)
+                        statusbit2 = BauDeckblatt.form1_welvenortyp
                         UTILITYUnicode_AufString(BauDeckblatt.form1_erstellt_unicode, BauDeckblatt.form1_erstellt)
                         statusdatum1 = BauDeckblatt.form1_erstellt
                         UTILITYUnicode_AufString(BauDeckblatt.form1_geprueft_unicode, BauDeckblatt.form1_geprueft)

@@ -473,7 +473,7 @@ Partial Public Class START
         Utility.Utility_ErrPos = "05:LVReport2_DoubleClick"
         Utility.Utility_KomPfadDaten = KomPfadDaten
         ' The stored path always ends with a backslash. For example, "D:\K123" becomes "D:\K123\".
-        If Right(Utility.Utility_KomPfadDaten, 1) <> "\" Then Utility.Utility_KomPfadDaten &= "\"
+        If Microsoft.VisualBasic.Right(Utility.Utility_KomPfadDaten, 1) <> "\" Then Utility.Utility_KomPfadDaten &= "\"
         InfoLabel3.Text = Utility.Utility_KomPfadDaten
 
         ' The chosen folder is remembered as the last directory. The last file is reset to empty

@@ -62,7 +62,7 @@ Partial Public Class START
 
         DatenordnerArchivieren = 0
 
-        If Utility_SempellNetz = False Then GoTo Arch_ExitSub
+        If Utility_WelvenorNetz = False Then GoTo Arch_ExitSub
         If Utility_Diktator = 0 Then GoTo Arch_ExitSub
 
         If UCase(Utility_NWUserName) <> "MMUSTERMANN" Then

@@ -317,13 +317,13 @@ Partial Public Class START
         ' Version 3 is tried first. If its output folder is empty, the version is switched to 4
         ' and the lookup is repeated. If that is also empty, the folder stays empty and the
         ' version stays "4".
-        Utility_FreePDFOutputDir = FREEPDFVorhandenXP()
+        Utility_FreePDFOutputDir = xFREEPDFVorhanden()
 
         If Trim(Utility_FreePDFOutputDir) = "" Then
 
             Utility_FreePDFVersion = "4"
 
-            Utility_FreePDFOutputDir = FREEPDFVorhandenXP()
+            Utility_FreePDFOutputDir = xFREEPDFVorhanden()
 
         End If
 

@@ -168,9 +168,9 @@ Partial Public Class START
         ReDim bau.form1_kommission1_unicode(160)
         bau.form1_kommission1_unicode = headUnicode.GetBytes(bau.form1_kommission1)
 
-        bau.form1_sempelltyp = Trim(Text1_12.Text)
-        ReDim bau.form1_sempelltyp_unicode(160)
-        bau.form1_sempelltyp_unicode = headUnicode.GetBytes(bau.form1_sempelltyp)
+        bau.form1_welvenortyp = Trim(Text1_12.Text)
+        ReDim bau.form1_welvenortyp_unicode(160)
+        bau.form1_welvenortyp_unicode = headUnicode.GetBytes(bau.form1_welvenortyp)
 
         bau.form1_index1 = Trim(Text1_13.Text)
         ReDim bau.form1_index1_unicode(20)
@@ -397,8 +397,8 @@ Partial Public Class START
         UTILITYUnicode_AufString(bau.form1_kommission1_unicode, bau.form1_kommission1)
         Text1_11.Text = bau.form1_kommission1
 
-        UTILITYUnicode_AufString(bau.form1_sempelltyp_unicode, bau.form1_sempelltyp)
-        Text1_12.Text = bau.form1_sempelltyp
+        UTILITYUnicode_AufString(bau.form1_welvenortyp_unicode, bau.form1_welvenortyp)
+        Text1_12.Text = bau.form1_welvenortyp
 
         UTILITYUnicode_AufString(bau.form1_index1_unicode, bau.form1_index1)
         Text1_13.Text = bau.form1_index1

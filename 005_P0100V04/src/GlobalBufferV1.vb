@@ -15,6 +15,8 @@ Public Module GlobalBufferV1
     ''' itself before any array in it is indexed.
     ''' </summary>
     Public bauV1 As gurkeV1
+    '---- Mono (6.8): room for the GC to track this large static structure (see GlobalBufferV4.bau)
+    Private MonoPlatz1, MonoPlatz2 As Long
 
     ' wichtig! die größe der array -  belegung sollte möglichst mit vers 1 übereinstimmen weil in der vers 1 z.b. 
     ' Dim GewDat_()                    As Single So legte ich früher (Vers.1) meine Datensätze an (im Modul_GUV1f031.bas)

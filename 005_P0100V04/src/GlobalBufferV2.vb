@@ -12,6 +12,8 @@ Module GlobalBufferV2
     ''' buffer.
     ''' </summary>
     Public bauV2 As gurkeV2        'Name des Buffers (=Vorlage!)
+    '---- Mono (6.8): room for the GC to track this large static structure (see GlobalBufferV4.bau)
+    Private MonoPlatz1, MonoPlatz2 As Long
 
     ''' <summary>
     ''' Serializable puts every field, public or private, into a formatter-based stream, including

@@ -7,6 +7,8 @@ Public Module GlobalBufferV3
     ''' Nothing and every array Nothing. Initialize must run on it before any buffer is indexed.
     ''' </summary>
     Public bauV3 As gurkeV3
+    '---- Mono (6.8): room for the GC to track this large static structure (see GlobalBufferV4.bau)
+    Private MonoPlatz1, MonoPlatz2 As Long
 
     ''' <summary>
     ''' One record for every input, intermediate and result value of a calculation, plus the texts

@@ -9,6 +9,10 @@ Public Module GlobalBufferV4
     ''' and its byte buffer in step.
     ''' </summary>
     Public bau As gurkeV4
+    '---- Mono (6.8) keeps the references inside a static structure this large up to date only when
+    '---- the module's static data is two words larger than the structure (else a GC leaves bau's
+    '---- arrays and strings dangling); these two fields give it that room. Nothing reads them.
+    Private MonoPlatz1, MonoPlatz2 As Long
 
     ''' <summary>
     ''' Because of Serializable, every field takes part in runtime serialization, since none is

@@ -47,9 +47,9 @@ Partial Public Module Utility
         SFDialog.Filter = UDIALOG(0, 8) & Utility_DatenDateiEndung & ")|*." & Utility_DatenDateiEndung
         SFDialog.DefaultExt = "." & Utility_DatenDateiEndung
         If Utility_AktuelleDatendatei <> "" Then
-            ' The path is split at the last backslash and the folder keeps it: "C:\DATEN\X.DAT"
+            ' The path is split at the last backslash (or slash) and the folder keeps it: "C:\DATEN\X.DAT"
             ' gives "C:\DATEN\" and "X.DAT".
-            spp = Utility_AktuelleDatendatei.LastIndexOf("\")
+            spp = Utility_AktuelleDatendatei.LastIndexOfAny("\/".ToCharArray)
             KomPfad = Trim(Utility_AktuelleDatendatei.Substring(0, spp + 1))
             LocalDatendatei = Trim(Utility_AktuelleDatendatei.Substring(spp + 1))
             SFDialog.InitialDirectory = KomPfad
@@ -85,9 +85,9 @@ Partial Public Module Utility
         End If
 
         Utility_ErrPos = "04:UTILITYDatenSpeichernX"
-        ' Word name: uppercase the chosen name, turn its last "." into "_" and append ".DOC", so
-        ' "C:\DATEN\X.DAT" becomes "C:\DATEN\X_DAT.DOC".
-        LocalDatendatei = SFDialog.FileName.ToUpper
+        ' Word name: uppercase the chosen name (where the file system ignores case), turn its last "." into "_"
+        ' and append ".DOC", so "C:\DATEN\X.DAT" becomes "C:\DATEN\X_DAT.DOC".
+        LocalDatendatei = UTILITYPfadUCase(SFDialog.FileName)
         LocalWORDDatendatei = Trim(LocalDatendatei)
         spp = InStrRev(LocalWORDDatendatei, ".")
         Mid(LocalWORDDatendatei, spp, 1) = "_"
@@ -187,7 +187,7 @@ Partial Public Module Utility
             End If
 
             'Zuletzt benutztes Verzeichniss und den letzten Dateinamen speichern
-            spp = LocalDatendatei.LastIndexOf("\")
+            spp = LocalDatendatei.LastIndexOfAny("\/".ToCharArray)
             KomPfad = Trim(LocalDatendatei.Substring(0, spp + 1))
             Call UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, UTILITY_VBREG_LastDir, KomPfad)
             ' Updating this makes the next dialog without a current file open in the same folder.
@@ -315,7 +315,7 @@ Partial Public Module Utility
                 End If
 
                 'Zuletzt benutztes Verzeichniss und den letzten Dateinamen speichern
-                spp = LocalDatendatei.LastIndexOf("\")
+                spp = LocalDatendatei.LastIndexOfAny("\/".ToCharArray)
                 KomPfad = Trim(LocalDatendatei.Substring(0, spp + 1))
                 Call UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, UTILITY_VBREG_LastDir, KomPfad)
                 Utility_KomPfadDaten = KomPfad

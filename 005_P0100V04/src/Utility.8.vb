@@ -98,9 +98,9 @@ Partial Public Module Utility
         If Utility_Result <> Windows.Forms.DialogResult.OK Then GoTo Schluß
 
         Utility_ErrPos = "04:UTILITYDatenSpeichern"
-        ' Upper-cased because the save and the dialog load store the current names in this form,
+        ' Upper-cased (on Windows; Linux keeps the case) because the save and the dialog load store the current names in this form,
         ' so the same-file test compares like with like.
-        Datendatei = SaveFileDialog_P0100.FileName.ToUpper
+        Datendatei = UTILITYPfadUCase(SaveFileDialog_P0100.FileName)
         WORDDatendatei = Trim(Datendatei)
         I = InStrRev(WORDDatendatei, ".")
         ' Derives the Word file name by turning the last dot into an underscore and appending
@@ -552,7 +552,7 @@ Schluß:
         If IstP00xx = -1 Then
 
             Dim ktx As String
-            Datendatei = OpenfileDialog_P0100.FileName.ToUpper
+            Datendatei = UTILITYPfadUCase(OpenfileDialog_P0100.FileName)
 
             ' GetExtension keeps the leading dot (".ABC"). The stored extension has none, so the
             ' dot is stripped before comparing. Datendatei is upper case here, so only an
@@ -572,7 +572,7 @@ Schluß:
         '* eine Datei wurde ausgewählt - jetzt Sperre setzen und unsichtbar anzeigen
         '******************************************************************************
         Utility_ErrPos = "06:UTILITYDatenLadenX"
-        Datendatei = OpenfileDialog_P0100.FileName.ToUpper
+        Datendatei = UTILITYPfadUCase(OpenfileDialog_P0100.FileName)
 
 Weiter_RichtigerDateiname:
 

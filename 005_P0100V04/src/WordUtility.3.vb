@@ -131,7 +131,7 @@ ERRORHandler:
                 Logo_Rg = DOCVentil.ActiveDocument.Sections(1).Footers(1).range
                 ' This blank image is always added at a fixed size and position, independent of
                 ' the registry values.
-                Logo_Shp = DOCVentil.ActiveDocument.Shapes.AddPicture(FileName:=TempDir & "LOGOBLANK.PNG", LinkToFile:=False, SaveWithDocument:=True, anchor:=Logo_Rg)
+                Logo_Shp = DOCVentil.ActiveDocument.Shapes.AddPicture(FileName:=TempDir & "LogoBlank.png", LinkToFile:=False, SaveWithDocument:=True, anchor:=Logo_Rg)
                 Logo_Shp.Height = DOCVentil.Application.CentimetersToPoints(1.5)
                 Logo_Shp.Left = DOCVentil.Application.CentimetersToPoints(8.1)
                 Logo_Shp.Top = DOCVentil.Application.CentimetersToPoints(-2.73)

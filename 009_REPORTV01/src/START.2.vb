@@ -482,7 +482,7 @@ Partial Public Class START
         bau.form1_ErstellerDatum = CType(Date.Now, String)
         ' In network mode the network and local user names are stored. Otherwise both fields get
         ' Utility_Benutzer(0).
-        If Utility_SempellNetz = True Then
+        If Utility_WelvenorNetz = True Then
             bau.form1_NWErsteller = Utility_NWUserName
             bau.form1_Ersteller = Utility_UserName
         Else

@@ -91,8 +91,8 @@ Partial Public Class START
                 ' Sub-item 9 holds the full source path. A row with fewer sub-items throws, and
                 ' the outer handler logs it in red.
                 DATEIFROM = LVReport.Items(X).SubItems(9).Text
-                POS = DATEIFROM.LastIndexOf("\")
-                ' With no backslash, LastIndexOf gives -1 and Substring(0) keeps the whole text.
+                POS = DATEIFROM.LastIndexOfAny("\/".ToCharArray)
+                ' With no "\" or "/", LastIndexOfAny gives -1 and Substring(0) keeps the whole text.
                 ' For "C:\P\A.DOC", POS is 4 and the target is the temp folder plus "A.DOC". The
                 ' folder path must end with a separator because it is joined by plain
                 ' concatenation. Sources with the same file name land on the same target, and the
@@ -273,12 +273,12 @@ WORDDokumentVorbereiten_Ende:
         '
         Utility_ErrPos = "06:WORDDokumentAnlegen"
         '
-        DATEI = Trim(Utility_AktuelleDatendatei.ToUpper)
+        DATEI = Trim(UTILITYPfadUCase(Utility_AktuelleDatendatei))
         '
         POS = InStrRev(DATEI, ".")
         '
         Mid(DATEI, POS, 1) = "_"
-        ' The last dot of the uppercased data file name becomes an underscore and ".DOC" is
+        ' The last dot of the data file name (upper-cased on Windows) becomes an underscore and ".DOC" is
         ' appended. For example, "C:\X\PROJ.GET" gives "C:\X\PROJ_GET.DOC", so the Word file sits
         ' beside the data file.
         DATEI = DATEI & ".DOC"

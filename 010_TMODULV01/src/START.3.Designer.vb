@@ -426,7 +426,7 @@ Partial Class START
         Me.Label1_19.Name = "Label1_19"
         Me.Label1_19.Size = New System.Drawing.Size(72, 20)
         Me.Label1_19.TabIndex = 98
-        Me.Label1_19.Text = "#TM17"
+        Me.Label1_19.Text = "#TM17#"
         Me.Label1_19.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Text1_18

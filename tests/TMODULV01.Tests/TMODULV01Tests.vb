@@ -1,0 +1,116 @@
+Imports System.IO
+Imports System.Text
+Imports System.Windows.Forms
+Imports Xunit
+Imports TMODULV01
+
+''' <summary>
+''' Das Textmodul über seinen eigenen Code: Start bis START, Formular und Datensatz in beide
+''' Richtungen, Word-Dokument aus einer Textmodul-Vorlage mit #TMn#-Marken (Word-Stand-in).
+''' </summary>
+Public Class TMODULV01Tests
+    Implements IDisposable
+
+    Private ReadOnly Ordner As String
+    Private ReadOnly d As New Dialoge
+
+    Public Sub New()
+        Ordner = Path.Combine(Path.GetTempPath(), "TMODULV01.Tests." & Guid.NewGuid().ToString("N")) & "/"
+        Directory.CreateDirectory(Ordner)
+        '-- eigene VBREG-Anwendung, damit die Tests die Einstellungen der Suite nicht ändern
+        Utility_VBREGProgInit = "TMODULV01_TESTS.INI"
+        MyWait = New WAIT
+        Assert.NotEqual(0, UTILITYVorbelegung())
+        Utility_ProgPfadSystemVorlagen = Ordner
+        Utility_Lokal_Babsy32TempDir = Ordner
+        Utility_WordLogDatei = Ordner & "WORD_TMODULV01.LOG"
+        Utility_WordVorlage = "TMODULV01_S?_A#.DOC"
+        Utility_DruckSprache = 1
+        Utility_MussModulGespeichertWerden = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        d.Dispose()
+        Try
+            Directory.Delete(Ordner, True)
+        Catch
+        End Try
+    End Sub
+
+    Private Shared Function Feld(ByVal f As Form, ByVal Name As String) As Control
+        Return f.Controls.Find(Name, True)(0)
+    End Function
+
+    '-- ein Datensatz, wie Auslesen ihn ablegt: Text und Unicode-Puffer
+    Private Shared Sub Belegen(ByRef Text As String, ByRef Puffer() As Byte, ByVal Wert As String)
+        Text = Wert
+        Puffer = Encoding.Unicode.GetBytes(Wert)
+    End Sub
+
+    <Fact>
+    Public Sub Start_LizenzregelLaesstTMODULzuUndSTARTzeigtDenLeerenDatensatz()
+        Assert.Equal(-1, UTILITYModulErlaubt(9999, 77, "TMODUL", "", ""))
+        BauBlank("SOLO")
+
+        Using f As New START
+            f.Show()
+            Assert.Equal(MDIALOG(1, 1), f.Text)
+            Assert.Equal("Textmodul 01", Feld(f, "Text0_0").Text)
+            Assert.Equal(MDIALOG(1, 11), Feld(f, "Label1_0").Text)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FormMitWertenBelegen_DannAuslesenBehaeltDieWerte()
+        BauBlank("SOLO")
+        Using f As New START
+            f.Show()
+            Belegen(bau.ModulBezeichnung, bau.ModulBezeichnungUnicode, "Armatur 7")
+            Belegen(bau.form1_titel2, bau.form1_titel2_unicode, "Prüfung")
+            Belegen(bau.form1_tm0, bau.form1_tm0_unicode, "Werkstoff 1.4571")
+            Belegen(bau.form1_tm30, bau.form1_tm30_unicode, "Ende")
+            Assert.True(f.FormMitWertenBelegen("DATENLADEN"))
+            Assert.Equal("Werkstoff 1.4571", Feld(f, "Text1_2").Text)
+            Assert.Equal("Ende", Feld(f, "Text1_32").Text)
+
+            BauBlank("SOLO")
+            f.Auslesen("")
+            Assert.Equal("Armatur 7", bau.ModulBezeichnung)
+            Assert.Equal("Prüfung", bau.form1_titel2)
+            Assert.Equal("Werkstoff 1.4571", bau.form1_tm0)
+            Assert.Equal("Ende", bau.form1_tm30)
+            Assert.Equal("", bau.form1_tm1)
+            Assert.Equal("Werkstoff 1.4571", Encoding.Unicode.GetString(bau.form1_tm0_unicode))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Schaltknoepfe8_SchreibtDasDokumentAusDerVorlageMitZweiMarken()
+        File.WriteAllText(Ordner & "TMODULV01_S01_A03.DOC", "#titel1#" & vbLf & "Werkstoff: #TM0#, Prüfdruck: #TM12#" & vbLf & "[#TM1#]" & vbLf)
+        Dim Daten As String = Ordner & "ARMATUR.TMODULV01"
+        BauBlank("SOLO")
+        Belegen(bau.form1_titel1, bau.form1_titel1_unicode, "Datenblatt")
+        Belegen(bau.form1_tm0, bau.form1_tm0_unicode, "1.4571")
+        Belegen(bau.form1_tm12, bau.form1_tm12_unicode, "16 bar")
+        bau.form1_ivorlage = 3
+        bau.Berechnet = 2
+        Dim fn As Integer = FreeFile()
+        FileOpen(fn, Daten, OpenMode.Binary)
+        FilePut(fn, bau)
+        FileClose(fn)
+
+        Using f As New START
+            Assert.True(UTILITYDatenLaden(f, New StatusBarPanel, Daten, ""))
+            f.Show()
+            f.Schaltknoepfe(8)
+            f.Close()
+        End Using
+
+        Dim Dokument As String = Ordner & "ARMATUR_TMODULV01.DOC"
+        Assert.Equal(Dokument, Utility_AktuelleWORDDatendatei)
+        Assert.Equal("Datenblatt" & vbLf & "Werkstoff: 1.4571, Prüfdruck: 16 bar" & vbLf & "[ ]" & vbLf, File.ReadAllText(Dokument))
+        Assert.Contains(UDIALOG(0, 44), d.Meldungen)
+    End Sub
+End Class
