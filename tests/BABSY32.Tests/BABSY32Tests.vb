@@ -104,4 +104,13 @@ Public Class BABSY32Tests
             Assert.Equal(9, f.LVReport.Items(1).ImageIndex)                  '-- Deckblatt mit Standard-Worddokument
         End Using
     End Sub
+    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    <Fact>
+    Public Sub JedeFormLaesstSichBauen()
+        For Each t As Type In GetType(BABSY32.START).Assembly.GetTypes()
+            If GetType(Form).IsAssignableFrom(t) AndAlso t.GetConstructor(Type.EmptyTypes) IsNot Nothing Then
+                CType(Activator.CreateInstance(t), Form).Dispose()
+            End If
+        Next
+    End Sub
 End Class

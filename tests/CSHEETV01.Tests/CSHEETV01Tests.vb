@@ -132,4 +132,13 @@ Public Class CSHEETV01Tests
         Assert.Contains(UDIALOG(0, 44), d.Meldungen)
         Assert.Equal(File.GetLastWriteTime(Daten), File.GetLastWriteTime(Dokument))
     End Sub
+    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    <Fact>
+    Public Sub JedeFormLaesstSichBauen()
+        For Each t As Type In GetType(CSHEETV01.START).Assembly.GetTypes()
+            If GetType(Form).IsAssignableFrom(t) AndAlso t.GetConstructor(Type.EmptyTypes) IsNot Nothing Then
+                CType(Activator.CreateInstance(t), Form).Dispose()
+            End If
+        Next
+    End Sub
 End Class

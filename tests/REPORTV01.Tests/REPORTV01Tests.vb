@@ -88,4 +88,13 @@ Public Class REPORTV01Tests
         '-- die Kopien im Temp-Ordner sind wieder weg
         Assert.Empty(Directory.GetFiles(Utility_Lokal_Babsy32TempDir, "*.DOC"))
     End Sub
+    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    <Fact>
+    Public Sub JedeFormLaesstSichBauen()
+        For Each t As Type In GetType(REPORTV01.START).Assembly.GetTypes()
+            If GetType(Form).IsAssignableFrom(t) AndAlso t.GetConstructor(Type.EmptyTypes) IsNot Nothing Then
+                CType(Activator.CreateInstance(t), Form).Dispose()
+            End If
+        Next
+    End Sub
 End Class

@@ -113,4 +113,13 @@ Public Class TMODULV01Tests
         Assert.Equal("Datenblatt" & vbLf & "Werkstoff: 1.4571, Prüfdruck: 16 bar" & vbLf & "[ ]" & vbLf, File.ReadAllText(Dokument))
         Assert.Contains(UDIALOG(0, 44), d.Meldungen)
     End Sub
+    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    <Fact>
+    Public Sub JedeFormLaesstSichBauen()
+        For Each t As Type In GetType(TMODULV01.START).Assembly.GetTypes()
+            If GetType(Form).IsAssignableFrom(t) AndAlso t.GetConstructor(Type.EmptyTypes) IsNot Nothing Then
+                CType(Activator.CreateInstance(t), Form).Dispose()
+            End If
+        Next
+    End Sub
 End Class
