@@ -17,6 +17,10 @@ Module Module1
     ''' True beim Schliessen von START: laufende Threads sollen aufhören.
     ''' </summary>
     Public myAbortAllThreads As Boolean
+    ''' <summary>
+    ''' "ABGELAUFEN" nach Ablauf der Registrierung (Lizenz.LabelStatus, auch für START.ToolStripLIZENZ).
+    ''' </summary>
+    Public LizenzAbgelaufen As String = ""
 
     <STAThread()>
     Public Sub Main()
@@ -75,6 +79,7 @@ Module Module1
             End If
 
             If Abgelaufen = "JA" Then
+                LizenzAbgelaufen = "ABGELAUFEN"
                 Dim LizenzDialog As New Lizenz
                 LizenzDialog.LabelStatus.Text = "ABGELAUFEN"
                 LizenzDialog.tbCodeFuerMakeSetup.Text = LizenzNummer

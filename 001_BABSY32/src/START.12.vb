@@ -500,7 +500,7 @@ ERROR_Renamed:
         Label10.Text = ""
     End Sub
 
-    Private Sub Text1_1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Text1_1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text1_1.KeyPress
         LVReport3.Items.Clear()
         Label9.Text = ""
     End Sub

@@ -426,7 +426,7 @@ ENDE999:
 
     End Sub
 
-    Private Sub LVReport3_ColumnClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub LVReport3_ColumnClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles LVReport3.ColumnClick
         Utility_ErrPos = "01:LVReport3_ColumnClick"
         If ListViewBelegen = -1 Then Exit Sub
 

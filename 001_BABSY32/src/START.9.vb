@@ -11,7 +11,7 @@ Partial Public Class START
     Private Abbruch_KomPos As Integer                ' Durchsuchung der KOMPOS aubrechen
     Private ListViewBelegen As Integer
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim DateiHandle As Integer
 
         Dim Datei As String = ""

@@ -98,7 +98,7 @@ Partial Public Class START
                             End If
                             ' The temp names are fixed per data file ending, so a leftover copy
                             ' from an earlier run is overwritten by the copy below.
-                            TempSeite1 = UCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE1.DOC")
+                            TempSeite1 = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE1.DOC")
                         End If
                         TempSeite2 = ""
                         If Trim(VorlageSeite2) <> "" Then
@@ -109,7 +109,7 @@ Partial Public Class START
                                 Utility.Utility_Result = MessageBox.Show(Me, Utility.Utility_Meldung, Utility.Utility_Titel, MessageBoxButtons.OK, MessageBoxIcon.Hand)
                                 GoTo WORDDokumentAnlegen_Ende
                             End If
-                            TempSeite2 = UCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE2.DOC")
+                            TempSeite2 = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE2.DOC")
                         End If
                         TempSeite3 = ""
                         If Trim(VorlageSeite3) <> "" Then
@@ -120,7 +120,7 @@ Partial Public Class START
                                 Utility.Utility_Result = MessageBox.Show(Me, Utility.Utility_Meldung, Utility.Utility_Titel, MessageBoxButtons.OK, MessageBoxIcon.Hand)
                                 GoTo WORDDokumentAnlegen_Ende
                             End If
-                            TempSeite3 = UCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE3.DOC")
+                            TempSeite3 = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE3.DOC")
                         End If
                         TempSeite4 = ""
                         If Trim(VorlageSeite4) <> "" Then
@@ -131,7 +131,7 @@ Partial Public Class START
                                 Utility.Utility_Result = MessageBox.Show(Me, Utility.Utility_Meldung, Utility.Utility_Titel, MessageBoxButtons.OK, MessageBoxIcon.Hand)
                                 GoTo WORDDokumentAnlegen_Ende
                             End If
-                            TempSeite4 = UCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE4.DOC")
+                            TempSeite4 = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE4.DOC")
                         End If
                         TempSeite5 = ""
                         If Trim(VorlageSeite5) <> "" Then
@@ -142,13 +142,13 @@ Partial Public Class START
                                 Utility.Utility_Result = MessageBox.Show(Me, Utility.Utility_Meldung, Utility.Utility_Titel, MessageBoxButtons.OK, MessageBoxIcon.Hand)
                                 GoTo WORDDokumentAnlegen_Ende
                             End If
-                            TempSeite5 = UCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE5.DOC")
+                            TempSeite5 = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE5.DOC")
                         End If
                         Utility.Utility_ErrPos = "07:WORDDokumentAnlegen"
                         ' The Word file sits next to the data file. The last "." becomes "_" and
                         ' ".DOC" is added, for example "C:\DATA\VALVE.V04" gives
                         ' "C:\DATA\VALVE_V04.DOC".
-                        WordDatei = Trim(Utility.Utility_AktuelleDatendatei.ToUpper())
+                        WordDatei = Trim(UTILITYPfadUCase(Utility.Utility_AktuelleDatendatei))
                         Dim PunktPos As Integer = InStrRev(WordDatei, ".")
                         Mid(WordDatei, PunktPos, 1) = "_"
                         WordDatei &= ".DOC"

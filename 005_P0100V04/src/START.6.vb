@@ -104,14 +104,14 @@ Partial Public Class START
         End If
 
         Utility_ErrPos = "02:WORDDokumentDummyAnlegen"
-        WordDatei = UCase(Utility_Lokal_Babsy32TempDir & "Temp_" & Utility_DatenDateiEndung & "_DUMMY.DOC")
+        WordDatei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir & "Temp_" & Utility_DatenDateiEndung & "_DUMMY.DOC")
         Try
             IO.File.Copy(Vorlage, WordDatei, True)
             IO.File.SetAttributes(WordDatei, IO.FileAttributes.Normal)
             For n = 1 To 5
                 TempSeite(n) = ""
                 If Trim(VorlageSeite(n)) <> "" Then
-                    TempSeite(n) = UCase(Utility_Lokal_Babsy32TempDir & "Temp_" & Utility_DatenDateiEndung & "_DUMMY_SEITE" & n & ".DOC")
+                    TempSeite(n) = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir & "Temp_" & Utility_DatenDateiEndung & "_DUMMY_SEITE" & n & ".DOC")
                     IO.File.Copy(VorlageSeite(n), TempSeite(n), True)
                     IO.File.SetAttributes(TempSeite(n), IO.FileAttributes.Normal)
                 End If

@@ -795,7 +795,7 @@ Partial Public Class START
     End Sub
 
 
-    Private Sub ButtonModulBezAlle_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonModulBezAlle_Click(sender As System.Object, e As System.EventArgs) Handles ButtonModulBezAlle.Click
 
         Utility_ErrPos = "01:ButtonModulBezAlle"
         ' Auslesen("") runs before the dialog opens.

@@ -162,13 +162,13 @@ Partial Public Class daten2
         '
         'Datei fuer Input (tselect) und Output (vselect)
         Utility_ErrPos = "11:BerechGlobal"
-        ' Upper-casing first lets the ".EXE" replacement match whatever case the program name has.
-        ' The input and output names differ only in the _EAntrieb and _AAntrieb suffix.
-        dselect = UCase$(Utility_Lokal_Babsy32TempDir & Utility_ProgName)
+        ' Upper-casing the program name lets the ".EXE" replacement match whatever case it has (the
+        ' folder keeps its case). The input and output names differ only in the _EAntrieb and _AAntrieb suffix.
+        dselect = Utility_Lokal_Babsy32TempDir & UCase$(Utility_ProgName)
         UTILITYStringReplace(".EXE", "_EAntrieb.TMP", dselect)
         tselect = dselect
         If UTILITYFindeDatei(tselect, "") Then Kill(tselect)
-        dselect = UCase$(Utility_Lokal_Babsy32TempDir & Utility_ProgName)
+        dselect = Utility_Lokal_Babsy32TempDir & UCase$(Utility_ProgName)
         UTILITYStringReplace(".EXE", "_AAntrieb.TMP", dselect)
         vselect = dselect
         If UTILITYFindeDatei(vselect, "") Then Kill(vselect)

@@ -1,3 +1,4 @@
+Imports System.ComponentModel
 Imports System.IO
 Imports System.Reflection
 Imports Xunit
@@ -191,5 +192,130 @@ Public Class P0101V03Tests
                 CType(Activator.CreateInstance(t), Form).Dispose()
             End If
         Next
+    End Sub
+    '-- C: die Ereignisse von START, wie das Programm sie verbindet (PerformClick bzw. das Ereignis selbst)
+    '-- löst ein Ereignis eines Steuerelements aus (OnClick, OnValidating, ...)
+    Private Shared Sub Ausloesen(ByVal C As Control, ByVal Name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, New Object() {e})
+    End Sub
+
+    Private Shared Function Lastfall803(ByVal f As START) As START
+        f.Show()
+        Application.DoEvents()
+        f.LB1.SelectedIndex = 0
+        f.CB_A.Checked = True
+        f.TextA_pb.Text = "10"
+        f.TextA_tb.Text = "250"
+        f.TextA_qm.Text = "10"
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub ToolStripBERECHNEN_fuelltDieErgebnisse()
+        Using d As New Dialoge, f As START = Lastfall803(New START)
+            f.ToolStripBERECHNEN.PerformClick()
+            Assert.Equal(2, bau.Berechnet)
+            Assert.InRange(bau.form1_v_d0(1), 65.0F, 80.0F)
+            Assert.Contains(MDIALOG(1, 304), f.RTB1.Text)
+            Utility_MussModulGespeichertWerden = False
+            Assert.Empty(d.Meldungen)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Eingabefeld_weistZeichenUndWertAusserhalbDesBereichsAb()
+        Using d As New Dialoge, f As START = Lastfall803(New START)
+            Dim k As New KeyPressEventArgs("x"c)
+            Ausloesen(f.TextA_pb, "OnKeyPress", k)
+            Assert.True(k.Handled)
+            f.TextA_pb.Text = "500"                                         '-- efelder2(1): bis 349
+            Dim v As New CancelEventArgs
+            Ausloesen(f.TextA_pb, "OnValidating", v)
+            Assert.True(v.Cancel)
+            Assert.Single(d.Meldungen)
+            Utility_MussModulGespeichertWerden = False
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ToolStripSAVEundToolStripLOAD_gebenDenLastfallZurueck()
+        Utility_DatenDateiEndung = "P0101V03"
+        Utility_ProgName = "P0101V03.EXE"
+        Utility_KomPfadDaten = Ordner
+        Utility_DefaultKomPfadDaten = Ordner
+        Utility_DatenbankUserImZugriff = Ordner & "IMZUGRIFF.DAT"
+        Utility_AktuelleDatendatei = ""
+        BauBlank("SOLO")                                                    '-- wie Main nach UTILITYVorbelegung
+        Using d As New Dialoge, f As START = Lastfall803(New START)
+            d.Dateiname = Ordner & "KLAPPE.P0101V03"
+            f.TextA_pb.Text = "12"
+            f.ToolStripSAVE.PerformClick()
+            Assert.True(d.Dateiname = Utility_AktuelleDatendatei, String.Join(" / ", d.Meldungen))
+
+            UTILITYDatenUndWORDDateiENTSperren("")
+            BauBlank("SOLO")
+            Utility_AktuelleDatendatei = ""
+            f.TextA_pb.Text = ""
+            f.ToolStripLOAD.PerformClick()
+            Assert.Equal(12.0F, bau.form1_Lastfall_pb(1))
+            Assert.Equal(12.0, Val(f.TextA_pb.Text))
+            Assert.Empty(d.Meldungen)
+            UTILITYDatenUndWORDDateiENTSperren("")
+            Utility_AktuelleDatendatei = ""
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ButtonUnit2_1_setztDieEinheitDerLastfalldruecke()
+        Dim Alt As Integer = bau.form1_unit(1)
+        Dim Neu As Integer = Alt
+        Dim Uhr As New Timer With {.Interval = 100}
+        AddHandler Uhr.Tick, Sub()
+                                 For Each m As ModulEinheiten In Application.OpenForms.OfType(Of ModulEinheiten).ToList()
+                                     Uhr.Stop()
+                                     For i As Integer = 0 To m.LB1.Items.Count - 1
+                                         UnitBestimmenIndex(m.LB1.Items(i).ToString(), Neu)
+                                         If Neu <> Alt Then m.LB1.SelectedIndex = i : Exit For
+                                     Next
+                                     Ausloesen(m.LV1, "OnDoubleClick", EventArgs.Empty)
+                                 Next
+                             End Sub
+        Using d As New Dialoge, f As START = Lastfall803(New START)
+            Dim Label As String = f.LabelUnit2_1.Text
+            Uhr.Start()
+            Ausloesen(f.ButtonUnit2_1, "OnClick", EventArgs.Empty)          '-- die Karte des Knopfs ist nicht gewählt
+            Uhr.Dispose()
+            Assert.NotEqual(Alt, Neu)
+            Assert.Equal(Neu, bau.form1_unit(1))
+            Assert.Equal(Neu, bau.AusgabeUnit(51))
+            Assert.NotEqual(Label, f.LabelUnit2_1.Text)
+            Assert.Equal(1, bau.Berechnet)                                  '-- Ergebnisse gelöscht
+            Assert.Empty(d.Meldungen)
+            Utility_MussModulGespeichertWerden = False
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PBSkizze_zeigtDieSkizzeGroesser()
+        Using f As START = Lastfall803(New START), Bild As New Bitmap(40, 30)
+            f.PBSkizze.Image = Bild
+            Ausloesen(f.PBSkizze, "OnClick", EventArgs.Empty)
+            Dim g As GrosseSkizze = Application.OpenForms.OfType(Of GrosseSkizze).Single()
+            Assert.Same(Bild, g.PB1.Image)
+            g.Dispose()
+            Utility_MussModulGespeichertWerden = False
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ButtonErgGross_vergroessertDasErgebnisfeldUndStelltEsZurueck()
+        Using f As START = Lastfall803(New START)
+            Dim Normal As Rectangle = f.RTB1.Bounds
+            Ausloesen(f.ButtonErgGross, "OnClick", EventArgs.Empty)
+            Assert.Equal(New Rectangle(0, 0, f.RTB1.Parent.ClientSize.Width, f.RTB1.Parent.ClientSize.Height), f.RTB1.Bounds)
+            Ausloesen(f.ButtonErgGross, "OnClick", EventArgs.Empty)
+            Assert.Equal(Normal, f.RTB1.Bounds)
+            Utility_MussModulGespeichertWerden = False
+        End Using
     End Sub
 End Class

@@ -7,7 +7,7 @@ Imports P0102V02
 ''' the pressure-rating look-ups (EN, DIN, ASME) on the sample tables the start writes.
 ''' </summary>
 Public Class P0102V02Tests
-    Private Shared ReadOnly Ordner As String = Vorbereiten()
+    Friend Shared ReadOnly Ordner As String = Vorbereiten()
 
     '-- einmal je Lauf: Temp-Ordner, Texte, Dateinamen (OriVendat_DatenbankNamen darf nur einmal laufen)
     Private Shared Function Vorbereiten() As String

@@ -1,0 +1,153 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+Imports P0100V04
+
+''' <summary>
+''' Die Handler von START (Toolbar, ButtonClear) und SMSpezialVentil, wie das Programm sie bindet:
+''' hinter der Lizenzregel (wie P0100V04Tests), durch PerformClick und geänderte Werte.
+''' </summary>
+Public Class StartHandlerTests
+    Implements IDisposable
+
+    Private ReadOnly Ordner As String
+    Private ReadOnly d As New Dialoge
+
+    Public Sub New()
+        Ordner = Path.Combine(Path.GetTempPath(), "P0100V04.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Ordner)
+        Utility_VBREGProgInit = "P0100V04_TESTS.INI"
+        MyWait = New WAIT
+        Assert.NotEqual(0, UTILITYVorbelegung())
+        Utility_Lokal_Babsy32TempDir = Ordner
+        Utility_TEMPDateiAllInfo = Ordner & "ALLINFO_P0100V04.LOG"
+        Utility_DefaultKomPfadDaten = Ordner
+        Utility_KomPfadDaten = Ordner
+        Utility_AktuelleDatendatei = ""
+        Utility_MussModulGespeichertWerden = False
+        ENDruckstufenDatenbank = Ordner & "P0100V04_ENDS.DAT"
+        '-- Module1.Main ab "05:MAIN": was START und die Spezialventil-Form brauchen
+        Einheiten.UnitDatenBelegen()
+        ModulUnitDatenBelegen()
+        UnitLesen(2)
+        BauBlank("SOLO")
+        UTILITYBauteilRecordBelegen("MAIN")
+        SM_READ_DATEN()
+        d.Meldungen.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        UTILITYDatenUndWORDDateiENTSperren("")
+        d.Dispose()
+        Try
+            Directory.Delete(Ordner, True)
+        Catch
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ToolStripSAVEundLOAD_GebenDenDatensatzZurueck()
+        Dim Datei As String = Ordner & "KESSELHAUS." & Utility_DatenDateiEndung
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            f.Text0_0.Text = "Kesselhaus"
+            f.Text1_0.Text = "Stadtwerke"
+            d.Dateiname = Datei
+            f.ToolStripSAVE.PerformClick()
+            Assert.True(Datei = Utility_AktuelleDatendatei, String.Join(" / ", d.Meldungen))
+            Assert.True(File.Exists(Datei))
+
+            '-- die offene Datei lädt das Modul nicht noch einmal: unter anderem Namen weiter
+            f.Text1_0.Text = "Andere"
+            d.Dateiname = Ordner & "ANDERE." & Utility_DatenDateiEndung
+            f.ToolStripSAVE.PerformClick()
+            Assert.Equal("Andere", bau.form1_Kunde)
+            d.Dateiname = Datei
+            f.ToolStripLOAD.PerformClick()
+            Assert.True("Stadtwerke" = bau.form1_Kunde, String.Join(" / ", d.Meldungen))
+            Assert.Equal("Stadtwerke", Trim(f.Text1_0.Text))
+            Assert.Equal("Kesselhaus", Trim(f.Text0_0.Text))
+            Assert.Equal("F", f.StatusBarPanelSpeicherstatus.Text)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ToolStripWORDNEU_SchreibtDasWordDokument()
+        Dim Datei As String = Ordner & "KESSELHAUS." & Utility_DatenDateiEndung
+        '-- Vorlagenordner ohne Punkt im Pfad (WORDVorlage setzt "_SEITE2" vor jeden Punkt)
+        Dim s As String = Format(Utility_DruckSprache, "00")
+        Utility_ProgPfadSystemVorlagen = Ordner.Substring(0, Ordner.Length - 1).Replace(".", "_") & "_VORLAGEN" & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Utility_ProgPfadSystemVorlagen)
+        Utility_WordVorlage = "P0100V04_S?_A#.DOC"                                             '-- Utility_ProgName ist hier der Test-Runner
+        File.WriteAllText(Utility_ProgPfadSystemVorlagen & "VORLAGE_S" & s & ".DOC", "{{dateiname_1}}#MKennung#{{/dateiname_1}}" & vbCrLf)
+        File.WriteAllText(Utility_ProgPfadSystemVorlagen & "P0100V04_S" & s & "_A03.DOC", "Seite 1" & vbCrLf) '-- 03: Deckblatt der SM-Serie
+        File.WriteAllText(Utility_ProgPfadSystemVorlagen & "P0100V04_S" & s & "_A01_SEITE2.DOC", "Seite 2" & vbCrLf) '-- 01: ohne Formel
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            bau.form1_VentilSerieIntern = "SMAPIFF"
+            bau.Berechnet = 2
+            d.Dateiname = Datei
+            f.ToolStripSAVE.PerformClick()
+            f.ToolStripWORDNEU.PerformClick()
+            UTILITYDatenUndWORDDateiENTSperren("")                                             '-- gesperrt wie die Datendatei
+            Dim Text As String = File.ReadAllText(Utility_AktuelleWORDDatendatei)
+            Assert.Equal(Ordner & "KESSELHAUS_" & Utility_DatenDateiEndung & ".DOC", Utility_AktuelleWORDDatendatei)
+            Assert.Contains("Seite 1", Text)
+            Assert.Contains("Seite 2", Text)
+            Assert.Contains("\" & Utility_AktuelleWORDDatendatei & "[", Text)                   '-- Fusszeile: Modulversion\Datei[Datum]
+            Assert.Equal({UDIALOG(0, 44)}, d.Meldungen)
+            f.Close()
+        End Using
+        Directory.Delete(Utility_ProgPfadSystemVorlagen, True)
+    End Sub
+
+    <Fact>
+    Public Sub ButtonClear_LeertDenDatensatzNachDerRueckfrage()
+        bau.form1_Kunde = "Stadtwerke"
+        bau.Berechnet = 2
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal("Stadtwerke", Trim(f.Text1_0.Text))
+            f.ButtonClear.PerformClick()
+            Assert.Contains(d.Meldungen, Function(m) m.Contains(MDIALOG(1, 26)))
+            Assert.Equal("", bau.form1_Kunde)
+            Assert.Equal("", Trim(f.Text1_0.Text))
+            Assert.Equal(1, bau.Berechnet)
+            Utility_MussModulGespeichertWerden = False
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SMSpezialVentil_GeaenderterWertLoeschtDasErgebnis()
+        bau.form1_VentilSerieIntern = "SMAPIFF"
+        bau.EndAus_SpezialVentilAktiviert = -1
+        bau.Geometrie_dn_eintritt_z = "IR1/2"
+        bau.Geometrie_dn_austritt_z = "AR3/4"
+        P0100_SMBerechnen.SMMakeDatenbelegen(Utility_Sprache)                                   '-- wie START_Load
+        Using f As New SMSpezialVentil
+            f.Show()
+            Application.DoEvents()
+            Assert.False(Global_FormModify)
+            f.Text2_0.Text = "12 1/2"
+            Assert.True(Global_FormModify)
+
+            '-- Massbild Gewinde / Flansch: nur der Eintritt bekommt den Gewindetext
+            Global_FormModify = False
+            f.Combo1.SelectedIndex = f.Combo1.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().EndsWith("|GF"))
+            Assert.StartsWith("IR1/2", f.Text1_5.Text)
+            Assert.Equal("-", f.Text1_6.Text)
+            Assert.True(Global_FormModify)
+
+            '-- ohne Haken sind die Eingaben gesperrt
+            f.Check1.Checked = False
+            Assert.False(f.GroupBox1.Enabled)
+            Assert.False(f.ToolBarButton2.Enabled)
+        End Using
+        Assert.Empty(d.Meldungen)
+    End Sub
+End Class
