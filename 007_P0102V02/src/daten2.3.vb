@@ -64,6 +64,8 @@ Partial Public Class daten2
         If Utility_Sprache = 1 Then spr = "D"
         If Utility_Sprache = 2 Then spr = "E"
         ArmaturenDateien(GewNorm, GewTyp, dateibasis, dateigewicht)
+        ' Die Armaturenkennung des in Schritt 1 gewählten Satzes (VDATEN Spalte 2235, 20 Zeichen, "Schlüssel=")
+        armaturenzuordnung = Trim(Split(Mid(VDATEN(bau.form2_vdatenpos), 2235, 20), "=")(0))
         Utility_ErrPos = "02:BerechGlobal"
 
         ' Listboxen loeschen
