@@ -128,6 +128,42 @@ Public Class HandlerTests
         Assert.Contains(d.Meldungen, Function(m) m.StartsWith(MDIALOG(7, 42)))
     End Sub
 
+    '-- daten2: Berechnen für die DIN-VA500-Armatur aus Schritt 1 liest die Werkstoffdaten (SYSTEM\MATERIAL,
+    '-- Beispieldaten 1.4122) und legt das Handrad aus: Schritt 3 ist berechnet
+    <Fact>
+    Public Sub Berechnen_HandradMitArmatur()
+        Dim o As Integer
+        Utility_WerkstoffDatenPfad = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM/MATERIAL")) & Path.DirectorySeparatorChar
+        Utility_WerkIDX = Utility_WerkstoffDatenPfad & "ALLE_WERK.IDX"
+        ArmaturenBlockDaten(o, "DIN", "VA500")
+        ArmaturenDaten(o, "DIN", "VA500")
+        bau.form2_Norm = "DIN"
+        bau.form2_armaturintern = "VA500"
+        bau.form2_vdatenpos = 0
+        bau.form7_Agew = 0
+        bau.form7_werte1_0 = 100.0F
+        bau.form7_werte1_1 = 10.0F
+        bau.form7_werte1_2 = 10.0F
+        bau.form7_werte1_3 = 10.0F
+        bau.form7_werte1_4 = 50.0F
+        bau.form7_werte1_5 = 50.0F
+        bau.form7_werte1_8 = 100.0F
+        Schritt = Sub(f)
+                      CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripBerechnen"), ToolStripButton).PerformClick()
+                      CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripEXIT"), ToolStripButton).PerformClick()
+                  End Sub
+        Uhr.Start()
+        Using s As New START
+            s.Show()
+            Application.DoEvents()
+            C(Of Button)(s, "btAntriebsbestimmung").PerformClick()
+        End Using
+        Assert.True(bau.TeilBerechnet_3 = 2, String.Join(" / ", d.Meldungen))
+        Assert.Equal(540.0F, bau.wstnr1_rp2at)                                    '-- Rp0,2 bei 50 °C (halbe Temperatur)
+        Assert.Equal(214000.0F, bau.wstnr1_emoat)                                 '-- 214 GPa in MPa
+        Assert.Equal(200.0F, bau.form7_dhandrad)
+    End Sub
+
     '-- START: SAVE schreibt den Datensatz, LOAD liest ihn zurück (die Datei-Dialoge beantwortet Dialoge)
     <Fact>
     Public Sub SpeichernUndLaden()
