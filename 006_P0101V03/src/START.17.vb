@@ -35,6 +35,10 @@ Partial Public Class START
 
     Private Sub ToolStripWORDNEU_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripWORDNEU.Click
         Auslesen("")
+        ' Druckoptionen (Word-Blätter WORDBlatt1..5) vor dem Dokument, wie P0100
+        Dim MFORM As New DruckOptionen
+        Utility_Result = MFORM.ShowDialog
+        MFORM.Dispose()
         WORD_DokumentAnlegen()
     End Sub
 
@@ -141,6 +145,23 @@ Partial Public Class START
             Call ErgebnisClear(UCase(sender.name), "")
             Call Auslesen("BUTTONUNIT")
         End If
+    End Sub
+
+    '------------------------------------------------------------------------------------------------
+    ' Lastfall A..F: die Felder des Lastfalls frei bzw. gesperrt
+    '------------------------------------------------------------------------------------------------
+    Private Sub CB_A_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CB_A.CheckedChanged, CB_B.CheckedChanged, CB_C.CheckedChanged, CB_D.CheckedChanged, CB_E.CheckedChanged, CB_F.CheckedChanged
+        LastfallVerwalten(sender, sender.Checked)
+        If NichtAusfuehren = False Then ErgebnisClear(UCase(sender.name), "")
+    End Sub
+
+    '------------------------------------------------------------------------------------------------
+    ' LB1: Abmessungen und Gewicht der gewählten Nennweite (nicht beim Neuaufbau der Liste in Berechnen)
+    '------------------------------------------------------------------------------------------------
+    Private Sub LB1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LB1.SelectedIndexChanged
+        If NichtAusfuehren = True Or LB1.SelectedIndex < 0 Or LB1.SelectedIndex = bau.form1_dnpos Then Exit Sub
+        InfosAktualiesieren("LB1")
+        ErgebnisClear("LB1", "")
     End Sub
 
     '------------------------------------------------------------------------------------------------

@@ -318,4 +318,43 @@ Public Class P0101V03Tests
             Utility_MussModulGespeichertWerden = False
         End Using
     End Sub
+
+    '-- C5: der Haken bei B gibt die Felder des Lastfalls frei; A und B rechnen zu zwei Ergebnissen
+    <Fact>
+    Public Sub CB_B_gibtLastfallBFrei_zweiLastfaelleRechnen()
+        Using d As New Dialoge, f As START = Lastfall803(New START)
+            Assert.False(f.TextB_pb.Enabled)
+            f.CB_B.Checked = True
+            Assert.True(f.TextB_bez.Enabled And f.TextB_pb.Enabled And f.TextB_tb.Enabled And f.TextB_qm.Enabled)
+            f.TextB_pb.Text = "12"
+            f.TextB_tb.Text = "300"
+            f.TextB_qm.Text = "8"
+            f.ToolStripBERECHNEN.PerformClick()
+            Assert.Equal(2, bau.Berechnet)
+            Assert.InRange(bau.form1_v_d0(1), 65.0F, 80.0F)
+            Assert.InRange(bau.form1_v_d0(2), 40.0F, 65.0F)                   '-- 8 kg/s, dichter Dampf
+            Assert.Contains(MDIALOG(1, 297) & "B", f.RTB1.Text)
+            Assert.Empty(d.Meldungen)
+            Utility_MussModulGespeichertWerden = False
+        End Using
+    End Sub
+
+    '-- C5: DN 400 nach DN 250 in LB1: Baulänge und Gewicht der DN 400, die Ausdehnung aus ihrer Länge
+    <Fact>
+    Public Sub LB1_DN400nachDN250_AbmessungenUndAusdehnungFolgen()
+        Using d As New Dialoge, f As START = Lastfall803(New START)
+            f.Text2_5.Text = "270"                                          '-- Auslegungstemperatur
+            f.ToolStripBERECHNEN.PerformClick()
+            Assert.Equal(0.000012F * 275 * 250, bau.form1_werte6(15), 4)       '-- Baulänge DN 250: 275
+            f.LB1.SelectedIndex = 1
+            Assert.Equal("400", f.Text3_0.Text.Trim())
+            Assert.Equal(440.0, Val(f.Text3_2.Text))
+            Assert.Equal(240.0, Val(f.Text3_21.Text))                        '-- Gewicht
+            f.ToolStripBERECHNEN.PerformClick()
+            Assert.Equal(400.0F, bau.form1_dn)
+            Assert.Equal(0.000012F * 440 * 250, bau.form1_werte6(15), 4)
+            Assert.Empty(d.Meldungen)
+            Utility_MussModulGespeichertWerden = False
+        End Using
+    End Sub
 End Class
