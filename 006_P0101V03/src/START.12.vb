@@ -224,8 +224,8 @@ Partial Public Class START
                 GoTo EndLabel
             End If
             ' Temp copies go to the local temp directory as Temp_<data file ending>_SEITEn.DOC, in
-            ' upper case. A second run for the same ending overwrites them.
-            Word1Temp = UCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE1.DOC")
+            ' upper case on Windows (UTILITYPfadUCase). A second run for the same ending overwrites them.
+            Word1Temp = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE1.DOC")
 
         End If
         Word2Temp = ""
@@ -238,7 +238,7 @@ Partial Public Class START
                 Utility.Utility_Meldung, Utility.Utility_Titel, System.Windows.Forms.MessageBoxButtons.OK, system.Windows.Forms.MessageBoxIcon.Error)
                 GoTo EndLabel
             End If
-            Word2Temp = UCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE2.DOC")
+            Word2Temp = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE2.DOC")
         End If
 
         Word3Temp = ""
@@ -251,7 +251,7 @@ Partial Public Class START
                 Utility.Utility_Meldung, Utility.Utility_Titel, System.Windows.Forms.MessageBoxButtons.OK, system.Windows.Forms.MessageBoxIcon.Error)
                 GoTo EndLabel
             End If
-            Word3Temp = UCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE3.DOC")
+            Word3Temp = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE3.DOC")
         End If
 
         Word4Temp = ""
@@ -264,7 +264,7 @@ Partial Public Class START
                 Utility.Utility_Meldung, Utility.Utility_Titel, System.Windows.Forms.MessageBoxButtons.OK, system.Windows.Forms.MessageBoxIcon.Error)
                 GoTo EndLabel
             End If
-            Word4Temp = UCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE4.DOC")
+            Word4Temp = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE4.DOC")
         End If
         
         Word5Temp = ""
@@ -277,15 +277,15 @@ Partial Public Class START
                 Utility.Utility_Meldung, Utility.Utility_Titel, System.Windows.Forms.MessageBoxButtons.OK, system.Windows.Forms.MessageBoxIcon.Error)
                 GoTo EndLabel
             End If
-            Word5Temp = UCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE5.DOC")
+            Word5Temp = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_SEITE5.DOC")
         End If
 
         Utility.Utility_ErrPos = "07:WORDDokumentAnlegen"
-        ' The document name comes from the data file path: it is upper-cased, the last dot becomes
+        ' The document name comes from the data file path: it is upper-cased on Windows, the last dot becomes
         ' "_" and ".DOC" is added. For example C:\DATA\PUMP.DAT becomes C:\DATA\PUMP_DAT.DOC. The
         ' path must contain a dot, because InStrRev returns 0 without one and the Mid statement
         ' then throws.
-        Word1 = Trim(Utility.Utility_AktuelleDatendatei.ToUpper)
+        Word1 = Trim(UTILITYPfadUCase(Utility.Utility_AktuelleDatendatei))
         Dim intposVAR As Integer = InStrRev(Word1, ".")
         Mid(Word1, intposVAR, 1) = "_"
         Word1 = Word1 & ".DOC"
