@@ -214,8 +214,9 @@ Partial Public Module Utility
 
         Try
 
-            dsource = UTILITYPfadUCase(Utility_SourcePfad & Utility_ProgName)
-            dtarget = UTILITYPfadUCase(Utility_ProgPfad & Utility_ProgName)
+            ' Utility_ProgName is upper-cased for name comparisons; the file is the program's own.
+            dsource = UTILITYPfadUCase(Utility_SourcePfad & IO.Path.GetFileName(Application.ExecutablePath))
+            dtarget = UTILITYPfadUCase(Utility_ProgPfad & IO.Path.GetFileName(Application.ExecutablePath))
 
             Call UTILITYSchreibeINIT(userinifile, updatesektion, "DateiNeu", dsource & " - noch nicht kopiert")
             Call UTILITYSchreibeINIT(userinifile, updatesektion, "DateiAlt", dtarget & " - noch nicht kopiert")

@@ -76,4 +76,13 @@ Public Class UpdateTests
         LeseVBREG("", "UPDATE", "RT002Neu", "", Rest)
         Assert.Equal("", Rest)
     End Sub
+
+    '-- C1.8: die Module suchen diese Programme und DLLs unter großgeschriebenem Namen im Programmordner bin/
+    <Fact>
+    Public Sub Programmordner_hatDieNamenDieDieModuleSuchen()
+        Dim Programmordner As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/")
+        For Each Name As String In {"UPDATE.EXE", "REPORTV01.EXE", "DATENLIBRARY.DLL", "BITFUNKTIONEN.DLL"}
+            Assert.True(File.Exists(Programmordner & Name), Name)
+        Next
+    End Sub
 End Class
