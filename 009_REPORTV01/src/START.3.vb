@@ -487,12 +487,16 @@ WORDDokumentAnlegen_Ende:
     End Sub
     ''' <summary>
     ''' Returns the first entry of LB1, which is the first component copied by
-    ''' WORDDokumentVorbereiten. LB1 must hold at least one entry, because setting SelectedIndex to
-    ''' 0 on an empty list throws.
+    ''' WORDDokumentVorbereiten. With an empty list Vorlage stays empty, and the caller reports the
+    ''' missing template.
     ''' </summary>
     Public Sub WORDVorlage(ByRef Vorlage As String)
-        LB1.SelectedIndex = 0
-        Vorlage = LB1.SelectedItem.ToString
+        Try
+            LB1.SelectedIndex = 0
+            Vorlage = LB1.SelectedItem.ToString
+        Catch
+
+        End Try
     End Sub
     Private Sub START_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         '

@@ -26,13 +26,15 @@ Partial Public Class START
 
     ''' <summary>
     ''' Baut den Report in DATEI (Kopie des ersten Dokuments der Liste): dahinter die Seiten des
-    ''' Inhaltsverzeichnisses (TempInhaltNN.doc) und die übrigen kopierten Dokumente aus LB1, jedes auf
-    ''' einer neuen Seite. False, wenn Word nicht startet oder ein Schritt scheitert.
+    ''' Inhaltsverzeichnisses (TempInhaltNN.doc, je Seite 25 Einträge der Liste ab Eintrag 1) und die
+    ''' übrigen kopierten Dokumente aus LB1, jedes auf einer neuen Seite. False, wenn Word nicht startet
+    ''' oder ein Schritt scheitert.
     ''' </summary>
     Private Function Word_Dokument_Erstellen(ByVal DATEI As String) As Boolean
         Dim myWord As Object = Nothing
         Dim Teil As String
         Dim Fileno As Integer
+        Dim X As Integer
         Dim Y As Integer
 
         Utility_ErrPos = "01:WordDokumentErstellen"
@@ -70,6 +72,12 @@ Partial Public Class START
                 If UTILITYFindeDatei(Teil, "") Then
                     myWord.Selection.InsertBreak(Type:=Microsoft.Office.Interop.Word.WdBreakType.wdPageBreak)
                     myWord.Selection.InsertFile(FileName:=Teil)
+                    ' Nummer, Modul-Bezeichnung, Modul-Funktion und Datei, wie die Liste sie hält
+                    For X = (Y - 1) * 25 + 1 To Math.Min(Y * 25, LVReport.Items.Count - 1)
+                        With LVReport.Items(X)
+                            myWord.Selection.TypeText(Text:=X & vbTab & .SubItems(2).Text & vbTab & .SubItems(3).Text & vbTab & .Text & vbCr)
+                        End With
+                    Next X
                 End If
             Next Y
 

@@ -39,10 +39,13 @@ Public Class REPORTV01Tests
         End Try
     End Sub
 
-    '-- ein Eintrag der Dokumentliste, wie BABSY32 ihn ablegt: S000 Anzeige, S009 Datei
-    Private Sub Listen(ByVal Nr As Integer, ByVal Datei As String, ByVal Inhalt As String)
+    '-- ein Eintrag der Dokumentliste, wie BABSY32 ihn ablegt: S000 Anzeige, S002 Modul-Bezeichnung,
+    '-- S003 Modul-Funktion, S009 Datei
+    Private Sub Listen(ByVal Nr As Integer, ByVal Datei As String, ByVal Inhalt As String, Optional ByVal Bezeichnung As String = "")
         File.WriteAllText(Datei, Inhalt)
         UTILITYSchreibeVBREG("", "REPORTDATEN", "R" & Format(Nr, "000") & "_S000", Path.GetFileName(Datei))
+        UTILITYSchreibeVBREG("", "REPORTDATEN", "R" & Format(Nr, "000") & "_S002", Bezeichnung)
+        UTILITYSchreibeVBREG("", "REPORTDATEN", "R" & Format(Nr, "000") & "_S003", "Textmodul")
         UTILITYSchreibeVBREG("", "REPORTDATEN", "R" & Format(Nr, "000") & "_S009", Datei)
     End Sub
 
@@ -68,10 +71,12 @@ Public Class REPORTV01Tests
     End Sub
 
     <Fact>
-    Public Sub Schaltknoepfe8_BautDenReportAusZweiDokumentenUndDemInhaltsverzeichnis()
+    Public Sub Schaltknoepfe8_BautDenReportMitInhaltsverzeichnisDerDreiTeile()
         File.WriteAllText(Ordner & "VorlageInhalt_s01.doc", "Inhalt" & vbLf)
         Listen(0, Ordner & "DECKBLATT.DOC", "Deckblatt" & vbLf)
-        Listen(1, Ordner & "VENTIL.DOC", "Ventil" & vbLf)
+        Listen(1, Ordner & "VENTIL.DOC", "Ventil" & vbLf, "Ventil 1")
+        Listen(2, Ordner & "ANTRIEB.DOC", "Antrieb" & vbLf, "Antrieb 1")
+        Listen(3, Ordner & "HINWEIS.DOC", "Hinweis" & vbLf, "Hinweise")
         BauBlank("SOLO")
 
         Using f As New START
@@ -83,11 +88,33 @@ Public Class REPORTV01Tests
 
         Dim Report As String = Ordner & "ANLAGE_REPORTV01.DOC"
         Assert.Equal(Report, Utility_AktuelleWORDDatendatei)
-        Assert.Equal("Deckblatt" & vbLf & vbFormFeed & "Inhalt" & vbLf & vbFormFeed & "Ventil" & vbLf, File.ReadAllText(Report))
+        Assert.Equal("Deckblatt" & vbLf & vbFormFeed & "Inhalt" & vbLf & _
+                     "1" & vbTab & "Ventil 1" & vbTab & "Textmodul" & vbTab & "VENTIL.DOC" & vbCr & _
+                     "2" & vbTab & "Antrieb 1" & vbTab & "Textmodul" & vbTab & "ANTRIEB.DOC" & vbCr & _
+                     "3" & vbTab & "Hinweise" & vbTab & "Textmodul" & vbTab & "HINWEIS.DOC" & vbCr & _
+                     vbFormFeed & "Ventil" & vbLf & vbFormFeed & "Antrieb" & vbLf & vbFormFeed & "Hinweis" & vbLf, File.ReadAllText(Report))
         Assert.Contains(UDIALOG(0, 44), d.Meldungen)
         '-- die Kopien im Temp-Ordner sind wieder weg
         Assert.Empty(Directory.GetFiles(Utility_Lokal_Babsy32TempDir, "*.DOC"))
     End Sub
+
+    <Fact>
+    Public Sub Schaltknoepfe8_LeereListeMeldetDieFehlendeVorlageUndDasFensterBleibt()
+        File.WriteAllText(Ordner & "VorlageInhalt_s01.doc", "Inhalt" & vbLf)
+        BauBlank("SOLO")
+
+        Using f As New START
+            f.Show()
+            d.Dateiname = Ordner & "LEER.REPORTV01"
+            f.Schaltknoepfe(8)
+            Assert.True(f.Visible)
+            f.Close()
+        End Using
+
+        Assert.Contains(UDIALOG(0, 25) & Utility_NL, d.Meldungen)
+        Assert.False(File.Exists(Ordner & "LEER_REPORTV01.DOC"))
+    End Sub
+
     '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
