@@ -463,9 +463,9 @@ Partial Public Module Utility
 
                 Utility_DruckSpracheVorlageGewaehlt = 1
                 Erg = True
-                ' Upper-cased first so the upper-case "_S" marker matches however the path was
-                ' written.
-                Vorlage = Vorlage.ToUpper
+                ' Upper-cased (where the file system ignores case) so the upper-case "_S" marker
+                ' matches however the path was written.
+                Vorlage = UTILITYPfadUCase(Vorlage)
                 UTILITYStringReplace(Dummy, DummyErsatz, Vorlage)
 
                 '## Datei fehlt
@@ -495,7 +495,7 @@ Partial Public Module Utility
         If Trim(BausteinVorlage) <> "" Then
             If UTILITYFindeDatei(BausteinVorlage, "") = False Then
                 Erg = True
-                BausteinVorlage = BausteinVorlage.ToUpper
+                BausteinVorlage = UTILITYPfadUCase(BausteinVorlage)
                 UTILITYStringReplace(Dummy, DummyErsatz, BausteinVorlage)
 
                 '## Datei fehlt

@@ -176,9 +176,9 @@ Partial Public Module Utility
             ' file name already taken and leaves the caller flags at their defaults.
             If UBound(liste) > 0 Then 'BABSY32 oderr Benuterdatei als 2. Parameter
                 Utility_AktuelleDatendatei = liste(1)
-                ' This is uppercased because the data-file check below searches it with a
-                ' case-sensitive LastIndexOf for the uppercased suffix.
-                Utility_AktuelleDatendatei = Utility_AktuelleDatendatei.ToUpper
+                ' Upper-cased only where the file system ignores case; the suffix check below
+                ' compares an upper-cased copy.
+                Utility_AktuelleDatendatei = UTILITYPfadUCase(Utility_AktuelleDatendatei)
                 Buffer = liste(2)
                 Buffer = Buffer.ToUpper
                 If Buffer <> "" Then
@@ -397,10 +397,12 @@ Partial Public Module Utility
             Utility_Lokal_KomPfadDaten = Utility_ProgPfad & "KOMDATEN\"
 
             Utility_ErrPos = "15:UtilityVorbelegung"
-            Utility_Lokal_ProgPfadSystem = Utility_ProgPfad & "SYSTEM\"
+            ' SYSTEM, TEMP and BILDER end in the platform's separator: pictures are loaded and saved by
+            ' libgdiplus, which takes the path as it is written.
+            Utility_Lokal_ProgPfadSystem = Utility_ProgPfad & "SYSTEM" & IO.Path.DirectorySeparatorChar
 
             Utility_ErrPos = "16:UtilityVorbelegung"
-            Utility_Lokal_Babsy32TempDir = Utility_ProgPfad & "TEMP\"
+            Utility_Lokal_Babsy32TempDir = Utility_ProgPfad & "TEMP" & IO.Path.DirectorySeparatorChar
 
             'Dies ist eine Datei, in der Programmübergreifende statische Darstellungen abgelegt werden können.
             Utility_ErrPos = "17:UtilityVorbelegung"
@@ -728,7 +730,7 @@ Partial Public Module Utility
                 ' The data file must exist and its path must contain the module's data-file
                 ' suffix. Otherwise a message is shown and both file names are cleared.
                 If UTILITYFindeDatei(Utility_AktuelleDatendatei, "") Then 'Datei gefunden, Muster checken
-                    h = Utility_AktuelleDatendatei.LastIndexOf(Utility_DatenDateiEndung)
+                    h = UCase(Utility_AktuelleDatendatei).LastIndexOf(Utility_DatenDateiEndung)
                     If h = -1 Then
                         Utility_Titel = UDIALOG(0, 1)
                         Utility_Meldung = UDIALOG(0, 12) & Utility_NL '"Die Datei: "
@@ -742,7 +744,7 @@ Partial Public Module Utility
                         ' The Word document name replaces the last dot with an underscore and
                         ' appends .DOC. Example: C:\D\TEST.P0100V04 becomes
                         ' C:\D\TEST_P0100V04.DOC. The name is kept only if that file exists.
-                        Utility_AktuelleWORDDatendatei = Trim$(Utility_AktuelleDatendatei.ToUpper)
+                        Utility_AktuelleWORDDatendatei = Trim$(UTILITYPfadUCase(Utility_AktuelleDatendatei))
                         i = InStrRev(Utility_AktuelleWORDDatendatei, ".")
                         Mid$(Utility_AktuelleWORDDatendatei, i, 1) = "_"
                         Utility_AktuelleWORDDatendatei = Utility_AktuelleWORDDatendatei & ".DOC"
@@ -1105,7 +1107,7 @@ Partial Public Module Utility
             Utility_ProgPfadSystemVorlagen = Utility_ProgPfadSystem & "VORLAGEN\"
             Utility_ProgPfadSystemKennwerte = Utility_ProgPfadSystem & "KENNWERTE\"
             Utility_ProgPfadSystemAntriebsdaten = Utility_ProgPfadSystem & "ANTRIEBSDATEN\"
-            Utility_ProgPfadSystemBilder = Utility_ProgPfadSystem & "BILDER\"
+            Utility_ProgPfadSystemBilder = Utility_ProgPfadSystem & "BILDER" & IO.Path.DirectorySeparatorChar
             Utility_ProgPfadSystemGrundlagen = Utility_ProgPfadSystem & "GRUNDLAGEN\"
             Utility_ProgPfadSystemHistorie = Utility_ProgPfadSystem & "HISTORIE\"
             Utility_WerkstoffDatenPfad = Utility_ProgPfadSystem & "MATERIAL\"
@@ -1199,7 +1201,7 @@ Partial Public Module Utility
             Utility_ProgPfadSystemVorlagen = Utility_ProgPfadSystem & "VORLAGEN\"
             Utility_ProgPfadSystemKennwerte = Utility_ProgPfadSystem & "KENNWERTE\"
             Utility_ProgPfadSystemAntriebsdaten = Utility_ProgPfadSystem & "ANTRIEBSDATEN\"
-            Utility_ProgPfadSystemBilder = Utility_ProgPfadSystem & "BILDER\"
+            Utility_ProgPfadSystemBilder = Utility_ProgPfadSystem & "BILDER" & IO.Path.DirectorySeparatorChar
             Utility_ProgPfadSystemGrundlagen = Utility_ProgPfadSystem & "GRUNDLAGEN\"
             Utility_ProgPfadSystemHistorie = Utility_ProgPfadSystem & "HISTORIE\"
             Utility_WerkstoffDatenPfad = Utility_ProgPfadSystem & "MATERIAL\"

@@ -1033,7 +1033,7 @@ LabelEndeEinlesen:
             ' The process ID keeps parallel instances from writing the same file.
             ' Utility_Lokal_Babsy32TempDir must already end with a separator. Example: TempDir
             ' "C:\TEMP\", Datei "bau", PID 4711 gives "C:\TEMP\BAU4711.XML".
-            Datei = UCase(Utility_Lokal_Babsy32TempDir & Datei & MeineProzessIDNr & ".XML")
+            Datei = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir) & UCase(Datei & MeineProzessIDNr & ".XML")
 
             If UTILITYFindeDatei(Datei, "") Then
                 Kill(Datei)

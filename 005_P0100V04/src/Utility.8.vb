@@ -110,7 +110,7 @@ Partial Public Module Utility
         WORDDatendatei = WORDDatendatei + ".DOC"
 
         Utility_ErrPos = "05:UTILITYDatenSpeichern"
-        BabsyDaten = Trim(UCase(Utility_DefaultKomPfadDaten))
+        BabsyDaten = Trim(UCase(Utility_DefaultKomPfadDaten)).Replace("\"c, IO.Path.DirectorySeparatorChar)
         BabsyWord = Trim(UCase(Datendatei))
         ' The save target must contain the default data path anywhere in its upper-cased path. For
         ' example, with "C:\DATEN" a save to "D:\COPY\C:\DATEN..." never occurs, but

@@ -319,13 +319,13 @@ Partial Public Module Utility
                 ExcelDatendatei = -1
             End If
 
-            ' The name is uppercased before the compare, so Utility_DatenDateiEndung is
+            ' The suffix is uppercased before the compare, so Utility_DatenDateiEndung is
             ' expected in upper case. Example: "C:\X\A.ABC" gives ".ABC", then "ABC". On a
             ' mismatch the function returns False and hands the path back in Aktion instead of
             ' loading it.
             If ExcelDatendatei = -1 Then
-                DATENDATEI = ofdDatendatei.FileName.ToUpper
-                Dim Suffix As String = Path.GetExtension(DATENDATEI)
+                DATENDATEI = UTILITYPfadUCase(ofdDatendatei.FileName)
+                Dim Suffix As String = UCase(Path.GetExtension(DATENDATEI))
                 UTILITYStringReplace(".", "", Suffix)
                 If Utility_DatenDateiEndung <> Suffix Then
                     retError = False
@@ -336,9 +336,9 @@ Partial Public Module Utility
 
             UTILITY_ERRPos = "06:UTILITYDatenLaden"
 
-            ' Uppercased so that the compare with the current file below matches regardless of
-            ' the case typed in the dialog.
-            DATENDATEI = ofdDatendatei.FileName.ToUpper
+            ' Uppercased where the file system ignores case, so that the compare with the current
+            ' file below matches regardless of the case typed in the dialog.
+            DATENDATEI = UTILITYPfadUCase(ofdDatendatei.FileName)
         End If
 
         ' Falls eine Datendatei übergeben wurde, diese verwenden
