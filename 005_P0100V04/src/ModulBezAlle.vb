@@ -45,17 +45,16 @@ Public Class ModulBezAlle
                 ' It writes all twenty slots back, including disabled ones, which still hold the
                 ' text loaded for them.
                 Auslesen()
-                Me.Close() ' unter der Bedingung, dass Me.ControlBox = True, dann ladet sich das Form; eine Frage
-                MyBase.Dispose() ' Speicher freigeben; kein Ladevorgang; absolut
+                Me.DialogResult = DialogResult.OK
         End Select
     End Sub
 
 #End Region
 
     Private Sub ModulBezAlle_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        ' Every close request is cancelled here, including Me.Close from the toolbar and Alt+F4.
-        ' The form only goes away through the Dispose call after Auslesen in ToolBar1_ButtonClick.
-        e.Cancel = True
+        ' Every close request is cancelled here, including Alt+F4. The form only goes away through
+        ' the DialogResult that ToolBar1_ButtonClick sets after Auslesen.
+        e.Cancel = Me.DialogResult <> DialogResult.OK
     End Sub
 
     Private Sub ModulBezAlle_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed

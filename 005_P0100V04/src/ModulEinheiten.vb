@@ -43,19 +43,16 @@ Public Class ModulEinheiten
             ' Stores the full LB1 item text, including any "[[" part, not the trimmed LV1 name.
             UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, "NeueEinheit", LabelGewaehlt.Text)
 
-            ' Close is cancelled by ModulEinheiten_Closing; the Dispose call is what removes the
-            ' form.
-            Me.Close()
-            Me.Dispose()
+            ' The DialogResult ends the dialog; ModulEinheiten_Closing lets only that close it.
+            Me.DialogResult = DialogResult.OK
 
       End Select
 
    End Sub
 
    Private Sub ModulEinheiten_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-      ' Every close request is cancelled, so Me.Close() alone never closes this form; callers
-      ' follow it with Me.Dispose().
-      e.Cancel = True
+      ' Every close request but the chosen unit's DialogResult is cancelled.
+      e.Cancel = Me.DialogResult <> DialogResult.OK
       Exit Sub
    End Sub
 
@@ -180,11 +177,10 @@ Public Class ModulEinheiten
 
    Private Sub LV1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LV1.DoubleClick
 
-      ' Same as the toolbar button: store the chosen unit, then Dispose removes the form.
+      ' Same as the toolbar button: store the chosen unit, then the DialogResult ends the dialog.
       UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, "NeueEinheit", LabelGewaehlt.Text)
 
-      Me.Close()
-      Me.Dispose()
+      Me.DialogResult = DialogResult.OK
 
    End Sub
 
