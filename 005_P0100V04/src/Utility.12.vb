@@ -244,6 +244,7 @@ Partial Module Utility
 		
 		If Spezial = "BABSY32" Or Spezial = "CSHEET" Or Spezial = "FKWelvenorAG" Or Spezial = "REPORT" Or Spezial = "TMODUL" Then
 			UTILITYModulErlaubt = -1
+			Utility_Deckblatterlaubt = -1 'Deckblatt (und Report) sind immer erlaubt
 		Else
 			If Utility_Diktator = False Then
 				If bCheckFilenameValid <> 0 Then
