@@ -111,7 +111,7 @@ Partial Public Module Utility
 
         Utility_ErrPos = "05:UTILITYDatenSpeichern"
         BabsyDaten = Trim(UCase(Utility_DefaultKomPfadDaten)).Replace("\"c, IO.Path.DirectorySeparatorChar)
-        BabsyWord = Trim(UCase(Datendatei))
+        BabsyWord = Trim(UCase(Datendatei)).Replace("\"c, IO.Path.DirectorySeparatorChar)
         ' The save target must contain the default data path anywhere in its upper-cased path. For
         ' example, with "C:\DATEN" a save to "D:\COPY\C:\DATEN..." never occurs, but
         ' "C:\DATEN\SUB\A.ABC" passes. Otherwise the save is refused before anything is deleted.

@@ -91,22 +91,27 @@ Public Class PfadeTests
         End Using
     End Sub
 
-    '-- C1.4: Speichern (Werkzeugleiste) in den Datenordner des Programms, wie der Dialog ihn nennt
+    '-- C1.4: Speichern (Werkzeugleiste) in den Datenordner des Programms: nur ein Name im Dialog, der
+    '-- im Datenordner des Programms beginnt, und ein im Dialog gewählter Pfad
     <Fact>
     Public Sub Speichern_InDenDatenordnerDesProgramms()
-        Dim Datei As String = Utility_ProgPfad & "KOMDATEN/Pfade" & Guid.NewGuid().ToString("N") & ".CSHEETV01"
+        Dim Name As String = "Pfade" & Guid.NewGuid().ToString("N")
+        Dim Dateien() As String = {Utility_ProgPfad & "KOMDATEN/" & Name & "1.CSHEETV01", Utility_ProgPfad & "KOMDATEN/" & Name & "2.CSHEETV01"}
         Utility_AktuelleDatendatei = ""
         BauBlank("SOLO")
         Try
-            Using f As New START
-                f.Show()
-                d.Dateiname = Datei
-                Werkzeug(f, 6)
-                f.Close()
-            End Using
-            Assert.True(File.Exists(Datei), String.Join(" / ", d.Meldungen))
+            For Each Eingabe As String In {Name & "1.CSHEETV01", Dateien(1)}
+                Using f As New START
+                    f.Show()
+                    d.Dateiname = Eingabe
+                    Werkzeug(f, 6)
+                    f.Close()
+                End Using
+            Next
+            Assert.True(File.Exists(Dateien(0)) And File.Exists(Dateien(1)), String.Join(" / ", d.Meldungen))
         Finally
-            File.Delete(Datei)
+            File.Delete(Dateien(0))
+            File.Delete(Dateien(1))
         End Try
     End Sub
 
