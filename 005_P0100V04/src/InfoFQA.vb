@@ -362,7 +362,7 @@ On_Error_GoTo_99:
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
                 Zeile = 0
             End If
-            Datei = UCase(Trim(ROOT & Datei))
+            Datei = UTILITYPfadUCase(Trim(ROOT & Datei))
             If UTILITYFindeDatei(Datei, "") = False Then Zeile = 0
         End If
 
