@@ -113,10 +113,10 @@ Partial Public Class START
             Utility.Utility_ErrPos = "06:Button2_Click"
             Try
                 For Each f_name In Directory.GetFiles(ordnerpfad, "*.*")
-                    daten = f_name.ToUpper
-                    ' The path was upper-cased first, so the match ignores case. The upper-cased
-                    ' path is also what DeckblattLB stores and what later shows in the table.
-                    If (Not daten.IndexOf(".CSHEET") < 0) Then
+                    daten = UTILITYPfadUCase(f_name)
+                    ' The match is made on an upper-cased copy, so it ignores case. The path itself
+                    ' (UTILITYPfadUCase) is what DeckblattLB stores and what later shows in the table.
+                    If (Not daten.ToUpper.IndexOf(".CSHEET") < 0) Then
                         DeckblattLB.Items.Add(daten)
                         ExtraPruefung = -1
                     End If

@@ -117,8 +117,8 @@ Partial Public Class START
         ' the checks below then use the previous folder.
         Try
             SelNode = TreeView2.SelectedNode
-            ' Upper case with a trailing backslash, the same form as the stored data paths.
-            Ordner = SelNode.FullPath.ToUpper.Trim & "\"
+            ' With a trailing backslash and in the case of the stored data paths (UTILITYPfadUCase).
+            Ordner = UTILITYPfadUCase(SelNode.FullPath).Trim & "\"
             InfoLabel3.Text = Ordner
         Catch ex As Exception
         End Try
@@ -145,7 +145,7 @@ Partial Public Class START
 
             Utility_KomPfadDaten = InfoLabel3.Text
             ' Compared with the old value, so choosing the current folder again changes nothing.
-            If Utility_KomPfadDaten <> glob_Ordner Then
+            If UCase(Utility_KomPfadDaten) <> glob_Ordner Then
                 UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, UTILITY_VBREG_LastDir, Utility_KomPfadDaten)
                 ' The last file is cleared because it belonged to the previous folder.
                 UTILITYSchreibeVBREG("", UTILITY_VBREG_BABSY32_Init, UTILITY_VBREG_LastFile, "")
@@ -395,8 +395,8 @@ Partial Public Class START
         Utility_ErrPos = "01:ContextMenu3_Löschen_Click"
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-        akt_name = UCase(TreeView2.SelectedNode.FullPath)
-        hstring = UCase(TreeView2.SelectedNode.Text)
+        akt_name = UTILITYPfadUCase(TreeView2.SelectedNode.FullPath)
+        hstring = UTILITYPfadUCase(TreeView2.SelectedNode.Text)
         If (Directory.Exists(akt_name) = False) Then
             Utility_Titel = MDIALOG(1, 0)
             Utility_Meldung = MDIALOG(1, 127) & Utility_NL
@@ -411,7 +411,7 @@ Partial Public Class START
         Utility_ErrPos = "02:ContextMenu3_Löschen_Click"
 
         ' A trailing backslash is added for comparison with the stored paths. The default-root
-        ' guard only matches if that root is stored in upper case with a trailing backslash.
+        ' guard only matches if that root is stored in UTILITYPfadUCase's case with a trailing backslash.
         hstring = akt_name
         If Microsoft.VisualBasic.Right(hstring, 1) <> "\" Then
             hstring = hstring & "\"
@@ -472,7 +472,7 @@ Partial Public Class START
 
         ' If the deleted folder was the current data folder, the default root becomes current and
         ' is saved, and the last file is cleared.
-        If hstring = UCase(Utility_KomPfadDaten) Then
+        If UCase(hstring) = UCase(Utility_KomPfadDaten) Then
             Utility_KomPfadDaten = Utility_DefaultKomPfadDaten
             If Microsoft.VisualBasic.Right(Utility_KomPfadDaten, 1) <> "\" Then
                 Utility_KomPfadDaten = Utility_KomPfadDaten & "\"

@@ -23,7 +23,7 @@ Partial Public Class START
         ' message title. Keep the markers in step order when adding code.
         Utility_ErrPos = "01:TreeView2_AfterLabelEdit"
         bOK = 0
-        strPath = UCase(TreeView2.SelectedNode.FullPath)
+        strPath = UTILITYPfadUCase(TreeView2.SelectedNode.FullPath)
 
         If Not System.IO.Directory.Exists(strPath) Then
             ' The folder shown in the tree no longer exists on disk, so only a message is shown
@@ -38,7 +38,7 @@ Partial Public Class START
                 NeuName = NeuName & "\"
             End If
             ' This is an exact string comparison. It works because the default path is stored
-            ' uppercase with one trailing separator, the same form NeuName has here. The default
+            ' in UTILITYPfadUCase's case with one trailing separator, as NeuName is here. The default
             ' root itself can never be renamed.
             If NeuName = Utility_DefaultKomPfadDaten Then
                 Utility_Titel = MDIALOG(1, 0)
@@ -49,7 +49,7 @@ Partial Public Class START
 
                 ' The move below builds both source and target as strPath & name, so after the
                 ' next call strPath must hold only the parent folder, ending in its separator.
-                AltName = UCase(TreeView2.SelectedNode.Text)
+                AltName = UTILITYPfadUCase(TreeView2.SelectedNode.Text)
 
                 'Pfad bereinigen
                 UTILITYStringReplace(AltName, "", strPath)
@@ -482,9 +482,9 @@ Line99:
                     xPfad = xPfad & "\"
                 End If
                 ' Every comparison against Utility_DefaultKomPfadDaten is an exact match, so the
-                ' chosen folder is kept uppercase with a trailing separator. For example,
-                ' "c:\daten" becomes "C:\DATEN\".
-                xPfad = Trim(UCase(xPfad))
+                ' chosen folder is kept in UTILITYPfadUCase's case with a trailing separator. For
+                ' example, "c:\daten" becomes "C:\DATEN\" on Windows.
+                xPfad = Trim(UTILITYPfadUCase(xPfad))
             Else
                 GoTo Line99
             End If

@@ -1,0 +1,126 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+Imports BABSY32
+
+''' <summary>
+''' C1.6: die Datenordner von BABSY32 unter dem Datenordner des Programms (KOMDATEN\ aus
+''' UTILITYVorbelegung, unter Linux nicht in Grossbuchstaben): wechseln, umbenennen, löschen und die
+''' Deckblattsuche, wie der Benutzer sie im Ordnerbaum (TreeView2) und auf der Registerkarte Suchen
+''' auslöst.
+''' </summary>
+Public Class PfadeTests
+    Implements IDisposable
+
+    Private ReadOnly Name As String = "Projekt" & Guid.NewGuid().ToString("N").Substring(0, 8)
+    Private Ordner As String
+
+    Public Sub New()
+        Utility_VBREGProgInit = "BABSY32_TESTS.INI"
+        Utility_Sprache = 1
+        DiaText.Dialogbelegen()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each o As String In Directory.GetDirectories(Utility_DefaultKomPfadDaten, Name & "*")
+            Directory.Delete(o, True)
+        Next
+    End Sub
+
+    Private Shared Sub Rufe(ByVal f As START, ByVal Methode As String, ByVal ParamArray Werte() As Object)
+        GetType(START).GetMethod(Methode, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Werte)
+    End Sub
+
+    Private Shared Sub Ausloesen(ByVal c As Object, ByVal Methode As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(Methode, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    '-- ein Deckblatt, wie CSHEETV01 es speichert
+    Private Shared Sub Deckblatt(ByVal Datei As String, ByVal Kunde As String)
+        Dim Satz As New gurkeCSHEET
+        Satz.Initialize()
+        Satz.ProgName = "CSHEETV01.EXE"
+        Satz.DatenDateiEndung = "CSHEETV01"
+        Satz.Berechnet = 1
+        Satz.form1_kunde = Kunde
+        Dim fn As Integer = FreeFile()
+        FileOpen(fn, Datei, OpenMode.Binary)
+        FilePut(fn, Satz)
+        FileClose(fn)
+    End Sub
+
+    '-- wie Sub Main bis START; der Datenordner Name (mit einem Deckblatt) liegt im Datenordner des Programms.
+    '-- Ist der Ordnerbaum gefüllt, zeigt "Aktualisieren" (ContextMenu3) alle Datenordner.
+    Private Function Gestartet() As START
+        Dim LizenzNummer As String = "", Abgelaufen As String = ""
+        MyWait = New WAIT
+        UTILITYVorbelegung()
+        UTILITYModulErlaubt(9999, 0, "BABSY32", LizenzNummer, Abgelaufen)
+        Ordner = Utility_DefaultKomPfadDaten & Name & "\"
+        Directory.CreateDirectory(Ordner)
+        Deckblatt(Ordner & "A.CSHEETV01", "Kunde Beta")
+        Dim f As New START
+        f.Show()
+        f.TabControlBABSY.SelectedTab = f.TabPageVorhandeneDaten
+        Do While f.BGW.IsBusy
+            Application.DoEvents()
+        Loop
+        Rufe(f, "ContextMenu3_Aktualisieren_Click", Nothing, EventArgs.Empty)
+        Return f
+    End Function
+
+    '-- der Knoten des Ordners Name im Ordnerbaum, mit der rechten Maustaste gewählt
+    Private Function Knoten(ByVal f As START) As TreeNode
+        Dim k As TreeNode = f.TreeView2.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(x) x.Text = Name)
+        Dim p As Point = k.Bounds.Location + New Size(3, 3)
+        Ausloesen(f.TreeView2, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, p.X, p.Y, 0))
+        Return k
+    End Function
+
+    <Fact>
+    Public Sub Datenordner_wechselnListetSeineDaten()
+        Using d As New Dialoge, f As START = Gestartet()
+            f.TreeView2.SelectedNode = Knoten(f)
+            Ausloesen(f.TreeView2, "OnDoubleClick", EventArgs.Empty)
+            Assert.True(Directory.Exists(Utility_KomPfadDaten))
+            Assert.Equal({"A.CSHEETV01"}, f.LVReport.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Datenordner_umbenennen()
+        Using d As New Dialoge, f As START = Gestartet()
+            Dim k As TreeNode = Knoten(f)
+            Rufe(f, "ContextMenu3_Umbenennen_Click", Nothing, EventArgs.Empty)
+            Ausloesen(f.TreeView2, "OnAfterLabelEdit", New NodeLabelEditEventArgs(k, Name & "Neu"))
+            Assert.True(Directory.Exists(Utility_DefaultKomPfadDaten & Name & "Neu"))
+            Assert.False(Directory.Exists(Ordner))
+            Assert.Empty(d.Meldungen.Where(Function(x) x.Contains(Name)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Datenordner_loeschen()
+        Using d As New Dialoge, f As START = Gestartet()
+            Knoten(f)
+            Rufe(f, "ContextMenu3_Loeschen_Click", Nothing, EventArgs.Empty)
+            Assert.False(Directory.Exists(Ordner))
+        End Using
+    End Sub
+
+    '-- Suchen in Deckblättern: "Beta" steht in zwei der drei Deckblätter
+    <Fact>
+    Public Sub Deckblattsuche_findetBetaInZweiDeckblaettern()
+        Using d As New Dialoge, f As START = Gestartet()
+            Directory.CreateDirectory(Ordner & "Teil")
+            Deckblatt(Ordner & "Teil\B.CSHEETV01", "Kunde Beta GmbH")
+            Deckblatt(Ordner & "C.CSHEETV01", "Kunde Alpha")
+            Rufe(f, "ContextMenu3_Aktualisieren_Click", Nothing, EventArgs.Empty)
+            f.TabControlBABSY.SelectedTab = f.TabPageSuchen
+            f.RB1_0.Checked = True
+            f.Text1_0.Text = "Beta"
+            f.Button2.PerformClick()
+            Assert.Equal(2, f.LVReport2.Items.Cast(Of ListViewItem).Count(Function(x) x.SubItems(22).Text.Contains(Name)))
+        End Using
+    End Sub
+End Class
