@@ -24,9 +24,9 @@ Partial Public Class START
 
     ''' <summary>
     ''' Die ersten Felder jedes Modul-Datensatzes (gurkeV2/V3/V4, gurkeCSHEET): ModulErbse,
-    ''' dann Blattzahl, Blattnummerierung, Benutzer, Berechnet, Modulbezeichnung.
+    ''' dann Blattzahl, Blattnummerierung, Benutzer, Berechnet, Modulbezeichnung (auch PruefOptionen).
     ''' </summary>
-    Private Structure DatenKopf
+    Friend Structure DatenKopf
         Dim ProgName As String
         Dim ModulVersion As String
         Dim ModulVersionIntern As String

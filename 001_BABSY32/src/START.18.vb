@@ -78,7 +78,11 @@ Partial Public Class START
         f.Dispose()
     End Sub
 
-    Private Sub ToolStripMATERIALZEIGEN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMATERIALZEIGEN.Click
+    ''' <summary>
+    ''' Werkstoffliste (MDIALOG(1, 28)), auch für die Werkstoff-Verwaltung (MDIALOG(1, 26), nur mit dem
+    ''' Recht auf die Materialdatenbank): für die Materialdatenbank hat der Code nur diese Liste.
+    ''' </summary>
+    Private Sub ToolStripMATERIALZEIGEN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMATERIALZEIGEN.Click, ToolStripMATERIALERSTELLEN.Click
         Dim f As New WerkstoffListe
         Utility_Result = f.ShowDialog()
         f.Dispose()
@@ -148,25 +152,103 @@ Partial Public Class START
         Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
     End Sub
 
-    Private Sub LVReport_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LVReport.MouseUp
+    ''' <summary>
+    ''' Rechte Maustaste auf LVReport oder LVReport1: die Zeile unter dem Mauszeiger wird gewählt (wie
+    ''' TreeView2_MouseDown den Knoten wählt) und ihr Kontextmenü gefüllt, bevor die Liste es selbst
+    ''' zeigt (LVReport.ContextMenu, LVReport1.ContextMenu): einmal und mit den aktuellen Einträgen.
+    ''' </summary>
+    Private Sub LVReport_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LVReport.MouseDown, LVReport1.MouseDown
+        Dim Liste As ListView = CType(sender, ListView)
+        Dim Menue As ContextMenu = If(Liste Is LVReport, ContextMenu1, ContextMenu2)
+        Dim Zeile As ListViewItem = Liste.GetItemAt(e.X, e.Y)
         Dim Eintrag As MenuItem
 
-        Utility_ErrPos = "01:LVReport_MouseUp"
+        Utility_ErrPos = "01:LVReport_MouseDown"
         If e.Button <> Windows.Forms.MouseButtons.Right Then Exit Sub
-        ContextMenu1.MenuItems.Clear()
-        If LVReport.SelectedItems.Count > 0 Then
-            Eintrag = ContextMenu1.MenuItems.Add(MDIALOG(1, 24))
-            AddHandler Eintrag.Click, AddressOf LVReport_DoubleClick
-            Eintrag = ContextMenu1.MenuItems.Add(MDIALOG(1, 25))
-            AddHandler Eintrag.Click, AddressOf LVReport1_DoubleClick
-            Eintrag.Enabled = LVReport.SelectedItems(0).SubItems(9).Text <> ""
-            Eintrag = ContextMenu1.MenuItems.Add(MDIALOG(1, 86))
-            AddHandler Eintrag.Click, AddressOf ContextMenu1_Geprueft_Click
-            ContextMenu1.MenuItems.Add("-")
+        If Zeile Is Nothing OrElse Zeile.Selected = False Then
+            Liste.SelectedItems.Clear()
+            If Zeile IsNot Nothing Then Zeile.Selected = True
         End If
-        Eintrag = ContextMenu1.MenuItems.Add(MDIALOG(1, 166))
-        AddHandler Eintrag.Click, AddressOf ContextMenu1_Aktualisieren_Click
-        ContextMenu1.Show(LVReport, New Point(e.X, e.Y))
+        Menue.MenuItems.Clear()
+        If Liste.SelectedItems.Count > 0 Then
+            If Liste Is LVReport Then AddHandler Menue.MenuItems.Add(MDIALOG(1, 24)).Click, AddressOf LVReport_DoubleClick
+            Eintrag = Menue.MenuItems.Add(MDIALOG(1, 25))
+            AddHandler Eintrag.Click, AddressOf LVReport1_DoubleClick
+            Eintrag.Enabled = Liste.SelectedItems(0).SubItems(9).Text <> ""
+            If Liste Is LVReport Then
+                AddHandler Menue.MenuItems.Add(MDIALOG(1, 86)).Click, AddressOf ContextMenu1_Geprueft_Click
+                AddHandler Menue.MenuItems.Add(MDIALOG(1, 43)).Click, AddressOf ContextMenu1_Umbenennen_Click
+                Menue.MenuItems.Add("-")
+            End If
+        End If
+        If Liste Is LVReport Then AddHandler Menue.MenuItems.Add(MDIALOG(1, 166)).Click, AddressOf ContextMenu1_Aktualisieren_Click
+    End Sub
+
+    ''' <summary>
+    ''' Bekommt die Liste den Fokus (auch LVReport.Select() beim Wechsel der Registerkarte) und ist
+    ''' keine Zeile gewählt, wird die erste gewählt, wie nach dem Wechsel des Datenordners.
+    ''' </summary>
+    Private Sub LVReport_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles LVReport.Enter, LVReport1.Enter
+        Dim Liste As ListView = CType(sender, ListView)
+        If Liste.Items.Count = 0 OrElse Liste.SelectedItems.Count > 0 Then Exit Sub
+        Liste.Items(0).Selected = True
+        Liste.Items(0).Focused = True
+    End Sub
+
+    ''' <summary>
+    ''' Der Tooltip der Liste nennt Datendatei und Worddatei der gewählten Zeile (MDIALOG(1, 40-42)),
+    ''' wie LVReport2_MouseMove den Tooltip seiner Liste setzt.
+    ''' </summary>
+    Private Sub LVReport_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LVReport.SelectedIndexChanged, LVReport1.SelectedIndexChanged
+        Dim Liste As ListView = CType(sender, ListView)
+        Dim Info As String = ""
+        If Liste.SelectedItems.Count > 0 Then
+            With Liste.SelectedItems(0)
+                Info = MDIALOG(1, 40) & " " & .SubItems(8).Text & Utility_NL & MDIALOG(1, 41) & " " & If(.SubItems(9).Text = "", MDIALOG(1, 42), .SubItems(9).Text)
+            End With
+        End If
+        ToolTip1.SetToolTip(Liste, Info)
+    End Sub
+
+    ''' <summary>
+    ''' Umbenennen (ContextMenu1): der Name der Datendatei wird in der Liste bearbeitet, wie der eines
+    ''' Datenordners (ContextMenu3_Umbenennen_Click).
+    ''' </summary>
+    Private Sub ContextMenu1_Umbenennen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        LVReport.LabelEdit = True
+        LVReport.SelectedItems(0).BeginEdit()
+    End Sub
+
+    ''' <summary>
+    ''' Neuer Name der Datendatei (wie bei Datenordnern sind @ , ! nicht erlaubt): sie behält ihre
+    ''' Endung, ihr Worddokument (Name_Endung.DOC) wird mit umbenannt, dann wird die Liste neu gelesen.
+    ''' </summary>
+    Private Sub LVReport_AfterLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.LabelEditEventArgs) Handles LVReport.AfterLabelEdit
+        Dim Zeile As ListViewItem = LVReport.Items(e.Item)
+        Dim Endung As String = Path.GetExtension(Zeile.Text)
+        Dim Ordner As String = Mid(Zeile.SubItems(8).Text, 1, Len(Zeile.SubItems(8).Text) - Len(Zeile.Text))
+        Dim Neu As String
+
+        Utility_ErrPos = "01:LVReport_AfterLabelEdit"
+        LVReport.LabelEdit = False
+        e.CancelEdit = True
+        If e.Label Is Nothing Then Exit Sub
+        Neu = Path.GetFileNameWithoutExtension(Trim(e.Label))
+        If Neu = "" Or Neu.IndexOfAny(New Char() {"@"c, ","c, "!"c}) >= 0 Then
+            Utility_Titel = MDIALOG(1, 7)
+            Utility_Meldung = MDIALOG(1, If(Neu = "", 129, 45))
+            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Information, Utility_Titel)
+            Exit Sub
+        End If
+        Try
+            File.Move(Zeile.SubItems(8).Text, Ordner & Neu & Endung)
+            If Zeile.SubItems(9).Text <> "" Then File.Move(Zeile.SubItems(9).Text, Ordner & Neu & "_" & UCase(Mid(Endung, 2)) & ".DOC")
+        Catch ex As Exception
+            Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
+            Utility_Meldung = UDIALOG(0, 9) & Utility_NL & ex.Message
+            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
+        End Try
+        VorhandeneDaten("AKTUALISIEREN_01:LVReport_AfterLabelEdit", 0)
     End Sub
 
     ''' <summary>
@@ -291,14 +373,6 @@ Partial Public Class START
         Else
             ModulWORDStarten(Liste.SelectedItems(0).SubItems(9).Text)
         End If
-    End Sub
-
-    Private Sub LVReport1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LVReport1.MouseUp
-        If e.Button <> Windows.Forms.MouseButtons.Right Then Exit Sub
-        ContextMenu2.MenuItems.Clear()
-        If LVReport1.SelectedItems.Count = 0 Then Exit Sub
-        AddHandler ContextMenu2.MenuItems.Add(MDIALOG(1, 25)).Click, AddressOf LVReport1_DoubleClick
-        ContextMenu2.Show(LVReport1, New Point(e.X, e.Y))
     End Sub
 
     ''' <summary>
