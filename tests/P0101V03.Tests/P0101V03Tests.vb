@@ -357,4 +357,61 @@ Public Class P0101V03Tests
             Utility_MussModulGespeichertWerden = False
         End Using
     End Sub
+
+    '-- C5/C1.7: Word-Dokument über den Knopf, in den Ordnern, die UTILITYVorbelegung dem Programm gibt
+    '-- (Programmordner ist der des Test-Runners): erst die Druckoptionen (nur Blatt 1), dann das Dokument
+    '-- zum gespeicherten Datensatz aus den mitgelieferten Vorlagen, mit den Werten beider Lastfälle
+    <Fact>
+    Public Sub ToolStripWORDNEU_fragtDieDruckoptionen_DokumentMitBeidenLastfaellen()
+        Dim d As New Dialoge
+        Utility_VBREGProgInit = "P0101V03_TESTS.INI"
+        MyWait = New WAIT
+        Assert.NotEqual(0, UTILITYVorbelegung())
+        d.Meldungen.Clear()                                                 '-- Texte und Argument des Test-Runners
+        Utility_AktuelleDatendatei = ""
+        Utility_ProgName = "P0101V03.EXE" : Utility_WordVorlage = "P0101V03_S?_A#.DOC" : Utility_TexteDatei = "P0101V03.XLS"
+        Utility_ProgPfadSystemVorlagen = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM/VORLAGEN")) & Path.DirectorySeparatorChar
+        Dim Datei As String = Utility_ProgPfad & "KOMDATEN/Klappe" & Guid.NewGuid().ToString("N") & ".P0101V03"
+        Dim Dokument As String = Datei.Replace(".P0101V03", "_P0101V03.DOC")
+        Dim Uhr As New Timer With {.Interval = 100}
+        AddHandler Uhr.Tick, Sub()
+                                 For Each o As DruckOptionen In Application.OpenForms.OfType(Of DruckOptionen).ToList()
+                                     Uhr.Stop()
+                                     o.RadioButton7.Checked = True                  '-- Drucksprache Deutsch
+                                     o.CBWordBlatt01Anlegen.Checked = True
+                                     o.CBWordBlatt02Anlegen.Checked = False
+                                     o.ToolStripEXIT_Ja.PerformClick()
+                                 Next
+                             End Sub
+        Try
+            Using f As START = Lastfall803(New START)
+                f.CB_B.Checked = True
+                f.TextB_bez.Text = "Teillast"
+                f.TextB_pb.Text = "12"
+                f.TextB_tb.Text = "300"
+                f.TextB_qm.Text = "8"
+                f.ToolStripBERECHNEN.PerformClick()
+                d.Dateiname = Datei
+                f.ToolStripSAVE.PerformClick()
+                Uhr.Start()
+                f.ToolStripWORDNEU.PerformClick()
+                Assert.False(Uhr.Enabled)                                   '-- die Druckoptionen waren offen
+                Assert.True(File.Exists(Dokument), String.Join(" / ", d.Meldungen))
+                UTILITYDatenUndWORDDateiENTSperren("")
+                Dim Text As String = File.ReadAllText(Dokument)
+                Assert.Contains("Rückschlagklappe", Text)                   '-- Blatt 1, deutsch
+                Assert.Contains("Teillast", Text)
+                Assert.DoesNotContain("#A4#", Text)
+                Assert.DoesNotContain("#B4#", Text)
+                Assert.DoesNotContain("Zusatzangaben", Text)                '-- Blatt 2 abgewählt
+                Assert.Equal(UDIALOG(0, 44), d.Meldungen.Last())            '-- "erfolgreich angelegt"
+            End Using
+        Finally
+            Uhr.Dispose()
+            d.Dispose()
+            Utility_AktuelleDatendatei = ""
+            File.Delete(Datei)
+            File.Delete(Dokument)
+        End Try
+    End Sub
 End Class
