@@ -96,8 +96,8 @@ Partial Public Module Utility
         Utility_ErrPos = "05:UTILITYDatenSpeichernX"
         ' Both sides are uppercased, so case does not matter; the default data folder only has to
         ' appear somewhere in the chosen path.
-        s1 = Trim(UCase(Utility_DefaultKomPfadDaten))
-        s2 = Trim(UCase(LocalDatendatei))
+        s1 = Trim(UCase(Utility_DefaultKomPfadDaten)).Replace("\"c, IO.Path.DirectorySeparatorChar)
+        s2 = Trim(UCase(LocalDatendatei)).Replace("\"c, IO.Path.DirectorySeparatorChar)
         spp = s2.IndexOf(s1)
         If spp < 0 Then
             Utility_Titel = UDIALOG(0, 0)
