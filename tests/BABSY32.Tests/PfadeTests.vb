@@ -121,6 +121,8 @@ Public Class PfadeTests
             f.Text1_0.Text = "Beta"
             f.Button2.PerformClick()
             Assert.Equal(2, f.LVReport2.Items.Cast(Of ListViewItem).Count(Function(x) x.SubItems(22).Text.Contains(Name)))
+            '-- die Ordner-Spalte (21) nennt den Ordner des Deckblatts, nicht dessen Elternordner
+            Assert.Contains(f.LVReport2.Items.Cast(Of ListViewItem), Function(x) x.SubItems(21).Text.TrimEnd("\"c, "/"c).EndsWith("Teil"))
         End Using
     End Sub
 End Class
