@@ -261,6 +261,24 @@ Public Class HandlerTests
         End Using
     End Sub
 
+    '-- C2.4: "FAQ" zeigt die Einträge der mitgelieferten BABSY32_DE_FQA.XLS (Programmordner bin/, Beispieldaten)
+    <Fact>
+    Public Sub FAQ_zeigtDieMitgeliefertenEintraege()
+        Dim Eintraege As New List(Of String)
+        Using d As New Dialoge, w As New Fenster(Of InfoFQA)(Sub(x)
+                                                                Eintraege.AddRange(x.LV1.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+                                                                x.Close()
+                                                            End Sub), f As START = Gestartet()
+            '-- Programm ist hier der Test-Runner: Ordner und Name, die UTILITYVorbelegung BABSY32.EXE in bin/ gibt
+            Utility_ProgPfadSystemHilfe = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM/HILFE")) & Path.DirectorySeparatorChar
+            Utility_ProgName_OhneEndung = "BABSY32_"
+            Utility_Sprache = 1
+            f.ToolStripFAQ.PerformClick()
+            Assert.Equal(1, w.Gesehen)
+            Assert.Contains("..\GRUNDLAGEN\BABSY32_S01_GL.RTF", Eintraege)
+        End Using
+    End Sub
+
     '-- C6.2: "Als geprüft kennzeichnen" zeigt die PDF-Optionen zur Kopie des Worddokuments; mit "In PDF-Report
     '-- übernehmen" werden Prüfer und Datum in die Kopie geschrieben und sie wird gedruckt (PDF-Report)
     <Fact>
