@@ -141,7 +141,7 @@ Partial Public Class FormExcelAusgang
         '19012011
 
         tmpVorlage = Utility_ProgPfadSystemVorlagen & lcProgName & "_ERGEBNISLISTEN.XLS"
-        tmpZiel = UCase(Utility_Lokal_Babsy32TempDir & lcProgName & "_ERGEBNISLISTEN.XLS")
+        tmpZiel = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir & UCase(lcProgName & "_ERGEBNISLISTEN.XLS"))
 
 
         Utility_ErrPos = "02:Button1_Click"

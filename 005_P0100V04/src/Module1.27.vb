@@ -106,7 +106,7 @@ Partial Public Module Module1
             ' The design inlet and outlet pressures and temperatures map a 3.0E+33 result to
             ' -3.0E+33 instead of 0. This keeps such a result distinguishable from a genuine 0 in
             ' pe_design, pa_design, te_design and ta_design.
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = -3.0E+33
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = -3.0E+33
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             pe_design = UNITErgebnis
@@ -117,7 +117,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_ADruckAustritt
             UNITWert = bau.form2_ADruckAustritt
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = -3.0E+33
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = -3.0E+33
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             pa_design = UNITErgebnis
@@ -174,7 +174,7 @@ Partial Public Module Module1
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             ' Same -3.0E+33 mapping as the design pressures, not the 0 used for the other
             ' temperature.
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = -3.0E+33
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = -3.0E+33
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             te_design = UNITErgebnis 'temperatureintrittstrich
@@ -185,7 +185,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_ATempAustritt
             UNITWert = bau.form2_ATempAustritt
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = -3.0E+33
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = -3.0E+33
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             ta_design = UNITErgebnis
@@ -319,6 +319,7 @@ Partial Public Module Module1
             'Einbauten-Austritt           zeta_einbauten_a (Widerstagsbeiwert xi_a)
 
             ' Rohrdurchmesser und Länge Rohr-Eintritt
+            ' Leere Rohrfelder (3.0E+33F) werden 0; der Single-Wert gleicht dem Double 3.0E+33 nie.
             Utility_ErrPos = "25:AlleWerteAufbereiten"
             UNITGruppe = 3
             UNITEinheitNeu = 1
@@ -326,7 +327,7 @@ Partial Public Module Module1
             UNITWert = bau.form21_werte1(0)
             'drohr_e defaultwert
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             drohr_e = UNITErgebnis
@@ -337,7 +338,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form21_unit(1)
             UNITWert = bau.form21_werte1(1)
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             lrohr_e = UNITErgebnis
@@ -354,7 +355,7 @@ Partial Public Module Module1
             ' have no unit slot.
             UNITWert = bau.form21_werte1(7)
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             drohr_a = UNITErgebnis
@@ -365,7 +366,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form21_unit(3)
             UNITWert = bau.form21_werte1(8)
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             lrohr_a = UNITErgebnis
@@ -373,7 +374,7 @@ Partial Public Module Module1
             ' Stutzen-Eintritt
             Utility_ErrPos = "29:AlleWerteAufbereiten"
             UNITErgebnis = bau.form21_stutzeneintritt
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 9, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             stutzen_e = UNITErgebnis
@@ -383,14 +384,14 @@ Partial Public Module Module1
             ' Utility_ErrPos is not updated for the remaining fittings, so an error in any fitting
             ' up to the outlet internals is reported as step 30.
             UNITErgebnis = bau.form21_werte1(2)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             kruemmer45_e = UNITErgebnis
 
             ' Krümmer 90 - Eintritt
             UNITErgebnis = bau.form21_werte1(3)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             kruemmer90_e = UNITErgebnis
@@ -398,7 +399,7 @@ Partial Public Module Module1
 
             ' Hosen Rohr - Eintritt
             UNITErgebnis = bau.form21_werte1(4)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             hosen_e = UNITErgebnis
@@ -406,7 +407,7 @@ Partial Public Module Module1
 
             ' Abzweig 90 - Eintritt
             UNITErgebnis = bau.form21_werte1(5)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             abzweig90_e = UNITErgebnis
@@ -414,7 +415,7 @@ Partial Public Module Module1
 
             'Einbauten - Eintritt
             UNITErgebnis = bau.form21_werte1(6)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             zeta_einbauten_e = UNITErgebnis
@@ -422,7 +423,7 @@ Partial Public Module Module1
 
             ' Krümmer 45 - Austritt
             UNITErgebnis = bau.form21_werte1(9)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             kruemmer45_a = UNITErgebnis
@@ -430,7 +431,7 @@ Partial Public Module Module1
 
             ' Krümmer 90 - Austritt
             UNITErgebnis = bau.form21_werte1(10)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             kruemmer90_a = UNITErgebnis
@@ -438,14 +439,14 @@ Partial Public Module Module1
 
             ' Hosen Rohr - Austritt
             UNITErgebnis = bau.form21_werte1(11)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             hosen_a = UNITErgebnis
 
             ' Abzweig 90 - Austritt
             UNITErgebnis = bau.form21_werte1(12)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             abzweig90_a = UNITErgebnis
@@ -453,7 +454,7 @@ Partial Public Module Module1
 
             ' Einbauten - Austritt
             UNITErgebnis = bau.form21_werte1(13)
-            If UNITErgebnis = 3.0E+33 Then UNITErgebnis = 0
+            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             zeta_einbauten_a = UNITErgebnis

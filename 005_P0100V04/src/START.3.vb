@@ -34,12 +34,12 @@ Partial Public Class START
             ' Image or an unwritable folder, skips every save after it, and the exception is
             ' swallowed. The file name is appended directly, so Utility_Lokal_Babsy32TempDir must
             ' end with a path separator.
-            PEOK.Image.Save(Utility_Lokal_Babsy32TempDir & "ok.bmp")
-            PEOK1.Image.Save(Utility_Lokal_Babsy32TempDir & "ok1.bmp")
-            PELEER.Image.Save(Utility_Lokal_Babsy32TempDir & "leer.bmp")
-            PENO.Image.Save(Utility_Lokal_Babsy32TempDir & "no.bmp")
-            PEINFO.Image.Save(Utility_Lokal_Babsy32TempDir & "info.bmp")
-            PEWARN.Image.Save(Utility_Lokal_Babsy32TempDir & "warn.bmp")
+            PEOK.Image.Save(Utility_Lokal_Babsy32TempDir & "OK.BMP")
+            PEOK1.Image.Save(Utility_Lokal_Babsy32TempDir & "OK1.BMP")
+            PELEER.Image.Save(Utility_Lokal_Babsy32TempDir & "LEER.BMP")
+            PENO.Image.Save(Utility_Lokal_Babsy32TempDir & "NO.BMP")
+            PEINFO.Image.Save(Utility_Lokal_Babsy32TempDir & "INFO.BMP")
+            PEWARN.Image.Save(Utility_Lokal_Babsy32TempDir & "WARN.BMP")
             PUVStamp.Image.Save(Utility_Lokal_Babsy32TempDir & "uvstamp.bmp")
             PVStamp.Image.Save(Utility_Lokal_Babsy32TempDir & "vstamp.bmp")
         Catch ex As Exception

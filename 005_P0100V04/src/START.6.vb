@@ -16,10 +16,12 @@ Partial Public Class START
         Utility_Result = MFORM.ShowDialog
         MFORM.Dispose()
 
-        ' Ja = Optionen (Word-Blätter, Fusszeilen) gespeichert
+        ' Ja = Optionen (Word-Blätter, Fusszeilen) gespeichert, die Ventilauslegung ist fertig:
+        ' Berechnet 2 gibt Ergebnistext, Word-Dokument und Excel-Liste frei
         If Utility_Result = DialogResult.Yes Then
             Global_WORDVorlageModify = -1
             Call ErgebnisClear("BUTTON8", "")
+            bau.Berechnet = 2
             Call ErgebnisBelegen("BUTTON8", "")
         End If
 

@@ -92,6 +92,11 @@ Partial Public Class START
         If Utility_Result <> Windows.Forms.DialogResult.Yes Then Exit Sub
 
         BauBlank("SOLO")
+        ' Das neue Modul hat noch keine Datei: die bisherige freigeben, wie nach dem Start ohne Datei
+        UTILITYDatenUndWORDDateiENTSperren("")
+        Utility_AktuelleDatendatei = ""
+        Utility_AktuelleWORDDatendatei = ""
+        StatusBarPanelDateinamen.Text = ""
         Call ErgebnisClear("BUTTONCLEAR", "")
         NichtAusfuehren = True
         If FormMitWertenBelegen("LOAD") = True Then

@@ -83,10 +83,10 @@ Partial Class sdaten2
             If bau.form3_werte1(12) <> 3.0E+33F Then iTemp = -1
             If bau.form3_werte1(13) <> 3.0E+33F Then iTemp = -1
             If iTemp = 0 Then
-                GroupBox2.Height = 16
+                GroupBox3.Height = 16
                 CBAuslegungsdaten.Checked = False
             Else
-                GroupBox2.Height = 116
+                GroupBox3.Height = 116
                 CBAuslegungsdaten.Checked = True
             End If
 

@@ -211,15 +211,15 @@ Partial Class sdaten2
         If NichtAusfuehren = True Then Exit Sub
 
         '---- Auslegungsdaten auf- und zuklappen (Höhe wie FormMitWertenBelegen)
-        If GroupBox2.Height = 116 Then
-            GroupBox2.Height = 16
+        If GroupBox3.Height = 116 Then
+            GroupBox3.Height = 16
             Text1_0.Focus()
             Text1_10.Text = ""
             Text1_11.Text = ""
             Text1_12.Text = ""
             Text1_13.Text = ""
         Else
-            GroupBox2.Height = 116
+            GroupBox3.Height = 116
             Text1_10.Focus()
         End If
         Call ErgebnisClear()

@@ -106,6 +106,7 @@ Public Class FormHandlerTests
             Dim alt As Integer = bau.form3_unit(0)
             EinheitWaehlen(If(alt = 2, 2, 1))
             f.ButtonUnit1_14.PerformClick()
+            Assert.True(f.Enabled)
             Assert.NotEqual(alt, bau.form2_u_pansprech)
             Assert.Equal(bau.form2_u_pansprech, bau.form2_u_pberechnen)
             Assert.Equal(f.LabelUnit1_0.Text, f.LabelUnit1_14.Text)

@@ -75,7 +75,7 @@ Public Class P0100V04Tests
             Application.DoEvents()
             Assert.Equal(MDIALOG(1, 1), f.Text)
             Assert.Equal("0 metallisch", Trim(sm_sitz(1)))                                    '-- SMMakeDatenbelegen
-            Assert.True(File.Exists(Ordner & "ok.bmp"))                                       '-- FormMitWertenBelegen
+            Assert.True(File.Exists(Ordner & "OK.BMP"))                                       '-- FormMitWertenBelegen
             f.Close()
         End Using
         Assert.Empty(d.Meldungen)
