@@ -29,7 +29,7 @@ Partial Public Class daten1
         fehler1 = -1
         ' If either input equals 3.0E+33, fehler1 becomes 0 and the whole velocity pass below is
         ' skipped.
-        If rhou = 3.0E+33 Or messbereichsendwert = 3.0E+33 Then fehler1 = 0
+        If rhou = 3.0E+33F Or messbereichsendwert = 3.0E+33F Then fehler1 = 0
 ' Re-entered after every removal, so the scan restarts at row 0 with the new count. It ends once a
 ' full pass finds no rejected row.
 Wiederholen:

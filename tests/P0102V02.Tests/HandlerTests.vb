@@ -39,11 +39,11 @@ Public Class HandlerTests
         d.Dispose()
     End Sub
 
-    '-- bedient das modale daten1/daten2: Schritt läuft einmal, sobald es offen ist (außerhalb des Ticks, damit die
+    '-- bedient das modale daten1/daten2 und die Listen: Schritt läuft einmal, sobald es offen ist (außerhalb des Ticks, damit die
     '-- Uhr von Dialoge in dessen Meldungen weiterläuft)
     Private Sub Uhr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Uhr.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If (TypeOf f Is daten1 OrElse TypeOf f Is daten2) AndAlso f.Visible AndAlso Schritt IsNot Nothing Then
+            If (TypeOf f Is daten1 OrElse TypeOf f Is daten2 OrElse TypeOf f Is WerkstoffListe OrElse TypeOf f Is Spezifikationsliste) AndAlso f.Visible AndAlso Schritt IsNot Nothing Then
                 Dim s As Action(Of Form) = Schritt
                 Schritt = Nothing
                 f.BeginInvoke(New MethodInvoker(Sub() s(f)))
@@ -128,40 +128,80 @@ Public Class HandlerTests
         Assert.Contains(d.Meldungen, Function(m) m.StartsWith(MDIALOG(7, 42)))
     End Sub
 
-    '-- daten2: Berechnen für die DIN-VA500-Armatur aus Schritt 1 liest die Werkstoffdaten (SYSTEM\MATERIAL,
-    '-- Beispieldaten 1.4122) und legt das Handrad aus: Schritt 3 ist berechnet
+    '-- Schritt 1 mit dem mitgelieferten Werkstoff 1.0460 (SYSTEM\MATERIAL, Beispieldaten) bei 200 °C, 40 barg und
+    '-- Schweißende 17,2 x 10 mm findet ein VA500 aus den Armaturtabellen; Schritt 2 legt für diese Armatur das
+    '-- Handrad aus (die Spindel 1.4122 aus denselben Werkstoffdaten)
     <Fact>
-    Public Sub Berechnen_HandradMitArmatur()
-        Dim o As Integer
-        Utility_WerkstoffDatenPfad = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM/MATERIAL")) & Path.DirectorySeparatorChar
-        Utility_WerkIDX = Utility_WerkstoffDatenPfad & "ALLE_WERK.IDX"
-        ArmaturenBlockDaten(o, "DIN", "VA500")
-        ArmaturenDaten(o, "DIN", "VA500")
-        bau.form2_Norm = "DIN"
-        bau.form2_armaturintern = "VA500"
-        bau.form2_vdatenpos = 0
-        bau.form7_Agew = 0
-        bau.form7_werte1_0 = 100.0F
-        bau.form7_werte1_1 = 10.0F
-        bau.form7_werte1_2 = 10.0F
-        bau.form7_werte1_3 = 10.0F
-        bau.form7_werte1_4 = 50.0F
-        bau.form7_werte1_5 = 50.0F
-        bau.form7_werte1_8 = 100.0F
+    Public Sub Groessenbestimmung_FindetVentil_AntriebsbestimmungLegtHandradAus()
+        Dim Ventile As Integer = -1
         Schritt = Sub(f)
+                      C(Of TextBox)(f, "Text1_0").Text = "200"
+                      C(Of TextBox)(f, "Text1_1").Text = "40"
+                      C(Of TextBox)(f, "Text1_2").Text = "17.2"
+                      C(Of TextBox)(f, "Text1_3").Text = "10"
+                      C(Of TextBox)(f, "Text1_4").Text = "3.6"
                       CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripBerechnen"), ToolStripButton).PerformClick()
+                      Ventile = C(Of ListView)(f, "LV1").Items.Count
                       CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripEXIT"), ToolStripButton).PerformClick()
                   End Sub
         Uhr.Start()
         Using s As New START
             s.Show()
             Application.DoEvents()
+            C(Of Button)(s, "btGroessenbestimmung").PerformClick()
+            Assert.True(Ventile > 0, String.Join(" / ", d.Meldungen))
+            Assert.Equal(2, bau.TeilBerechnet_0)
+            Assert.StartsWith("VA500", bau.form2_armaturintern)
+            Schritt = Sub(f)
+                          For Each t As String In {"Text1_0=200", "Text1_1=40", "Text1_2=40", "Text1_3=40", "Text1_4=40", "Text1_5=40", "Text1_8=300"}
+                              C(Of TextBox)(f, t.Split("="c)(0)).Text = t.Split("="c)(1)
+                          Next
+                          CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripBerechnen"), ToolStripButton).PerformClick()
+                          CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripEXIT"), ToolStripButton).PerformClick()
+                      End Sub
             C(Of Button)(s, "btAntriebsbestimmung").PerformClick()
         End Using
         Assert.True(bau.TeilBerechnet_3 = 2, String.Join(" / ", d.Meldungen))
-        Assert.Equal(540.0F, bau.wstnr1_rp2at)                                    '-- Rp0,2 bei 50 °C (halbe Temperatur)
-        Assert.Equal(214000.0F, bau.wstnr1_emoat)                                 '-- 214 GPa in MPa
+        Assert.Equal(0, bau.form7_Agew)
         Assert.Equal(200.0F, bau.form7_dhandrad)
+    End Sub
+
+    '-- die Werkstoffliste, wie BABSY32 und P0101 sie öffnen (ShowDialog): alle mitgelieferten Werkstoffe, die Gruppe
+    '-- "Schrauben" nur die Schraubenwerkstoffe; der Knopf der Leiste schließt sie
+    <Fact>
+    Public Sub Werkstoffliste_ZeigtDieMitgeliefertenWerkstoffe()
+        Dim Alle As New List(Of String), Schrauben As New List(Of String)
+        Schritt = Sub(f)
+                      Dim l As ListBox = C(Of ListBox)(f, "ListBox2")
+                      Alle.AddRange(l.Items.Cast(Of Object).Select(Function(x) Trim(Mid(CStr(x), 1, 40))))
+                      C(Of ListBox)(f, "ListBox1").SelectedIndex = 2
+                      Schrauben.AddRange(l.Items.Cast(Of Object).Select(Function(x) Trim(Mid(CStr(x), 1, 40))))
+                      CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
+                  End Sub
+        Uhr.Start()
+        Using f As New WerkstoffListe
+            Assert.Equal(DialogResult.No, f.ShowDialog())
+        End Using
+        Dim Index() As String = File.ReadAllLines(Utility_WerkIDX).Select(Function(z) Trim(Mid(z, 1, 40))).ToArray()
+        Assert.Equal(Index.OrderBy(Function(x) x, StringComparer.Ordinal), Alle.OrderBy(Function(x) x, StringComparer.Ordinal))
+        Assert.Contains("EN 1.0460 /A (#)", Alle)
+        Assert.Contains("EN 1.7709 /A (O)", Schrauben)
+        Assert.DoesNotContain("EN 1.0460 /A (#)", Schrauben)
+    End Sub
+
+    '-- die Spezifikationsliste zeigt die mitgelieferte Spezifikation
+    <Fact>
+    Public Sub Spezifikationsliste_ZeigtDieMitgelieferteSpezifikation()
+        Dim Eintraege As New List(Of String)
+        Schritt = Sub(f)
+                      Eintraege.AddRange(C(Of ListBox)(f, "ListBox2").Items.Cast(Of Object).Select(Function(x) CStr(x)))
+                      CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
+                  End Sub
+        Uhr.Start()
+        Using f As New Spezifikationsliste
+            f.ShowDialog()
+        End Using
+        Assert.Equal({"EN 12516-2"}, Eintraege)
     End Sub
 
     '-- START: SAVE schreibt den Datensatz, LOAD liest ihn zurück (die Datei-Dialoge beantwortet Dialoge)

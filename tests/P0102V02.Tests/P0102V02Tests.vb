@@ -7,6 +7,8 @@ Imports P0102V02
 ''' the pressure-rating look-ups (EN, DIN, ASME) on the sample tables the start writes.
 ''' </summary>
 Public Class P0102V02Tests
+    '-- der Programmordner der Suite (bin/) mit den mitgelieferten Daten (SYSTEM\MATERIAL, Beispieldaten)
+    Friend Shared ReadOnly Programmordner As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin")) & Path.DirectorySeparatorChar
     Friend Shared ReadOnly Ordner As String = Vorbereiten()
 
     '-- einmal je Lauf: Temp-Ordner, Texte, Dateinamen (OriVendat_DatenbankNamen darf nur einmal laufen)
@@ -17,6 +19,11 @@ Public Class P0102V02Tests
         Utility_ProgName = "P0102V02.EXE"
         Utility_ProgName_OhneEndung = "P0102V02"
         Utility_Sprache = 1
+        '-- die Pfade, die UTILITYVorbelegung aus dem Programmordner bildet
+        Utility_WerkstoffDatenPfad = Programmordner & "SYSTEM" & Path.DirectorySeparatorChar & "MATERIAL" & Path.DirectorySeparatorChar
+        Utility_WerkIDX = Utility_WerkstoffDatenPfad & "ALLE_WERK.IDX"
+        Utility_SpezIDX = Utility_WerkstoffDatenPfad & "ALLE_SPEZ.IDX"
+        Utility_BitFunktionen = Programmordner & "BITFUNKTIONEN.DLL"
         UTILITYDialogBelegen(Utility_Sprache)
         DiaText.Dialogbelegen()
         VenDat.OriVendat_DatenbankNamen()
