@@ -370,6 +370,9 @@ Partial Module P0100_SDBerechnen
                             sd_wert08, sd_wert09, sd_wert10, sd_wert11, sd_wert12, sd_wert13, _
                             mat_code, strSonderschlüssel, ven_kennzahl, pan_c, pan_b)
 
+                    ' Eine Tabellenzeile ohne Sitzkennbuchstaben ist kein Ventil: sie wird nicht ausgelegt.
+                    If Sitzkennbuchstabe_Sitz = "" Then Continue For
+
                     ' This call only supplies VentilBez for the log header; the record is rebuilt
                     ' below.
                     SD_VENTILBEZ_ALLEDATEN(TW, regelwerk, sortiment, mat_code, ven_kennzahl, strSonderschlüssel, ven_typ, Sitzkennbuchstabe_Sitz, _

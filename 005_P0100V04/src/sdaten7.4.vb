@@ -122,6 +122,8 @@ Partial Public Class sdaten7
                 TabControl1.TabPages.Remove(SDIN_TP) 'Zur Zeit Bilder zu zeitaufwendig
                 TabControl1.TabPages.Remove(SAPI_TP) 'Zur Zeit Bilder zu zeitaufwendig
                 TabControl1.TabPages.Remove(VSE_TP)  'Zur Zeit Bilder zu zeitaufwendig
+                ' Unter Mono bleibt die allein übrige Seite nach dem Entfernen der gewählten verborgen.
+                SEP_TP.Show()
                 ' Runs before the SEP fill. The load goes on the same way whether the fill returns
                 ' True or False.
                 Kontrolle_Berechnung_Aufheben_SEP()

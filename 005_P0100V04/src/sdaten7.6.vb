@@ -294,6 +294,7 @@ Partial Public Class sdaten7
             AusgabeInfo("SEP", "2")
 
             lv1 = LV_SEP_O
+            lv1.BeginUpdate()
             For q = 1 To UBound(VP_SEP_O, 1)
                 If Trim(VP_SEP_O(q).VentilBez) <> "" Then
                     'Pruefen ob das gefundene Ventil in den AuswahlRaster passt
@@ -406,6 +407,7 @@ Partial Public Class sdaten7
                 End If
 
             Next
+            lv1.EndUpdate()
             'In der Hidden-Column steht die Position des Ventils
             If Not lv1.Items.Count < 1 Then
                 ' Only the first row whose stored position equals Optimal gets the marker text and

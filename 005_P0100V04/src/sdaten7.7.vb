@@ -255,6 +255,7 @@ Partial Public Class sdaten7
             AusgabeInfo("SM", "2")
             dieListview = LV_SM_C
 
+            dieListview.BeginUpdate()
             For i = 1 To UBound(VP_SM_C)
 
                 ' SM rows also need VentilMoeglich. Entries with a blank VentilBez never produce a
@@ -361,6 +362,7 @@ Partial Public Class sdaten7
                 End If
 
             Next i
+            dieListview.EndUpdate()
 
             'dann das Optimum markieren
 
@@ -418,6 +420,7 @@ Partial Public Class sdaten7
 
             ' Same rules as the C list. Because it runs second, a B optimum is recorded in
             ' iIndexSM only when C recorded none.
+            dieListview.BeginUpdate()
             For i = 1 To UBound(VP_SM_B)
 
                 If VP_SM_B(i).VentilMoeglich Then
@@ -497,6 +500,7 @@ Partial Public Class sdaten7
                 End If
 
             Next i
+            dieListview.EndUpdate()
 
             'dann das Optimum markieren
             If dieListview.Items.Count >= 1 Then
@@ -696,6 +700,7 @@ Partial Public Class sdaten7
                 ' optimum.
                 dieListview = LV_SAPI_O
 
+                dieListview.BeginUpdate()
                 For i = 1 To UBound(VP_SAPI_O)
 
                     ' Unlike SM, SAPI rows are not filtered by VentilMoeglich; a non-blank
@@ -771,6 +776,7 @@ Partial Public Class sdaten7
                     End If
 
                 Next i
+                dieListview.EndUpdate()
 
                 'dann das Optimum markieren
 
@@ -822,6 +828,7 @@ Partial Public Class sdaten7
             dieListview = LV_SAPI_C
             ' The C and B lists have no "NO" check, and their tabs are never removed here. They
             ' are filled after every successful SAPI run.
+            dieListview.BeginUpdate()
             For i = 1 To UBound(VP_SAPI_C)
 
                 If Trim(VP_SAPI_C(i).VentilBez) <> "" Then
@@ -897,6 +904,7 @@ Partial Public Class sdaten7
                 End If
 
             Next i
+            dieListview.EndUpdate()
             'dann das Optimum markieren
 
             If dieListview.Items.Count >= 1 Then
@@ -933,6 +941,7 @@ Partial Public Class sdaten7
             '********************************************************************
 
             dieListview = LV_SAPI_B
+            dieListview.BeginUpdate()
             For i = 1 To UBound(VP_SAPI_B)
 
                 If Trim(VP_SAPI_B(i).VentilBez) <> "" Then
@@ -1006,6 +1015,7 @@ Partial Public Class sdaten7
                 End If
 
             Next i
+            dieListview.EndUpdate()
             'dann das Optimum markieren
 
             If dieListview.Items.Count >= 1 Then
@@ -1219,6 +1229,7 @@ Partial Public Class sdaten7
                 ' rating in the label.
                 dieListview = LV_SDIN_O
 
+                dieListview.BeginUpdate()
                 For i = 1 To UBound(VP_SDIN_O)
 
                     If Trim(VP_SDIN_O(i).VentilBez) <> "" Then
@@ -1333,6 +1344,7 @@ Partial Public Class sdaten7
                     End If
 
                 Next i
+                dieListview.EndUpdate()
 
                 'dann das Optimum markieren
 
@@ -1385,6 +1397,7 @@ Partial Public Class sdaten7
 
             ' Like SAPI, the SDIN C and B lists are always filled after a successful run and have
             ' no "NO" test.
+            dieListview.BeginUpdate()
             For i = 1 To UBound(VP_SDIN_C)
 
                 If Trim(VP_SDIN_C(i).VentilBez) <> "" Then
@@ -1491,6 +1504,7 @@ Partial Public Class sdaten7
                 End If
 
             Next i
+            dieListview.EndUpdate()
             'dann das Optimum markieren
 
             If dieListview.Items.Count >= 1 Then
@@ -1527,6 +1541,7 @@ Partial Public Class sdaten7
             '********************************************************************
 
             dieListview = LV_SDIN_B
+            dieListview.BeginUpdate()
             For i = 1 To UBound(VP_SDIN_B)
 
                 If Trim(VP_SDIN_B(i).VentilBez) <> "" Then
@@ -1638,6 +1653,7 @@ Partial Public Class sdaten7
                 End If
 
             Next i
+            dieListview.EndUpdate()
             'dann das Optimum markieren
 
             If dieListview.Items.Count >= 1 Then
@@ -1879,6 +1895,7 @@ Partial Public Class sdaten7
                 ' five lists has its own "NO" test on element 1 and its own tab page.
                 dieListview = LV_VSE_0
 
+                dieListview.BeginUpdate()
                 For i = 1 To UBound(VP_VSE_0)
 
                     If Trim(VP_VSE_0(i).VentilBez) <> "" Then
@@ -1947,6 +1964,7 @@ Partial Public Class sdaten7
                     End If
 
                 Next i
+                dieListview.EndUpdate()
 
                 'dann das Optimum markieren
 
@@ -1996,6 +2014,7 @@ Partial Public Class sdaten7
 
                 dieListview = LV_VSE_1
 
+                dieListview.BeginUpdate()
                 For i = 1 To UBound(VP_VSE_1)
 
                     If Trim(VP_VSE_1(i).VentilBez) <> "" Then
@@ -2066,6 +2085,7 @@ Partial Public Class sdaten7
                     End If
 
                 Next i
+                dieListview.EndUpdate()
                 'dann das Optimum markieren
 
                 If dieListview.Items.Count >= 1 Then
@@ -2116,6 +2136,7 @@ Partial Public Class sdaten7
 
                 dieListview = LV_VSE_2
 
+                dieListview.BeginUpdate()
                 For i = 1 To UBound(VP_VSE_2)
 
                     If Trim(VP_VSE_2(i).VentilBez) <> "" Then
@@ -2187,6 +2208,7 @@ Partial Public Class sdaten7
                     End If
 
                 Next i
+                dieListview.EndUpdate()
                 'dann das Optimum markieren
 
                 If dieListview.Items.Count >= 1 Then
@@ -2237,6 +2259,7 @@ Partial Public Class sdaten7
 
                 dieListview = LV_VSE_4
 
+                dieListview.BeginUpdate()
                 For i = 1 To UBound(VP_VSE_4)
 
                     If Trim(VP_VSE_4(i).VentilBez) <> "" Then
@@ -2306,6 +2329,7 @@ Partial Public Class sdaten7
                     End If
 
                 Next i
+                dieListview.EndUpdate()
                 'dann das Optimum markieren
 
                 If dieListview.Items.Count >= 1 Then
@@ -2358,6 +2382,7 @@ Partial Public Class sdaten7
 
                 dieListview = LV_VSE_5
 
+                dieListview.BeginUpdate()
                 For i = 1 To UBound(VP_VSE_5)
 
                     If Trim(VP_VSE_5(i).VentilBez) <> "" Then
@@ -2428,6 +2453,7 @@ Partial Public Class sdaten7
                     End If
 
                 Next i
+                dieListview.EndUpdate()
                 'dann das Optimum markieren
                 If dieListview.Items.Count >= 1 Then
                     i = VP_VSE_5(1).Optimal
