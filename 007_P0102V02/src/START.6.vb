@@ -67,14 +67,18 @@ Partial Public Class START
 
     ''' <summary>
     ''' Builds the Word report beside the saved, calculated data file (model: P0100 START): the main
-    ''' template VORLAGE_Snn.DOC (nn = print language) becomes the report and is also the source of the
-    ''' blocks, the page template Utility_WordVorlage is copied to the temp folder; Word_Dokument_Erstellen
-    ''' fills them.
+    ''' template VORLAGE_S?.DOC becomes the report, the sheets Utility_WordVorlage (sheet 1 the size, sheet
+    ''' 2 the drive once it is calculated) are copied to the temp folder, the blocks come from
+    ''' Utility_WordBausteine ("?" = print language, "#" = sheet, missing ones in German as the
+    ''' UTILITYWORD*VorlagenKontrolle choose); Word_Dokument_Erstellen fills them.
     ''' </summary>
     Private Sub WORDDokumentAnlegen()
         Dim Vorlage As String
         Dim VorlageSeite1 As String
         Dim TempSeite1 As String
+        Dim VorlageSeite2 As String = ""
+        Dim TempSeite2 As String = ""
+        Dim Bausteine As String
         Dim WordDatei As String
 
         Utility_ErrPos = "01:WORDDokumentAnlegen"
@@ -89,10 +93,17 @@ Partial Public Class START
             Utility_Meldung = ""
         End If
         Vorlage = Utility_ProgPfadSystemVorlagen & "VORLAGE_S" & Format(Utility_DruckSprache, "00") & ".DOC"
-        VorlageSeite1 = Utility_ProgPfadSystemVorlagen & Utility_WordVorlage
+        VorlageSeite1 = Utility_ProgPfadSystemVorlagen & Replace(Utility_WordVorlage, "?", Format(Utility_DruckSprache, "00"))
+        If bau.TeilBerechnet_3 = 2 Then VorlageSeite2 = Replace(VorlageSeite1, "#", "02")
+        VorlageSeite1 = Replace(VorlageSeite1, "#", "01")
+        Bausteine = Utility_ProgPfadSystemVorlagen & Replace(Utility_WordBausteine, "?", Format(Utility_DruckSprache, "00"))
         If Utility_Meldung = "" Then
-            If Not UTILITYFindeDatei(Vorlage, "") Then Utility_Meldung = UDIALOG(0, 25) & Utility_NL & Vorlage
-            If Not UTILITYFindeDatei(VorlageSeite1, "") Then Utility_Meldung = UDIALOG(0, 25) & Utility_NL & VorlageSeite1
+            UTILITYWORDBausteinVorlagenKontrolle(Bausteine)
+            UTILITYWORDVorlagenKontrolle(VorlageSeite2)
+            UTILITYWORDVorlagenKontrolle(VorlageSeite1)
+            For Each Datei As String In {Vorlage, VorlageSeite1, VorlageSeite2, Bausteine}
+                If Datei <> "" AndAlso Not UTILITYFindeDatei(Datei, "") Then Utility_Meldung = UDIALOG(0, 25) & Utility_NL & Datei
+            Next
         End If
         If Utility_Meldung <> "" Then
             Utility_Result = MessageBox.Show(Me, Utility_Meldung, Utility_Titel, MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -102,7 +113,7 @@ Partial Public Class START
         Utility_ErrPos = "02:WORDDokumentAnlegen"
         Cursor.Current = Cursors.WaitCursor
         ' The Word file sits next to the data file: the last "." becomes "_" and ".DOC" is added.
-        WordDatei = Trim(Utility_AktuelleDatendatei.ToUpper())
+        WordDatei = Trim(UTILITYPfadUCase(Utility_AktuelleDatendatei))
         Mid(WordDatei, InStrRev(WordDatei, "."), 1) = "_"
         WordDatei &= ".DOC"
         TempSeite1 = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir & "Temp_" & Utility_DatenDateiEndung & "_SEITE1.DOC")
@@ -112,6 +123,11 @@ Partial Public Class START
             IO.File.SetAttributes(WordDatei, IO.FileAttributes.Normal)
             IO.File.Copy(VorlageSeite1, TempSeite1, True)
             IO.File.SetAttributes(TempSeite1, IO.FileAttributes.Normal)
+            If VorlageSeite2 <> "" Then
+                TempSeite2 = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir & "Temp_" & Utility_DatenDateiEndung & "_SEITE2.DOC")
+                IO.File.Copy(VorlageSeite2, TempSeite2, True)
+                IO.File.SetAttributes(TempSeite2, IO.FileAttributes.Normal)
+            End If
         Catch ex As Exception
             Utility_Meldung = UDIALOG(0, 38) & Utility_NL & ex.Message
             Utility_Result = MessageBox.Show(Me, Utility_Meldung, Utility_Titel, MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -120,11 +136,12 @@ Partial Public Class START
         End Try
 
         Utility_ErrPos = "03:WORDDokumentAnlegen"
-        If Word_Dokument_Erstellen(Me, WordDatei, TempSeite1, "", "", "", "", Vorlage, LVDUMMY, LBDummy) = True Then
+        If Word_Dokument_Erstellen(Me, WordDatei, TempSeite1, TempSeite2, "", "", "", Bausteine, LVDUMMY, LBDummy) = True Then
             ' Data file and report get the same time stamp, as P0100 does.
             IO.File.SetLastWriteTime(WordDatei, IO.File.GetLastWriteTime(Utility_AktuelleDatendatei))
         End If
         UTILITYLoescheDatei(TempSeite1, False, False, "")
+        If TempSeite2 <> "" Then UTILITYLoescheDatei(TempSeite2, False, False, "")
         UTILITYDatenUndWORDDateiSperren(Utility_AktuelleDatendatei, WordDatei)
         Cursor.Current = Cursors.Default
     End Sub

@@ -1,9 +1,11 @@
 Partial Public Class daten2
 
     ''' <summary>
-    ''' As daten1_Load: the valve chosen in step 1 (norm, series, DS, DN, seat), the input descriptors
-    ''' (unit group and unit as in the Word output), the lists from the drive texts and the drive data
-    ''' pool, the record's choices selected, then the values; the data-pool tab is kept aside.
+    ''' As daten1_Load: the valve chosen in step 1 (norm, and type, DS, DN, seat as ZerlegenArmatur splits
+    ''' it, the keys of its VDATEN row), the defaults of operating time (the valve's, VDATEN column 44) and
+    ''' rated voltage (100 %), the input descriptors (unit group and unit as in the Word output), the lists
+    ''' from the drive texts and the drive data pool, the record's choices selected, then the values; the
+    ''' data-pool tab is kept aside.
     ''' </summary>
     Private Sub daten2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim s As String = "D", a As Integer
@@ -17,16 +19,16 @@ Partial Public Class daten2
         If Utility_Sprache = 2 Then s = "E"
         ReDim efelder1(eanz1), erlaubt1(eanz1), dmeld(9), emeld(9)
         ZerlegenArmatur("NORM", GewNorm, "", "", "", "", "")
-        GewTyp = UCase(Mid(LTrim(bau.form2_armaturintern), 1, 5))
-        GewDS = Trim(bau.form2_armaturds) : GewDN = Trim(bau.form2_armaturdn) : GewSitz = Trim(Str(bau.form2_armatursitz))
+        If Trim(bau.form2_armaturintern) <> "" Then ZerlegenArmatur("ZERLEGEN", GewTyp, "", GewDS, GewDN, GewSitz, "")
+        defaultstellzeit = Val(Mid(VDATEN(bau.form2_vdatenpos), 44, 5)) : defaultnennspannung = 100
         efelder1(0) = "N-   -273.00-      1000-02-" + Format(bau.form7_unit_0, "00")
         efelder1(1) = "N-      0.00-      1000-01-" + Format(bau.form7_unit_1, "00")
         efelder1(2) = "N-      0.00-      1000-01-" + Format(bau.form7_unit_2, "00")
         efelder1(3) = "N-      0.00-      1000-01-" + Format(bau.form7_unit_3, "00")
         efelder1(4) = "N-      0.00-   9999999-17-" + Format(bau.form7_unit_4, "00")
         efelder1(5) = "N-      0.00-   9999999-17-" + Format(bau.form7_unit_5, "00")
-        efelder1(6) = "N-      0.00-   9999999-21-" + Format(bau.form7_unit_6, "00")
-        efelder1(7) = "N-      0.00-   9999999-21-" + Format(bau.form7_unit_7, "00")
+        efelder1(6) = "N-      0.00-   9999999-21-01"
+        efelder1(7) = "N-      0.00-   9999999-21-09"
         efelder1(8) = "N-      0.00-   9999999-10-" + Format(bau.form7_unit_8, "00")
         For a = 0 To eanz1
             erlaubt1(a) = "0123456789 " + Utility_sdecimal + Chr(&H8)

@@ -43,7 +43,7 @@ Public Class HandlerTests
     '-- Uhr von Dialoge in dessen Meldungen weiterläuft)
     Private Sub Uhr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Uhr.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If (TypeOf f Is daten1 OrElse TypeOf f Is daten2 OrElse TypeOf f Is WerkstoffListe OrElse TypeOf f Is Spezifikationsliste) AndAlso f.Visible AndAlso Schritt IsNot Nothing Then
+            If (TypeOf f Is daten1 OrElse TypeOf f Is daten2 OrElse TypeOf f Is WerkstoffListe OrElse TypeOf f Is Spezifikationsliste OrElse TypeOf f Is Optionen) AndAlso f.Visible AndAlso Schritt IsNot Nothing Then
                 Dim s As Action(Of Form) = Schritt
                 Schritt = Nothing
                 f.BeginInvoke(New MethodInvoker(Sub() s(f)))
@@ -128,11 +128,9 @@ Public Class HandlerTests
         Assert.Contains(d.Meldungen, Function(m) m.StartsWith(MDIALOG(7, 42)))
     End Sub
 
-    '-- Schritt 1 mit dem mitgelieferten Werkstoff 1.0460 (SYSTEM\MATERIAL, Beispieldaten) bei 200 °C, 40 barg und
-    '-- Schweißende 17,2 x 10 mm findet ein VA500 aus den Armaturtabellen; Schritt 2 legt für diese Armatur das
-    '-- Handrad aus (die Spindel 1.4122 aus denselben Werkstoffdaten)
-    <Fact>
-    Public Sub Groessenbestimmung_FindetVentil_AntriebsbestimmungLegtHandradAus()
+    '-- Schritt 1 (btGroessenbestimmung) mit dem mitgelieferten Werkstoff 1.0460 (SYSTEM\MATERIAL, Beispieldaten) bei
+    '-- 200 °C, 40 barg und Schweißende 17,2 x 10 mm: findet ein VA500 aus den Armaturtabellen
+    Private Sub Groessenbestimmung(ByVal s As START)
         Dim Ventile As Integer = -1
         Schritt = Sub(f)
                       C(Of TextBox)(f, "Text1_0").Text = "200"
@@ -145,25 +143,91 @@ Public Class HandlerTests
                       CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripEXIT"), ToolStripButton).PerformClick()
                   End Sub
         Uhr.Start()
+        C(Of Button)(s, "btGroessenbestimmung").PerformClick()
+        Assert.True(Ventile > 0, String.Join(" / ", d.Meldungen))
+        Assert.Equal(2, bau.TeilBerechnet_0)
+        Assert.StartsWith("VA500", bau.form2_armaturintern)
+    End Sub
+
+    '-- Schritt 2 (btAntriebsbestimmung) legt für die Armatur aus Schritt 1 das Handrad aus (die Spindel 1.4122 aus
+    '-- denselben Werkstoffdaten)
+    Private Sub HandradBestimmung(ByVal s As START)
+        Schritt = Sub(f)
+                      For Each t As String In {"Text1_0=200", "Text1_1=40", "Text1_2=40", "Text1_3=40", "Text1_4=40", "Text1_5=40", "Text1_8=300"}
+                          C(Of TextBox)(f, t.Split("="c)(0)).Text = t.Split("="c)(1)
+                      Next
+                      CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripBerechnen"), ToolStripButton).PerformClick()
+                      CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripEXIT"), ToolStripButton).PerformClick()
+                  End Sub
+        C(Of Button)(s, "btAntriebsbestimmung").PerformClick()
+        Assert.True(bau.TeilBerechnet_3 = 2, String.Join(" / ", d.Meldungen))
+    End Sub
+
+    <Fact>
+    Public Sub Groessenbestimmung_FindetVentil_AntriebsbestimmungLegtHandradAus()
         Using s As New START
             s.Show()
             Application.DoEvents()
-            C(Of Button)(s, "btGroessenbestimmung").PerformClick()
-            Assert.True(Ventile > 0, String.Join(" / ", d.Meldungen))
-            Assert.Equal(2, bau.TeilBerechnet_0)
-            Assert.StartsWith("VA500", bau.form2_armaturintern)
+            Groessenbestimmung(s)
+            HandradBestimmung(s)
+        End Using
+        Assert.Equal(0, bau.form7_Agew)
+        Assert.Equal(200.0F, bau.form7_dhandrad)
+    End Sub
+
+    '-- Schritt 2 mit dem E-Antrieb AUMA (RB1_2): Stellzeit und Nennspannung stehen vor mit denen der Armatur (Stellzeit
+    '-- ihres Satzes, 100 %); mit den eingegebenen 30 s und 90 % findet die Berechnung einen Antrieb der Tabelle (für den
+    '-- Antriebskopf der Armatur, Beispieldaten)
+    <Fact>
+    Public Sub Antriebsbestimmung_AUMA_FindetAntriebMitEingegebenerStellzeitUndSpannung()
+        Dim Vorgaben As String = "", Antrieb As String = ""
+        Using s As New START
+            s.Show()
+            Application.DoEvents()
+            Groessenbestimmung(s)
             Schritt = Sub(f)
-                          For Each t As String In {"Text1_0=200", "Text1_1=40", "Text1_2=40", "Text1_3=40", "Text1_4=40", "Text1_5=40", "Text1_8=300"}
+                          C(Of RadioButton)(f, "RB1_2").Checked = True
+                          Vorgaben = C(Of TextBox)(f, "Text2_6").Text & "/" & C(Of TextBox)(f, "Text2_7").Text
+                          For Each t As String In {"Text2_0=200", "Text2_1=40", "Text2_2=40", "Text2_3=40", "Text2_4=40", "Text2_5=40", "Text2_6=30", "Text2_7=90"}
                               C(Of TextBox)(f, t.Split("="c)(0)).Text = t.Split("="c)(1)
                           Next
+                          f.ValidateChildren()                                         '-- die Felder verlassen
                           CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripBerechnen"), ToolStripButton).PerformClick()
+                          Antrieb = C(Of Label)(f, "LabelErg2_5").Text
                           CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripEXIT"), ToolStripButton).PerformClick()
                       End Sub
             C(Of Button)(s, "btAntriebsbestimmung").PerformClick()
         End Using
+        Assert.Equal("15.0/100", Vorgaben)
         Assert.True(bau.TeilBerechnet_3 = 2, String.Join(" / ", d.Meldungen))
-        Assert.Equal(0, bau.form7_Agew)
-        Assert.Equal(200.0F, bau.form7_dhandrad)
+        Assert.StartsWith("AUMA / SA 10.2", Antrieb)
+        Assert.Equal(1, bau.form7_Agew)
+        Assert.Equal(30.0F, bau.form7_werte1_6)
+        Assert.Equal(90.0F, bau.form7_werte1_7)
+    End Sub
+
+    '-- Nach Schritt 1 und 2, gespeichert: Word neu (ToolStripWORDNEU) fragt die Fußzeile (Optionen) und schreibt das
+    '-- Dokument neben den Datensatz aus den mitgelieferten Vorlagen (Blatt 1 Armatur, Blatt 2 Antrieb, Bausteine)
+    <Fact>
+    Public Sub WordNeu_NachGroessenUndAntriebsbestimmung_SchreibtArmaturUndAntrieb()
+        Dim Datei As String = Ordner & "WORD." & Utility_DatenDateiEndung
+        Using s As New START
+            s.Show()
+            Application.DoEvents()
+            Groessenbestimmung(s)
+            HandradBestimmung(s)
+            d.Dateiname = Datei
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
+            Schritt = Sub(f) CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDNEU").PerformClick()
+            UTILITYDatenUndWORDDateiENTSperren("")                                 '-- gesperrt wie die Datendatei
+        End Using
+        Dim Dokument As String = Ordner & "WORD_" & Utility_DatenDateiEndung & ".DOC"
+        Assert.True(File.Exists(Dokument), String.Join(" / ", d.Meldungen))
+        Dim Text As String = File.ReadAllText(Dokument)
+        Assert.Contains("Armatur: VA500 01 ... 10 G S", Text)
+        Assert.Contains("Außendurchmesser    17.20 mm", Text)
+        Assert.Contains("Handrad:   200.00 mm", Text)
     End Sub
 
     '-- die Werkstoffliste, wie BABSY32 und P0101 sie öffnen (ShowDialog): alle mitgelieferten Werkstoffe, die Gruppe

@@ -19,11 +19,19 @@ Public Class P0102V02Tests
         Utility_ProgName = "P0102V02.EXE"
         Utility_ProgName_OhneEndung = "P0102V02"
         Utility_Sprache = 1
+        Utility_DruckSprache = 1
+        Utility_sdecimal = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
         '-- die Pfade, die UTILITYVorbelegung aus dem Programmordner bildet
         Utility_WerkstoffDatenPfad = Programmordner & "SYSTEM" & Path.DirectorySeparatorChar & "MATERIAL" & Path.DirectorySeparatorChar
         Utility_WerkIDX = Utility_WerkstoffDatenPfad & "ALLE_WERK.IDX"
         Utility_SpezIDX = Utility_WerkstoffDatenPfad & "ALLE_SPEZ.IDX"
         Utility_BitFunktionen = Programmordner & "BITFUNKTIONEN.DLL"
+        Utility_ProgPfadSystemVorlagen = Programmordner & "SYSTEM" & Path.DirectorySeparatorChar & "VORLAGEN" & Path.DirectorySeparatorChar
+        Utility_ProgPfadSystemBilder = Programmordner & "SYSTEM" & Path.DirectorySeparatorChar & "BILDER" & Path.DirectorySeparatorChar
+        Utility_TexteDatei = "P0102V02.XLS"
+        Utility_WordVorlage = "P0102V02_S?_A#.DOC"
+        Utility_WordBausteine = "P0102V02_S?_Bausteine.DOC"
+        Utility_WordLogDatei = o & "WORD_P0102V02.LOG"
         UTILITYDialogBelegen(Utility_Sprache)
         DiaText.Dialogbelegen()
         VenDat.OriVendat_DatenbankNamen()
