@@ -10,15 +10,16 @@ Partial Module P0100_SBerechnung
     ' Zeile: skb | class ein | DN ein mm | DN ein Zoll | class aus | DN aus mm | DN aus Zoll |
     ' pansprech max | Baumass a | as | b | c | Masse | Dichtung | pansprech min | pansprech min B |
     ' pa max kalt | pa max Betrieb | Ausführung | Zeilennummer |   (Spalten wie SD_READ liest)
+    ' Drücke in psi(g) wie in SD_READ_DATEN_ANSI: S_READ rechnet sie in bar um.
     Public Sub S_READ_DATEN()
         Utility_ErrPos = "01:S_READ_DATEN"
         Dim texte(0 To 2237) As String
         For i As Integer = 0 To UBound(texte)
             texte(i) = ""
         Next
-        texte(1) = "D |150|025|001|150|050|002|19.60  |4.13   |9999.00|4.50   |9999.00|9999.00|   |1.00   |1.00   |19.60  |19.60  |       | 1     |"
-        texte(2) = "E |300|025|001|150|050|002|51.10  |4.13   |9999.00|4.50   |9999.00|9999.00|   |1.00   |1.00   |19.60  |19.60  |       | 2     |"
-        texte(3) = "F |300|040|002|150|080|003|51.10  |4.88   |9999.00|4.75   |9999.00|9999.00|   |1.00   |1.00   |19.60  |19.60  |       | 3     |"
+        texte(1) = "D |150|025|001|150|050|002|285.00 |4.13   |9999.00|4.50   |9999.00|9999.00|   |2.90   |7.30   |285.00 |230.00 |       | 1     |"
+        texte(2) = "E |300|025|001|150|050|002|740.00 |4.13   |9999.00|4.50   |9999.00|9999.00|   |2.90   |7.30   |285.00 |230.00 |       | 2     |"
+        texte(3) = "F |300|040|002|150|080|003|740.00 |4.88   |9999.00|4.75   |9999.00|9999.00|   |2.90   |7.30   |285.00 |230.00 |       | 3     |"
         Utility_ErrPos = "02:S_READ_DATEN"
         S_Tabelle = texte
     End Sub

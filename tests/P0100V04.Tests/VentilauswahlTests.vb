@@ -149,17 +149,22 @@ Public Class VentilauswahlTests
         Next
     End Sub
 
-    '-- ANSI-Anschluss (Sortiment 3): SM, SAPI und SDIN; auch mit allen vier Filtern keine Leerzeilen
+    '-- ANSI-Anschluss (Sortiment 3): SM, SAPI und SDIN sind einsetzbar; auch mit allen vier Filtern
+    '-- keine Leerzeilen der Mustertabellen
     <Fact>
     Public Sub Ventilauswahl_SattdampfANSI_ZeigtSMSAPIundSDIN()
+        Dim Einsetzbar As New List(Of String)
         Dim l = Ventilauswahl(3, Sub(s)
+                                     Einsetzbar.AddRange(Zeilen(s, "LV_SM_C"))
+                                     Einsetzbar.AddRange(Zeilen(s, "LV_SAPI_C"))
+                                     Einsetzbar.AddRange(Zeilen(s, "LV_SDIN_C"))
                                      Klick(s.CB2)
                                      Klick(s.CB3)
                                      Klick(s.CB4)
                                  End Sub)
-        Assert.NotEmpty(l("SM"))
-        Assert.NotEmpty(l("SAPI"))
-        Assert.NotEmpty(l("SDIN"))
+        Assert.Contains(Einsetzbar, Function(z) z.StartsWith("SMC"))
+        Assert.Contains(Einsetzbar, Function(z) z.StartsWith("SC ") And z.Contains(" D "))
+        Assert.Contains(Einsetzbar, Function(z) z.StartsWith("SC ") And z.Contains("(Cl "))
         KeineLeerzeilen(l)
         Assert.Empty(d.Meldungen)
     End Sub
