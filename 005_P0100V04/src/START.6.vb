@@ -21,6 +21,7 @@ Partial Public Class START
         If Utility_Result = DialogResult.Yes Then
             Global_WORDVorlageModify = -1
             Call ErgebnisClear("BUTTON8", "")
+            Call ErgebnisseUebernehmen()
             bau.Berechnet = 2
             Call ErgebnisBelegen("BUTTON8", "")
         End If
@@ -45,6 +46,21 @@ Partial Public Class START
             Panel1.Visible = True
         End If
 
+    End Sub
+
+    '------------------------------------------------------------------------------------------------
+    ' Die Werte der Endauslegung (form9_...) bzw. mit Hubbegrenzung die der Hubblockierung (form27_...)
+    ' werden die Ergebnisse des Moduls (Ergebnis_... gleichen Namens), die Ergebnistext, WORD und
+    ' EXCEL lesen.
+    '------------------------------------------------------------------------------------------------
+    Private Sub ErgebnisseUebernehmen()
+        Dim Quelle As String = "form9_"
+        If bau.form2_HubblockAktiviert = True And bau.form1_iHubblock_OK = True Then Quelle = "form27_"
+        Dim b As ValueType = bau                                  ' als ValueType, sonst schriebe SetValue in eine Kopie
+        For Each f As Reflection.FieldInfo In GetType(gurkeV4).GetFields()
+            If f.Name.StartsWith("Ergebnis_") Then f.SetValue(b, GetType(gurkeV4).GetField(Quelle & f.Name.Substring(9)).GetValue(b))
+        Next
+        bau = CType(b, gurkeV4)
     End Sub
 
     '------------------------------------------------------------------------------------------------

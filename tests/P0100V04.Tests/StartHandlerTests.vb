@@ -73,51 +73,27 @@ Public Class StartHandlerTests
         End Using
     End Sub
 
+    '-- ein neues leeres Modul hat keine Datei mehr: die eben gespeicherte lädt wieder (C4.4)
     <Fact>
-    Public Sub ToolStripWORDNEU_SchreibtDasWordDokument()
+    Public Sub ButtonClear_LeertDenDatensatzNachDerRueckfrage_DieDateiLaedtWieder()
         Dim Datei As String = Ordner & "KESSELHAUS." & Utility_DatenDateiEndung
-        '-- Vorlagenordner ohne Punkt im Pfad (WORDVorlage setzt "_SEITE2" vor jeden Punkt)
-        Dim s As String = Format(Utility_DruckSprache, "00")
-        Utility_ProgPfadSystemVorlagen = Ordner.Substring(0, Ordner.Length - 1).Replace(".", "_") & "_VORLAGEN" & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(Utility_ProgPfadSystemVorlagen)
-        Utility_WordVorlage = "P0100V04_S?_A#.DOC"                                             '-- Utility_ProgName ist hier der Test-Runner
-        File.WriteAllText(Utility_ProgPfadSystemVorlagen & "VORLAGE_S" & s & ".DOC", "{{dateiname_1}}#MKennung#{{/dateiname_1}}" & vbCrLf)
-        File.WriteAllText(Utility_ProgPfadSystemVorlagen & "P0100V04_S" & s & "_A03.DOC", "Seite 1" & vbCrLf) '-- 03: Deckblatt der SM-Serie
-        File.WriteAllText(Utility_ProgPfadSystemVorlagen & "P0100V04_S" & s & "_A01_SEITE2.DOC", "Seite 2" & vbCrLf) '-- 01: ohne Formel
         Using f As New START
             f.Show()
             Application.DoEvents()
-            bau.form1_VentilSerieIntern = "SMAPIFF"
-            bau.Berechnet = 2
+            f.Text1_0.Text = "Stadtwerke"
             d.Dateiname = Datei
             f.ToolStripSAVE.PerformClick()
-            f.ToolStripWORDNEU.PerformClick()
-            UTILITYDatenUndWORDDateiENTSperren("")                                             '-- gesperrt wie die Datendatei
-            Dim Text As String = File.ReadAllText(Utility_AktuelleWORDDatendatei)
-            Assert.Equal(Ordner & "KESSELHAUS_" & Utility_DatenDateiEndung & ".DOC", Utility_AktuelleWORDDatendatei)
-            Assert.Contains("Seite 1", Text)
-            Assert.Contains("Seite 2", Text)
-            Assert.Contains("\" & Utility_AktuelleWORDDatendatei & "[", Text)                   '-- Fusszeile: Modulversion\Datei[Datum]
-            Assert.Equal({UDIALOG(0, 44)}, d.Meldungen)
-            f.Close()
-        End Using
-        Directory.Delete(Utility_ProgPfadSystemVorlagen, True)
-    End Sub
-
-    <Fact>
-    Public Sub ButtonClear_LeertDenDatensatzNachDerRueckfrage()
-        bau.form1_Kunde = "Stadtwerke"
-        bau.Berechnet = 2
-        Using f As New START
-            f.Show()
-            Application.DoEvents()
-            Assert.Equal("Stadtwerke", Trim(f.Text1_0.Text))
             f.ButtonClear.PerformClick()
             Assert.Contains(d.Meldungen, Function(m) m.Contains(MDIALOG(1, 26)))
             Assert.Equal("", bau.form1_Kunde)
             Assert.Equal("", Trim(f.Text1_0.Text))
             Assert.Equal(1, bau.Berechnet)
+            Assert.Equal("", Utility_AktuelleDatendatei)
+            d.Meldungen.Clear()
             Utility_MussModulGespeichertWerden = False
+            f.ToolStripLOAD.PerformClick()
+            Assert.True("Stadtwerke" = bau.form1_Kunde, String.Join(" / ", d.Meldungen))
+            Assert.Equal(Datei, Utility_AktuelleDatendatei)
             f.Close()
         End Using
     End Sub

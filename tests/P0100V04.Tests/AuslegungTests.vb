@@ -1,0 +1,190 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+Imports P0100V04
+
+''' <summary>
+''' C4: eine Auslegung von START aus, wie der Benutzer sie eingibt (die Knöpfe von START öffnen die
+''' Dialoge, der Bediener füllt sie und verlässt sie über ihre Werkzeugleiste) bis zu den
+''' Ausgabeeinstellungen (Button8), dann WORD-Dokument und EXCEL-Ergebnisliste aus den
+''' mitgelieferten Vorlagen. Aufbau hinter der Lizenzregel wie P0100V04Tests.
+''' </summary>
+Public Class AuslegungTests
+    Implements IDisposable
+
+    Private ReadOnly Ordner As String
+    Private ReadOnly d As New Dialoge
+    Private ReadOnly b As New Bediener
+
+    Public Sub New()
+        Ordner = Path.Combine(Path.GetTempPath(), "P0100V04.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Ordner)
+        Utility_VBREGProgInit = "P0100V04_TESTS.INI"
+        MyWait = New WAIT
+        Assert.NotEqual(0, UTILITYVorbelegung())
+        Utility_Lokal_Babsy32TempDir = Ordner
+        Utility_TEMPDateiAllInfo = Ordner & "ALLINFO_P0100V04.LOG"
+        Utility_DefaultKomPfadDaten = Ordner
+        Utility_KomPfadDaten = Ordner
+        Utility_AktuelleDatendatei = ""
+        ENDruckstufenDatenbank = Ordner & "P0100V04_ENDS.DAT"
+        '-- Programmordner ist der des Test-Runners: Name, Bilder und Vorlagen des Programms
+        Dim System As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM")) & Path.DirectorySeparatorChar
+        Utility_ProgPfadSystemBilder = System & "BILDER" & Path.DirectorySeparatorChar
+        Utility_ProgPfadSystemVorlagen = System & "VORLAGEN" & Path.DirectorySeparatorChar
+        Utility_ProgName = "P0100V04.EXE" : Utility_WordVorlage = "P0100V04_S?_A#.DOC"
+        '-- Module1.Main ab "05:MAIN"
+        Einheiten.UnitDatenBelegen()
+        ModulUnitDatenBelegen()
+        UnitLesen(2)
+        BauBlank("SOLO")
+        UTILITYBauteilRecordBelegen("MAIN")
+        P0100ENDruckstufenDaten_EN1092_1_2008_09()
+        SM_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
+        SM_PMAX_DATEN()
+        SM_READ_DATEN()
+        S_PMAX_DATEN()
+        S_READ_DATEN()
+        S_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
+        SD_READ_DATEN_DIN()
+        SD_READ_DATEN_ANSI()
+        SD_READ_DATEN_ANSI_ZER()
+        SD_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
+        VSE_READ_DATEN()
+        SEP_READ_DATEN()
+        SEP_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
+        A_KSH_DATEN()
+        A_X_EN4126_DATEN()
+        A_KSC_DATEN()
+        d.Meldungen.Clear()
+
+        '-- Sortiment: ohne Zertifikat, ANSI (erste Zeile); Ventil: das erste der SM-Liste (geschlossene Haube)
+        b.Schritt(Of sdaten7)(Sub(f)
+                                  Bediener.ErsteZeile(f.LV_SM_C)
+                                  Bediener.Knopf(f.ToolBar1, 0)
+                              End Sub)
+        b.Schritt(Of smdaten1)(Sub(f) Bediener.Knopf(f.ToolBar1, 0))
+        b.Schritt(Of smhubblock)(Sub(f)                                                  '-- Hub blockiert auf 1050 kg/h
+                                     f.Check1.Checked = True
+                                     f.Text1_0.Text = "1050"
+                                     f.Button1.PerformClick()
+                                     Bediener.Knopf(f.ToolBar1, 0)
+                                 End Sub)
+        b.Schritt(Of DruckOptionen)(Sub(f) f.ToolStripEXIT_Ja.PerformClick())
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        UTILITYDatenUndWORDDateiENTSperren("")
+        Utility_AktuelleDatendatei = ""
+        Utility_MussModulGespeichertWerden = False
+        b.Dispose()
+        d.Dispose()
+        Try
+            Directory.Delete(Ordner, True)
+        Catch
+        End Try
+    End Sub
+
+    '-- Button2 (Sortiment, Medium), Button3 (Rohrleitung), Button5 (Auslegungsdaten), Button6 (Ventil),
+    '-- Button1 (Endauslegung), Button7 (Hubbegrenzung), Button8 (Ausgabeeinstellungen)
+    Private Sub Auslegen(ByVal f As START, ByVal Medium As Integer, ByVal Rohre As Boolean)
+        b.Schritt(Of sdaten1)(Sub(x)
+                                  x.LV1.Items(0).Selected = True
+                                  x.List3.SelectedIndex = Medium
+                                  Bediener.Knopf(x.ToolBar1, 0)
+                              End Sub)
+        f.Button2.PerformClick()
+        If Rohre Then f.Button3.PerformClick()
+        f.Button5.PerformClick()
+        f.Button6.PerformClick()
+        f.Button1.PerformClick()
+        f.CBHubBlock.Checked = True
+        f.Button7.PerformClick()
+        f.Button8.PerformClick()
+    End Sub
+
+    '-- Sattdampf 10 barg, 1000 kg/h, mit Ein- und Austrittsrohr (Austritt nur Durchmesser: leere
+    '-- Felder zählen 0); zwei gespeicherte Auslegungen stehen in der EXCEL-Liste
+    <Fact>
+    Public Sub Sattdampf_MitRohren_BisZurAusgabe_WordUndExcelListe()
+        b.Schritt(Of zetaeinbauten)(Sub(x)
+                                        x.Check1.Checked = True
+                                        x.Text1_0.Text = "50"
+                                        x.Text1_1.Text = "1"
+                                        x.Text1_7.Text = "100"
+                                        Bediener.Knopf(x.ToolBar1, 0)
+                                    End Sub)
+        b.Schritt(Of sdaten3)(Sub(x)
+                                  x.Text1_0.Text = "10"
+                                  x.Text1_3.Text = "1000"
+                                  Bediener.Knopf(x.ToolBar1, 0)
+                              End Sub)
+        b.Schritt(Of FormExcelAusgang)(Sub(x)
+                                           x.Button4.PerformClick()                              '-- alle ankreuzen
+                                           x.Button1.PerformClick()
+                                           x.ToolStripEXIT.PerformClick()
+                                       End Sub)
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            Auslegen(f, 2, True)
+            Assert.True(bau.form2_ZetaAktiviert = -1 And bau.form1_iZeta_OK = -1, String.Join(" / ", d.Meldungen))
+            Assert.Equal("SMAPIFF", bau.form1_VentilSerieIntern)
+            Assert.Equal(-1, bau.form1_iEndauslegung_OK)
+            Assert.Equal(-1, bau.form1_iHubblock_OK)
+            Assert.Equal(2, bau.Berechnet)
+            Assert.Equal(UDIALOG(0, 19), f.StatusBarPanelBerechnungsstatus.Text)
+            Dim Querschnitt As String = Format(bau.Ergebnis_erf_querschnitt * 1000000.0F, "0.00")
+            Assert.Contains(Format(CSng(Querschnitt) * bau.form1_VentilMenge, "0.00"), f.RTB1.Text) '-- Ergebnistext: alle Ventile
+            Assert.False(MyWaitGlobal.Visible Or MyWait.Visible)
+
+            d.Dateiname = Ordner & "KESSEL1." & Utility_DatenDateiEndung
+            f.ToolStripSAVE.PerformClick()
+            f.ToolStripWORDNEU.PerformClick()
+            UTILITYDatenUndWORDDateiENTSperren("")
+            Assert.Equal(Ordner & "KESSEL1_" & Utility_DatenDateiEndung & ".DOC", Utility_AktuelleWORDDatendatei)
+            Dim Text As String = File.ReadAllText(Utility_AktuelleWORDDatendatei)
+            Assert.Contains(Querschnitt, Text)                                                  '-- Formelblatt
+            Assert.Contains("\" & Utility_AktuelleWORDDatendatei & "[", Text)                   '-- Fusszeile: Modulversion\Datei[Datum]
+            Assert.Contains(UDIALOG(0, 44), d.Meldungen)                                        '-- "erfolgreich angelegt"
+
+            d.Dateiname = Ordner & "KESSEL2." & Utility_DatenDateiEndung
+            f.ToolStripSAVE.PerformClick()
+            f.ToolStripEXCEL.PerformClick()
+            Dim Liste() As String = File.ReadAllLines(Ordner & "P0100V04_ERGEBNISLISTEN.XLS")
+            Assert.Equal(2, Liste.Count(Function(z) z.Contains(Querschnitt & vbTab & "mm²")))
+            f.Close()
+        End Using
+        Assert.Equal({"sdaten1", "zetaeinbauten", "sdaten3", "sdaten7", "smdaten1", "smhubblock", "DruckOptionen", "FormExcelAusgang"}, b.Geoeffnet)
+    End Sub
+
+    '-- Gas: die Mediumdaten (Molmasse, Isentropenexponent, Realgasfaktor) stehen sichtbar im
+    '-- aufgeklappten Kasten, die leeren Festigkeits-Auslegungsdaten sind zugeklappt
+    <Fact>
+    Public Sub Gas_MediumdatenSichtbar_BisZurAusgabe()
+        Dim Sichtbar, Zugeklappt As Boolean
+        b.Schritt(Of sdaten2)(Sub(x)
+                                  Sichtbar = x.Text1_6.Bottom <= x.GroupBox2.Height And x.Text1_9.Bottom <= x.GroupBox2.Height
+                                  Zugeklappt = x.GroupBox3.Height < x.Text1_10.Bottom
+                                  x.Text1_0.Text = "10"
+                                  x.Text1_3.Text = "20"
+                                  x.Text1_4.Text = "1000"
+                                  x.Text1_6.Text = Format(28.96, "0.00")
+                                  x.Text1_8.Text = Format(1.4, "0.000")
+                                  x.Text1_9.Text = "1"
+                                  Bediener.Knopf(x.ToolBar1, 0)
+                              End Sub)
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            Auslegen(f, 0, False)
+            Assert.True(Sichtbar And Zugeklappt)
+            Assert.Equal(-1, bau.form1_iMedium1_OK)
+            Assert.Equal(-1, bau.form1_iEndauslegung_OK)
+            Assert.Equal(2, bau.Berechnet)
+            Assert.Contains(Format(CSng(Format(bau.Ergebnis_erf_querschnitt * 1000000.0F, "0.00")) * bau.form1_VentilMenge, "0.00"), f.RTB1.Text)
+            f.Close()
+        End Using
+        Assert.Equal({"sdaten1", "sdaten2", "sdaten7", "smdaten1", "smhubblock", "DruckOptionen"}, b.Geoeffnet)
+    End Sub
+End Class
