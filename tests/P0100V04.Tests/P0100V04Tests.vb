@@ -167,6 +167,8 @@ Public Class P0100V04Tests
         Assert.Equal(3, ENDSBestimmen("P0100", 4, "1.0619", druck, temp, 1000, klass, "", wert1, wert, wert, wert, Meldung, Code))
         temp = 200
         Assert.Equal(1, ENDSBestimmen("P0100", 4, "1.4408", druck, temp, 1000, klass, "", wert1, wert, wert, wert, Meldung, Code))
+        P0100ENDSDatenfeldVon = 0                                                              '-- wie vor dem Test
+        P0100ENDSDatenfeldBis = 0
     End Sub
 
     <Fact>

@@ -22,6 +22,7 @@ Public Class P0109V04Tests
         Utility_AktuelleDatendatei = ""                                    '-- Argument 1 des Test-Runners
         Einheiten.UnitDatenBelegen()
         ModulUnitDatenBelegen()
+        UnitLesen(2)
         BauBlank("SOLO")
     End Sub
 
@@ -32,31 +33,34 @@ Public Class P0109V04Tests
     Private Shared ReadOnly Programm As String = Path.GetFileName(Application.ExecutablePath).ToUpper
 
     '-- Läuft der Test nicht schon unter dem Namen P0109V04.EXE, startet er sich in einem Test-Runner
-    '-- dieses Namens (eine Kopie des xunit-Runners in einem eigenen Ordner) noch einmal.
+    '-- dieses Namens (eine Kopie des xunit-Runners in einem eigenen Ordner) noch einmal: True, wenn
+    '-- der Test hier endet.
+    Private Shared Function NochmalAlsP0109V04(ByVal Test As String) As Boolean
+        If Programm = "P0109V04.EXE" Then Return False
+        Dim Runner As String = Path.GetFullPath(Environment.GetCommandLineArgs()(0))
+        Dim Ordner As String = Path.Combine(Path.GetTempPath(), "P0109V04.Tests." & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Ordner)
+        For Each Datei As String In Directory.GetFiles(Path.GetDirectoryName(Runner), "xunit.*")
+            File.Copy(Datei, Path.Combine(Ordner, Path.GetFileName(Datei).Replace("xunit.console.exe", "P0109V04.exe")))
+        Next
+        Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(Ordner, "P0109V04.exe") & """ P0109V04.Tests.dll -noshadow -parallel none -method " & GetType(P0109V04Tests).FullName & "." & Test) With {
+            .WorkingDirectory = Path.GetDirectoryName(GetType(P0109V04Tests).Assembly.Location),
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p As Process = Process.Start(Info)
+            Dim Ausgabe As String = p.StandardOutput.ReadToEnd()
+            Assert.True(p.WaitForExit(300000), Ausgabe)
+            Assert.True(p.ExitCode = 0 And Ausgabe.Contains("Total: 1, Errors: 0, Failed: 0"), Ausgabe)
+        End Using
+        Try
+            Directory.Delete(Ordner, True)
+        Catch
+        End Try
+        Return True
+    End Function
+
     <Fact>
     Public Sub Start_AlsP0109V04_SEPModusEndungUndSEPVorgaben()
-        If Programm <> "P0109V04.EXE" Then
-            Dim Runner As String = Path.GetFullPath(Environment.GetCommandLineArgs()(0))
-            Dim Ordner As String = Path.Combine(Path.GetTempPath(), "P0109V04.Tests." & Guid.NewGuid().ToString("N"))
-            Directory.CreateDirectory(Ordner)
-            For Each Datei As String In Directory.GetFiles(Path.GetDirectoryName(Runner), "xunit.*")
-                File.Copy(Datei, Path.Combine(Ordner, Path.GetFileName(Datei).Replace("xunit.console.exe", "P0109V04.exe")))
-            Next
-            Dim Test As String = GetType(P0109V04Tests).FullName & "." & NameOf(Start_AlsP0109V04_SEPModusEndungUndSEPVorgaben)
-            Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(Ordner, "P0109V04.exe") & """ P0109V04.Tests.dll -noshadow -parallel none -method " & Test) With {
-                .WorkingDirectory = Path.GetDirectoryName(GetType(P0109V04Tests).Assembly.Location),
-                .UseShellExecute = False, .RedirectStandardOutput = True}
-            Using p As Process = Process.Start(Info)
-                Dim Ausgabe As String = p.StandardOutput.ReadToEnd()
-                Assert.True(p.WaitForExit(120000), Ausgabe)
-                Assert.True(p.ExitCode = 0 And Ausgabe.Contains("Total: 1, Errors: 0, Failed: 0"), Ausgabe)
-            End Using
-            Try
-                Directory.Delete(Ordner, True)
-            Catch
-            End Try
-            Return
-        End If
+        If NochmalAlsP0109V04(NameOf(Start_AlsP0109V04_SEPModusEndungUndSEPVorgaben)) Then Return
 
         Start()
         Assert.Equal("P0109V04.EXE", Utility_ProgName)
@@ -78,5 +82,85 @@ Public Class P0109V04Tests
         Assert.Equal("P0109V04", Utility_DatenDateiEndung)
         Assert.Equal(1, bau.form1_iSortiment)
         Assert.Equal(1, bau.form2_imedium)
+    End Sub
+    '-- C4: die SEP-Auslegung von START aus wie in P0100V04 (AuslegungTests): Sortiment und Medium wie
+    '-- vorgegeben (Button2), Heissdampf 10 barg, 250 °C, 1000 kg/h (Button5), das erste SEP-Ventil
+    '-- (Button6), Endauslegung (Button1), Ausgabeeinstellungen (Button8); dann das WORD-Dokument und
+    '-- die EXCEL-Liste zweier gespeicherter .P0109V04-Dateien aus den P0100V04-Vorlagen
+    <Fact>
+    Public Sub SEPAuslegung_BisZurAusgabe_WordUndExcelListe()
+        If NochmalAlsP0109V04(NameOf(SEPAuslegung_BisZurAusgabe_WordUndExcelListe)) Then Return
+
+        Dim Ordner As String = Path.Combine(Path.GetTempPath(), "P0109V04.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Ordner)
+        Start()
+        UTILITYBauteilRecordBelegen("MAIN")
+        Utility_Lokal_Babsy32TempDir = Ordner
+        Utility_DefaultKomPfadDaten = Ordner
+        Utility_KomPfadDaten = Ordner
+        ENDruckstufenDatenbank = Ordner & "P0109V04_ENDS.DAT"
+        Dim System As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM")) & Path.DirectorySeparatorChar
+        Utility_ProgPfadSystemBilder = System & "BILDER" & Path.DirectorySeparatorChar
+        Utility_ProgPfadSystemVorlagen = System & "VORLAGEN" & Path.DirectorySeparatorChar
+        P0100ENDruckstufenDaten_EN1092_1_2008_09()
+        SEP_READ_DATEN()
+        SEP_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
+        A_KSH_DATEN()
+        A_X_EN4126_DATEN()
+        A_KSC_DATEN()
+        d.Meldungen.Clear()
+        Using b As New Bediener
+            b.Schritt(Of sdaten1)(Sub(x) Bediener.Knopf(x.ToolBar1, 0))
+            b.Schritt(Of sdaten4)(Sub(x)
+                                      x.Text1_0.Text = "10"
+                                      x.Text1_3.Text = "250"
+                                      x.Text1_4.Text = "1000"
+                                      Bediener.Knopf(x.ToolBar1, 0)
+                                  End Sub)
+            b.Schritt(Of sdaten7)(Sub(x)
+                                      Bediener.ErsteZeile(x.LV_SEP_O)
+                                      Bediener.Knopf(x.ToolBar1, 0)
+                                  End Sub)
+            b.Schritt(Of sepdaten1)(Sub(x) Bediener.Knopf(x.ToolBar1, 0))
+            b.Schritt(Of DruckOptionen)(Sub(x) x.ToolStripEXIT_Ja.PerformClick())
+            b.Schritt(Of FormExcelAusgang)(Sub(x)
+                                               x.Button4.PerformClick()
+                                               x.Button1.PerformClick()
+                                               x.ToolStripEXIT.PerformClick()
+                                           End Sub)
+            Using f As New START
+                f.Show()
+                Application.DoEvents()
+                f.Button2.PerformClick()
+                f.Button5.PerformClick()
+                f.Button6.PerformClick()
+                f.Button1.PerformClick()
+                f.Button8.PerformClick()
+                Assert.Equal("SEP", bau.form1_VentilSerieIntern)
+                Assert.Equal(-1, bau.form1_iEndauslegung_OK)
+                Assert.Equal(2, bau.Berechnet)
+                Dim Querschnitt As String = Format(bau.Ergebnis_erf_querschnitt * 1000000.0F, "0.00")
+                Assert.Contains(Querschnitt, f.RTB1.Text)
+
+                d.Dateiname = Ordner & "SEP1." & Utility_DatenDateiEndung
+                f.ToolStripSAVE.PerformClick()
+                f.ToolStripWORDNEU.PerformClick()
+                UTILITYDatenUndWORDDateiENTSperren("")
+                Assert.True(Ordner & "SEP1_P0109V04.DOC" = Utility_AktuelleWORDDatendatei, String.Join(" / ", d.Meldungen))
+                Assert.Contains(Querschnitt, File.ReadAllText(Utility_AktuelleWORDDatendatei))
+
+                d.Dateiname = Ordner & "SEP2." & Utility_DatenDateiEndung
+                f.ToolStripSAVE.PerformClick()
+                f.ToolStripEXCEL.PerformClick()
+                Dim Liste() As String = File.ReadAllLines(Ordner & "P0100V04_ERGEBNISLISTEN.XLS")
+                Assert.Equal(2, Liste.Count(Function(z) z.Contains(Querschnitt & vbTab & "mm²")))
+                Utility_MussModulGespeichertWerden = False
+                f.Close()
+            End Using
+            Assert.Equal({"sdaten1", "sdaten4", "sdaten7", "sepdaten1", "DruckOptionen", "FormExcelAusgang"}, b.Geoeffnet)
+        End Using
+        UTILITYDatenUndWORDDateiENTSperren("")
+        Utility_AktuelleDatendatei = ""
+        Directory.Delete(Ordner, True)
     End Sub
 End Class
