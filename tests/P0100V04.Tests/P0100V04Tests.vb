@@ -35,7 +35,7 @@ Public Class P0100V04Tests
     End Sub
 
     '-- Module1.Main ab "05:MAIN" bis vor Application.Run
-    Private Shared Sub MainHinterDerLizenzregel()
+    Friend Shared Sub MainHinterDerLizenzregel()
         Einheiten.UnitDatenBelegen()
         ModulUnitDatenBelegen()
         UnitLesen(2)

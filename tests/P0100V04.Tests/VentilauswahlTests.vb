@@ -34,28 +34,7 @@ Public Class VentilauswahlTests
         P0100ENDSDatenfeldVon = 0
         P0100ENDSDatenfeldBis = 0
         '-- Module1.Main ab "05:MAIN" bis vor Application.Run
-        Einheiten.UnitDatenBelegen()
-        ModulUnitDatenBelegen()
-        UnitLesen(2)
-        BauBlank("SOLO")
-        UTILITYBauteilRecordBelegen("MAIN")
-        P0100ENDruckstufenDaten_EN1092_1_2008_09()
-        SM_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
-        SM_PMAX_DATEN()
-        SM_READ_DATEN()
-        S_PMAX_DATEN()
-        S_READ_DATEN()
-        S_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
-        SD_READ_DATEN_DIN()
-        SD_READ_DATEN_ANSI()
-        SD_READ_DATEN_ANSI_ZER()
-        SD_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
-        VSE_READ_DATEN()
-        SEP_READ_DATEN()
-        SEP_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
-        A_KSH_DATEN()
-        A_X_EN4126_DATEN()
-        A_KSC_DATEN()
+        P0100V04Tests.MainHinterDerLizenzregel()
         d.Meldungen.Clear()
     End Sub
 
