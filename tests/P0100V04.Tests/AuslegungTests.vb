@@ -137,6 +137,38 @@ Public Class AuslegungTests
         Assert.Equal({"sdaten1", "zetaeinbauten", "sdaten3", "sdaten7", "smdaten1", "smhubblock", "DruckOptionen", "FormExcelAusgang"}, b.Geoeffnet)
     End Sub
 
+    '-- DIN-Ventil: Endauslegung und Hubbegrenzung; die leeren Felder des Hubbegrenzungsdialogs bleiben leer
+    <Fact>
+    Public Sub SDIN_MitHubbegrenzung_BisZurAusgabe()
+        b.Schritt(Of sdaten3)(Sub(x)
+                                  x.Text1_0.Text = "10"
+                                  x.Text1_3.Text = "1000"
+                                  Bediener.Knopf(x.ToolBar1, 0)
+                              End Sub)
+        b.Schritt(Of sdaten7)(Sub(x)
+                                  Bediener.ErsteZeile(x.LV_SDIN_C)
+                                  Bediener.Knopf(x.ToolBar1, 0)
+                              End Sub)
+        b.Schritt(Of sdindaten1)(Sub(x) Bediener.Knopf(x.ToolBar1, 0))
+        b.Schritt(Of sdinhubblock)(Sub(x)
+                                       x.Check1.Checked = True
+                                       If x.Text1_2.Text <> "" Then x.DialogResult = DialogResult.Cancel : Exit Sub   '-- kein Wert zeigt ein leeres Feld
+                                       x.Text1_0.Text = "1050"
+                                       x.Button1.PerformClick()
+                                       Bediener.Knopf(x.ToolBar1, 0)
+                                   End Sub)
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            Auslegen(f, 2, False)
+            Assert.Equal("SDIN", bau.form1_VentilSerieIntern)
+            Assert.Equal(-1, bau.form1_iHubblock_OK)
+            Assert.Equal(2, bau.Berechnet)
+            f.Close()
+        End Using
+        Assert.Equal({"sdaten1", "sdaten3", "sdaten7", "sdindaten1", "sdinhubblock", "DruckOptionen"}, b.Geoeffnet)
+    End Sub
+
     '-- Gas: die Mediumdaten (Molmasse, Isentropenexponent, Realgasfaktor) stehen sichtbar im
     '-- aufgeklappten Kasten, die leeren Festigkeits-Auslegungsdaten sind zugeklappt
     <Fact>
