@@ -17,17 +17,7 @@ Public Class AuslegungTests
     Private ReadOnly b As New Bediener
 
     Public Sub New()
-        Ordner = Path.Combine(Path.GetTempPath(), "P0100V04.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(Ordner)
-        Utility_VBREGProgInit = "P0100V04_TESTS.INI"
-        MyWait = New WAIT
-        Assert.NotEqual(0, UTILITYVorbelegung())
-        Utility_Lokal_Babsy32TempDir = Ordner
-        Utility_TEMPDateiAllInfo = Ordner & "ALLINFO_P0100V04.LOG"
-        Utility_DefaultKomPfadDaten = Ordner
-        Utility_KomPfadDaten = Ordner
-        Utility_AktuelleDatendatei = ""
-        ENDruckstufenDatenbank = Ordner & "P0100V04_ENDS.DAT"
+        Ordner = P0100V04Tests.Vorbelegung()
         '-- Programmordner ist der des Test-Runners: Name, Bilder und Vorlagen des Programms
         Dim System As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM")) & Path.DirectorySeparatorChar
         Utility_ProgPfadSystemBilder = System & "BILDER" & Path.DirectorySeparatorChar

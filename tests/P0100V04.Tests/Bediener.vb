@@ -46,10 +46,15 @@ Public Class Bediener
         GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(t, {New ToolBarButtonClickEventArgs(t.Buttons(i))})
     End Sub
 
+    '-- ein Steuerelement anklicken (Click-Ereignis)
+    Public Shared Sub Klick(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     '-- erste Zeile einer Liste anklicken
     Public Shared Sub ErsteZeile(ByVal l As ListView)
         l.Items(0).Selected = True
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l, {EventArgs.Empty})
+        Klick(l)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -16,33 +16,8 @@ Public Class FormHandlerTests
     Private ReadOnly d As New Dialoge
 
     Public Sub New()
-        Ordner = Path.Combine(Path.GetTempPath(), "P0100V04.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(Ordner)
-        Utility_VBREGProgInit = "P0100V04_TESTS.INI"
-        MyWait = New WAIT
-        If MyWaitGlobal.IsDisposed Then MyWaitGlobal = New WAIT
-        Assert.NotEqual(0, UTILITYVorbelegung())
-        Utility_Lokal_Babsy32TempDir = Ordner
-        Utility_TEMPDateiAllInfo = Ordner & "ALLINFO_P0100V04.LOG"
-        Utility_DefaultKomPfadDaten = Ordner
-        Utility_KomPfadDaten = Ordner
-        Utility_AktuelleDatendatei = ""
-        ENDruckstufenDatenbank = Ordner & "P0100V04_ENDS.DAT"
-        '-- Module1.Main ab "05:MAIN" (Einheiten, Datensatz, Tabellen der Serien)
-        Einheiten.UnitDatenBelegen()
-        ModulUnitDatenBelegen()
-        UnitLesen(2)
-        BauBlank("SOLO")
-        UTILITYBauteilRecordBelegen("MAIN")
-        SM_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
-        SM_PMAX_DATEN()
-        SM_READ_DATEN()
-        VSE_READ_DATEN()
-        SEP_READ_DATEN()
-        SEP_ANSI_PressureTemperatureRatingsForMaterials_DATEN()
-        A_KSH_DATEN()
-        A_X_EN4126_DATEN()
-        A_KSC_DATEN()
+        Ordner = P0100V04Tests.Vorbelegung()
+        P0100V04Tests.MainHinterDerLizenzregel()
         '-- START_Load: Texte der Serien
         SMMakeDatenbelegen(Utility_Sprache)
         VSEMakeDatenbelegen(Utility_Sprache)

@@ -15,11 +15,20 @@ Public Class P0100V04Tests
     Private ReadOnly d As New Dialoge
 
     Public Sub New()
-        Ordner = Path.Combine(Path.GetTempPath(), "P0100V04.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Ordner = Vorbelegung()
+        MainHinterDerLizenzregel()
+        '-- die Meldungen der Vorbelegung gelten der Kommandozeile und dem Ordner des Test-Runners
+        d.Meldungen.Clear()
+    End Sub
+
+    '-- Module1.Main bis zur Lizenzregel (UTILITYVorbelegung), Temp- und Datenordner in einem neuen Testordner
+    Friend Shared Function Vorbelegung() As String
+        Dim Ordner As String = Path.Combine(Path.GetTempPath(), "P0100V04.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
         Directory.CreateDirectory(Ordner)
         '-- eigene VBREG-Anwendung, damit die Tests die Einstellungen der Suite nicht ändern
         Utility_VBREGProgInit = "P0100V04_TESTS.INI"
         MyWait = New WAIT
+        If MyWaitGlobal.IsDisposed Then MyWaitGlobal = New WAIT
         Assert.NotEqual(0, UTILITYVorbelegung())
         Utility_Lokal_Babsy32TempDir = Ordner
         Utility_TEMPDateiAllInfo = Ordner & "ALLINFO_P0100V04.LOG"
@@ -27,12 +36,14 @@ Public Class P0100V04Tests
         Utility_KomPfadDaten = Ordner
         '-- die Kommandozeile ist die des Test-Runners (Argument 1 = die Test-DLL), keine Datendatei
         Utility_AktuelleDatendatei = ""
+        Utility_MussModulGespeichertWerden = False
         '-- der Name wird beim ersten Zugriff auf das Modul gebildet (im Programm nach der Vorbelegung)
         ENDruckstufenDatenbank = Ordner & "P0100V04_ENDS.DAT"
-        MainHinterDerLizenzregel()
-        '-- die Meldungen der Vorbelegung gelten der Kommandozeile und dem Ordner des Test-Runners
-        d.Meldungen.Clear()
-    End Sub
+        '-- Suchbereich der Druckstufendatei wie beim Programmstart (Tabellen_ENDruckstufen_1_0619 lässt ihn gesetzt)
+        P0100ENDSDatenfeldVon = 0
+        P0100ENDSDatenfeldBis = 0
+        Return Ordner
+    End Function
 
     '-- Module1.Main ab "05:MAIN" bis vor Application.Run
     Friend Shared Sub MainHinterDerLizenzregel()

@@ -14,25 +14,8 @@ Public Class StartHandlerTests
     Private ReadOnly d As New Dialoge
 
     Public Sub New()
-        Ordner = Path.Combine(Path.GetTempPath(), "P0100V04.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(Ordner)
-        Utility_VBREGProgInit = "P0100V04_TESTS.INI"
-        MyWait = New WAIT
-        Assert.NotEqual(0, UTILITYVorbelegung())
-        Utility_Lokal_Babsy32TempDir = Ordner
-        Utility_TEMPDateiAllInfo = Ordner & "ALLINFO_P0100V04.LOG"
-        Utility_DefaultKomPfadDaten = Ordner
-        Utility_KomPfadDaten = Ordner
-        Utility_AktuelleDatendatei = ""
-        Utility_MussModulGespeichertWerden = False
-        ENDruckstufenDatenbank = Ordner & "P0100V04_ENDS.DAT"
-        '-- Module1.Main ab "05:MAIN": was START und die Spezialventil-Form brauchen
-        Einheiten.UnitDatenBelegen()
-        ModulUnitDatenBelegen()
-        UnitLesen(2)
-        BauBlank("SOLO")
-        UTILITYBauteilRecordBelegen("MAIN")
-        SM_READ_DATEN()
+        Ordner = P0100V04Tests.Vorbelegung()
+        P0100V04Tests.MainHinterDerLizenzregel()
         d.Meldungen.Clear()
     End Sub
 

@@ -1,6 +1,4 @@
-Imports System.ComponentModel
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 Imports P0100V04
@@ -15,61 +13,22 @@ Public Class VentilauswahlTests
 
     Private ReadOnly Ordner As String
     Private ReadOnly d As New Dialoge
+    Private ReadOnly b As New Bediener
 
     Public Sub New()
-        Ordner = Path.Combine(Path.GetTempPath(), "P0100V04.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(Ordner)
-        Utility_VBREGProgInit = "P0100V04_TESTS.INI"
-        MyWait = New WAIT
-        If MyWaitGlobal.IsDisposed Then MyWaitGlobal = New WAIT
-        Assert.NotEqual(0, UTILITYVorbelegung())
-        Utility_Lokal_Babsy32TempDir = Ordner
-        Utility_TEMPDateiAllInfo = Ordner & "ALLINFO_P0100V04.LOG"
-        Utility_DefaultKomPfadDaten = Ordner
-        Utility_KomPfadDaten = Ordner
-        Utility_AktuelleDatendatei = ""
-        Utility_MussModulGespeichertWerden = False
-        ENDruckstufenDatenbank = Ordner & "P0100V04_ENDS.DAT"
-        '-- Suchbereich der Druckstufendatei wie beim Programmstart (P0100V04Tests.Tabellen_ENDruckstufen_1_0619 lässt ihn gesetzt)
-        P0100ENDSDatenfeldVon = 0
-        P0100ENDSDatenfeldBis = 0
+        Ordner = P0100V04Tests.Vorbelegung()
         '-- Module1.Main ab "05:MAIN" bis vor Application.Run
         P0100V04Tests.MainHinterDerLizenzregel()
         d.Meldungen.Clear()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        b.Dispose()
         d.Dispose()
         Try
             Directory.Delete(Ordner, True)
         Catch
         End Try
-    End Sub
-
-    '-- handelt in der Form T, sobald das Programm sie (modal) geöffnet hat
-    Private Shared Sub Wenn(Of T As Form)(ByVal Tun As Action(Of T))
-        Dim Uhr As New Timer With {.Interval = 100}
-        AddHandler Uhr.Tick, Sub()
-                                 For Each f As T In Application.OpenForms.OfType(Of T)().ToList()
-                                     Uhr.Dispose()
-                                     Tun(f)
-                                 Next
-                             End Sub
-        Uhr.Start()
-    End Sub
-
-    Private Shared Sub Knopf(ByVal f As Form, ByVal Nr As Integer)
-        Dim t As ToolBar = CType(f.Controls.Find("ToolBar1", True)(0), ToolBar)
-        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(t, {New ToolBarButtonClickEventArgs(t.Buttons(Nr))})
-    End Sub
-
-    Private Shared Sub Klick(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
-    Private Shared Sub Eingeben(ByVal c As Control, ByVal Wert As String)
-        c.Text = Wert
-        GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New CancelEventArgs})
     End Sub
 
     '-- Zeilen einer Liste der Ventilauswahl (Ventil), leer für eine Serie ohne Seite
@@ -86,34 +45,32 @@ Public Class VentilauswahlTests
         Using f As New START
             f.Show()
             Application.DoEvents()
-            Wenn(Of sdaten1)(Sub(s)
-                                 Dim lv As ListView = CType(s.Controls.Find("LV1", True)(0), ListView)
-                                 Dim Zeile As ListViewItem = lv.Items.Cast(Of ListViewItem).First(Function(x) Val(x.SubItems(3).Text) = Sortiment)
-                                 Zeile.Focused = True
-                                 Zeile.Selected = True
-                                 Dim l3 As ListBox = CType(s.Controls.Find("List3", True)(0), ListBox)
-                                 l3.SelectedIndex = l3.Items.Cast(Of Object).ToList().FindIndex(Function(x) Val(Mid(x.ToString, 51)) = 2)
-                                 Knopf(s, 0)
-                             End Sub)
+            b.Schritt(Of sdaten1)(Sub(s)
+                                      Dim Zeile As ListViewItem = s.LV1.Items.Cast(Of ListViewItem).First(Function(x) Val(x.SubItems(3).Text) = Sortiment)
+                                      Zeile.Focused = True
+                                      Zeile.Selected = True
+                                      s.List3.SelectedIndex = s.List3.Items.Cast(Of Object).ToList().FindIndex(Function(x) Val(Mid(x.ToString, 51)) = 2)
+                                      Bediener.Knopf(s.ToolBar1, 0)
+                                  End Sub)
+            b.Schritt(Of sdaten3)(Sub(s)
+                                      s.Text1_0.Text = "10"
+                                      s.Text1_3.Text = "1000"
+                                      Bediener.Knopf(s.ToolBar1, 0)
+                                  End Sub)
+            b.Schritt(Of sdaten7)(Sub(s)
+                                      If Tun IsNot Nothing Then Tun(s)
+                                      For Each n As String In {"SM", "SAPI", "SDIN"}
+                                          Listen(n) = New List(Of String)
+                                          For Each h As String In {"_O", "_C", "_B"}
+                                              Listen(n).AddRange(Zeilen(s, "LV_" & n & h))
+                                          Next
+                                      Next
+                                      Bediener.Knopf(s.ToolBar1, 0)
+                                  End Sub)
             f.Button2.PerformClick()
             Assert.Equal(Sortiment, bau.form1_iSortiment)
-            Wenn(Of sdaten3)(Sub(s)
-                                 Eingeben(s.Text1_0, "10")
-                                 Eingeben(s.Text1_3, "1000")
-                                 Knopf(s, 0)
-                             End Sub)
             f.Button5.PerformClick()
             Assert.Equal(-1, bau.form1_iMedium2_OK)
-            Wenn(Of sdaten7)(Sub(s)
-                                 If Tun IsNot Nothing Then Tun(s)
-                                 For Each n As String In {"SM", "SAPI", "SDIN"}
-                                     Listen(n) = New List(Of String)
-                                     For Each h As String In {"_O", "_C", "_B"}
-                                         Listen(n).AddRange(Zeilen(s, "LV_" & n & h))
-                                     Next
-                                 Next
-                                 Knopf(s, 0)
-                             End Sub)
             f.Button6.PerformClick()
             Utility_MussModulGespeichertWerden = False
             f.Close()
@@ -137,9 +94,9 @@ Public Class VentilauswahlTests
                                      Einsetzbar.AddRange(Zeilen(s, "LV_SM_C"))
                                      Einsetzbar.AddRange(Zeilen(s, "LV_SAPI_C"))
                                      Einsetzbar.AddRange(Zeilen(s, "LV_SDIN_C"))
-                                     Klick(s.CB2)
-                                     Klick(s.CB3)
-                                     Klick(s.CB4)
+                                     Bediener.Klick(s.CB2)
+                                     Bediener.Klick(s.CB3)
+                                     Bediener.Klick(s.CB4)
                                  End Sub)
         Assert.Contains(Einsetzbar, Function(z) z.StartsWith("SMC"))
         Assert.Contains(Einsetzbar, Function(z) z.StartsWith("SC ") And z.Contains(" D "))
@@ -159,7 +116,7 @@ Public Class VentilauswahlTests
                                      Einsetzbar("SM") = Zeilen(s, "LV_SM_C")
                                      Einsetzbar("SDIN") = Zeilen(s, "LV_SDIN_O")
                                      Dim Uhr = Stopwatch.StartNew()
-                                     Klick(s.CB4)
+                                     Bediener.Klick(s.CB4)
                                      Dauer = Uhr.ElapsedMilliseconds
                                  End Sub)
         Assert.NotEmpty(Einsetzbar("SM"))

@@ -84,8 +84,8 @@ Public Class P0109V04Tests
         Assert.Equal(1, bau.form2_imedium)
     End Sub
     '-- C4: die SEP-Auslegung von START aus wie in P0100V04 (AuslegungTests): Sortiment und Medium wie
-    '-- vorgegeben (Button2), Heissdampf 10 barg, 250 °C, 1000 kg/h (Button5), das erste SEP-Ventil
-    '-- (Button6), Endauslegung (Button1), Ausgabeeinstellungen (Button8); dann das WORD-Dokument und
+    '-- vorgegeben (Button2), Heissdampf 10 barg, 250 °C, 1000 kg/h (Button5), das letzte Ventil der
+    '-- allein gezeigten SEP-Seite (Button6), Endauslegung (Button1), Ausgabeeinstellungen (Button8); dann das WORD-Dokument und
     '-- die EXCEL-Liste zweier gespeicherter .P0109V04-Dateien aus den P0100V04-Vorlagen
     <Fact>
     Public Sub SEPAuslegung_BisZurAusgabe_WordUndExcelListe()
@@ -117,11 +117,19 @@ Public Class P0109V04Tests
                                       x.Text1_4.Text = "1000"
                                       Bediener.Knopf(x.ToolBar1, 0)
                                   End Sub)
+            Dim Seite As Boolean, Gewaehlt As String = "", Sitz As String = ""
             b.Schritt(Of sdaten7)(Sub(x)
-                                      Bediener.ErsteZeile(x.LV_SEP_O)
+                                      '-- nur die SEP-Seite, sichtbar; ein anderes als das vorgeschlagene Ventil
+                                      Seite = x.TabControl1.TabPages.Count = 1 And x.TabControl1.SelectedTab Is x.SEP_TP And x.SEP_TP.Visible
+                                      x.LV_SEP_O.Items(x.LV_SEP_O.Items.Count - 1).Selected = True
+                                      Bediener.Klick(x.LV_SEP_O)
+                                      Gewaehlt = x.LabelVentilSKB.Text
                                       Bediener.Knopf(x.ToolBar1, 0)
                                   End Sub)
-            b.Schritt(Of sepdaten1)(Sub(x) Bediener.Knopf(x.ToolBar1, 0))
+            b.Schritt(Of sepdaten1)(Sub(x)
+                                        Sitz = x.LabelSKB.Text
+                                        Bediener.Knopf(x.ToolBar1, 0)
+                                    End Sub)
             b.Schritt(Of DruckOptionen)(Sub(x) x.ToolStripEXIT_Ja.PerformClick())
             b.Schritt(Of FormExcelAusgang)(Sub(x)
                                                x.Button4.PerformClick()
@@ -137,6 +145,9 @@ Public Class P0109V04Tests
                 f.Button1.PerformClick()
                 f.Button8.PerformClick()
                 Assert.Equal("SEP", bau.form1_VentilSerieIntern)
+                Assert.True(Seite)
+                Assert.NotEqual("", Gewaehlt)
+                Assert.Equal(Gewaehlt, Sitz)
                 Assert.Equal(-1, bau.form1_iEndauslegung_OK)
                 Assert.Equal(2, bau.Berechnet)
                 Dim Querschnitt As String = Format(bau.Ergebnis_erf_querschnitt * 1000000.0F, "0.00")
