@@ -27,6 +27,12 @@ Public Class AuslegungTests
         P0100V04Tests.MainHinterDerLizenzregel()
         d.Meldungen.Clear()
 
+        '-- Sattdampf 10 barg, 1000 kg/h
+        b.Schritt(Of sdaten3)(Sub(x)
+                                  x.Text1_0.Text = "10"
+                                  x.Text1_3.Text = "1000"
+                                  Bediener.Knopf(x.ToolBar1, 0)
+                              End Sub)
         '-- Sortiment: ohne Zertifikat, ANSI (erste Zeile); Ventil: das erste der SM-Liste (geschlossene Haube)
         b.Schritt(Of sdaten7)(Sub(f)
                                   Bediener.ErsteZeile(f.LV_SM_C)
@@ -83,11 +89,6 @@ Public Class AuslegungTests
                                         x.Text1_7.Text = "100"
                                         Bediener.Knopf(x.ToolBar1, 0)
                                     End Sub)
-        b.Schritt(Of sdaten3)(Sub(x)
-                                  x.Text1_0.Text = "10"
-                                  x.Text1_3.Text = "1000"
-                                  Bediener.Knopf(x.ToolBar1, 0)
-                              End Sub)
         b.Schritt(Of FormExcelAusgang)(Sub(x)
                                            x.Button4.PerformClick()                              '-- alle ankreuzen
                                            x.Button1.PerformClick()
@@ -130,11 +131,6 @@ Public Class AuslegungTests
     '-- DIN-Ventil: Endauslegung und Hubbegrenzung; die leeren Felder des Hubbegrenzungsdialogs bleiben leer
     <Fact>
     Public Sub SDIN_MitHubbegrenzung_BisZurAusgabe()
-        b.Schritt(Of sdaten3)(Sub(x)
-                                  x.Text1_0.Text = "10"
-                                  x.Text1_3.Text = "1000"
-                                  Bediener.Knopf(x.ToolBar1, 0)
-                              End Sub)
         b.Schritt(Of sdaten7)(Sub(x)
                                   Bediener.ErsteZeile(x.LV_SDIN_C)
                                   Bediener.Knopf(x.ToolBar1, 0)
