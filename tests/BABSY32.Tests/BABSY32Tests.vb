@@ -29,13 +29,14 @@ Public Class BABSY32Tests
     End Function
 
     ''' <summary>Ein Deckblatt-Satz, wie CSHEETV01 ihn mit FilePut speichert.</summary>
-    Private Shared Sub Deckblatt(ByVal Datei As String, ByVal Bezeichnung As String)
+    Friend Shared Sub Deckblatt(ByVal Datei As String, ByVal Bezeichnung As String, Optional ByVal Kunde As String = "")
         Dim Satz As New gurkeCSHEET
         Satz.Initialize()
         Satz.ProgName = "CSHEETV01.EXE"
         Satz.DatenDateiEndung = "CSHEETV01"
         Satz.Berechnet = 1
         Satz.ModulBezeichnung = Bezeichnung
+        Satz.form1_kunde = Kunde
         Dim fn As Integer = FreeFile()
         FileOpen(fn, Datei, OpenMode.Binary)
         FilePut(fn, Satz)

@@ -35,20 +35,6 @@ Public Class PfadeTests
         c.GetType().GetMethod(Methode, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
-    '-- ein Deckblatt, wie CSHEETV01 es speichert
-    Private Shared Sub Deckblatt(ByVal Datei As String, ByVal Kunde As String)
-        Dim Satz As New gurkeCSHEET
-        Satz.Initialize()
-        Satz.ProgName = "CSHEETV01.EXE"
-        Satz.DatenDateiEndung = "CSHEETV01"
-        Satz.Berechnet = 1
-        Satz.form1_kunde = Kunde
-        Dim fn As Integer = FreeFile()
-        FileOpen(fn, Datei, OpenMode.Binary)
-        FilePut(fn, Satz)
-        FileClose(fn)
-    End Sub
-
     '-- wie Sub Main bis START; der Datenordner Name (mit einem Deckblatt) liegt im Datenordner des Programms.
     '-- Ist der Ordnerbaum gefüllt, zeigt "Aktualisieren" (ContextMenu3) alle Datenordner.
     Private Function Gestartet() As START
@@ -58,7 +44,7 @@ Public Class PfadeTests
         UTILITYModulErlaubt(9999, 0, "BABSY32", LizenzNummer, Abgelaufen)
         Ordner = Utility_DefaultKomPfadDaten & Name & "\"
         Directory.CreateDirectory(Ordner)
-        Deckblatt(Ordner & "A.CSHEETV01", "Kunde Beta")
+        BABSY32Tests.Deckblatt(Ordner & "A.CSHEETV01", "", "Kunde Beta")
         Dim f As New START
         f.Show()
         f.TabControlBABSY.SelectedTab = f.TabPageVorhandeneDaten
@@ -113,8 +99,8 @@ Public Class PfadeTests
     Public Sub Deckblattsuche_findetBetaInZweiDeckblaettern()
         Using d As New Dialoge, f As START = Gestartet()
             Directory.CreateDirectory(Ordner & "Teil")
-            Deckblatt(Ordner & "Teil\B.CSHEETV01", "Kunde Beta GmbH")
-            Deckblatt(Ordner & "C.CSHEETV01", "Kunde Alpha")
+            BABSY32Tests.Deckblatt(Ordner & "Teil\B.CSHEETV01", "", "Kunde Beta GmbH")
+            BABSY32Tests.Deckblatt(Ordner & "C.CSHEETV01", "", "Kunde Alpha")
             Rufe(f, "ContextMenu3_Aktualisieren_Click", Nothing, EventArgs.Empty)
             f.TabControlBABSY.SelectedTab = f.TabPageSuchen
             f.RB1_0.Checked = True
