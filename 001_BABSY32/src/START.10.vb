@@ -165,10 +165,10 @@ Partial Public Class START
                     DeckblattLB.SelectedIndex = pp
                     deckblatt = DeckblattLB.SelectedItem.ToString
                     index_von_deckblatt = deckblatt
-                    ' The directory part keeps its trailing separator ("\" or, under Mono, "/"), so
-                    ' "C:\DATEN\A\X.CSHEET" gives "C:\DATEN\A\".
+                    ' The directory part ends in the code's own separator "\" (under Mono the file
+                    ' name follows a "/"), so "C:\DATEN\A\X.CSHEET" gives "C:\DATEN\A\".
                     trennerposition_index_datei = index_von_deckblatt.LastIndexOfAny({"\"c, "/"c})           '28.05.16
-                    pfad = Trim(index_von_deckblatt.Substring(0, trennerposition_index_datei + 1))            '28.05.16
+                    pfad = Trim(index_von_deckblatt.Substring(0, trennerposition_index_datei)) & "\"            '28.05.16
 
                     ' Every field is reset for each cover sheet. When
                     ' VorhandeneDatenDeckblatt_Erweitert returns False, the row is searched with

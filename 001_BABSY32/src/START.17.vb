@@ -241,7 +241,7 @@ Partial Public Class START
             Next
             Zeile.SubItems.Add(Position).Tag = "POS"
             LVReport.Items.Add(Zeile)
-            If Kopf.Berechnet <> 0 And Bild <= 7 Then LVReport1.Items.Add(CType(Zeile.Clone, ListViewItem))
+            If Kopf.Berechnet <> 0 And Bild <= 7 Then LVReport1.Items.Add(New ListViewItem(Zeile.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text).ToArray(), Bild))
         Next
 
         Utility_ErrPos = "04:VorhandeneDaten"

@@ -176,7 +176,7 @@ Partial Public Class START
             AddHandler Eintrag.Click, AddressOf LVReport1_DoubleClick
             Eintrag.Enabled = Liste.SelectedItems(0).SubItems(9).Text <> ""
             If Liste Is LVReport Then
-                AddHandler Menue.MenuItems.Add(MDIALOG(1, 86)).Click, AddressOf ContextMenu1_Geprueft_Click
+                If UTILITYErlaubteFunktionen("BABSY32_FORM1", "REPORTPRUEFEN") Then AddHandler Menue.MenuItems.Add(MDIALOG(1, 86)).Click, AddressOf ContextMenu1_Geprueft_Click
                 AddHandler Menue.MenuItems.Add(MDIALOG(1, 43)).Click, AddressOf ContextMenu1_Umbenennen_Click
                 Menue.MenuItems.Add("-")
             End If

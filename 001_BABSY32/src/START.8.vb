@@ -468,7 +468,7 @@ Line99:
         fbd.Description = UDIALOG(1, 34)        ' " Bitte wählen Sie das Default-Datenverzeichnis aus ..."
         fbd.ShowNewFolderButton = True
         ' The dialog opens at the current default root.
-        fbd.SelectedPath = Utility_DefaultKomPfadDaten
+        fbd.SelectedPath = Utility_DefaultKomPfadDaten.Replace("\"c, IO.Path.DirectorySeparatorChar)
 
         Utility_ErrPos = "02:ContextMenu3_DefOrdner_Click"
         xPfad = ""

@@ -16,6 +16,7 @@ Public Class HandlerTests
         Directory.CreateDirectory(Ordner)
         Utility_VBREGProgInit = "BABSY32_TESTS.INI"
         Utility_Sprache = 1
+        Utility_UserDarfPruefen = False                                    '-- ohne Lizenzdaten kein Prüfrecht
         DiaText.Dialogbelegen()
     End Sub
 
@@ -178,7 +179,7 @@ Public Class HandlerTests
             AddHandler f.LVReport.ContextMenu.Popup, Sub() Gezeigt += 1
             Maus(f.LVReport, "OnMouseDown", 1, MouseButtons.Right)
             Assert.Equal("C.TMODULV01", f.LVReport.SelectedItems(0).Text)
-            Assert.Equal({MDIALOG(1, 24), MDIALOG(1, 25) & "(aus)", MDIALOG(1, 86), MDIALOG(1, 43), "-", MDIALOG(1, 166)}, Eintraege(f.LVReport.ContextMenu))
+            Assert.Equal({MDIALOG(1, 24), MDIALOG(1, 25) & "(aus)", MDIALOG(1, 43), "-", MDIALOG(1, 166)}, Eintraege(f.LVReport.ContextMenu))
             Maus(f.LVReport, "OnMouseDown", 0, MouseButtons.Right)
             Assert.Equal(MDIALOG(1, 25), Eintraege(f.LVReport.ContextMenu)(1))   '-- A hat ein Worddokument
             Maus(f.LVReport, "OnMouseUp", 0, MouseButtons.Right)
@@ -186,6 +187,18 @@ Public Class HandlerTests
             f.TabControlBABSY.SelectedTab = f.TabPageWordDokumente
             Maus(f.LVReport1, "OnMouseDown", 0, MouseButtons.Right)
             Assert.Equal({MDIALOG(1, 25) & "(aus)"}, Eintraege(f.LVReport1.ContextMenu))   '-- C.TMODULV01 ohne Worddokument
+        End Using
+    End Sub
+
+    '-- D4.3: jede Zeile der WORD-Dokumente zeigt ihre eigenen Angaben (das Deckblatt A steht nur in der
+    '-- Liste der Datendateien, C.TMODULV01 dort in der zweiten Zeile)
+    <Fact>
+    Public Sub WordDokumente_jedeZeileZeigtIhreAngaben()
+        Using d As New Dialoge, f As START = Gestartet()
+            f.TabControlBABSY.SelectedTab = f.TabPageWordDokumente
+            Dim Zeile As ListViewItem = f.LVReport1.Items.Cast(Of ListViewItem).Single()
+            Assert.Equal("C.TMODULV01", Zeile.Text)
+            Assert.Equal(Zeile.Bounds.Top, Zeile.SubItems(2).Bounds.Top)
         End Using
     End Sub
 
@@ -211,7 +224,7 @@ Public Class HandlerTests
         File.WriteAllText(Ordner & "A_CSHEETV01.DOC", "Deckblatt")
         Using d As New Dialoge, f As START = Gestartet()
             Maus(f.LVReport, "OnMouseDown", 0, MouseButtons.Right)
-            f.LVReport.ContextMenu.MenuItems(3).PerformClick()
+            f.LVReport.ContextMenu.MenuItems(2).PerformClick()
             Assert.True(f.LVReport.LabelEdit)
             f.LVReport.GetType().GetMethod("OnAfterLabelEdit", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.LVReport, {New LabelEditEventArgs(0, "Pumpe")})
             Assert.True(File.Exists(Ordner & "Pumpe.CSHEETV01") And File.Exists(Ordner & "Pumpe_CSHEETV01.DOC"))
@@ -279,8 +292,9 @@ Public Class HandlerTests
         End Using
     End Sub
 
-    '-- C6.2: "Als geprüft kennzeichnen" zeigt die PDF-Optionen zur Kopie des Worddokuments; mit "In PDF-Report
-    '-- übernehmen" werden Prüfer und Datum in die Kopie geschrieben und sie wird gedruckt (PDF-Report)
+    '-- C6.2, D4.4: "Als geprüft kennzeichnen" gibt es nur mit dem Recht REPORTPRUEFEN; es zeigt die PDF-Optionen
+    '-- zur Kopie des Worddokuments; mit "In PDF-Report übernehmen" werden Prüfer und Datum in die Kopie
+    '-- geschrieben und sie wird gedruckt (PDF-Report)
     <Fact>
     Public Sub AlsGeprueftKennzeichnen_schreibtPrueferUndDatumUndDrucktDenReport()
         Dim Name As String = "G" & Guid.NewGuid().ToString("N").Substring(0, 8)
@@ -301,6 +315,11 @@ Public Class HandlerTests
                                                      End Sub),
                   f As START = Gestartet(Daten)
                 Maus(f.LVReport, "OnMouseDown", 0, MouseButtons.Right)
+                Assert.DoesNotContain(MDIALOG(1, 86), Eintraege(f.LVReport.ContextMenu))
+                '-- hinter der Regel: das Prüfrecht, wie UTILITYModulErlaubt es aus "[PRUEFEN]=1" der Lizenzdaten setzt
+                Utility_UserDarfPruefen = True
+                Maus(f.LVReport, "OnMouseDown", 0, MouseButtons.Right)
+                Assert.Equal(MDIALOG(1, 86), Eintraege(f.LVReport.ContextMenu)(2))
                 f.LVReport.ContextMenu.MenuItems(2).PerformClick()
                 Assert.Equal(1, p.Gesehen)
             End Using

@@ -85,12 +85,25 @@ Public Class PfadeTests
         End Using
     End Sub
 
+    '-- D4.1: das Deckblatt aus der Suche öffnen (wechselt in seinen Ordner), dann diesen Ordner löschen:
+    '-- der Datenordner des Programms ist wieder der aktuelle (Anzeige, LastDir, Dateiliste)
     <Fact>
-    Public Sub Datenordner_loeschen()
+    Public Sub Datenordner_ausDerSucheGeoeffnetLoeschen_dieWurzelIstWiederAktuell()
+        Dim LastDir As String = ""
         Using d As New Dialoge, f As START = Gestartet()
+            f.TabControlBABSY.SelectedTab = f.TabPageSuchen
+            f.RB1_0.Checked = True
+            f.Text1_0.Text = "Beta"
+            f.Button2.PerformClick()
+            f.LVReport2.Items(0).Selected = True
+            Ausloesen(f.LVReport2, "OnDoubleClick", EventArgs.Empty)
+            Assert.Equal({"A.CSHEETV01"}, f.LVReport.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
             Knoten(f)
             Rufe(f, "ContextMenu3_Loeschen_Click", Nothing, EventArgs.Empty)
             Assert.False(Directory.Exists(Ordner))
+            UTILITYLeseVBREG("", UTILITY_VBREG_BABSY32_Init, UTILITY_VBREG_LastDir, "", LastDir)
+            Assert.Equal({Utility_DefaultKomPfadDaten, Utility_DefaultKomPfadDaten, Utility_DefaultKomPfadDaten}, {Utility_KomPfadDaten, f.InfoLabel3.Text, LastDir})
+            Assert.DoesNotContain("A.CSHEETV01", f.LVReport.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
         End Using
     End Sub
 
