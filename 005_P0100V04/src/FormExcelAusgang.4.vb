@@ -328,7 +328,7 @@ Partial Public Class FormExcelAusgang
             For Each csvdateiname In files
 
                 '###############################################################################################
-                Dateiname = csvdateiname.ToUpper
+                Dateiname = UTILITYPfadUCase(csvdateiname)
                 '###############################################################################################
 
                 '###############################################################################################
@@ -344,9 +344,9 @@ Partial Public Class FormExcelAusgang
                 '###############################################################################################
                 'Nur Dateinamen mit strSuchbegriff übernehmen
                 '###############################################################################################
-                If Dateiname.IndexOf(strSuchbegriff) >= 0 Then
+                If Dateiname.ToUpper.IndexOf(strSuchbegriff) >= 0 Then
                     ' InfoLB1 was set to sorted before filling. Files are therefore processed and
-                    ' listed in ascending order of their upper-case path, not in the order
+                    ' listed in ascending order of their path, not in the order
                     ' GetFiles returns them.
                     InfoLB1.Items.Add(Dateiname)
                 End If

@@ -51,10 +51,26 @@ Partial Public Class START
     End Sub
 
     Private Sub ToolStripEXCEL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripEXCEL.Click
+        Dim fn As Integer
+        Dim Merker As String = Utility_Lokal_Babsy32TempDir & "Temp_" & Utility_DatenDateiEndung & "_EXCEL.BAU"
         Auslesen("")
+        ' Die Liste liest jede Datei in bau und leert ihn danach: den offenen Datensatz wie
+        ' BauteilBufferAendern in eine Datei schreiben, nach der Liste zurückholen und zeigen
+        fn = FreeFile()
+        FileOpen(fn, Merker, OpenMode.Binary)
+        FilePut(fn, bau)
+        FileClose(fn)
         Dim f As New FormExcelAusgang
         Utility_Result = f.ShowDialog()
         f.Dispose()
+        fn = FreeFile()
+        FileOpen(fn, Merker, OpenMode.Binary)
+        FileGet(fn, bau)
+        FileClose(fn)
+        NichtAusfuehren = True
+        If FormMitWertenBelegen("DatenLaden") = True Then
+        End If
+        NichtAusfuehren = False
     End Sub
 
     Private Sub ToolStripOPTIONEN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripOPTIONEN.Click
@@ -98,6 +114,8 @@ Partial Public Class START
         Utility_AktuelleWORDDatendatei = ""
         StatusBarPanelDateinamen.Text = ""
         Call ErgebnisClear("BUTTONCLEAR", "")
+        ' ErgebnisBelegen hakt CBHubBlock nur an: das leere Modul hat keine Hubbegrenzung
+        CBHubBlock.Checked = False
         NichtAusfuehren = True
         If FormMitWertenBelegen("LOAD") = True Then
         End If

@@ -62,7 +62,7 @@ Public Class AuslegungTests
 
     '-- Button2 (Sortiment, Medium), Button3 (Rohrleitung), Button5 (Auslegungsdaten), Button6 (Ventil),
     '-- Button1 (Endauslegung), Button7 (Hubbegrenzung), Button8 (Ausgabeeinstellungen)
-    Private Sub Auslegen(ByVal f As START, ByVal Medium As Integer, ByVal Rohre As Boolean)
+    Private Sub Auslegen(ByVal f As START, ByVal Medium As Integer, ByVal Rohre As Boolean, Optional ByVal Hub As Boolean = True)
         b.Schritt(Of sdaten1)(Sub(x)
                                   x.LV1.Items(0).Selected = True
                                   x.List3.SelectedIndex = Medium
@@ -73,15 +73,28 @@ Public Class AuslegungTests
         f.Button5.PerformClick()
         f.Button6.PerformClick()
         f.Button1.PerformClick()
-        f.CBHubBlock.Checked = True
-        f.Button7.PerformClick()
+        If Hub Then
+            f.CBHubBlock.Checked = True
+            f.Button7.PerformClick()
+        End If
         f.Button8.PerformClick()
     End Sub
 
+    '-- Gas 10 barg, 20 °C, 1000 kg/h mit Molmasse, Isentropenexponent und Realgasfaktor (sdaten2)
+    Friend Shared Sub Gas(ByVal x As sdaten2)
+        x.Text1_0.Text = "10"
+        x.Text1_3.Text = "20"
+        x.Text1_4.Text = "1000"
+        x.Text1_6.Text = Format(28.96, "0.00")
+        x.Text1_8.Text = Format(1.4, "0.000")
+        x.Text1_9.Text = "1"
+        Bediener.Knopf(x.ToolBar1, 0)
+    End Sub
+
     '-- Sattdampf 10 barg, 1000 kg/h, mit Ein- und Austrittsrohr (Austritt nur Durchmesser: leere
-    '-- Felder zählen 0); zwei gespeicherte Auslegungen stehen in der EXCEL-Liste
+    '-- Felder zählen 0)
     <Fact>
-    Public Sub Sattdampf_MitRohren_BisZurAusgabe_WordUndExcelListe()
+    Public Sub Sattdampf_MitRohren_BisZurAusgabe_Word()
         b.Schritt(Of zetaeinbauten)(Sub(x)
                                         x.Check1.Checked = True
                                         x.Text1_0.Text = "50"
@@ -89,11 +102,6 @@ Public Class AuslegungTests
                                         x.Text1_7.Text = "100"
                                         Bediener.Knopf(x.ToolBar1, 0)
                                     End Sub)
-        b.Schritt(Of FormExcelAusgang)(Sub(x)
-                                           x.Button4.PerformClick()                              '-- alle ankreuzen
-                                           x.Button1.PerformClick()
-                                           x.ToolStripEXIT.PerformClick()
-                                       End Sub)
         Using f As New START
             f.Show()
             Application.DoEvents()
@@ -117,15 +125,72 @@ Public Class AuslegungTests
             Assert.Contains(Querschnitt, Text)                                                  '-- Formelblatt
             Assert.Contains("\" & Utility_AktuelleWORDDatendatei & "[", Text)                   '-- Fusszeile: Modulversion\Datei[Datum]
             Assert.Contains(UDIALOG(0, 44), d.Meldungen)                                        '-- "erfolgreich angelegt"
-
-            d.Dateiname = Ordner & "KESSEL2." & Utility_DatenDateiEndung
-            f.ToolStripSAVE.PerformClick()
-            f.ToolStripEXCEL.PerformClick()
-            Dim Liste() As String = File.ReadAllLines(Ordner & "P0100V04_ERGEBNISLISTEN.XLS")
-            Assert.Equal(2, Liste.Count(Function(z) z.Contains(Querschnitt & vbTab & "mm²")))
             f.Close()
         End Using
-        Assert.Equal({"sdaten1", "zetaeinbauten", "sdaten3", "sdaten7", "smdaten1", "smhubblock", "DruckOptionen", "FormExcelAusgang"}, b.Geoeffnet)
+        Assert.Equal({"sdaten1", "zetaeinbauten", "sdaten3", "sdaten7", "smdaten1", "smhubblock", "DruckOptionen"}, b.Geoeffnet)
+    End Sub
+
+    '-- D1.1/D1.2: die EXCEL-Liste eines Ordners mit einer Sattdampf-SDIN- und einer Gas-SAPI-Auslegung
+    '-- (über ihre Knöpfe: alle ankreuzen, erstellen) nennt beide Ventile; die offene Gas-Auslegung ist
+    '-- danach unverändert und berechnet
+    <Fact>
+    Public Sub ExcelListe_DampfSDINundGasSAPI_BeideVentile_OffeneAuslegungBleibt()
+        Dim Ventile As New List(Of String)
+        b.Schritt(Of sdaten2)(AddressOf Gas)
+        b.Schritt(Of sdaten7)(Sub(x)
+                                  Bediener.ErsteZeile(If(Ventile.Count = 0, x.LV_SDIN_C, x.LV_SAPI_C))
+                                  Bediener.Knopf(x.ToolBar1, 0)
+                              End Sub)
+        b.Schritt(Of sdindaten1)(Sub(x) Bediener.Knopf(x.ToolBar1, 0))
+        b.Schritt(Of sdaten8)(Sub(x) Bediener.Knopf(x.ToolBar1, 0))
+        b.Schritt(Of FormExcelAusgang)(Sub(x)
+                                           x.Button4.PerformClick()                              '-- alle ankreuzen
+                                           x.Button1.PerformClick()
+                                           x.ToolStripEXIT.PerformClick()
+                                       End Sub)
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            For Each Medium As Integer In {2, 0}                                                '-- Sattdampf, Gas
+                Auslegen(f, Medium, False, False)
+                Ventile.Add(bau.form1_VentilBezEndauslegung)
+                d.Dateiname = Ordner & "VENTIL" & Medium & "." & Utility_DatenDateiEndung
+                f.ToolStripSAVE.PerformClick()
+            Next
+            '-- das Modul hält seine Datei gesperrt, die Liste liest sie nicht: unter einem dritten Namen weiter
+            d.Dateiname = Ordner & "OFFEN." & Utility_DatenDateiEndung
+            f.ToolStripSAVE.PerformClick()
+            Dim Ergebnis As String = f.RTB1.Text
+            f.ToolStripEXCEL.PerformClick()
+            Dim Liste As String = File.ReadAllText(Ordner & "P0100V04_ERGEBNISLISTEN.XLS")
+            Assert.True(Ventile.All(Function(v) Liste.Contains(v)), String.Join(" / ", Ventile) & vbLf & Liste)
+            Assert.Equal(Ventile(1), bau.form1_VentilBezEndauslegung)
+            Assert.Equal(2, bau.Berechnet)
+            Assert.Equal(UDIALOG(0, 19), f.StatusBarPanelBerechnungsstatus.Text)
+            Assert.Equal(Ergebnis, f.RTB1.Text)
+            f.Close()
+        End Using
+        Assert.Equal({"sdaten1", "sdaten3", "sdaten7", "sdindaten1", "DruckOptionen", "sdaten1", "sdaten2", "sdaten7", "sdaten8", "DruckOptionen", "FormExcelAusgang"}, b.Geoeffnet)
+    End Sub
+
+    '-- D1.4: nach ButtonClear geht eine neue Auslegung aus der Endauslegung vorwärts zu den
+    '-- Ausgabeeinstellungen, nicht zur Hubbegrenzung der vorigen
+    <Fact>
+    Public Sub ButtonClear_NeueAuslegungGehtOhneHubbegrenzungVorwaerts()
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            Auslegen(f, 2, False)
+            f.ButtonClear.PerformClick()
+            b.Schritt(Of smdaten1)(Sub(x) Bediener.Knopf(x.ToolBar1, 2))                      '-- vorwärts
+            f.Button2.PerformClick()
+            f.Button5.PerformClick()
+            f.Button6.PerformClick()
+            f.Button1.PerformClick()
+            Utility_MussModulGespeichertWerden = False
+            f.Close()
+        End Using
+        Assert.Equal({"sdaten1", "sdaten3", "sdaten7", "smdaten1", "smhubblock", "DruckOptionen", "sdaten1", "sdaten3", "sdaten7", "smdaten1", "DruckOptionen"}, b.Geoeffnet)
     End Sub
 
     '-- DIN-Ventil: Endauslegung und Hubbegrenzung; die leeren Felder des Hubbegrenzungsdialogs bleiben leer
@@ -163,13 +228,7 @@ Public Class AuslegungTests
         b.Schritt(Of sdaten2)(Sub(x)
                                   Sichtbar = x.Text1_6.Bottom <= x.GroupBox2.Height And x.Text1_9.Bottom <= x.GroupBox2.Height
                                   Zugeklappt = x.GroupBox3.Height < x.Text1_10.Bottom
-                                  x.Text1_0.Text = "10"
-                                  x.Text1_3.Text = "20"
-                                  x.Text1_4.Text = "1000"
-                                  x.Text1_6.Text = Format(28.96, "0.00")
-                                  x.Text1_8.Text = Format(1.4, "0.000")
-                                  x.Text1_9.Text = "1"
-                                  Bediener.Knopf(x.ToolBar1, 0)
+                                  Gas(x)
                               End Sub)
         Using f As New START
             f.Show()
