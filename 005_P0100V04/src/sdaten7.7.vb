@@ -818,6 +818,8 @@ Partial Public Class sdaten7
                 ' dann Tabseite aus der Auswahl nehmen
                 '************************************************************
                 TCSAPI.TabPages.Remove(SAPI_HAUBE_TP1)
+                ' Unter Mono bleibt die nun gewählte Seite nach dem Entfernen verborgen (wie SEP_TP, sdaten7.4).
+                TCSAPI.SelectedTab.Show()
 
             End If
 
@@ -1386,6 +1388,7 @@ Partial Public Class sdaten7
                 ' dann Tabseite aus der Auswahl nehmen
                 '************************************************************
                 TCSDIN.TabPages.Remove(SDIN_HAUBE_TP1)
+                TCSDIN.SelectedTab.Show()
 
             End If
 
@@ -2004,6 +2007,7 @@ Partial Public Class sdaten7
                 ' dann Tabseite aus der Auswahl nehmen
                 '************************************************************
                 TCVSE.TabPages.Remove(VSE_HAUBE_TP1)
+                TCVSE.SelectedTab?.Show()
 
             End If
 
@@ -2126,6 +2130,7 @@ Partial Public Class sdaten7
                 ' dann Tabseite aus der Auswahl nehmen
                 '************************************************************
                 TCVSE.TabPages.Remove(VSE_HAUBE_TP2)
+                TCVSE.SelectedTab?.Show()
 
             End If
 
@@ -2249,6 +2254,7 @@ Partial Public Class sdaten7
                 ' dann Tabseite aus der Auswahl nehmen
                 '************************************************************
                 TCVSE.TabPages.Remove(VSE_HAUBE_TP3)
+                TCVSE.SelectedTab?.Show()
 
             End If
 
@@ -2373,6 +2379,7 @@ Partial Public Class sdaten7
                 ' dann Tabseite aus der Auswahl nehmen
                 '************************************************************
                 TCVSE.TabPages.Remove(VSE_HAUBE_TP4)
+                TCVSE.SelectedTab?.Show()
 
             End If
 
@@ -2492,6 +2499,7 @@ Partial Public Class sdaten7
                 ' dann Tabseite aus der Auswahl nehmen
                 '************************************************************
                 TCVSE.TabPages.Remove(VSE_HAUBE_TP5)
+                TCVSE.SelectedTab?.Show()
 
             End If
 

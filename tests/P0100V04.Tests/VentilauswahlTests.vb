@@ -38,9 +38,9 @@ Public Class VentilauswahlTests
         Return lv.Items.Cast(Of ListViewItem).Select(Function(x) x.Text).ToList()
     End Function
 
-    '-- Sattdampf 10 barg, 1000 kg/h im Sortiment: sdaten1 (Sortiment, Medium), sdaten3 (Daten),
-    '-- sdaten7 (Ventilauswahl, dort Tun); gibt die Zeilen der Listen je Serie (SM, SAPI, SDIN)
-    Private Function Ventilauswahl(ByVal Sortiment As Integer, Optional ByVal Tun As Action(Of sdaten7) = Nothing) As Dictionary(Of String, List(Of String))
+    '-- Sattdampf 10 barg, 1000 kg/h (oder Gas, Medium 1) im Sortiment: sdaten1 (Sortiment, Medium), sdaten3
+    '-- (sdaten2) (Daten), sdaten7 (Ventilauswahl, dort Tun); gibt die Zeilen der Listen je Serie (SM, SAPI, SDIN)
+    Private Function Ventilauswahl(ByVal Sortiment As Integer, Optional ByVal Tun As Action(Of sdaten7) = Nothing, Optional ByVal Medium As Integer = 2) As Dictionary(Of String, List(Of String))
         Dim Listen As New Dictionary(Of String, List(Of String))
         Using f As New START
             f.Show()
@@ -49,7 +49,7 @@ Public Class VentilauswahlTests
                                       Dim Zeile As ListViewItem = s.LV1.Items.Cast(Of ListViewItem).First(Function(x) Val(x.SubItems(3).Text) = Sortiment)
                                       Zeile.Focused = True
                                       Zeile.Selected = True
-                                      s.List3.SelectedIndex = s.List3.Items.Cast(Of Object).ToList().FindIndex(Function(x) Val(Mid(x.ToString, 51)) = 2)
+                                      s.List3.SelectedIndex = s.List3.Items.Cast(Of Object).ToList().FindIndex(Function(x) Val(Mid(x.ToString, 51)) = Medium)
                                       Bediener.Knopf(s.ToolBar1, 0)
                                   End Sub)
             b.Schritt(Of sdaten3)(Sub(s)
@@ -57,6 +57,7 @@ Public Class VentilauswahlTests
                                       s.Text1_3.Text = "1000"
                                       Bediener.Knopf(s.ToolBar1, 0)
                                   End Sub)
+            b.Schritt(Of sdaten2)(AddressOf AuslegungTests.Gas)
             b.Schritt(Of sdaten7)(Sub(s)
                                       If Tun IsNot Nothing Then Tun(s)
                                       For Each n As String In {"SM", "SAPI", "SDIN"}
@@ -70,7 +71,7 @@ Public Class VentilauswahlTests
             f.Button2.PerformClick()
             Assert.Equal(Sortiment, bau.form1_iSortiment)
             f.Button5.PerformClick()
-            Assert.Equal(-1, bau.form1_iMedium2_OK)
+            Assert.Equal(-1, If(Medium = 1, bau.form1_iMedium1_OK, bau.form1_iMedium2_OK))
             f.Button6.PerformClick()
             Utility_MussModulGespeichertWerden = False
             f.Close()
@@ -103,6 +104,20 @@ Public Class VentilauswahlTests
         Assert.Contains(Einsetzbar, Function(z) z.StartsWith("SC ") And z.Contains("(Cl "))
         KeineLeerzeilen(l)
         Assert.Empty(d.Meldungen)
+    End Sub
+
+    '-- D1.3: Gas (ANSI): SAPI und SDIN haben keine Ventile mit offener Haube ("O"), ihre Unterseite
+    '-- wird entfernt; die dann gewählte zeigt ihre Ventile, sobald ihre Serie gewählt ist
+    <Fact>
+    Public Sub Ventilauswahl_Gas_GewaehlteUnterseiteZeigtIhreVentile()
+        Dim Seiten As New List(Of String)
+        Ventilauswahl(3, Sub(s)
+                             For Each Seite In {(s.SAPI_TP, s.TCSAPI), (s.SDIN_TP, s.TCSDIN)}
+                                 s.TabControl1.SelectedTab = Seite.Item1
+                                 Seiten.Add(Seite.Item2.SelectedTab.Name & " " & Seite.Item2.SelectedTab.Visible & " " & (CType(Seite.Item2.SelectedTab.Controls(0), ListView).Items.Count > 0))
+                             Next
+                         End Sub, 1)
+        Assert.Equal({"SAPI_HAUBE_TP2 True True", "SDIN_HAUBE_TP2 True True"}, Seiten)
     End Sub
 
     '-- DIN-Anschluss (Sortiment 9): ohne Auslegungsdaten für Festigkeit (leere Felder) sind SM und SDIN
