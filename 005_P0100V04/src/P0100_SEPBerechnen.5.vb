@@ -721,6 +721,11 @@ Partial Module P0100_SEPBerechnen
         ' array with the same content. Readers of SEP_Tabelle find an empty string at index 0 and
         ' rows 1 to 687 in the layout described above the literal.
         SEP_Tabelle = SEPTabDaten
+        ' Vorgaben einer neuen Endauslegung (sepdaten1): Pneumatik mit 60 % vom Ansprechdruck (Globals.vb,
+        ' EndAus_PneumatikDruckProzent), Fail-Safe-Status der Standardeintrag (Code " ", sep_FailSafeStatus(0));
+        ' Sitz, Kappe, Flansch, Pneumatik und Druckluft nennt der Code nicht: sie bleiben leer.
+        sep_def_PneumatikProzent = 60
+        sep_def_FailSafeStatus = " "
     End Sub
 
 

@@ -432,7 +432,7 @@ Partial Public Class sepdaten1
 
     '----------------------------------------------------------------------------------------------
     ' Pneumatik bestimmen: Anheben um EndAus_PneumatikDruckProzent über den Ansprechdruck braucht die
-    ' Zusatzkraft DiffDruck * Querschnitt (form9_vorh_querschnitt, mm²); die Druckluftversorgung
+    ' Zusatzkraft DiffDruck * Querschnitt (form9_vorh_querschnitt in m², hier in mm²); die Druckluftversorgung
     ' bringt sie auf der Membran mit DK auf: DK = Wurzel(4 * DiffDruck * Querschnitt / (Pi * pLuft)).
     ' Gewählt wird der erste Antrieb der Liste mit DK >= dem berechneten (WieBerechnet = 1); gibt es
     ' keinen, der größte der Liste mit Meldung MDIALOG(33, 106) (WieBerechnet = 2).
@@ -456,7 +456,7 @@ Partial Public Class sepdaten1
             UNITRcode = UnitUmrechnen(bau.EndAus_PneumatikDruck, 1, 1, bau.form2_u_pansprech, pLuft)
             pDiff = CSng(pAnsprech * bau.EndAus_PneumatikDruckProzent / 100)
             If pLuft > 0 And bau.form9_vorh_querschnitt <> 3.0E+33F Then
-                dkBerechnet = CSng(Math.Sqrt(4 * pDiff * bau.form9_vorh_querschnitt / (Math.PI * pLuft)))
+                dkBerechnet = CSng(Math.Sqrt(4 * pDiff * bau.form9_vorh_querschnitt * 1000000.0F / (Math.PI * pLuft)))
             End If
         End If
 

@@ -83,14 +83,8 @@ Public Class P0109V04Tests
         Assert.Equal(1, bau.form1_iSortiment)
         Assert.Equal(1, bau.form2_imedium)
     End Sub
-    '-- C4: die SEP-Auslegung von START aus wie in P0100V04 (AuslegungTests): Sortiment und Medium wie
-    '-- vorgegeben (Button2), Heissdampf 10 barg, 250 °C, 1000 kg/h (Button5), das letzte Ventil der
-    '-- allein gezeigten SEP-Seite (Button6), Endauslegung (Button1), Ausgabeeinstellungen (Button8); dann das WORD-Dokument und
-    '-- die EXCEL-Liste zweier gespeicherter .P0109V04-Dateien aus den P0100V04-Vorlagen
-    <Fact>
-    Public Sub SEPAuslegung_BisZurAusgabe_WordUndExcelListe()
-        If NochmalAlsP0109V04(NameOf(SEPAuslegung_BisZurAusgabe_WordUndExcelListe)) Then Return
-
+    '-- Module1.Main hinter der Lizenzregel in einem neuen Test-, Temp- und Datenordner (gibt ihn zurück)
+    Private Function SEPStart() As String
         Dim Ordner As String = Path.Combine(Path.GetTempPath(), "P0109V04.Tests." & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
         Directory.CreateDirectory(Ordner)
         Start()
@@ -109,14 +103,74 @@ Public Class P0109V04Tests
         A_X_EN4126_DATEN()
         A_KSC_DATEN()
         d.Meldungen.Clear()
+        Return Ordner
+    End Function
+
+    '-- Sortiment und Medium wie vorgegeben (sdaten1), Heissdampf mit Ansprechdruck (barg) und Temperatur (°C), 1000 kg/h (sdaten4)
+    Private Shared Sub Heissdampf(ByVal b As Bediener, ByVal Druck As String, ByVal Temperatur As String)
+        b.Schritt(Of sdaten1)(Sub(x) Bediener.Knopf(x.ToolBar1, 0))
+        b.Schritt(Of sdaten4)(Sub(x)
+                                  x.Text1_0.Text = Druck
+                                  x.Text1_3.Text = Temperatur
+                                  x.Text1_4.Text = "1000"
+                                  Bediener.Knopf(x.ToolBar1, 0)
+                              End Sub)
+    End Sub
+
+    '-- D1.5/D1.6: eine neue SEP-Endauslegung beginnt mit den Vorgaben, die der Code nennt (60 % vom
+    '-- Ansprechdruck, Fail-Safe-Status Standard, Druckluft leer); mit 6 barg Druckluft wählt sie die
+    '-- Pneumatik, deren Kolben-Ø (mm) die Zusatzkraft auf den Querschnitt des Ventils verlangt
+    <Fact>
+    Public Sub SEPEndauslegung_Vorgaben_Mit6barg_PneumatikNachKolbendurchmesser()
+        If NochmalAlsP0109V04(NameOf(SEPEndauslegung_Vorgaben_Mit6barg_PneumatikNachKolbendurchmesser)) Then Return
+
+        Dim Ordner As String = SEPStart()
+        Dim Vorgabe As String = ""
         Using b As New Bediener
-            b.Schritt(Of sdaten1)(Sub(x) Bediener.Knopf(x.ToolBar1, 0))
-            b.Schritt(Of sdaten4)(Sub(x)
-                                      x.Text1_0.Text = "10"
-                                      x.Text1_3.Text = "250"
-                                      x.Text1_4.Text = "1000"
+            Heissdampf(b, "10", "250")
+            b.Schritt(Of sdaten7)(Sub(x)
+                                      x.LV_SEP_O.Items(x.LV_SEP_O.Items.Count - 1).Selected = True
+                                      Bediener.Klick(x.LV_SEP_O)
                                       Bediener.Knopf(x.ToolBar1, 0)
                                   End Sub)
+            b.Schritt(Of sepdaten1)(Sub(x)
+                                        Vorgabe = x.Text3_0.Text & "|" & x.Text3_1.Text & "|" & x.List1_3.SelectedIndex
+                                        x.Text3_0.Text = "6"
+                                        Bediener.Knopf(x.ToolBar1, 0)
+                                    End Sub)
+            Using f As New START
+                f.Show()
+                Application.DoEvents()
+                f.Button2.PerformClick()
+                f.Button5.PerformClick()
+                f.Button6.PerformClick()
+                f.Button1.PerformClick()
+                Assert.Equal(Format(0, "0.00") & "|" & Format(60, "0.00") & "|0", Vorgabe)                '-- Druckluft leer, 60 %, Standard
+                '-- 60 % von 10 barg = 6 barg Druckluft: der Kolben-Ø ist der Sitz-Ø des Ventils (L, 2206 mm² = Ø 53 mm)
+                Assert.Equal(2206.18F, bau.form9_vorh_querschnitt * 1000000.0F, 0)
+                Assert.Equal(53.0F, bau.EndAus_Pneumatik_DKBerechnet_mm, 1)
+                Assert.Equal("A160.2.42", bau.EndAus_Pneumatik)                                         '-- der kleinste mit Ø >= 53 mm
+                Assert.Equal(1, bau.EndAus_Pneumatik_WieBerechnet)
+                Utility_MussModulGespeichertWerden = False
+                f.Close()
+            End Using
+            Assert.Equal({"sdaten1", "sdaten4", "sdaten7", "sepdaten1"}, b.Geoeffnet)
+        End Using
+        UTILITYDatenUndWORDDateiENTSperren("")
+        Directory.Delete(Ordner, True)
+    End Sub
+
+    '-- C4: die SEP-Auslegung von START aus wie in P0100V04 (AuslegungTests): Sortiment und Medium wie
+    '-- vorgegeben (Button2), Heissdampf 10 barg, 250 °C, 1000 kg/h (Button5), das letzte Ventil der
+    '-- allein gezeigten SEP-Seite (Button6), Endauslegung (Button1), Ausgabeeinstellungen (Button8); dann das WORD-Dokument und
+    '-- die EXCEL-Liste zweier gespeicherter .P0109V04-Dateien aus den P0100V04-Vorlagen
+    <Fact>
+    Public Sub SEPAuslegung_BisZurAusgabe_WordUndExcelListe()
+        If NochmalAlsP0109V04(NameOf(SEPAuslegung_BisZurAusgabe_WordUndExcelListe)) Then Return
+
+        Dim Ordner As String = SEPStart()
+        Using b As New Bediener
+            Heissdampf(b, "10", "250")
             Dim Seite As Boolean, Gewaehlt As String = "", Sitz As String = ""
             b.Schritt(Of sdaten7)(Sub(x)
                                       '-- nur die SEP-Seite, sichtbar; ein anderes als das vorgeschlagene Ventil
@@ -161,6 +215,8 @@ Public Class P0109V04Tests
                 Assert.Contains(Querschnitt, File.ReadAllText(Utility_AktuelleWORDDatendatei))
 
                 d.Dateiname = Ordner & "SEP2." & Utility_DatenDateiEndung
+                f.ToolStripSAVE.PerformClick()
+                d.Dateiname = Ordner & "SEP3." & Utility_DatenDateiEndung                           '-- die offene Datei hält das Modul gesperrt
                 f.ToolStripSAVE.PerformClick()
                 f.ToolStripEXCEL.PerformClick()
                 Dim Liste() As String = File.ReadAllLines(Ordner & "P0100V04_ERGEBNISLISTEN.XLS")
