@@ -77,6 +77,23 @@ Public Class UpdateTests
         Assert.Equal("", Rest)
     End Sub
 
+    '-- D1.7: ein Modul, das BABSY32 mit seiner Datendatei startet, schreibt seine Kommandozeile als
+    '-- Parameter (UTILITYUpdate); UPDATE.EXE kopiert das neue Modul und startet NeuStart damit: das
+    '-- Argument kommt an, wie es war (NeuStart ist hier echo, das zeigt, was ankommt)
+    <Fact>
+    Public Sub Neustart_GibtDieDatendateiUnveraendertWeiter()
+        Dim Parameter As String = Path.Combine(Ordner, "KOMDATEN") & "\deckB.CSHEETV01 BABSY32 1"
+        SchreibeVBREG("", "UPDATE", "ProgNeu", Modul("NEU", GetType(FactAttribute)))
+        SchreibeVBREG("", "UPDATE", "ProgAlt", Modul("ALT", GetType(Abstractions.ITest)))
+        SchreibeVBREG("", "UPDATE", "NeuStart", "/bin/echo")
+        SchreibeVBREG("", "UPDATE", "Parameter", Parameter)
+        SchreibeVBREG("", "UPDATE", "LogDatei", Utility_LogDatei)
+        Dim Programm As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/UPDATE.EXE"))
+        Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & Programm & """ UPDATE|UPDATE_TESTS.INI") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Assert.Equal(Parameter, p.StandardOutput.ReadToEnd().Trim())
+        End Using
+    End Sub
+
     '-- C1.8: die Module suchen diese Programme und DLLs unter großgeschriebenem Namen im Programmordner bin/
     <Fact>
     Public Sub Programmordner_hatDieNamenDieDieModuleSuchen()
