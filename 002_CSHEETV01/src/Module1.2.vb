@@ -1,7 +1,8 @@
 Option Explicit On
 
 ''' <summary>
-''' Eingabeprüfung der Formularfelder; CSHEETV01, REPORTV01 und TMODULV01 verlinken diese Datei.
+''' Eingabeprüfung der Formularfelder und das große Ergebnisfeld; CSHEETV01, REPORTV01 und TMODULV01
+''' verlinken diese Datei.
 ''' </summary>
 Partial Module Module1
 
@@ -124,6 +125,23 @@ Partial Module Module1
 
 
         End If
+    End Sub
+
+    '------------------------------------------------------------------------------------------------
+    ' ButtonErgGross: Ergebnisfeld über das Panel (bis zur Ergebnisleiste) und zurück
+    '------------------------------------------------------------------------------------------------
+    Public Sub ErgebnisfeldGross(ByVal f As Form, ByVal RTB1 As RichTextBox, ByVal GroupBoxErgebnis As GroupBox)
+        Static bf As Rectangle
+
+        cLockUpdate.LockWindow(f.Handle, True)
+        If RTB1.Top = 0 Then
+            RTB1.Bounds = bf
+        Else
+            bf = RTB1.Bounds
+            RTB1.Bounds = New Rectangle(0, 0, RTB1.Parent.ClientSize.Width, GroupBoxErgebnis.Top)
+            RTB1.BringToFront()
+        End If
+        cLockUpdate.LockWindow(f.Handle, False)
     End Sub
 
 End Module

@@ -58,4 +58,8 @@ Partial Public Class START
 
     End Sub
 
+    Private Sub ButtonErgGross_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonErgGross.Click
+        ErgebnisfeldGross(Me, RTB1, GroupBoxErgebnis)
+    End Sub
+
 End Class

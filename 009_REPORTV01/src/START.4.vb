@@ -202,4 +202,8 @@ Partial Public Class START
 
     End Function
 
+    Private Sub ButtonErgGross_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonErgGross.Click
+        ErgebnisfeldGross(Me, RTB1, GroupBoxErgebnis)
+    End Sub
+
 End Class

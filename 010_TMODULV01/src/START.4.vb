@@ -372,4 +372,23 @@ Partial Public Class START
 
     End Sub
 
+    Private Sub ButtonErgGross_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonErgGross.Click
+        ErgebnisfeldGross(Me, RTB1, GroupBoxErgebnis)
+    End Sub
+
+    Private Sub ButtonModulBezAlle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModulBezAlle.Click
+        Utility_ErrPos = "01:ButtonModulBezAlle"
+        Auslesen("")
+
+        Dim f As New ModulBezAlle
+        Utility_Result = f.ShowDialog()
+        f.Dispose()
+
+        If Trim(UCase(Utility_ModulBezAlleBearbeitet)) = "JA" Then
+            Utility_ModulBezAlleBearbeitet = "NEIN"
+            Utility_MussModulGespeichertWerden = True
+            StatusBarPanelSpeicherstatus.Text = "T"
+        End If
+    End Sub
+
 End Class

@@ -115,6 +115,21 @@ Public Class REPORTV01Tests
         Assert.False(File.Exists(Ordner & "LEER_REPORTV01.DOC"))
     End Sub
 
+    '-- D4.5: "..." neben dem Ergebnisfeld vergrößert es bis zur Ergebnisleiste und stellt es wieder zurück
+    <Fact>
+    Public Sub ButtonErgGross_vergroessertDasErgebnisfeldUndStelltEsZurueck()
+        BauBlank("SOLO")
+        Using f As New START
+            f.Show()
+            Dim Normal As Drawing.Rectangle = f.RTB1.Bounds
+            f.ButtonErgGross.PerformClick()
+            Assert.Equal(New Drawing.Rectangle(0, 0, f.Panel1.ClientSize.Width, f.GroupBoxErgebnis.Top), f.RTB1.Bounds)
+            f.ButtonErgGross.PerformClick()
+            Assert.Equal(Normal, f.RTB1.Bounds)
+            f.Close()
+        End Using
+    End Sub
+
     '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()

@@ -113,6 +113,47 @@ Public Class TMODULV01Tests
         Assert.Equal("Datenblatt" & vbLf & "Werkstoff: 1.4571, Prüfdruck: 16 bar" & vbLf & "[ ]" & vbLf, File.ReadAllText(Dokument))
         Assert.Contains(UDIALOG(0, 44), d.Meldungen)
     End Sub
+    '-- D4.5: "..." neben dem Ergebnisfeld vergrößert es bis zur Ergebnisleiste und stellt es wieder zurück
+    <Fact>
+    Public Sub ButtonErgGross_vergroessertDasErgebnisfeldUndStelltEsZurueck()
+        BauBlank("SOLO")
+        Using f As New START
+            f.Show()
+            Dim Normal As Drawing.Rectangle = f.RTB1.Bounds
+            f.ButtonErgGross.PerformClick()
+            Assert.Equal(New Drawing.Rectangle(0, 0, f.Panel1.ClientSize.Width, f.GroupBoxErgebnis.Top), f.RTB1.Bounds)
+            f.ButtonErgGross.PerformClick()
+            Assert.Equal(Normal, f.RTB1.Bounds)
+            f.Close()
+        End Using
+    End Sub
+
+    '-- D4.5, C3.2: "..." neben der Bezeichnung öffnet die Modulbezeichnungen; eine Eingabe dort ändert den
+    '-- Datensatz (Speicherstatus "T"), und das Formular darunter nimmt danach wieder Eingaben an
+    <Fact>
+    Public Sub ButtonModulBezAlle_OeffnetDieModulbezeichnungenUndMarkiertDenDatensatzGeaendert()
+        BauBlank("SOLO")
+        Using f As New START
+            f.Show()
+            Dim Uhr As New Timer With {.Interval = 100}
+            AddHandler Uhr.Tick, Sub()
+                                     For Each m As ModulBezAlle In Application.OpenForms.OfType(Of ModulBezAlle).ToList()
+                                         Uhr.Dispose()
+                                         m.Text1_2.Text = "Valve"
+                                         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m.Text1_2, {New KeyPressEventArgs("e"c)})
+                                         GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m.ToolBar1, {New ToolBarButtonClickEventArgs(m.ToolBar1.Buttons(0))})
+                                     Next
+                                 End Sub
+            Uhr.Start()
+            f.ButtonModulBezAlle.PerformClick()
+            Assert.True(f.Enabled)
+            Assert.Equal("T", f.StatusBarPanelSpeicherstatus.Text)
+            Assert.Equal("Valve", Trim(Mid(bau.ModulBezeichnungAlle, 81, 80)))
+            Utility_MussModulGespeichertWerden = False
+            f.Close()
+        End Using
+    End Sub
+
     '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
