@@ -137,6 +137,7 @@ Partial Public Class START
 
         Utility_ErrPos = "03:WORDDokumentAnlegen"
         If Word_Dokument_Erstellen(Me, WordDatei, TempSeite1, TempSeite2, "", "", "", Bausteine, LVDUMMY, LBDummy) = True Then
+            Utility_AktuelleWORDDatendatei = WordDatei
             ' Data file and report get the same time stamp, as P0100 does.
             IO.File.SetLastWriteTime(WordDatei, IO.File.GetLastWriteTime(Utility_AktuelleDatendatei))
         End If
