@@ -419,6 +419,7 @@ Partial Public Class daten2
             If azsoll = 1 Then
                 bau.form7_antrieb = RTrim(Mid(List2_0.Items(36).ToString, 5))
                 bau.form7_antriebintern = bau.form7_antrieb
+                bau.form7_antriebsonderheit = ""
                 bau.form7_drehzahl50Hz = CDbl(RTrim(Mid(List2_0.Items(37).ToString, 5)))
                 bau.form7_drehzahl = CDbl(RTrim(Mid(List2_0.Items(38).ToString, 5)))
                 bau.form7_tsvorh = CDbl(RTrim(Mid(List2_0.Items(39).ToString, 5)))

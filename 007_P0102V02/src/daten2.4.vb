@@ -111,8 +111,8 @@ Partial Public Class daten2
             Spfrequenz = Mid(LTrim(GlobalBufferV2.bau.form7_spannungfrequenz) + Space(10), 1, 10)
 
             ' The result starts with fixed-width columns: flange (up to 6 chars) plus 4 spaces,
-            ' then exactly 10 chars of voltage/frequency, then the previous text. This field is
-            ' also read back as the tail, so each call prefixes it again.
+            ' then exactly 10 chars of voltage/frequency, then the previous text, which BerechGlobal
+            ' empties when it takes a new drive.
             GlobalBufferV2.bau.form7_antriebsonderheit = Firma + Spfrequenz + Trim(GlobalBufferV2.bau.form7_antriebsonderheit)
             ANT_ONR = " 10.1 11"
             ' Anflansch is never blank here because a blank flange was replaced by "FXX XX" above,
