@@ -5,7 +5,7 @@
 Public Module [Global]
 
     Public MDIALOG As String(,) = New String(23, 351) {}
-    Public DRUCKDIALOG As String() = New String(76) {}
+    Public DRUCKDIALOG As String() = New String(100) {}
 
     'Antriebskopf, Getriebe, Medium, Getriebe- und Antriebsoptionen, Handrad: "Text|Code" deutsch/englisch, Kon = "n"/"j" je Auswahl
     Public AK_deu As String() = New String(4) {}

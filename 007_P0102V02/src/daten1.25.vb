@@ -27,10 +27,10 @@ Partial Public Class daten1
         Utility.Utility_ErrPos = "01:QuickAusdruck"
 
         '   Dateiname
-        dateiname = UCase(Utility.Utility_Lokal_Babsy32TempDir & Utility.Utility_ProgName)
-        ' The name is upper-cased first so the upper-case ".EXE" pattern matches however the
-        ' program name is cased. For example, a temp dir of "C:\TEMP\" and "p0102.exe" give
-        ' "C:\TEMP\P0102_Quick.RTF".
+        dateiname = UTILITYPfadUCase(Utility.Utility_Lokal_Babsy32TempDir & Utility.Utility_ProgName)
+        ' The program name is upper-case (UTILITYVorbelegung), so the ".EXE" pattern matches; the
+        ' folder is upper-cased only where the file system ignores case. For example, a temp dir
+        ' of "C:\TEMP\" and "P0102.EXE" give "C:\TEMP\P0102_Quick.RTF".
         UTILITYStringReplace(".EXE", "_Quick.RTF", dateiname)
         ' Removes the summary from an earlier run before the new one is written under the same
         ' name.
