@@ -14,7 +14,9 @@
 '   WdBuiltInProperty number, a document variable a line {{Variable Name=Value}}. A picture
 '   stands in the text as {{Bild:file}}.
 '   Views, panes, windows, options, fonts and shape sizes only keep their values; the text
-'   has one story, so headers/footers are the end of the document.
+'   has one story, so headers/footers are the end of the document. While SeekView is the
+'   footer, the selection is the footer's own (first at the end of the text) and the body's
+'   comes back with wdSeekMainDocument.
 '----------------------------------------------------------------------------------------------
 Imports System.Runtime.InteropServices
 Imports System.Text.RegularExpressions
@@ -883,10 +885,11 @@ Namespace Microsoft.Office.Interop.Word
 
     Public Class Window
         Private ReadOnly m_Doc As Document
-        Private ReadOnly m_Panes As New List(Of Pane) From {New Pane}
+        Private ReadOnly m_Panes As New List(Of Pane)
 
         Friend Sub New(ByVal Doc As Document)
             m_Doc = Doc
+            m_Panes.Add(New Pane(Doc))
         End Sub
 
         Public ReadOnly Property ActivePane As Pane
@@ -917,15 +920,41 @@ Namespace Microsoft.Office.Interop.Word
 
     '---- ein Fenster hat nur einen Ausschnitt; Close lässt ihn stehen
     Public Class Pane
-        Public ReadOnly Property View As New View
+        Public ReadOnly Property View As View
+
+        Friend Sub New(ByVal Doc As Document)
+            View = New View(Doc)
+        End Sub
 
         Public Sub Close()
         End Sub
     End Class
 
     Public Class View
+        Private ReadOnly m_Doc As Document
+        Private m_SeekView As Integer = WdSeekView.wdSeekMainDocument
+        Private m_Andere() As Integer = {Integer.MaxValue, Integer.MaxValue}
+
+        Friend Sub New(ByVal Doc As Document)
+            m_Doc = Doc
+        End Sub
+
+        '---- zwischen Text und Fußzeile: die Auswahl des einen wird gemerkt, die des anderen kommt zurück
+        Public Property SeekView As Integer
+            Get
+                Return m_SeekView
+            End Get
+            Set(value As Integer)
+                If (value = WdSeekView.wdSeekMainDocument) <> (m_SeekView = WdSeekView.wdSeekMainDocument) Then
+                    Dim a As Selection = m_Doc.m_Auswahl
+                    Dim bisher() As Integer = {a.m_Start, a.m_Ende}
+                    a.Setzen(m_Andere(0), m_Andere(1))
+                    m_Andere = bisher
+                End If
+                m_SeekView = value
+            End Set
+        End Property
         Public Property Type As Integer = WdViewType.wdPrintView
-        Public Property SeekView As Integer = WdSeekView.wdSeekMainDocument
         Public Property SplitSpecial As Integer = WdSpecialPane.wdPaneNone
         Public Property ShowAll As Boolean
         Public Property Draft As Boolean
