@@ -129,8 +129,8 @@ Public Class HandlerTests
     End Sub
 
     '-- Schritt 1 (btGroessenbestimmung) mit dem mitgelieferten Werkstoff 1.0460 (SYSTEM\MATERIAL, Beispieldaten) bei
-    '-- 200 °C, 40 barg und Schweißende 17,2 x 10 mm: findet ein VA500 aus den Armaturtabellen
-    Private Sub Groessenbestimmung(ByVal s As START)
+    '-- 200 °C, 40 barg und Schweißende 17,2 x 10 mm: findet ein VA500 aus den Armaturtabellen; Dann bedient daten1 danach
+    Private Sub Groessenbestimmung(ByVal s As START, Optional ByVal Dann As Action(Of Form) = Nothing)
         Dim Ventile As Integer = -1
         Schritt = Sub(f)
                       C(Of TextBox)(f, "Text1_0").Text = "200"
@@ -140,7 +140,11 @@ Public Class HandlerTests
                       C(Of TextBox)(f, "Text1_4").Text = "3.6"
                       CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripBerechnen"), ToolStripButton).PerformClick()
                       Ventile = C(Of ListView)(f, "LV1").Items.Count
-                      CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripEXIT"), ToolStripButton).PerformClick()
+                      Try
+                          If Dann IsNot Nothing Then Dann(f)
+                      Finally
+                          CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripEXIT"), ToolStripButton).PerformClick()
+                      End Try
                   End Sub
         Uhr.Start()
         C(Of Button)(s, "btGroessenbestimmung").PerformClick()
@@ -175,12 +179,56 @@ Public Class HandlerTests
         Assert.Equal(200.0F, bau.form7_dhandrad)
     End Sub
 
+    '-- D3.1: der Schnellausdruck der Ergebnisseite (Seite 3 von daten1) speichert die Zusammenfassung im Temp-Ordner und
+    '-- druckt sie mit WordPad, das Process.Start im aktuellen Ordner findet: im Programmordner, aus dem das Programm startet
+    '-- (Stand-in: <Datei>.prn); daten1 bleibt offen
+    <Fact>
+    Public Sub Schnellausdruck_SchreibtZusammenfassungUndAusdruck()
+        Dim Offen As Boolean, Vorher As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = P0102V02Tests.Programmordner
+        Try
+            Using s As New START
+                s.Show()
+                Application.DoEvents()
+                Groessenbestimmung(s, Sub(f)
+                                          C(Of TabControl)(f, "TabControl1").SelectedIndex = 2
+                                          C(Of Button)(f, "ButtonQuickAusdruck").PerformClick()
+                                          Offen = f.Visible
+                                      End Sub)
+            End Using
+        Finally
+            Environment.CurrentDirectory = Vorher
+        End Try
+        Assert.True(Offen)
+        Assert.True(File.Exists(Ordner & "P0102V02_Quick.RTF"))
+        Assert.Contains("VA500 01 ... 10 G S", File.ReadAllText(Ordner & "P0102V02_Quick.prn"))
+    End Sub
+
+    '-- D3.2: gleich nach Word neu druckt WORDDRUCKEN das neue Dokument (Stand-in: DRUCK_<Endung>.prn neben ihm)
+    <Fact>
+    Public Sub WordDrucken_GleichNachWordNeu_DrucktDasNeueDokument()
+        d.Dateiname = Ordner & "DRUCK." & Utility_DatenDateiEndung
+        Using s As New START
+            s.Show()
+            Application.DoEvents()
+            Groessenbestimmung(s)
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
+            Schritt = Sub(f) CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDNEU").PerformClick()
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDDRUCKEN").PerformClick()
+            UTILITYDatenUndWORDDateiENTSperren("")
+        End Using
+        Dim Druck As String = Ordner & "DRUCK_" & Utility_DatenDateiEndung & ".prn"
+        Assert.True(File.Exists(Druck), String.Join(" / ", d.Meldungen))
+        Assert.Contains("Armatur: VA500 01 ... 10 G S", File.ReadAllText(Druck))
+    End Sub
+
     '-- Schritt 2 mit dem E-Antrieb AUMA (RB1_2): Stellzeit und Nennspannung stehen vor mit denen der Armatur (Stellzeit
     '-- ihres Satzes, 100 %); mit den eingegebenen 30 s und 90 % findet die Berechnung einen Antrieb der Tabelle (für den
-    '-- Antriebskopf der Armatur, Beispieldaten)
+    '-- Antriebskopf der Armatur, Beispieldaten); D3.3: ein zweites Berechnen gibt dasselbe Zubehör (nicht zweimal)
     <Fact>
     Public Sub Antriebsbestimmung_AUMA_FindetAntriebMitEingegebenerStellzeitUndSpannung()
-        Dim Vorgaben As String = "", Antrieb As String = ""
+        Dim Vorgaben As String = "", Antrieb As String = "", Zubehoer As String = ""
         Using s As New START
             s.Show()
             Application.DoEvents()
@@ -193,6 +241,8 @@ Public Class HandlerTests
                           Next
                           f.ValidateChildren()                                         '-- die Felder verlassen
                           CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripBerechnen"), ToolStripButton).PerformClick()
+                          Zubehoer = bau.form7_antriebsonderheit
+                          CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripBerechnen"), ToolStripButton).PerformClick()
                           Antrieb = C(Of Label)(f, "LabelErg2_5").Text
                           CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripEXIT"), ToolStripButton).PerformClick()
                       End Sub
@@ -204,10 +254,13 @@ Public Class HandlerTests
         Assert.Equal(1, bau.form7_Agew)
         Assert.Equal(30.0F, bau.form7_werte1_6)
         Assert.Equal(90.0F, bau.form7_werte1_7)
+        Assert.Contains("10.1 11", Zubehoer)
+        Assert.Equal(Zubehoer, bau.form7_antriebsonderheit)
     End Sub
 
     '-- Nach Schritt 1 und 2, gespeichert: Word neu (ToolStripWORDNEU) fragt die Fußzeile (Optionen) und schreibt das
-    '-- Dokument neben den Datensatz aus den mitgelieferten Vorlagen (Blatt 1 Armatur, Blatt 2 Antrieb, Bausteine)
+    '-- Dokument neben den Datensatz aus den mitgelieferten Vorlagen (Blatt 1 Armatur, Blatt 2 Antrieb, Bausteine); D3.4/5: im
+    '-- DIN-Dokument bleibt vor der Fußzeile keine Marke #...# offen, und die Fußzeile (Rahmen dateiname_1) steht ganz hinter den Blättern
     <Fact>
     Public Sub WordNeu_NachGroessenUndAntriebsbestimmung_SchreibtArmaturUndAntrieb()
         Dim Datei As String = Ordner & "WORD." & Utility_DatenDateiEndung
@@ -228,6 +281,9 @@ Public Class HandlerTests
         Assert.Contains("Armatur: VA500 01 ... 10 G S", Text)
         Assert.Contains("Außendurchmesser    17.20 mm", Text)
         Assert.Contains("Handrad:   200.00 mm", Text)
+        Dim Fuss As Integer = Text.IndexOf("{{dateiname_1}}#MKennung#{{/dateiname_1}}")
+        Assert.True(Fuss > Text.IndexOf("Handrad:   200.00 mm"), Text)
+        Assert.DoesNotMatch("#\w+#", Text.Substring(0, Fuss))
     End Sub
 
     '-- die Werkstoffliste, wie BABSY32 und P0101 sie öffnen (ShowDialog): alle mitgelieferten Werkstoffe, die Gruppe
