@@ -11,7 +11,7 @@ Module P0101_Berechnung
     ''' Sitz und Beiwert aus den Operatoren der Klappentabelle an form1_dnpos, wie P0101BerechnenVB1),
     ''' Zeta, Geschwindigkeiten und Druckverlust. Berechnungsmethode 0: allgemeine Kennlinien
     ''' (Cf und Zeta wie P0101BerechnenVB1), 1: Messdaten aus KlappenBerechnungsDaten zu DN/D0.
-    ''' Ohne Operatoren oder ohne Messdaten bleiben Winkel, Zeta und Druckverlust unbelegt.
+    ''' Ergebnisse beginnen unbelegt (3.0E+33F); ohne Operatoren oder Messdaten meldet MDIALOG(0, 98) es.
     ''' Rückgabe 1, wenn ein Ergebnis ungültig ist (wird gemeldet), sonst 0.
     ''' </summary>
     Function P0101BerechnenVB(TW As System.Diagnostics.TextWriterTraceListener,
@@ -33,6 +33,7 @@ Module P0101_Berechnung
         Dim dZeta, dCf, dOCf, dCf10, F2 As Double
         Dim vals() As String
 
+        Rho = 3.0E+33F : alpha = 3.0E+33F : vDN = 3.0E+33F : vD0 = 3.0E+33F : pv = 3.0E+33F : zetaDN = 3.0E+33F : zetaD0 = 3.0E+33F
         DebugAusgabe(TW, "Start P0101BerechnenVB fuer Lastfall: " & Chr(CInt(iLastfall + 64)) & " , Methode " & Berechnungsmethode & " , " & Now(), 0, 0, 0)
         Utility.Utility_ErrPos = "00:P0101BerechnenVB"
 
@@ -73,13 +74,13 @@ Module P0101_Berechnung
         vals = Split(Replace(Typbauformen, ",", "."), "|")
         If UBound(vals) < 41 OrElse Trim(vals(26)) = "" Then
             DebugAusgabe(TW, "Klappe fuer diese Berechnungsmethode NICHT vorhanden", 0, 0, -1)
-            Return p
+            p = 1 : GoTo ENDE
         End If
         If Berechnungsmethode = 1 Then
             KlappenBerechnungsDaten(TW, CInt(DN), CInt(D0), 10, 60, dZeta, dCf, dOCf, dCf10, F2, 0)
             If dCf = 3.0000000608584343E+33 Then
                 DebugAusgabe(TW, "Keine Messdaten fuer DN=" & DN & " , D0=" & D0, 0, 0, -1)
-                Return p
+                p = 1 : GoTo ENDE
             End If
         End If
         POSWINKEL = Val(vals(32))
@@ -129,6 +130,7 @@ Module P0101_Berechnung
         DebugAusgabe(TW, "zetaD0    [          ]=" & MyFormat(zetaD0, 20) & " |Zeta-Wert am Sitz", 0, 0, 0)
         DebugAusgabe(TW, "pv        [bar       ]=" & MyFormat(pv, 20) & " |DeltaP (Druckverlust)", 0, 0, -1)
 
+ENDE:
         If p > 0 Then
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
             Utility_Meldung = MDIALOG(0, 98)

@@ -358,6 +358,26 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
+    '-- D2: Typ 802, dann DN 750 (Musterzeile ohne Operatoren): die Meldung des Codes, keine Werte der vorigen Rechnung
+    <Fact>
+    Public Sub LB1_DNOhneOperatoren_MeldungStattDerVorigenWerte()
+        Using d As New Dialoge, f As START = Lastfall803(New START)
+            f.TabControl2.SelectedIndex = 2
+            f.LV802.Items(0).Selected = True
+            f.ToolStripBERECHNEN.PerformClick()                             '-- LB1 zeigt die Nennweiten der 802
+            Assert.InRange(bau.form1_alpha(1), 3.0F, 60.0F)
+            f.LB1.SelectedIndex = 1
+            f.ToolStripBERECHNEN.PerformClick()
+            Assert.Equal(750.0F, bau.form1_dn)
+            Assert.Equal(MDIALOG(0, 98), d.Meldungen.Single())
+            Assert.Equal(3.0E+33F, bau.form1_alpha(1))
+            Assert.Equal(3.0E+33F, bau.form1_zeta_dn(1))
+            Assert.Equal(3.0E+33F, bau.form1_pv(1))
+            Assert.Equal("", f.RTB1.Text)
+            Utility_MussModulGespeichertWerden = False
+        End Using
+    End Sub
+
     '-- C5/C1.7: Word-Dokument über den Knopf, in den Ordnern, die UTILITYVorbelegung dem Programm gibt
     '-- (Programmordner ist der des Test-Runners): erst die Druckoptionen (nur Blatt 1), dann das Dokument
     '-- zum gespeicherten Datensatz aus den mitgelieferten Vorlagen, mit den Werten beider Lastfälle
