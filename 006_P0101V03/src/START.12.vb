@@ -197,6 +197,14 @@ Partial Public Class START
             GoTo EndLabel
         End If
 
+        ' Druckoptionen (Word-Blätter WORDBlatt1..5, die WORD_Vorlage liest), nicht im Modus von oben: Nein = kein Dokument
+        If Utility.Utility_WORDDokumentAnlegenVonOben = 0 Then
+            Dim MFORM As New DruckOptionen
+            Utility.Utility_Result = MFORM.ShowDialog
+            MFORM.Dispose()
+            If Utility.Utility_Result <> Windows.Forms.DialogResult.Yes Then GoTo EndLabel
+        End If
+
         Utility.Utility_ErrPos = "06:WORDDokumentAnlegen"
         ' The checks below read the six template paths only after this call.
         Call WORD_Vorlage(DOCVorlageEinzeln, DOCVorlageModul, DOCVorgabeEinzeln, DOCVorgabeModul, _

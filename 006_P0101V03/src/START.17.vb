@@ -35,10 +35,6 @@ Partial Public Class START
 
     Private Sub ToolStripWORDNEU_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripWORDNEU.Click
         Auslesen("")
-        ' Druckoptionen (Word-Blätter WORDBlatt1..5) vor dem Dokument, wie P0100
-        Dim MFORM As New DruckOptionen
-        Utility_Result = MFORM.ShowDialog
-        MFORM.Dispose()
         WORD_DokumentAnlegen()
     End Sub
 

@@ -380,9 +380,10 @@ Public Class P0101V03Tests
 
     '-- C5/C1.7: Word-Dokument über den Knopf, in den Ordnern, die UTILITYVorbelegung dem Programm gibt
     '-- (Programmordner ist der des Test-Runners): erst die Druckoptionen (nur Blatt 1), dann das Dokument
-    '-- zum gespeicherten Datensatz aus den mitgelieferten Vorlagen, mit den Werten beider Lastfälle
+    '-- zum gespeicherten Datensatz aus den mitgelieferten Vorlagen, mit den Werten beider Lastfälle.
+    '-- D2: ungespeichert keine Druckoptionen (die Meldung des Codes); Nein legt kein Dokument an, Ja legt es an
     <Fact>
-    Public Sub ToolStripWORDNEU_fragtDieDruckoptionen_DokumentMitBeidenLastfaellen()
+    Public Sub ToolStripWORDNEU_fragtDieDruckoptionen_NeinOhneDokument_JaMitBeidenLastfaellen()
         Dim d As New Dialoge
         Utility_VBREGProgInit = "P0101V03_TESTS.INI"
         MyWait = New WAIT
@@ -393,6 +394,7 @@ Public Class P0101V03Tests
         Utility_ProgPfadSystemVorlagen = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM/VORLAGEN")) & Path.DirectorySeparatorChar
         Dim Datei As String = Utility_ProgPfad & "KOMDATEN/Klappe" & Guid.NewGuid().ToString("N") & ".P0101V03"
         Dim Dokument As String = Datei.Replace(".P0101V03", "_P0101V03.DOC")
+        Dim Ja As Boolean = False
         Dim Uhr As New Timer With {.Interval = 100}
         AddHandler Uhr.Tick, Sub()
                                  For Each o As DruckOptionen In Application.OpenForms.OfType(Of DruckOptionen).ToList()
@@ -400,7 +402,7 @@ Public Class P0101V03Tests
                                      o.RadioButton7.Checked = True                  '-- Drucksprache Deutsch
                                      o.CBWordBlatt01Anlegen.Checked = True
                                      o.CBWordBlatt02Anlegen.Checked = False
-                                     o.ToolStripEXIT_Ja.PerformClick()
+                                     If Ja Then o.ToolStripEXIT_Ja.PerformClick() Else o.ToolStripEXIT_Nein.PerformClick()
                                  Next
                              End Sub
         Try
@@ -411,11 +413,19 @@ Public Class P0101V03Tests
                 f.TextB_tb.Text = "300"
                 f.TextB_qm.Text = "8"
                 f.ToolStripBERECHNEN.PerformClick()
-                d.Dateiname = Datei
-                f.ToolStripSAVE.PerformClick()
                 Uhr.Start()
                 f.ToolStripWORDNEU.PerformClick()
-                Assert.False(Uhr.Enabled)                                   '-- die Druckoptionen waren offen
+                Assert.True(Uhr.Enabled)                                    '-- ohne Datensatz keine Druckoptionen
+                Assert.Equal(UDIALOG(0, 34), d.Meldungen.Last())
+                d.Dateiname = Datei
+                f.ToolStripSAVE.PerformClick()
+                f.ToolStripWORDNEU.PerformClick()
+                Assert.False(Uhr.Enabled)                                   '-- Nein in den Druckoptionen
+                Assert.False(File.Exists(Dokument), String.Join(" / ", d.Meldungen))
+                Ja = True
+                Uhr.Start()
+                f.ToolStripWORDNEU.PerformClick()
+                Assert.False(Uhr.Enabled)
                 Assert.True(File.Exists(Dokument), String.Join(" / ", d.Meldungen))
                 UTILITYDatenUndWORDDateiENTSperren("")
                 Dim Text As String = File.ReadAllText(Dokument)
@@ -429,7 +439,7 @@ Public Class P0101V03Tests
         Finally
             Uhr.Dispose()
             d.Dispose()
-            Utility_AktuelleDatendatei = ""
+            Utility_AktuelleDatendatei = "" : Utility_AktuelleWORDDatendatei = ""
             File.Delete(Datei)
             File.Delete(Dokument)
         End Try
