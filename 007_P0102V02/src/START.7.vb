@@ -25,6 +25,8 @@ Partial Public Class START
                     NichtAusfuehren = True
                     If FormMitWertenBelegen("DatenLaden") = True Then
                     End If
+                    Call VDATENKontrolle()
+                    Call VDATENNeubelegen()
                     NichtAusfuehren = False
                     ErgebnisBelegen("LOAD")
                     Utility_MussModulGespeichertWerden = False : StatusBarPanelSpeicherstatus.Text = "F"

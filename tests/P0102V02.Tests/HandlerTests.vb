@@ -18,9 +18,17 @@ Public Class HandlerTests
         MyWait = New WAIT
         Utility_DefaultKomPfadDaten = Ordner
         Utility_KomPfadDaten = Ordner
-        Utility_AktuelleDatendatei = ""
         Utility_DatenDateiEndung = "P0102V02"
         Utility_DatenbankUserImZugriff = Ordner & "BABSY32_IMZUGRIFF.IDX"
+        Programmstart()
+        '-- die Protokolldateien der Berechnung, wie Main sie benennt
+        Global_Form2_Berechnen = Ordner & "DEBUG_P0102_Form2_Berechnen.LOG"
+        Global_Form3_Berechnen = Ordner & "DEBUG_P0102_Form3_Berechnen.LOG"
+    End Sub
+
+    '-- Main hinter der Lizenzregel, ohne Datendatei: Einheiten, leerer Datensatz, Antriebs- und Armaturdaten
+    Private Shared Sub Programmstart()
+        Utility_AktuelleDatendatei = ""
         Einheiten.UnitDatenBelegen()
         ModulUnitDatenBelegen()
         UnitLesen(2)
@@ -29,9 +37,6 @@ Public Class HandlerTests
         VenDat.OriVendat_P0102()
         VDATENKontrolle()
         VDATENNeubelegen()
-        '-- die Protokolldateien der Berechnung, wie Main sie benennt
-        Global_Form2_Berechnen = Ordner & "DEBUG_P0102_Form2_Berechnen.LOG"
-        Global_Form3_Berechnen = Ordner & "DEBUG_P0102_Form3_Berechnen.LOG"
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -256,6 +261,42 @@ Public Class HandlerTests
         Assert.Equal(90.0F, bau.form7_werte1_7)
         Assert.Contains("10.1 11", Zubehoer)
         Assert.Equal(Zubehoer, bau.form7_antriebsonderheit)
+    End Sub
+
+    '-- E1.1: eine gespeicherte Größenbestimmung, nach einem neuen Start ohne Datei geladen (ToolStripLOAD): daten2 zeigt die
+    '-- Antriebsköpfe der Armatur, und die Berechnung mit AUMA findet einen Antrieb
+    <Fact>
+    Public Sub Laden_NachNeuemStart_AntriebsbestimmungFindetAntrieb()
+        Dim Koepfe As Integer = -1, Antrieb As String = ""
+        d.Dateiname = Ordner & "LADEN." & Utility_DatenDateiEndung
+        Using s As New START
+            s.Show()
+            Application.DoEvents()
+            Groessenbestimmung(s)
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
+            UTILITYDatenUndWORDDateiENTSperren("")
+        End Using
+        Programmstart()
+        Using s As New START
+            s.Show()
+            Application.DoEvents()
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripLOAD").PerformClick()
+            Schritt = Sub(f)
+                          C(Of RadioButton)(f, "RB1_2").Checked = True
+                          Koepfe = C(Of ListBox)(f, "LBAntriebskopfAUMA").Items.Count
+                          For Each t As String In {"Text2_0=200", "Text2_1=40", "Text2_2=40", "Text2_3=40", "Text2_4=40", "Text2_5=40", "Text2_6=30", "Text2_7=90"}
+                              C(Of TextBox)(f, t.Split("="c)(0)).Text = t.Split("="c)(1)
+                          Next
+                          f.ValidateChildren()
+                          CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripBerechnen"), ToolStripButton).PerformClick()
+                          Antrieb = C(Of Label)(f, "LabelErg2_5").Text
+                          CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripEXIT"), ToolStripButton).PerformClick()
+                      End Sub
+            C(Of Button)(s, "btAntriebsbestimmung").PerformClick()
+            UTILITYDatenUndWORDDateiENTSperren("")
+        End Using
+        Assert.True(Koepfe > 0, String.Join(" / ", d.Meldungen))
+        Assert.StartsWith("AUMA / SA 10.2", Antrieb)
     End Sub
 
     '-- Nach Schritt 1 und 2, gespeichert: Word neu (ToolStripWORDNEU) fragt die Fußzeile (Optionen) und schreibt das
