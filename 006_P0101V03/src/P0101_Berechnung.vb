@@ -11,7 +11,7 @@ Module P0101_Berechnung
     ''' Sitz und Beiwert aus den Operatoren der Klappentabelle an form1_dnpos, wie P0101BerechnenVB1),
     ''' Zeta, Geschwindigkeiten und Druckverlust. Berechnungsmethode 0: allgemeine Kennlinien
     ''' (Cf und Zeta wie P0101BerechnenVB1), 1: Messdaten aus KlappenBerechnungsDaten zu DN/D0.
-    ''' Ergebnisse beginnen unbelegt (3.0E+33F); ohne Operatoren oder Messdaten meldet MDIALOG(0, 98) es.
+    ''' Ergebnisse beginnen unbelegt (3.0E+33F); ohne Dampftafelwert, Operatoren oder Messdaten meldet MDIALOG(0, 98) es.
     ''' Rückgabe 1, wenn ein Ergebnis ungültig ist (wird gemeldet), sonst 0.
     ''' </summary>
     Function P0101BerechnenVB(TW As System.Diagnostics.TextWriterTraceListener,
@@ -49,7 +49,7 @@ Module P0101_Berechnung
         If (IF97_Tzweck = 2) Then medium_art = 4
         If (IF97_td = 3.0000000608584343E+33) Then
             DebugAusgabe(TW, "Es ist ein Fehler in den Dampftafelroutinen aufgetreten: " & IF97_Fehler, 0, 0, -1)
-            Return p
+            p = 1 : GoTo ENDE
         End If
 
         Utility.Utility_ErrPos = "01:P0101BerechnenVB"

@@ -378,6 +378,19 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
+    '-- E2.3: 249 bar / 380 °C liegt ausserhalb der Dampftafel: die Meldung des Codes, nicht berechnet
+    <Fact>
+    Public Sub Berechnen_AusserhalbDerDampftafel_MeldungNichtBerechnet()
+        Using d As New Dialoge, f As START = Lastfall803(New START)
+            f.TextA_pb.Text = "249"
+            f.TextA_tb.Text = "380"
+            f.ToolStripBERECHNEN.PerformClick()
+            Assert.Equal(MDIALOG(0, 98), d.Meldungen.Single())
+            Assert.Equal(1, bau.Berechnet)
+            Utility_MussModulGespeichertWerden = False
+        End Using
+    End Sub
+
     '-- C5/C1.7: Word-Dokument über den Knopf, in den Ordnern, die UTILITYVorbelegung dem Programm gibt
     '-- (Programmordner ist der des Test-Runners): erst die Druckoptionen (nur Blatt 1), dann das Dokument
     '-- zum gespeicherten Datensatz aus den mitgelieferten Vorlagen, mit den Werten beider Lastfälle.
