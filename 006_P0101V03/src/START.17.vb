@@ -161,6 +161,17 @@ Partial Public Class START
     End Sub
 
     '------------------------------------------------------------------------------------------------
+    ' TabControl2: neue Serie - LB1 mit ihren Nennweiten und deren Abmessungen, wie beim Laden
+    '------------------------------------------------------------------------------------------------
+    Private Sub TabControl2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl2.SelectedIndexChanged
+        If NichtAusfuehren = True Then Exit Sub
+        Auslesen("")
+        MoeglicheKlappenDN_Fuer_LB1()
+        InfosAktualiesieren("LB1")
+        ErgebnisClear("TABCONTROL2", "")
+    End Sub
+
+    '------------------------------------------------------------------------------------------------
     ' Eingabefelder
     '------------------------------------------------------------------------------------------------
     Private Sub Text1_0_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text0_0.Enter, Text1_0.Enter, Text1_1.Enter, Text1_2.Enter, Text1_3.Enter, Text1_4.Enter, Text1_5.Enter, Text1_6.Enter, Text1_7.Enter, Text1_8.Enter,

@@ -378,6 +378,25 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
+    '-- E2.1: Serie 802 nach einer Rechnung der 803: LB1 zeigt gleich die Nennweiten der 802, die erste
+    '-- Rechnung gehört zur gezeigten DN 570 / d0 570 und gibt dasselbe wie die zweite
+    <Fact>
+    Public Sub TabControl2_SerieGewechselt_ErsteRechnungZurGezeigtenDN()
+        Using d As New Dialoge, f As START = Lastfall803(New START)
+            f.ToolStripBERECHNEN.PerformClick()
+            f.TabControl2.SelectedIndex = 2
+            f.LV802.Items(0).Selected = True
+            Assert.Equal("570           570  |0", f.LB1.SelectedItem)
+            f.ToolStripBERECHNEN.PerformClick()
+            Assert.Equal(570.0F, bau.form1_d0)
+            Dim pv As Single = bau.form1_pv(1)
+            f.ToolStripBERECHNEN.PerformClick()
+            Assert.Equal(pv, bau.form1_pv(1))
+            Assert.Empty(d.Meldungen)
+            Utility_MussModulGespeichertWerden = False
+        End Using
+    End Sub
+
     '-- E2.3: 249 bar / 380 °C liegt ausserhalb der Dampftafel: die Meldung des Codes, nicht berechnet
     <Fact>
     Public Sub Berechnen_AusserhalbDerDampftafel_MeldungNichtBerechnet()
