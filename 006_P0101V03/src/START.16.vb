@@ -14,6 +14,10 @@ Partial Public Class START
 
         Utility_ErrPos = "02:ErgebnisClear"
         RTB1.Clear()
+        bau.form1_werte6(15) = 3.0E+33F : bau.form1_werte6(18) = 3.0E+33F : bau.form1_werte6(19) = 3.0E+33F
+        WertAufbereiten1(bau.form1_werte6(15), efelder6(15), Text6_15, 0)
+        WertAufbereiten1(bau.form1_werte6(18), efelder6(18), Text6_18, 0)
+        WertAufbereiten1(bau.form1_werte6(19), efelder6(19), Text6_19, 0)
         PanelDiagramm_OpenAngle.Visible = False : PanelDiagramm_OpenAngle1.Visible = False
         PanelDiagramm_Zeta.Visible = False : PanelDiagramm_Zeta1.Visible = False
         DiagrammBelegen_OpenAngle("ErgebnisClear")

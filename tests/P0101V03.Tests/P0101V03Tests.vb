@@ -397,6 +397,24 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
+    '-- E2.2: 802 DN 750 nach DN 570: nach der Meldung des Codes zeigt die Ausdehnung nichts der DN 570
+    <Fact>
+    Public Sub LB1_DN750nachDN570_AusdehnungLeer()
+        Using d As New Dialoge, f As START = Lastfall803(New START)
+            f.Text2_5.Text = "270"                                          '-- Auslegungstemperatur
+            f.TabControl2.SelectedIndex = 2
+            f.LV802.Items(0).Selected = True
+            f.ToolStripBERECHNEN.PerformClick()
+            Assert.NotEqual("", f.Text6_15.Text)
+            f.LB1.SelectedIndex = 1
+            f.ToolStripBERECHNEN.PerformClick()
+            Assert.Equal(MDIALOG(0, 98), d.Meldungen.Single())
+            Assert.Equal("", f.Text6_15.Text & f.Text6_18.Text & f.Text6_19.Text)
+            Assert.Equal(3.0E+33F, bau.form1_werte6(15))
+            Utility_MussModulGespeichertWerden = False
+        End Using
+    End Sub
+
     '-- E2.3: 249 bar / 380 °C liegt ausserhalb der Dampftafel: die Meldung des Codes, nicht berechnet
     <Fact>
     Public Sub Berechnen_AusserhalbDerDampftafel_MeldungNichtBerechnet()
