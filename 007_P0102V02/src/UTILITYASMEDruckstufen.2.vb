@@ -5,7 +5,8 @@ Partial Module UtilityASMEDruckstufen
     ''' ASMEDSBestimmen reads: the table name (ASMETabellennameBestimmen plus the type letter A/B/C) in
     ''' columns 1-5 with the temperatures [°C], one skipped index line, then one line per class with the
     ''' pressures [bar], lowest class first, and a blank line after each table.
-    ''' Sample data (only the standard-class tables 1.1 and 2.2), not the values of the standard.
+    ''' Sample data (only the standard-class tables 1.1 and 2.2, classes 150 to 4500, 2500 and 4500 as
+    ''' 5/3 and 3 times 1500), not the values of the standard.
     ''' </summary>
     Public Sub ASMEDruckstufenDaten_B1634_2013()
         Dim zeilen() As String = {
@@ -17,6 +18,8 @@ Partial Module UtilityASMEDruckstufen
             "600    102.1  93.2   87.6   79.6   69.4   35.0",
             "900    153.2  139.8  131.4  119.5  104.2  52.5",
             "1500   255.3  233.0  219.0  199.1  173.6  87.5",
+            "2500   425.5  388.3  365.0  331.8  289.3  145.8",
+            "4500   765.9  699.0  657.0  597.3  520.8  262.5",
             "",
             "2.2A   38     100    200    300    400    500",
             "; Class / bar",
@@ -25,6 +28,8 @@ Partial Module UtilityASMEDruckstufen
             "600    99.3   84.4   71.3   63.2   58.7   53.3",
             "900    148.9  126.6  107.0  94.9   88.1   80.0",
             "1500   248.2  211.0  178.3  158.1  146.8  133.3",
+            "2500   413.7  351.7  297.2  263.5  244.7  222.2",
+            "4500   744.6  633.0  534.9  474.3  440.4  399.9",
             ""}
         System.IO.File.WriteAllLines(ASMEDruckstufenDatenbank, zeilen)
     End Sub

@@ -135,9 +135,10 @@ Public Class HandlerTests
 
     '-- Schritt 1 (btGroessenbestimmung) mit dem mitgelieferten Werkstoff 1.0460 (SYSTEM\MATERIAL, Beispieldaten) bei
     '-- 200 °C, 40 barg und Schweißende 17,2 x 10 mm: findet ein VA500 aus den Armaturtabellen; Dann bedient daten1 danach
-    Private Sub Groessenbestimmung(ByVal s As START, Optional ByVal Dann As Action(Of Form) = Nothing)
+    Private Sub Groessenbestimmung(ByVal s As START, Optional ByVal Dann As Action(Of Form) = Nothing, Optional ByVal Vorher As Action(Of Form) = Nothing)
         Dim Ventile As Integer = -1
         Schritt = Sub(f)
+                      If Vorher IsNot Nothing Then Vorher(f)
                       C(Of TextBox)(f, "Text1_0").Text = "200"
                       C(Of TextBox)(f, "Text1_1").Text = "40"
                       C(Of TextBox)(f, "Text1_2").Text = "17.2"
@@ -297,6 +298,30 @@ Public Class HandlerTests
         End Using
         Assert.True(Koepfe > 0, String.Join(" / ", d.Meldungen))
         Assert.StartsWith("AUMA / SA 10.2", Antrieb)
+    End Sub
+
+    '-- E1.2: Schritt 1 mit dem ASTM-Werkstoff A-105 (RB1_1, erste Zeile von LB1_1) bei 200 °C und 40 barg: die Klassen der
+    '-- ASTM-Armaturen (z.B. 2700) liegen in der ASME-Tabelle 1.1A; ein VA500 wird gefunden, gespeichert und sein Word-Dokument geschrieben
+    <Fact>
+    Public Sub Groessenbestimmung_ASTM_A105_FindetVentilUndSchreibtWordDokument()
+        Dim Datei As String = Ordner & "ASTM." & Utility_DatenDateiEndung
+        Using s As New START
+            s.Show()
+            Application.DoEvents()
+            Groessenbestimmung(s, Vorher:=Sub(f)
+                                              C(Of RadioButton)(f, "RB1_1").Checked = True
+                                              C(Of ListBox)(f, "LB1_1").SelectedIndex = 0
+                                          End Sub)
+            d.Dateiname = Datei
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
+            Schritt = Sub(f) CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDNEU").PerformClick()
+            UTILITYDatenUndWORDDateiENTSperren("")
+        End Using
+        Assert.Equal("ASTM", Trim(bau.form2_Norm))
+        Dim Dokument As String = Ordner & "ASTM_" & Utility_DatenDateiEndung & ".DOC"
+        Assert.True(File.Exists(Dokument), String.Join(" / ", d.Meldungen))
+        Assert.Contains("Armatur: VA500", File.ReadAllText(Dokument))
     End Sub
 
     '-- Nach Schritt 1 und 2, gespeichert: Word neu (ToolStripWORDNEU) fragt die Fußzeile (Optionen) und schreibt das
