@@ -301,7 +301,8 @@ Public Class HandlerTests
     End Sub
 
     '-- E1.2: Schritt 1 mit dem ASTM-Werkstoff A-105 (RB1_1, erste Zeile von LB1_1) bei 200 °C und 40 barg: die Klassen der
-    '-- ASTM-Armaturen (z.B. 2700) liegen in der ASME-Tabelle 1.1A; ein VA500 wird gefunden, gespeichert und sein Word-Dokument geschrieben
+    '-- ASTM-Armaturen (z.B. 2700) liegen in der ASME-Tabelle 1.1A; ein VA500 wird ohne Fehlermeldung gefunden, gespeichert und sein
+    '-- Word-Dokument geschrieben, mit der erforderlichen Wanddicke des Schweißendes (ZMA/ZMP der Werkstoffdatei SA105.TXT)
     <Fact>
     Public Sub Groessenbestimmung_ASTM_A105_FindetVentilUndSchreibtWordDokument()
         Dim Datei As String = Ordner & "ASTM." & Utility_DatenDateiEndung
@@ -312,6 +313,7 @@ Public Class HandlerTests
                                               C(Of RadioButton)(f, "RB1_1").Checked = True
                                               C(Of ListBox)(f, "LB1_1").SelectedIndex = 0
                                           End Sub)
+            Assert.Empty(d.Meldungen)                                              '-- keine Fehlermeldung beim Berechnen
             d.Dateiname = Datei
             C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
             Schritt = Sub(f) CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
@@ -322,6 +324,7 @@ Public Class HandlerTests
         Dim Dokument As String = Ordner & "ASTM_" & Utility_DatenDateiEndung & ".DOC"
         Assert.True(File.Exists(Dokument), String.Join(" / ", d.Meldungen))
         Assert.Contains("Armatur: VA500", File.ReadAllText(Dokument))
+        Assert.Matches("Eintritt: .*Schweißende: .* erforderlich +\d+\.\d{3} mm", File.ReadAllText(Dokument))
     End Sub
 
     '-- Nach Schritt 1 und 2, gespeichert: Word neu (ToolStripWORDNEU) fragt die Fußzeile (Optionen) und schreibt das
