@@ -187,7 +187,7 @@ Public Class HandlerTests
 
     '-- D3.1: der Schnellausdruck der Ergebnisseite (Seite 3 von daten1) speichert die Zusammenfassung im Temp-Ordner und
     '-- druckt sie mit WordPad, das Process.Start im aktuellen Ordner findet: im Programmordner, aus dem das Programm startet
-    '-- (Stand-in: <Datei>.prn); daten1 bleibt offen
+    '-- (Stand-in: <Datei>.prn); daten1 bleibt offen; E1.3: die Werte stehen hinter den Beschriftungen der Textmappe (P0102V02.XLS)
     <Fact>
     Public Sub Schnellausdruck_SchreibtZusammenfassungUndAusdruck()
         Dim Offen As Boolean, Vorher As String = Environment.CurrentDirectory
@@ -207,7 +207,7 @@ Public Class HandlerTests
         End Try
         Assert.True(Offen)
         Assert.True(File.Exists(Ordner & "P0102V02_Quick.RTF"))
-        Assert.Contains("VA500 01 ... 10 G S", File.ReadAllText(Ordner & "P0102V02_Quick.prn"))
+        Assert.Matches("Armatur: +VA500 01 \.\.\. 10 G S", File.ReadAllText(Ordner & "P0102V02_Quick.prn"))
     End Sub
 
     '-- D3.2: gleich nach Word neu druckt WORDDRUCKEN das neue Dokument (Stand-in: DRUCK_<Endung>.prn neben ihm)
@@ -349,6 +349,7 @@ Public Class HandlerTests
         Dim Text As String = File.ReadAllText(Dokument)
         Assert.Contains("Armatur: VA500 01 ... 10 G S", Text)
         Assert.Contains("Außendurchmesser    17.20 mm", Text)
+        Assert.Contains("Medium: Gas / Dampf ", Text)                              '-- E1.3: der Mediumtext der Textmappe
         Assert.Contains("Handrad:   200.00 mm", Text)
         Dim Fuss As Integer = Text.IndexOf("{{dateiname_1}}#MKennung#{{/dateiname_1}}")
         Assert.True(Fuss > Text.IndexOf("Handrad:   200.00 mm"), Text)

@@ -34,6 +34,10 @@ Public Class P0102V02Tests
         Utility_WordLogDatei = o & "WORD_P0102V02.LOG"
         UTILITYDialogBelegen(Utility_Sprache)
         DiaText.Dialogbelegen()
+        '-- die Drucktexte der Textmappe, wie UTILITYVorbelegung sie mit dem globalen Excel liest
+        GlobalXLS = New Microsoft.Office.Interop.Excel.Application
+        GlobalXLSstatus = -1
+        DiaText.Druckbelegen()
         VenDat.OriVendat_DatenbankNamen()
         UtilityENDruckstufen.ENDruckstufenDaten_EN1092_1_2008_09()
         UtilityASMEDruckstufen.ASMEDruckstufenDaten_B1634_2013()
