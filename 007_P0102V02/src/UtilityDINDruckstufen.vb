@@ -11,13 +11,14 @@ Public Module UtilityDINDruckstufen
     Public DINSESchweissendenDatenbank As String = UTILITYPfadUCase(Utility_Lokal_Babsy32TempDir & Utility_ProgName_OhneEndung & "DINSE.DAT")
 
     ''' <summary>
-    ''' Sample data, not the values of the standard: PS = PN x factor of the temperature column.
+    ''' Sample data, not the values of the standard: PS = PN x factor of the temperature column; 1.7335 up to
+    ''' PN 160 (so that e.g. 100 barg at 350 °C finds a stage).
     ''' </summary>
     Public Sub DINDruckstufenDaten()
         Dim feld(30) As String
         DSBlock(feld, 0, "1.0460", "20 120 200 250 300 350 400", "1.00 0.80 0.70 0.64 0.56 0.50 0.45")
-        DSBlock(feld, 8, "1.7335", "20 120 200 250 300 350 400", "1.00 0.90 0.82 0.78 0.72 0.67 0.62")
-        DSBlock(feld, 16, "1.4541", "20 120 200 250 300 350 400", "1.00 0.82 0.74 0.70 0.66 0.63 0.61")
+        DSBlock(feld, 8, "1.7335", "20 120 200 250 300 350 400", "1.00 0.90 0.82 0.78 0.72 0.67 0.62", 160)
+        DSBlock(feld, 17, "1.4541", "20 120 200 250 300 350 400", "1.00 0.82 0.74 0.70 0.66 0.63 0.61")
         DSSchreiben(DINDruckstufenDatenbank, feld)
     End Sub
 

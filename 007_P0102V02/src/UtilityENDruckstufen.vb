@@ -48,13 +48,15 @@ Public Module UtilityENDruckstufen
         DSSchreiben(ENDruckstufenDatenbank, feld)
     End Sub
 
-    '---- Tabelle eines Werkstoffs ab Zeile: Kopf, dann je Druckstufe PN eine Zeile PS = PN x Faktor
-    Friend Sub DSBlock(ByVal feld() As String, ByVal zeile As Integer, ByVal wstnr As String, ByVal temperaturen As String, ByVal faktoren As String)
-        Dim pn() As Integer = {10, 16, 25, 40, 63, 100}
+    '---- Tabelle eines Werkstoffs ab Zeile: Kopf, dann je Druckstufe PN bis hoechstePN eine Zeile PS = PN x Faktor
+    Friend Sub DSBlock(ByVal feld() As String, ByVal zeile As Integer, ByVal wstnr As String, ByVal temperaturen As String, ByVal faktoren As String,
+                       Optional ByVal hoechstePN As Integer = 100)
+        Dim pn() As Integer = {10, 16, 25, 40, 63, 100, 160}
         Dim f() As String = Split(faktoren, " ")
         Dim i As Integer, j As Integer
         feld(zeile) = wstnr & "  " & temperaturen
         For i = 0 To UBound(pn)
+            If pn(i) > hoechstePN Then Exit For
             feld(zeile + 1 + i) = Format(pn(i), "0")
             For j = 0 To UBound(f)
                 feld(zeile + 1 + i) = feld(zeile + 1 + i) & "  " & Str(Math.Round(pn(i) * Val(f(j)), 1))

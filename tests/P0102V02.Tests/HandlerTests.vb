@@ -135,12 +135,13 @@ Public Class HandlerTests
 
     '-- Schritt 1 (btGroessenbestimmung) mit dem mitgelieferten Werkstoff 1.0460 (SYSTEM\MATERIAL, Beispieldaten) bei
     '-- 200 °C, 40 barg und Schweißende 17,2 x 10 mm: findet ein VA500 aus den Armaturtabellen; Dann bedient daten1 danach
-    Private Sub Groessenbestimmung(ByVal s As START, Optional ByVal Dann As Action(Of Form) = Nothing, Optional ByVal Vorher As Action(Of Form) = Nothing)
+    Private Sub Groessenbestimmung(ByVal s As START, Optional ByVal Dann As Action(Of Form) = Nothing, Optional ByVal Vorher As Action(Of Form) = Nothing,
+                                   Optional ByVal Temperatur As String = "200", Optional ByVal Druck As String = "40")
         Dim Ventile As Integer = -1
         Schritt = Sub(f)
                       If Vorher IsNot Nothing Then Vorher(f)
-                      C(Of TextBox)(f, "Text1_0").Text = "200"
-                      C(Of TextBox)(f, "Text1_1").Text = "40"
+                      C(Of TextBox)(f, "Text1_0").Text = Temperatur
+                      C(Of TextBox)(f, "Text1_1").Text = Druck
                       C(Of TextBox)(f, "Text1_2").Text = "17.2"
                       C(Of TextBox)(f, "Text1_3").Text = "10"
                       C(Of TextBox)(f, "Text1_4").Text = "3.6"
@@ -325,6 +326,33 @@ Public Class HandlerTests
         Assert.True(File.Exists(Dokument), String.Join(" / ", d.Meldungen))
         Assert.Contains("Armatur: VA500", File.ReadAllText(Dokument))
         Assert.Matches("Eintritt: .*Schweißende: .* erforderlich +\d+\.\d{3} mm", File.ReadAllText(Dokument))
+    End Sub
+
+    '-- F2.3: 1.7335 bei 350 °C und 100 barg: die berechnete Druckstufe (DIN-Tabelle, Beispieldaten) steht auf der Ergebnisseite
+    '-- und im Schnellausdruck
+    <Fact>
+    Public Sub Groessenbestimmung_17335_350Grad_100barg_BerechnetDruckstufe()
+        Dim Stufe As String = Nothing, Vorher As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = P0102V02Tests.Programmordner
+        Try
+            Using s As New START
+                s.Show()
+                Application.DoEvents()
+                Groessenbestimmung(s, Sub(f)
+                                          Stufe = C(Of Label)(f, "ErgLabel_4").Text
+                                          C(Of TabControl)(f, "TabControl1").SelectedIndex = 2
+                                          C(Of Button)(f, "ButtonQuickAusdruck").PerformClick()
+                                      End Sub,
+                                   Sub(f)
+                                       Dim l As ListBox = C(Of ListBox)(f, "LB1_0")
+                                       l.SelectedIndex = l.FindString("1.7335")
+                                   End Sub, "350", "100")
+            End Using
+        Finally
+            Environment.CurrentDirectory = Vorher
+        End Try
+        Assert.Equal("160", Stufe)
+        Assert.Matches("Berechnete Druckstufe: +PN 160", File.ReadAllText(Ordner & "P0102V02_Quick.prn"))
     End Sub
 
     '-- Nach Schritt 1 und 2, gespeichert: Word neu (ToolStripWORDNEU) fragt die Fußzeile (Optionen) und schreibt das
