@@ -303,17 +303,21 @@ Public Class HandlerTests
 
     '-- E1.2: Schritt 1 mit dem ASTM-Werkstoff A-105 (RB1_1, erste Zeile von LB1_1) bei 200 °C und 40 barg: die Klassen der
     '-- ASTM-Armaturen (z.B. 2700) liegen in der ASME-Tabelle 1.1A; ein VA500 wird ohne Fehlermeldung gefunden, gespeichert und sein
-    '-- Word-Dokument geschrieben, mit der erforderlichen Wanddicke des Schweißendes (ZMA/ZMP der Werkstoffdatei SA105.TXT)
+    '-- Word-Dokument geschrieben, mit der erforderlichen Wanddicke des Schweißendes (ZMA/ZMP der Werkstoffdatei SA105.TXT);
+    '-- F2.2: die Klasse der Schweißenden (1.1A bei 200 °C: 40 barg zwischen CL 150 und CL 300) auf der Ergebnisseite und im
+    '-- Dokument
     <Fact>
     Public Sub Groessenbestimmung_ASTM_A105_FindetVentilUndSchreibtWordDokument()
         Dim Datei As String = Ordner & "ASTM." & Utility_DatenDateiEndung
+        Dim Klassen As String = ""
         Using s As New START
             s.Show()
             Application.DoEvents()
-            Groessenbestimmung(s, Vorher:=Sub(f)
-                                              C(Of RadioButton)(f, "RB1_1").Checked = True
-                                              C(Of ListBox)(f, "LB1_1").SelectedIndex = 0
-                                          End Sub)
+            Groessenbestimmung(s, Sub(f) Klassen = Trim(C(Of Label)(f, "ErgLabel_36").Text) & "/" & Trim(C(Of Label)(f, "ErgLabel_37").Text),
+                               Sub(f)
+                                   C(Of RadioButton)(f, "RB1_1").Checked = True
+                                   C(Of ListBox)(f, "LB1_1").SelectedIndex = 0
+                               End Sub)
             Assert.Empty(d.Meldungen)                                              '-- keine Fehlermeldung beim Berechnen
             d.Dateiname = Datei
             C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
@@ -325,7 +329,8 @@ Public Class HandlerTests
         Dim Dokument As String = Ordner & "ASTM_" & Utility_DatenDateiEndung & ".DOC"
         Assert.True(File.Exists(Dokument), String.Join(" / ", d.Meldungen))
         Assert.Contains("Armatur: VA500", File.ReadAllText(Dokument))
-        Assert.Matches("Eintritt: .*Schweißende: .* erforderlich +\d+\.\d{3} mm", File.ReadAllText(Dokument))
+        Assert.Matches("Eintritt: .*Schweißende: .* erforderlich +\d+\.\d{3} mm .*CL 281  STD", File.ReadAllText(Dokument))
+        Assert.Equal("281/281", Klassen)
     End Sub
 
     '-- F2.3: 1.7335 bei 350 °C und 100 barg: die berechnete Druckstufe (DIN-Tabelle, Beispieldaten) steht auf der Ergebnisseite
