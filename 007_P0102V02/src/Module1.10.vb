@@ -110,7 +110,11 @@ Partial Module Module1
 				txt = "DIN"
 				WORDErsetzen(DOCVentil, txt, "#ds1#", 0, 8, 0, 0, 0)
 			ElseIf Trim(GlobalBufferV2.bau.form2_Norm) = "ASTM" Then 
-				WORDUtility_SWert = "CL"
+				txt = "CL"
+				WORDUtility_SWert = txt
+				WORDErsetzen(DOCVentil, txt, "#i1#", 0, 8, 0, 0, 0)
+				txt = "~"
+				WORDErsetzen(DOCVentil, txt, "#ds1#", 0, 8, 0, 0, 0)
 			End If
 		Else 
 			If Trim(GlobalBufferV2.bau.form2_Norm) = "DIN" Then
@@ -120,7 +124,11 @@ Partial Module Module1
 				txt = "Welvenor"
 				WORDErsetzen(DOCVentil, txt, "#ds1#", 0, 8, 0, 0, 0)
 			ElseIf Trim(GlobalBufferV2.bau.form2_Norm) = "ASTM" Then 
-				WORDUtility_SWert = "CL"
+				txt = "CL"
+				WORDUtility_SWert = txt
+				WORDErsetzen(DOCVentil, txt, "#i1#", 0, 8, 0, 0, 0)
+				txt = "~"
+				WORDErsetzen(DOCVentil, txt, "#ds1#", 0, 8, 0, 0, 0)
 			End If
 		End If
 		

@@ -305,7 +305,7 @@ Public Class HandlerTests
     '-- ASTM-Armaturen (z.B. 2700) liegen in der ASME-Tabelle 1.1A; ein VA500 wird ohne Fehlermeldung gefunden, gespeichert und sein
     '-- Word-Dokument geschrieben, mit der erforderlichen Wanddicke des Schweißendes (ZMA/ZMP der Werkstoffdatei SA105.TXT);
     '-- F2.2: die Klasse der Schweißenden (1.1A bei 200 °C: 40 barg zwischen CL 150 und CL 300) auf der Ergebnisseite und im
-    '-- Dokument
+    '-- Dokument; F2.1: #i1# und #ds1# sind gefüllt
     <Fact>
     Public Sub Groessenbestimmung_ASTM_A105_FindetVentilUndSchreibtWordDokument()
         Dim Datei As String = Ordner & "ASTM." & Utility_DatenDateiEndung
@@ -331,6 +331,7 @@ Public Class HandlerTests
         Assert.Contains("Armatur: VA500", File.ReadAllText(Dokument))
         Assert.Matches("Eintritt: .*Schweißende: .* erforderlich +\d+\.\d{3} mm .*CL 281  STD", File.ReadAllText(Dokument))
         Assert.Equal("281/281", Klassen)
+        Assert.DoesNotMatch("#i1#|#ds1#", File.ReadAllText(Dokument))
     End Sub
 
     '-- F2.3: 1.7335 bei 350 °C und 100 barg: die berechnete Druckstufe (DIN-Tabelle, Beispieldaten) steht auf der Ergebnisseite
