@@ -494,4 +494,51 @@ Public Class P0101V03Tests
             File.Delete(Dokument)
         End Try
     End Sub
+
+    '-- F3: die Drucktexte der Textmappe P0101V03.XLS, die die Druckoptionen (Ja) mit der Drucksprache lesen:
+    '-- ein Lastfall unter 10° Öffnungswinkel trägt im Word-Dokument den Hinweis hinter "#)", nicht "#)" allein,
+    '-- die Klappe mit Antrieb dessen Fabrikat
+    <Fact>
+    Public Sub ToolStripWORDNEU_WinkelUnter10_HinweisAusDerTextmappe()
+        Dim d As New Dialoge
+        Utility_VBREGProgInit = "P0101V03_TESTS.INI"
+        MyWait = New WAIT
+        Assert.NotEqual(0, UTILITYVorbelegung())
+        Utility_AktuelleDatendatei = ""
+        Utility_ProgName = "P0101V03.EXE" : Utility_WordVorlage = "P0101V03_S?_A#.DOC" : Utility_TexteDatei = "P0101V03.XLS"
+        Utility_ProgPfadSystemVorlagen = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM/VORLAGEN")) & Path.DirectorySeparatorChar
+        d.Dateiname = Utility_ProgPfad & "KOMDATEN/Klappe" & Guid.NewGuid().ToString("N") & ".P0101V03"
+        Dim Dokument As String = d.Dateiname.Replace(".P0101V03", "_P0101V03.DOC")
+        Dim Uhr As New Timer With {.Interval = 100}
+        AddHandler Uhr.Tick, Sub()
+                                 For Each o As DruckOptionen In Application.OpenForms.OfType(Of DruckOptionen).ToList()
+                                     Uhr.Stop()
+                                     o.RadioButton7.Checked = True                  '-- Drucksprache Deutsch
+                                     o.ToolStripEXIT_Ja.PerformClick()
+                                 Next
+                             End Sub
+        Try
+            Using f As START = Lastfall803(New START)
+                f.TextA_qm.Text = "1"
+                f.LV803neu.FindItemWithText("803-332L").Selected = True      '-- mit Antrieb links
+                f.ComboAntrieb803neu.SelectedIndex = 1
+                f.ToolStripBERECHNEN.PerformClick()
+                Assert.InRange(bau.form1_alpha(1), 0.0F, 9.9F)
+                f.ToolStripSAVE.PerformClick()
+                Uhr.Start()
+                f.ToolStripWORDNEU.PerformClick()
+                Assert.True(File.Exists(Dokument), String.Join(" / ", d.Meldungen))
+                UTILITYDatenUndWORDDateiENTSperren("")
+                Dim Text As String = File.ReadAllText(Dokument)
+                Assert.Contains("#)Der Lastfall ergibt einen Öffnungswinkel der Rückschlagklappe von kleiner als 10°.", Text)
+                Assert.Contains("Antrieb: ELOmatic ", Text)                 '-- das Antriebsfabrikat des zweiten Antriebs
+            End Using
+        Finally
+            Uhr.Dispose()
+            d.Dispose()
+            Utility_AktuelleDatendatei = "" : Utility_AktuelleWORDDatendatei = ""
+            File.Delete(d.Dateiname)
+            File.Delete(Dokument)
+        End Try
+    End Sub
 End Class
