@@ -53,9 +53,9 @@ Partial Public Module Module1
     End Sub
 
     ''' <summary>
-    ''' Baut das Word-Dokument WordDatei (Kopie der Rahmenvorlage): fügt die Blätter TempSeite1..5 ein,
-    ''' füllt Kopf, Ergebnisse, Zusatzangaben und Fusszeilen, setzt die Diagramme (Chart1/Chart2) auf
-    ''' die Diagrammblätter 3 und 4, speichert und schliesst. False bei einem Fehler (gemeldet).
+    ''' Baut das Word-Dokument WordDatei (Kopie der Rahmenvorlage): füllt je Blatt in TempSeite1..5 Kopf und
+    ''' Ergebnisse, auf den Diagrammblättern 3 und 4 die Diagramme (Chart1/Chart2), fügt die Blätter ein, füllt
+    ''' Zusatzangaben und Fusszeilen, speichert und schliesst. False bei einem Fehler (gemeldet).
     ''' </summary>
     Public Function Word_Dokument_Erstellen(ByVal F As Object, ByVal PanelWord As Panel,
                                             ByVal PBWord1 As ProgressBar, ByVal PBWord2 As ProgressBar, ByVal PBWord3 As ProgressBar,
@@ -92,36 +92,37 @@ Partial Public Module Module1
         End Try
 
         Try
+            '---- jedes Blatt für sich in seiner Kopie TempSeite<n> (wie P0102): Kopf, Ergebnisse, Diagramm, gespeichert,
+            '---- ehe WORD_Include es einfügt; im ganzen Dokument träfe WORDErsetzen auch die Platzhalter der Nachbarblätter
+            For n = 1 To 5
+                If Trim(Seiten(n)) <> "" Then
+                    Utility.Utility_ErrPos = "03:WordDokumentErstellen:" & n
+                    oWordApp.Documents.Open(FileName:=Seiten(n))
+                    Word_Dokument_Erstellen_Kopf(oWordApp, n, PBWord1, PBWord2, PBWord3, PBWord4, PBWord5)
+                    Word_Dokument_Erstellen_Ergebnisse(oWordApp, n, winkel, PBWord1, PBWord2, PBWord3, PBWord4, PBWord5)
+                    If n = 3 Or n = 4 Then
+                        '---- Diagramm als Bild auf Blatt 3 (Öffnungswinkel) und 4 (Zeta)
+                        Utility.Utility_ErrPos = "05:WordDokumentErstellen"
+                        Bild = Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_DIAGRAMM" & n & ".PNG"
+                        If n = 3 Then Chart1.SaveImage(Bild, ChartImageFormat.Png) Else Chart2.SaveImage(Bild, ChartImageFormat.Png)
+                        WORDGrafikBoxBild_Diagramm(oWordApp, Bild, 20, 40, 170, 120)
+                        Try
+                            Kill(Bild)
+                        Catch
+                        End Try
+                    End If
+                    oWordApp.ActiveDocument.Save()
+                    oWordApp.ActiveWindow.Close()
+                End If
+            Next n
+
             Utility.Utility_ErrPos = "02:WordDokumentErstellen"
             oWordApp.Documents.Open(FileName:=WordDatei)
             oWordApp.Documents(WordDatei).Activate()
             WORD_Include(oWordApp, TempSeite1, TempSeite2, TempSeite3, TempSeite4, TempSeite5)
 
-            '---- je eingefügtem Blatt Kopf und Ergebnisse (die Platzhalter stehen je Blatt einmal)
-            For n = 1 To 5
-                If Trim(Seiten(n)) <> "" Then
-                    Utility.Utility_ErrPos = "03:WordDokumentErstellen:" & n
-                    Word_Dokument_Erstellen_Kopf(oWordApp, n, PBWord1, PBWord2, PBWord3, PBWord4, PBWord5)
-                    Word_Dokument_Erstellen_Ergebnisse(oWordApp, n, winkel, PBWord1, PBWord2, PBWord3, PBWord4, PBWord5)
-                End If
-            Next n
-
             Utility.Utility_ErrPos = "04:WordDokumentErstellen"
             WORD_ZusatzAngaben(oWordApp)
-
-            '---- Diagramme als Bild auf Blatt 3 (Öffnungswinkel) und 4 (Zeta)
-            Utility.Utility_ErrPos = "05:WordDokumentErstellen"
-            For n = 3 To 4
-                If Trim(Seiten(n)) <> "" Then
-                    Bild = Utility.Utility_Lokal_Babsy32TempDir & "Temp_" & Utility.Utility_DatenDateiEndung & "_DIAGRAMM" & n & ".PNG"
-                    If n = 3 Then Chart1.SaveImage(Bild, ChartImageFormat.Png) Else Chart2.SaveImage(Bild, ChartImageFormat.Png)
-                    WORDGrafikBoxBild_Diagramm(oWordApp, Bild, 20, 40, 170, 120)
-                    Try
-                        Kill(Bild)
-                    Catch
-                    End Try
-                End If
-            Next n
 
             Utility.Utility_ErrPos = "06:WordDokumentErstellen"
             WORD_Fusszeilen(oWordApp, 0, WordDatei, Datum, oWordApp.Version)

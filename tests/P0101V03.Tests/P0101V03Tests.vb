@@ -497,7 +497,7 @@ Public Class P0101V03Tests
 
     '-- F3: die Drucktexte der Textmappe P0101V03.XLS, die die Druckoptionen (Ja) mit der Drucksprache lesen:
     '-- ein Lastfall unter 10° Öffnungswinkel trägt im Word-Dokument den Hinweis hinter "#)", nicht "#)" allein,
-    '-- die Klappe mit Antrieb dessen Fabrikat
+    '-- die Klappe mit Antrieb dessen Fabrikat, auf jedem der beiden Blätter (jedes Blatt wird für sich gefüllt)
     <Fact>
     Public Sub ToolStripWORDNEU_WinkelUnter10_HinweisAusDerTextmappe()
         Dim d As New Dialoge
@@ -514,6 +514,7 @@ Public Class P0101V03Tests
                                  For Each o As DruckOptionen In Application.OpenForms.OfType(Of DruckOptionen).ToList()
                                      Uhr.Stop()
                                      o.RadioButton7.Checked = True                  '-- Drucksprache Deutsch
+                                     o.CBWordBlatt01Anlegen.Checked = True : o.CBWordBlatt02Anlegen.Checked = True
                                      o.ToolStripEXIT_Ja.PerformClick()
                                  Next
                              End Sub
@@ -531,7 +532,8 @@ Public Class P0101V03Tests
                 UTILITYDatenUndWORDDateiENTSperren("")
                 Dim Text As String = File.ReadAllText(Dokument)
                 Assert.Contains("#)Der Lastfall ergibt einen Öffnungswinkel der Rückschlagklappe von kleiner als 10°.", Text)
-                Assert.Contains("Antrieb: ELOmatic ", Text)                 '-- das Antriebsfabrikat des zweiten Antriebs
+                Assert.Equal(2, Text.Split(ChrW(12)).Length)                '-- zwei Blätter, jedes mit dem Antriebsfabrikat
+                Assert.All(Text.Split(ChrW(12)), Sub(Blatt) Assert.Contains("Antrieb: ELOmatic ", Blatt))
             End Using
         Finally
             Uhr.Dispose()
