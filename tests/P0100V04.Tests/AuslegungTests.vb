@@ -22,7 +22,9 @@ Public Class AuslegungTests
         Dim System As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM")) & Path.DirectorySeparatorChar
         Utility_ProgPfadSystemBilder = System & "BILDER" & Path.DirectorySeparatorChar
         Utility_ProgPfadSystemVorlagen = System & "VORLAGEN" & Path.DirectorySeparatorChar
-        Utility_ProgName = "P0100V04.EXE" : Utility_WordVorlage = "P0100V04_S?_A#.DOC"
+        Utility_ProgName = "P0100V04.EXE" : Utility_WordVorlage = "P0100V04_S?_A#.DOC" : Utility_TexteDatei = "P0100V04.XLS"
+        '-- F3: die Drucktexte der Textmappe, wie UTILITYVorbelegung sie beim Start liest
+        DiaText.Druckbelegen()
         '-- Module1.Main ab "05:MAIN"
         P0100V04Tests.MainHinterDerLizenzregel()
         d.Meldungen.Clear()
@@ -92,9 +94,13 @@ Public Class AuslegungTests
     End Sub
 
     '-- Sattdampf 10 barg, 1000 kg/h, mit Ein- und Austrittsrohr (Austritt nur Durchmesser: leere
-    '-- Felder zählen 0)
+    '-- Felder zählen 0); F3: Drucksprache Deutsch in den Ausgabeeinstellungen
     <Fact>
     Public Sub Sattdampf_MitRohren_BisZurAusgabe_Word()
+        b.Schritt(Of DruckOptionen)(Sub(x)
+                                        x.RadioButton7.Checked = True
+                                        x.ToolStripEXIT_Ja.PerformClick()
+                                    End Sub)
         b.Schritt(Of zetaeinbauten)(Sub(x)
                                         x.Check1.Checked = True
                                         x.Text1_0.Text = "50"
@@ -123,6 +129,8 @@ Public Class AuslegungTests
             Assert.Equal(Ordner & "KESSEL1_" & Utility_DatenDateiEndung & ".DOC", Utility_AktuelleWORDDatendatei)
             Dim Text As String = File.ReadAllText(Utility_AktuelleWORDDatendatei)
             Assert.Contains(Querschnitt, Text)                                                  '-- Formelblatt
+            Assert.Contains("Berechnet nach EN ISO 4126" & vbLf, Text)                         '-- F3: #formelinfo1# aus der Textmappe
+            Assert.Contains(vbTab & "ohne Faltenbalg" & vbTab, Text)                           '-- F3: Konstruktion ohne Faltenbalg
             Assert.Contains("\" & Utility_AktuelleWORDDatendatei & "[", Text)                   '-- Fusszeile: Modulversion\Datei[Datum]
             Assert.Contains(UDIALOG(0, 44), d.Meldungen)                                        '-- "erfolgreich angelegt"
             f.Close()
