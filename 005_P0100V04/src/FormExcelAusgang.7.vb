@@ -6,7 +6,8 @@ Partial Public Class FormExcelAusgang
 
     '----------------------------------------------------------------------------------------------
     ' Schreibt "Wert Einheit" aus der Liste in zwei Zellen der Zeile: Wert in Spalte, Einheit
-    ' (Rest nach dem ersten Leerzeichen) in Spalte + 1.
+    ' (Rest nach dem ersten Leerzeichen) in Spalte + 1; ohne Einheit bleibt Spalte + 1 unberührt
+    ' (dort kann schon ein Text stehen, z.B. der Behälteranschluss in Spalte 123).
     '----------------------------------------------------------------------------------------------
     Private Sub Aufbereiten_EXCELAusgabe(ByVal Spalte As Integer, ByVal Zeile As Integer, ByVal Notizen As String, ByVal ExcelSheet As Object)
         Dim pos As Integer
@@ -18,7 +19,6 @@ Partial Public Class FormExcelAusgang
             ExcelSheet.Cells(Zeile, Spalte + 1).Value = Trim(Mid(Notizen, pos + 1))
         Else
             ExcelSheet.Cells(Zeile, Spalte).Value = Notizen
-            ExcelSheet.Cells(Zeile, Spalte + 1).Value = ""
         End If
 
     End Sub

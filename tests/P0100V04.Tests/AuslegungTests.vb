@@ -140,10 +140,17 @@ Public Class AuslegungTests
 
     '-- D1.1/D1.2: die EXCEL-Liste eines Ordners mit einer Sattdampf-SDIN- und einer Gas-SAPI-Auslegung
     '-- (über ihre Knöpfe: alle ankreuzen, erstellen) nennt beide Ventile; die offene Gas-Auslegung ist
-    '-- danach unverändert und berechnet
+    '-- danach unverändert und berechnet; F3: mit Eintrittsrohr der Gas-Auslegung trägt sie den Behälteranschluss
     <Fact>
     Public Sub ExcelListe_DampfSDINundGasSAPI_BeideVentile_OffeneAuslegungBleibt()
         Dim Ventile As New List(Of String)
+        b.Schritt(Of zetaeinbauten)(Sub(x)
+                                        x.Check1.Checked = True
+                                        x.Text1_0.Text = "50"
+                                        x.Text1_1.Text = "1"
+                                        x.Text1_7.Text = "100"
+                                        Bediener.Knopf(x.ToolBar1, 0)
+                                    End Sub)
         b.Schritt(Of sdaten2)(AddressOf Gas)
         b.Schritt(Of sdaten7)(Sub(x)
                                   Bediener.ErsteZeile(If(Ventile.Count = 0, x.LV_SDIN_C, x.LV_SAPI_C))
@@ -160,7 +167,7 @@ Public Class AuslegungTests
             f.Show()
             Application.DoEvents()
             For Each Medium As Integer In {2, 0}                                                '-- Sattdampf, Gas
-                Auslegen(f, Medium, False, False)
+                Auslegen(f, Medium, Medium = 0, False)                                       '-- Gas mit Eintrittsrohr
                 Ventile.Add(bau.form1_VentilBezEndauslegung)
                 d.Dateiname = Ordner & "VENTIL" & Medium & "." & Utility_DatenDateiEndung
                 f.ToolStripSAVE.PerformClick()
@@ -172,13 +179,16 @@ Public Class AuslegungTests
             f.ToolStripEXCEL.PerformClick()
             Dim Liste As String = File.ReadAllText(Ordner & "P0100V04_ERGEBNISLISTEN.XLS")
             Assert.True(Ventile.All(Function(v) Liste.Contains(v)), String.Join(" / ", Ventile) & vbLf & Liste)
+            '-- F3: die Textspalte Behälterstutzen Eintritt (Spalte 123) bleibt neben dem Zeta-Wert der Einbauten stehen
+            Dim Gas As String = Liste.Split(vbLf).First(Function(z) z.Contains(Ventile(1)) And z.Contains(vbTab & "mm" & vbTab))
+            Assert.Equal("Nein", Split(Gas, vbTab)(122))
             Assert.Equal(Ventile(1), bau.form1_VentilBezEndauslegung)
             Assert.Equal(2, bau.Berechnet)
             Assert.Equal(UDIALOG(0, 19), f.StatusBarPanelBerechnungsstatus.Text)
             Assert.Equal(Ergebnis, f.RTB1.Text)
             f.Close()
         End Using
-        Assert.Equal({"sdaten1", "sdaten3", "sdaten7", "sdindaten1", "DruckOptionen", "sdaten1", "sdaten2", "sdaten7", "sdaten8", "DruckOptionen", "FormExcelAusgang"}, b.Geoeffnet)
+        Assert.Equal({"sdaten1", "sdaten3", "sdaten7", "sdindaten1", "DruckOptionen", "sdaten1", "zetaeinbauten", "sdaten2", "sdaten7", "sdaten8", "DruckOptionen", "FormExcelAusgang"}, b.Geoeffnet)
     End Sub
 
     '-- D1.4: nach ButtonClear geht eine neue Auslegung aus der Endauslegung vorwärts zu den
