@@ -116,6 +116,10 @@ Partial Public Class daten1
         ' cleared above stay empty.
         If BCode <> 0 Then BerechFehler = 1001 : GoTo BERECHGLOBAL_WEITER
         TempergLabel_1.Text = druckr
+        ' The class-mode run (BerechGlobal1) compares the valves with the given stage, PN for DIN or
+        ' class for ASTM (MinDruck1).
+        If AuslegungNachDruckstufe And bau.form2_Norm = "DIN" Then TempergLabel_2.Text = bau.form2_ds_druckstufe
+        If AuslegungNachDruckstufe And bau.form2_Norm = "ASTM" Then TempergLabel_2.Text = bau.form2_ds_class
 
         'KONSchweissende_Eintritt lesen
         Utility_ErrPos = "03:BerechGlobal"
@@ -181,7 +185,7 @@ Partial Public Class daten1
         ZYLwstnr = wstnr_dummy
 
         'MaxDruckBauteil Anfang-----------------
-        If MaxDruckBauteil <> 3.0E+33F Then
+        If MaxDruckBauteil <> 3.0E+33F And Not AuslegungNachDruckstufe Then
             If tempr > MaxDruckBauteil Then
                 ' The form switches to the first tab before the message, and focus moves to
                 ' Text1_0 after it, so the user lands back on the input.
@@ -382,6 +386,8 @@ Partial Public Class daten1
 
                 bau.form2_bertabname = Dummystring
                 Global_Tabname = Dummystring
+                ' The class-mode run has no design pressure and temperature to work a class out of.
+                If AuslegungNachDruckstufe Then GoTo ARMATURENBLOCKDATEN
                 Utility_ErrPos = "13:BerechGlobal"
 
                 Dim fbez As String = ""
@@ -450,6 +456,7 @@ Partial Public Class daten1
 
         'DIN: Der Druck wurde auch in einer Norm eingegeben.
         Utility_ErrPos = "15:BerechGlobal"
+        If AuslegungNachDruckstufe Then GoTo ARMATURENBLOCKDATEN
         If Klasse = "DIN" Then
             If ANSIClassMaterial = "" And ANSIClassBody = "" Then
                 Call FehlerInfoText(0, "", MDIALOG(2, 201), "", "", 0)
@@ -555,6 +562,7 @@ Partial Public Class daten1
         End If
 
 
+ARMATURENBLOCKDATEN:
         'ArmaturenBlockdaten -----------------------------------------------------------------------
         Utility_ErrPos = "19:BerechGlobal"
         Call FehlerInfoText(0, "", MDIALOG(2, 219), "", "", 0)
@@ -659,7 +667,11 @@ Partial Public Class daten1
             UTILITYDebugAusgabe(TW, "----------------------------------------------------------------------------------------------------------------------------", 1)
 
             ' Dummystring and ASTM_table carry whatever the class lookup above left in them.
-            ASMEDat(TW, BCode, Klasse, ventiltyplaenge14, Dummystring, tempr, ASTM_table)
+            If AuslegungNachDruckstufe Then
+                ASMEDat1(TW, BCode, Klasse)
+            Else
+                ASMEDat(TW, BCode, Klasse, ventiltyplaenge14, Dummystring, tempr, ASTM_table)
+            End If
             If BCode <> 0 Then
                 GoTo NAECHSTES_VENTIL
             End If
@@ -670,7 +682,7 @@ Partial Public Class daten1
 
             ' MinDruck runs only when WSTNRDat returns 0. Any other WSTNRDat code is just logged,
             ' and the loop falls through to NAECHSTES_VENTIL.
-            WSTNRDat(TW, BCode, tempr)
+            If AuslegungNachDruckstufe Then WSTNRDat1(TW, BCode, Klasse) Else WSTNRDat(TW, BCode, tempr)
             If BCode <> 0 Then
 
                 If BCode = 101 Then
@@ -697,7 +709,11 @@ Partial Public Class daten1
             Else
 
                 UTILITYDebugAusgabe(TW, "----------------------------------------------------------------------------------------------------------------------------", 1)
-                Call MinDruck(TW, ventiltyplistenzeile, BCode, Klasse)
+                If AuslegungNachDruckstufe Then
+                    Call MinDruck1(TW, ventiltyplistenzeile, BCode, Klasse)
+                Else
+                    Call MinDruck(TW, ventiltyplistenzeile, BCode, Klasse)
+                End If
                 If BCode = 0 Then
                     Call FehlerInfoText(1, "OK.BMP", MDIALOG(2, 214), "", "", 10, "DUNKELGRÜN")
                     UTILITYDebugAusgabe(TW, "OK:" & MDIALOG(2, 214) & " |", 1)
@@ -1248,12 +1264,18 @@ BERECHGLOBAL_WEITER:
         Utility_ErrPos = "99:BerechGlobal"
         UTILITYDebugAusgabe(TW, "[" & Utility_ErrPos & "]")
     End Sub
+    ''' <summary>True while BerechGlobal runs for BerechGlobal1.</summary>
+    Private AuslegungNachDruckstufe As Boolean
+
     ''' <summary>
-    ''' Sizing for the second layout (RB2_1, form2_iausleg(1) = -1): the same run as BerechGlobal; the
-    ''' steps after it take the given pressure stage (form2_ds_druckstufe / form2_ds_class) where
-    ''' form2_iausleg(1) is set.
+    ''' Sizing for the second layout (RB2_1, form2_iausleg(1) = -1): BerechGlobal's steps against the
+    ''' given stage (form2_ds_druckstufe / form2_ds_class in TempergLabel_2), with ASMEDat1, WSTNRDat1
+    ''' and MinDruck1 in place of ASMEDat, WSTNRDat and MinDruck, and no class worked out from a
+    ''' design pressure and temperature.
     ''' </summary>
     Private Sub BerechGlobal1(TW As TextWriterTraceListener, ByRef BerechFehler As Integer)
+        AuslegungNachDruckstufe = True
         BerechGlobal(TW, BerechFehler)
+        AuslegungNachDruckstufe = False
     End Sub
 End Class

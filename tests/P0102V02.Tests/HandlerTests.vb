@@ -390,6 +390,31 @@ Public Class HandlerTests
         Assert.DoesNotMatch("#\w+#", Text.Substring(0, Fuss))
     End Sub
 
+    '-- F1: Schritt 1 nach Druckstufe (RB2_1) mit PN 40 und 1.0460: BerechGlobal1 prüft die Ventile gegen die gegebene Stufe
+    '-- (ohne Auslegungstemperatur), findet ohne Meldung ein VA500; sein Word-Dokument zeigt die Stufe und die zulässige
+    '-- Stufe des Ventils und hält vor der Fußzeile keine Marke #...# offen
+    <Fact>
+    Public Sub Groessenbestimmung_NachDruckstufe_PN40_FindetVentilUndSchreibtWordDokument()
+        Dim Datei As String = Ordner & "PN40." & Utility_DatenDateiEndung
+        Using s As New START
+            s.Show()
+            Application.DoEvents()
+            Groessenbestimmung(s, Vorher:=Sub(f)
+                                              C(Of RadioButton)(f, "RB2_1").Checked = True
+                                              C(Of ListBox)(f, "LB2_0").SelectedIndex = 2   '-- PN 40
+                                          End Sub)
+            Assert.Empty(d.Meldungen)
+            d.Dateiname = Datei
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
+            Schritt = Sub(f) CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
+            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDNEU").PerformClick()
+            UTILITYDatenUndWORDDateiENTSperren("")
+        End Using
+        Dim Text As String = File.ReadAllText(Ordner & "PN40_" & Utility_DatenDateiEndung & ".DOC")
+        Assert.Matches("Druckstufe: PN 40  Zulässige Druckstufe: PN 400\b", Text)
+        Assert.DoesNotMatch("#\w+#", Text.Substring(0, Text.IndexOf("{{dateiname_1}}")))
+    End Sub
+
     '-- die Werkstoffliste, wie BABSY32 und P0101 sie öffnen (ShowDialog): alle mitgelieferten Werkstoffe, die Gruppe
     '-- "Schrauben" nur die Schraubenwerkstoffe; der Knopf der Leiste schließt sie
     <Fact>
