@@ -11,8 +11,9 @@ Partial Public Class daten1
     ''' fails, 2 with no valve rows, 3 with no result rows, and 4 when Ausfiltern fails. Each of
     ''' these exits jumps past the copy into the zeigerg lists. Failures of the per-valve steps, a
     ''' missing rating database and class lookup messages leave BerechFehler unchanged.
+    ''' AuslegungNachDruckstufe is True for the class-mode run (BerechGlobal1).
     ''' </summary>
-    Private Sub BerechGlobal(TW As TextWriterTraceListener, ByRef BerechFehler As Integer)
+    Private Sub BerechGlobal(TW As TextWriterTraceListener, ByRef BerechFehler As Integer, Optional ByVal AuslegungNachDruckstufe As Boolean = False)
 
         Dim code1 As String
         Dim Tabname As String
@@ -1264,9 +1265,6 @@ BERECHGLOBAL_WEITER:
         Utility_ErrPos = "99:BerechGlobal"
         UTILITYDebugAusgabe(TW, "[" & Utility_ErrPos & "]")
     End Sub
-    ''' <summary>True while BerechGlobal runs for BerechGlobal1.</summary>
-    Private AuslegungNachDruckstufe As Boolean
-
     ''' <summary>
     ''' Sizing for the second layout (RB2_1, form2_iausleg(1) = -1): BerechGlobal's steps against the
     ''' given stage (form2_ds_druckstufe / form2_ds_class in TempergLabel_2), with ASMEDat1, WSTNRDat1
@@ -1274,8 +1272,6 @@ BERECHGLOBAL_WEITER:
     ''' design pressure and temperature.
     ''' </summary>
     Private Sub BerechGlobal1(TW As TextWriterTraceListener, ByRef BerechFehler As Integer)
-        AuslegungNachDruckstufe = True
-        BerechGlobal(TW, BerechFehler)
-        AuslegungNachDruckstufe = False
+        BerechGlobal(TW, BerechFehler, True)
     End Sub
 End Class
