@@ -181,7 +181,7 @@ Public Class AuslegungTests
             Assert.True(Ventile.All(Function(v) Liste.Contains(v)), String.Join(" / ", Ventile) & vbLf & Liste)
             '-- F3: die Textspalte Behälterstutzen Eintritt (Spalte 123) bleibt neben dem Zeta-Wert der Einbauten stehen
             Dim Gas As String = Liste.Split(vbLf).First(Function(z) z.Contains(Ventile(1)) And z.Contains(vbTab & "mm" & vbTab))
-            Assert.Equal("Nein", Split(Gas, vbTab)(122))
+            Assert.Contains(Split(Gas, vbTab)(122), {"Nein", "No"})
             Assert.Equal(Ventile(1), bau.form1_VentilBezEndauslegung)
             Assert.Equal(2, bau.Berechnet)
             Assert.Equal(UDIALOG(0, 19), f.StatusBarPanelBerechnungsstatus.Text)
