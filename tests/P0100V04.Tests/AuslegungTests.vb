@@ -93,21 +93,25 @@ Public Class AuslegungTests
         Bediener.Knopf(x.ToolBar1, 0)
     End Sub
 
-    '-- Sattdampf 10 barg, 1000 kg/h, mit Ein- und Austrittsrohr (Austritt nur Durchmesser: leere
-    '-- Felder zählen 0); F3: Drucksprache Deutsch in den Ausgabeeinstellungen
+    '-- Ein- und Austrittsrohr (zetaeinbauten): Eintritt 50 mm, 1 m, Austritt nur Durchmesser 100 mm
+    '-- (leere Felder zählen 0)
+    Private Shared Sub Rohre(ByVal x As zetaeinbauten)
+        x.Check1.Checked = True
+        x.Text1_0.Text = "50"
+        x.Text1_1.Text = "1"
+        x.Text1_7.Text = "100"
+        Bediener.Knopf(x.ToolBar1, 0)
+    End Sub
+
+    '-- Sattdampf 10 barg, 1000 kg/h, mit Ein- und Austrittsrohr; F3: Drucksprache Deutsch in den
+    '-- Ausgabeeinstellungen
     <Fact>
     Public Sub Sattdampf_MitRohren_BisZurAusgabe_Word()
         b.Schritt(Of DruckOptionen)(Sub(x)
                                         x.RadioButton7.Checked = True
                                         x.ToolStripEXIT_Ja.PerformClick()
                                     End Sub)
-        b.Schritt(Of zetaeinbauten)(Sub(x)
-                                        x.Check1.Checked = True
-                                        x.Text1_0.Text = "50"
-                                        x.Text1_1.Text = "1"
-                                        x.Text1_7.Text = "100"
-                                        Bediener.Knopf(x.ToolBar1, 0)
-                                    End Sub)
+        b.Schritt(Of zetaeinbauten)(AddressOf Rohre)
         Using f As New START
             f.Show()
             Application.DoEvents()
@@ -144,13 +148,7 @@ Public Class AuslegungTests
     <Fact>
     Public Sub ExcelListe_DampfSDINundGasSAPI_BeideVentile_OffeneAuslegungBleibt()
         Dim Ventile As New List(Of String)
-        b.Schritt(Of zetaeinbauten)(Sub(x)
-                                        x.Check1.Checked = True
-                                        x.Text1_0.Text = "50"
-                                        x.Text1_1.Text = "1"
-                                        x.Text1_7.Text = "100"
-                                        Bediener.Knopf(x.ToolBar1, 0)
-                                    End Sub)
+        b.Schritt(Of zetaeinbauten)(AddressOf Rohre)
         b.Schritt(Of sdaten2)(AddressOf Gas)
         b.Schritt(Of sdaten7)(Sub(x)
                                   Bediener.ErsteZeile(If(Ventile.Count = 0, x.LV_SDIN_C, x.LV_SAPI_C))
