@@ -428,6 +428,17 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
+    '-- UTILITYVorbelegung wie beim Start, dann Name, Word-Vorlagen und Textmappe des Programms
+    '-- (Programmordner ist der des Test-Runners)
+    Private Shared Sub WordVorbelegung()
+        Utility_VBREGProgInit = "P0101V03_TESTS.INI"
+        MyWait = New WAIT
+        Assert.NotEqual(0, UTILITYVorbelegung())
+        Utility_AktuelleDatendatei = ""
+        Utility_ProgName = "P0101V03.EXE" : Utility_WordVorlage = "P0101V03_S?_A#.DOC" : Utility_TexteDatei = "P0101V03.XLS"
+        Utility_ProgPfadSystemVorlagen = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM/VORLAGEN")) & Path.DirectorySeparatorChar
+    End Sub
+
     '-- C5/C1.7: Word-Dokument über den Knopf, in den Ordnern, die UTILITYVorbelegung dem Programm gibt
     '-- (Programmordner ist der des Test-Runners): erst die Druckoptionen (nur Blatt 1), dann das Dokument
     '-- zum gespeicherten Datensatz aus den mitgelieferten Vorlagen, mit den Werten beider Lastfälle.
@@ -435,13 +446,8 @@ Public Class P0101V03Tests
     <Fact>
     Public Sub ToolStripWORDNEU_fragtDieDruckoptionen_NeinOhneDokument_JaMitBeidenLastfaellen()
         Dim d As New Dialoge
-        Utility_VBREGProgInit = "P0101V03_TESTS.INI"
-        MyWait = New WAIT
-        Assert.NotEqual(0, UTILITYVorbelegung())
+        WordVorbelegung()
         d.Meldungen.Clear()                                                 '-- Texte und Argument des Test-Runners
-        Utility_AktuelleDatendatei = ""
-        Utility_ProgName = "P0101V03.EXE" : Utility_WordVorlage = "P0101V03_S?_A#.DOC" : Utility_TexteDatei = "P0101V03.XLS"
-        Utility_ProgPfadSystemVorlagen = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM/VORLAGEN")) & Path.DirectorySeparatorChar
         Dim Datei As String = Utility_ProgPfad & "KOMDATEN/Klappe" & Guid.NewGuid().ToString("N") & ".P0101V03"
         Dim Dokument As String = Datei.Replace(".P0101V03", "_P0101V03.DOC")
         Dim Ja As Boolean = False
@@ -501,12 +507,7 @@ Public Class P0101V03Tests
     <Fact>
     Public Sub ToolStripWORDNEU_WinkelUnter10_HinweisAusDerTextmappe()
         Dim d As New Dialoge
-        Utility_VBREGProgInit = "P0101V03_TESTS.INI"
-        MyWait = New WAIT
-        Assert.NotEqual(0, UTILITYVorbelegung())
-        Utility_AktuelleDatendatei = ""
-        Utility_ProgName = "P0101V03.EXE" : Utility_WordVorlage = "P0101V03_S?_A#.DOC" : Utility_TexteDatei = "P0101V03.XLS"
-        Utility_ProgPfadSystemVorlagen = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM/VORLAGEN")) & Path.DirectorySeparatorChar
+        WordVorbelegung()
         d.Dateiname = Utility_ProgPfad & "KOMDATEN/Klappe" & Guid.NewGuid().ToString("N") & ".P0101V03"
         Dim Dokument As String = d.Dateiname.Replace(".P0101V03", "_P0101V03.DOC")
         Dim Uhr As New Timer With {.Interval = 100}
