@@ -179,7 +179,10 @@ Public Class AuslegungTests
             Assert.True(Ventile.All(Function(v) Liste.Contains(v)), String.Join(" / ", Ventile) & vbLf & Liste)
             '-- F3: die Textspalte Behälterstutzen Eintritt (Spalte 123) bleibt neben dem Zeta-Wert der Einbauten stehen
             Dim Gas As String = Liste.Split(vbLf).First(Function(z) z.Contains(Ventile(1)) And z.Contains(vbTab & "mm" & vbTab))
-            Assert.Contains(Split(Gas, vbTab)(122), {"Nein", "No"})
+            Dim Zellen() As String = Split(Gas, vbTab)
+            Assert.Contains(Zellen(122), {"Nein", "No"})
+            '-- G1: ein leerer Zähler (45°-Krümmer Eintritt, Spalte 114) gibt eine leere Wertzelle, die Einheit daneben
+            Assert.Equal({"", DRUCKDIALOG(52)}, {Zellen(113), Zellen(114)})
             Assert.Equal(Ventile(1), bau.form1_VentilBezEndauslegung)
             Assert.Equal(2, bau.Berechnet)
             Assert.Equal(UDIALOG(0, 19), f.StatusBarPanelBerechnungsstatus.Text)
