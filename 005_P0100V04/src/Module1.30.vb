@@ -115,6 +115,8 @@ Partial Public Module Module1
                                                ByRef z15 As String, ByRef z16 As String, ByRef z17 As String, ByRef z18 As String, ByRef z19 As String)
         Utility.Utility_ErrPos = "01:Aufbereiten_SDIN_SSheet_Abmasse1"
         SSheet_Abmasse1(z00, z01, z02, z03, z04, z05, z06, z07, z08, z09, z10, z11, z12, z13, z14, z15, z16, z17, z18, z19)
+        ' SDIN führt die Masse nur in kg (Geometrie_masse_kg); lbs daraus wie in SBerechnen.
+        If bau.Geometrie_masse_kg < 9999 Then z04 = AbmassText(bau.SP_Abmasse_Gewicht_Lbs_Unicode, bau.SP_Abmasse_Gewicht_Lbs, Format(bau.Geometrie_masse_kg / 0.45359237, "####.0"))
     End Sub
 
     '----------------------------------------------------------------------------------------------
