@@ -186,12 +186,11 @@ Public Class HandlerTests
         Assert.Equal(200.0F, bau.form7_dhandrad)
     End Sub
 
-    '-- D3.1: der Schnellausdruck der Ergebnisseite (Seite 3 von daten1) speichert die Zusammenfassung im Temp-Ordner und
-    '-- druckt sie mit WordPad, das Process.Start im aktuellen Ordner findet: im Programmordner, aus dem das Programm startet
-    '-- (Stand-in: <Datei>.prn); daten1 bleibt offen; E1.3: die Werte stehen hinter den Beschriftungen der Textmappe (P0102V02.XLS)
-    <Fact>
-    Public Sub Schnellausdruck_SchreibtZusammenfassungUndAusdruck()
-        Dim Offen As Boolean, Vorher As String = Environment.CurrentDirectory
+    '-- Schritt 1 aus dem Programmordner gestartet (dort findet Process.Start WordPad), dann auf der Ergebnisseite der
+    '-- Schnellausdruck; Ergebnis sieht daten1 danach an
+    Private Sub Schnellausdruck(ByVal Ergebnis As Action(Of Form), Optional ByVal Eingabe As Action(Of Form) = Nothing,
+                                Optional ByVal Temperatur As String = "200", Optional ByVal Druck As String = "40")
+        Dim Vorher As String = Environment.CurrentDirectory
         Environment.CurrentDirectory = P0102V02Tests.Programmordner
         Try
             Using s As New START
@@ -200,12 +199,21 @@ Public Class HandlerTests
                 Groessenbestimmung(s, Sub(f)
                                           C(Of TabControl)(f, "TabControl1").SelectedIndex = 2
                                           C(Of Button)(f, "ButtonQuickAusdruck").PerformClick()
-                                          Offen = f.Visible
-                                      End Sub)
+                                          Ergebnis(f)
+                                      End Sub, Eingabe, Temperatur, Druck)
             End Using
         Finally
             Environment.CurrentDirectory = Vorher
         End Try
+    End Sub
+
+    '-- D3.1: der Schnellausdruck der Ergebnisseite (Seite 3 von daten1) speichert die Zusammenfassung im Temp-Ordner und
+    '-- druckt sie mit WordPad, das Process.Start im aktuellen Ordner findet: im Programmordner, aus dem das Programm startet
+    '-- (Stand-in: <Datei>.prn); daten1 bleibt offen; E1.3: die Werte stehen hinter den Beschriftungen der Textmappe (P0102V02.XLS)
+    <Fact>
+    Public Sub Schnellausdruck_SchreibtZusammenfassungUndAusdruck()
+        Dim Offen As Boolean
+        Schnellausdruck(Sub(f) Offen = f.Visible)
         Assert.True(Offen)
         Assert.True(File.Exists(Ordner & "P0102V02_Quick.RTF"))
         Assert.Matches("Armatur: +VA500 01 \.\.\. 10 G S", File.ReadAllText(Ordner & "P0102V02_Quick.prn"))
@@ -338,25 +346,12 @@ Public Class HandlerTests
     '-- und im Schnellausdruck
     <Fact>
     Public Sub Groessenbestimmung_17335_350Grad_100barg_BerechnetDruckstufe()
-        Dim Stufe As String = Nothing, Vorher As String = Environment.CurrentDirectory
-        Environment.CurrentDirectory = P0102V02Tests.Programmordner
-        Try
-            Using s As New START
-                s.Show()
-                Application.DoEvents()
-                Groessenbestimmung(s, Sub(f)
-                                          Stufe = C(Of Label)(f, "ErgLabel_4").Text
-                                          C(Of TabControl)(f, "TabControl1").SelectedIndex = 2
-                                          C(Of Button)(f, "ButtonQuickAusdruck").PerformClick()
-                                      End Sub,
-                                   Sub(f)
-                                       Dim l As ListBox = C(Of ListBox)(f, "LB1_0")
-                                       l.SelectedIndex = l.FindString("1.7335")
-                                   End Sub, "350", "100")
-            End Using
-        Finally
-            Environment.CurrentDirectory = Vorher
-        End Try
+        Dim Stufe As String = Nothing
+        Schnellausdruck(Sub(f) Stufe = C(Of Label)(f, "ErgLabel_4").Text,
+                        Sub(f)
+                            Dim l As ListBox = C(Of ListBox)(f, "LB1_0")
+                            l.SelectedIndex = l.FindString("1.7335")
+                        End Sub, "350", "100")
         Assert.Equal("160", Stufe)
         Assert.Matches("Berechnete Druckstufe: +PN 160", File.ReadAllText(Ordner & "P0102V02_Quick.prn"))
     End Sub
