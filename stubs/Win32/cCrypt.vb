@@ -1,7 +1,7 @@
 '----------------------------------------------------------------------------------------------------
 ' Stand-in for the cCrypt library (its class b decrypts the serial number of a start from a USB
 ' drive, Utility.2.vb). The library is not to be had; this decryptor answers "<ERROR>" to every
-' text, which the caller treats as "no serial number" (PLAN decision 7).
+' text, which the caller treats as "no serial number".
 '----------------------------------------------------------------------------------------------------
 Namespace Global.cCrypt
 

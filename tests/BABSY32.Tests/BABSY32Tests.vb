@@ -105,7 +105,7 @@ Public Class BABSY32Tests
             Assert.Equal(9, f.LVReport.Items(1).ImageIndex)                  '-- Deckblatt mit Standard-Worddokument
         End Using
     End Sub
-    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
         For Each t As Type In GetType(BABSY32.START).Assembly.GetTypes()

@@ -135,7 +135,7 @@ Public Class HandlerTests
         End Using
     End Sub
 
-    '-- C6.1: nach den Schritten von Sub Main (Lizenzregel: Deckblatt und Report immer erlaubt) zeigt START
+    '-- nach den Schritten von Sub Main (Lizenzregel: Deckblatt und Report immer erlaubt) zeigt START
     '-- die Reporterstellung; zwei markierte Dokumente gehen als REPORTDATEN an REPORTV01
     <Fact>
     Public Sub Reporterstellung_nachDemStartSichtbarUndStartetREPORTV01MitDenMarkierten()
@@ -169,7 +169,7 @@ Public Class HandlerTests
         Return m.MenuItems.Cast(Of MenuItem).Select(Function(x) x.Text & If(x.Enabled, "", "(aus)")).ToArray()
     End Function
 
-    '-- C3.5, C6.3 LVReport.MouseDown, LVReport1.MouseDown: die rechte Taste wählt die Zeile und füllt ihr Menü,
+    '-- LVReport.MouseDown, LVReport1.MouseDown: die rechte Taste wählt die Zeile und füllt ihr Menü,
     '-- bevor die Liste es zeigt; MouseUp zeigt es nicht noch einmal
     <Fact>
     Public Sub RechteMaustaste_waehltDieZeileUndFuelltIhrMenueEinmal()
@@ -190,7 +190,7 @@ Public Class HandlerTests
         End Using
     End Sub
 
-    '-- D4.3: jede Zeile der WORD-Dokumente zeigt ihre eigenen Angaben (das Deckblatt A steht nur in der
+    '-- jede Zeile der WORD-Dokumente zeigt ihre eigenen Angaben (das Deckblatt A steht nur in der
     '-- Liste der Datendateien, C.TMODULV01 dort in der zweiten Zeile)
     <Fact>
     Public Sub WordDokumente_jedeZeileZeigtIhreAngaben()
@@ -202,7 +202,7 @@ Public Class HandlerTests
         End Using
     End Sub
 
-    '-- C6.3 LVReport.Enter/LVReport1.Enter: ohne gewählte Zeile wird die erste gewählt;
+    '-- LVReport.Enter/LVReport1.Enter: ohne gewählte Zeile wird die erste gewählt;
     '-- SelectedIndexChanged: der Tooltip nennt Datendatei und Worddatei der gewählten Zeile
     <Fact>
     Public Sub ListeBekommtDenFokus_ersteZeileGewaehltUndTooltipNenntIhreDateien()
@@ -217,7 +217,7 @@ Public Class HandlerTests
         End Using
     End Sub
 
-    '-- C6.3 LVReport.AfterLabelEdit: "Umbenennen" gibt den Namen zur Bearbeitung frei; der neue Name gilt für
+    '-- LVReport.AfterLabelEdit: "Umbenennen" gibt den Namen zur Bearbeitung frei; der neue Name gilt für
     '-- die Datendatei (mit ihrer Endung) und ihr Worddokument
     <Fact>
     Public Sub Umbenennen_benenntDatendateiUndWorddokumentUm()
@@ -259,7 +259,7 @@ Public Class HandlerTests
         End Sub
     End Class
 
-    '-- C6.3 ToolStripMATERIALERSTELLEN: die Werkstoff-Verwaltung zeigt die Werkstoffliste der Materialdatenbank
+    '-- ToolStripMATERIALERSTELLEN: die Werkstoff-Verwaltung zeigt die Werkstoffliste der Materialdatenbank
     <Fact>
     Public Sub WerkstoffVerwaltung_zeigtDieWerkstoffliste()
         Dim Werkstoffe As New List(Of String)
@@ -274,7 +274,7 @@ Public Class HandlerTests
         End Using
     End Sub
 
-    '-- C2.4: "FAQ" zeigt die Einträge der mitgelieferten BABSY32_DE_FQA.XLS (Programmordner bin/, Beispieldaten)
+    '-- "FAQ" zeigt die Einträge der mitgelieferten BABSY32_DE_FQA.XLS (Programmordner bin/, Beispieldaten)
     <Fact>
     Public Sub FAQ_zeigtDieMitgeliefertenEintraege()
         Dim Eintraege As New List(Of String)
@@ -292,7 +292,7 @@ Public Class HandlerTests
         End Using
     End Sub
 
-    '-- C6.2, D4.4: "Als geprüft kennzeichnen" gibt es nur mit dem Recht REPORTPRUEFEN; es zeigt die PDF-Optionen
+    '-- "Als geprüft kennzeichnen" gibt es nur mit dem Recht REPORTPRUEFEN; es zeigt die PDF-Optionen
     '-- zur Kopie des Worddokuments; mit "In PDF-Report übernehmen" werden Prüfer und Datum in die Kopie
     '-- geschrieben und sie wird gedruckt (PDF-Report)
     <Fact>

@@ -4,7 +4,7 @@ Imports Xunit
 Imports BABSY32
 
 ''' <summary>
-''' C1.6: die Datenordner von BABSY32 unter dem Datenordner des Programms (KOMDATEN\ aus
+''' die Datenordner von BABSY32 unter dem Datenordner des Programms (KOMDATEN\ aus
 ''' UTILITYVorbelegung, unter Linux nicht in Grossbuchstaben): wechseln, umbenennen, löschen und die
 ''' Deckblattsuche, wie der Benutzer sie im Ordnerbaum (TreeView2) und auf der Registerkarte Suchen
 ''' auslöst.
@@ -85,7 +85,7 @@ Public Class PfadeTests
         End Using
     End Sub
 
-    '-- D4.1: das Deckblatt aus der Suche öffnen (wechselt in seinen Ordner), dann diesen Ordner löschen:
+    '-- das Deckblatt aus der Suche öffnen (wechselt in seinen Ordner), dann diesen Ordner löschen:
     '-- der Datenordner des Programms ist wieder der aktuelle (Anzeige, LastDir, Dateiliste)
     <Fact>
     Public Sub Datenordner_ausDerSucheGeoeffnetLoeschen_dieWurzelIstWiederAktuell()

@@ -132,7 +132,7 @@ Public Class CSHEETV01Tests
         Assert.Contains(UDIALOG(0, 44), d.Meldungen)
         Assert.Equal(File.GetLastWriteTime(Daten), File.GetLastWriteTime(Dokument))
     End Sub
-    '-- D4.5: "..." neben dem Ergebnisfeld vergrößert es bis zur Ergebnisleiste und stellt es wieder zurück
+    '-- "..." neben dem Ergebnisfeld vergrößert es bis zur Ergebnisleiste und stellt es wieder zurück
     <Fact>
     Public Sub ButtonErgGross_vergroessertDasErgebnisfeldUndStelltEsZurueck()
         BauBlank("SOLO")
@@ -147,7 +147,7 @@ Public Class CSHEETV01Tests
         End Using
     End Sub
 
-    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
         For Each t As Type In GetType(CSHEETV01.START).Assembly.GetTypes()

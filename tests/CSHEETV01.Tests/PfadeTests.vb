@@ -5,7 +5,7 @@ Imports Xunit
 Imports CSHEETV01
 
 ''' <summary>
-''' Pfade unter Linux (C1) auf dem Weg des Benutzers: die Ordner-Variablen, die UTILITYVorbelegung
+''' Pfade unter Linux auf dem Weg des Benutzers: die Ordner-Variablen, die UTILITYVorbelegung
 ''' dem Programm gibt (der Programmordner ist hier der des Test-Runners), der Name aus dem
 ''' Datei-Dialog, das Argument der Kommandozeile. Der Testordner hat Groß- und Kleinbuchstaben.
 ''' </summary>
@@ -47,7 +47,7 @@ Public Class PfadeTests
         GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(t, {New ToolBarButtonClickEventArgs(t.Buttons(Knopf))})
     End Sub
 
-    '-- C1.1: BABSY32 startet ein Modul mit dem Datensatz als erstem Argument. Der Test startet den
+    '-- BABSY32 startet ein Modul mit dem Datensatz als erstem Argument. Der Test startet den
     '-- Test-Runner mit der Datei als erstem Argument noch einmal; dort liest UTILITYVorbelegung sie.
     <Fact>
     Public Sub Kommandozeile_DatensatzUndWordDokumentWerdenGefunden()
@@ -75,7 +75,7 @@ Public Class PfadeTests
         Assert.Equal("Sicherheitsventile Kesselhaus", bau.form1_titel)
     End Sub
 
-    '-- C1.2: Laden (Werkzeugleiste) mit dem Namen aus dem Datei-Dialog
+    '-- Laden (Werkzeugleiste) mit dem Namen aus dem Datei-Dialog
     <Fact>
     Public Sub Laden_DateiAusDemDialogWirdGeladen()
         Dim Datei As String = Ordner & "Kesselhaus.CSHEETV01"
@@ -91,7 +91,7 @@ Public Class PfadeTests
         End Using
     End Sub
 
-    '-- C1.4: Speichern (Werkzeugleiste) in den Datenordner des Programms: nur ein Name im Dialog, der
+    '-- Speichern (Werkzeugleiste) in den Datenordner des Programms: nur ein Name im Dialog, der
     '-- im Datenordner des Programms beginnt, und ein im Dialog gewählter Pfad
     <Fact>
     Public Sub Speichern_InDenDatenordnerDesProgramms()
@@ -115,7 +115,7 @@ Public Class PfadeTests
         End Try
     End Sub
 
-    '-- C1.3: Strg+Alt+Umschalt+A schreibt den Bauteilpuffer als XML in TEMP des Programms
+    '-- Strg+Alt+Umschalt+A schreibt den Bauteilpuffer als XML in TEMP des Programms
     <Fact>
     Public Sub StrgAltUmschaltA_SchreibtXMLInTEMP()
         Dim Datei As String = Utility_ProgPfad & "TEMP/" & UCase(Utility_ProgName_OhneEndung) & Process.GetCurrentProcess().Id & ".XML"
@@ -133,7 +133,7 @@ Public Class PfadeTests
         End Try
     End Sub
 
-    '-- C1.5: fehlt die Vorlage der Drucksprache, gilt die deutsche im selben Ordner
+    '-- fehlt die Vorlage der Drucksprache, gilt die deutsche im selben Ordner
     <Fact>
     Public Sub Vorlagenkontrolle_FaelltAufDieDeutscheVorlageZurueck()
         File.WriteAllText(Ordner & "Pfade_S01_A01.DOC", "")
@@ -145,7 +145,7 @@ Public Class PfadeTests
         Utility_DruckSprache = 1
     End Sub
 
-    '-- C1.9: die Ergebnisbilder aus SYSTEM/BILDER des Programms
+    '-- die Ergebnisbilder aus SYSTEM/BILDER des Programms
     <Fact>
     Public Sub Bilder_STARTZeigtDieErgebnisbilder()
         Dim Bild As String = Utility_ProgPfad & "SYSTEM/BILDER/OK.BMP"
@@ -164,7 +164,7 @@ Public Class PfadeTests
         End Try
     End Sub
 
-    '-- C1.9: die Logos des Word-Ausdrucks als Bilder in TEMP des Programms (libgdiplus nimmt den
+    '-- die Logos des Word-Ausdrucks als Bilder in TEMP des Programms (libgdiplus nimmt den
     '-- Pfad, wie er geschrieben ist: mit "\" entstünde im Programmordner eine Datei "TEMP\LogoBlank.png")
     <Fact>
     Public Sub Logos_LiegenInTEMP()
@@ -172,7 +172,7 @@ Public Class PfadeTests
         Assert.True(File.Exists(Utility_ProgPfad & "TEMP/LogoBlank.png"))
     End Sub
 
-    '-- C1.8: eine neuere Kopie des laufenden Programms (hier des Test-Runners) im Update-Ordner
+    '-- eine neuere Kopie des laufenden Programms (hier des Test-Runners) im Update-Ordner
     <Fact>
     Public Sub UTILITYUpdate_findetDieNeuereKopieDesProgrammsImUpdateOrdner()
         Dim Programm As String = Application.ExecutablePath

@@ -4,7 +4,7 @@ Imports Xunit
 Imports P0100V04
 
 ''' <summary>
-''' C4: eine Auslegung von START aus, wie der Benutzer sie eingibt (die Knöpfe von START öffnen die
+''' eine Auslegung von START aus, wie der Benutzer sie eingibt (die Knöpfe von START öffnen die
 ''' Dialoge, der Bediener füllt sie und verlässt sie über ihre Werkzeugleiste) bis zu den
 ''' Ausgabeeinstellungen (Button8), dann WORD-Dokument und EXCEL-Ergebnisliste aus den
 ''' mitgelieferten Vorlagen. Aufbau hinter der Lizenzregel wie P0100V04Tests.
@@ -23,7 +23,7 @@ Public Class AuslegungTests
         Utility_ProgPfadSystemBilder = System & "BILDER" & Path.DirectorySeparatorChar
         Utility_ProgPfadSystemVorlagen = System & "VORLAGEN" & Path.DirectorySeparatorChar
         Utility_ProgName = "P0100V04.EXE" : Utility_WordVorlage = "P0100V04_S?_A#.DOC" : Utility_TexteDatei = "P0100V04.XLS"
-        '-- F3: die Drucktexte der Textmappe, wie UTILITYVorbelegung sie beim Start liest
+        '-- die Drucktexte der Textmappe, wie UTILITYVorbelegung sie beim Start liest
         DiaText.Druckbelegen()
         '-- Module1.Main ab "05:MAIN"
         P0100V04Tests.MainHinterDerLizenzregel()
@@ -103,7 +103,7 @@ Public Class AuslegungTests
         Bediener.Knopf(x.ToolBar1, 0)
     End Sub
 
-    '-- Sattdampf 10 barg, 1000 kg/h, mit Ein- und Austrittsrohr; F3: Drucksprache Deutsch in den
+    '-- Sattdampf 10 barg, 1000 kg/h, mit Ein- und Austrittsrohr; Drucksprache Deutsch in den
     '-- Ausgabeeinstellungen
     <Fact>
     Public Sub Sattdampf_MitRohren_BisZurAusgabe_Word()
@@ -133,8 +133,8 @@ Public Class AuslegungTests
             Assert.Equal(Ordner & "KESSEL1_" & Utility_DatenDateiEndung & ".DOC", Utility_AktuelleWORDDatendatei)
             Dim Text As String = File.ReadAllText(Utility_AktuelleWORDDatendatei)
             Assert.Contains(Querschnitt, Text)                                                  '-- Formelblatt
-            Assert.Contains("Berechnet nach EN ISO 4126" & vbLf, Text)                         '-- F3: #formelinfo1# aus der Textmappe
-            Assert.Contains(vbTab & "ohne Faltenbalg" & vbTab, Text)                           '-- F3: Konstruktion ohne Faltenbalg
+            Assert.Contains("Berechnet nach EN ISO 4126" & vbLf, Text)                         '-- #formelinfo1# aus der Textmappe
+            Assert.Contains(vbTab & "ohne Faltenbalg" & vbTab, Text)                           '-- Konstruktion ohne Faltenbalg
             Assert.Contains("\" & Utility_AktuelleWORDDatendatei & "[", Text)                   '-- Fusszeile: Modulversion\Datei[Datum]
             Assert.Contains(UDIALOG(0, 44), d.Meldungen)                                        '-- "erfolgreich angelegt"
             f.Close()
@@ -142,9 +142,9 @@ Public Class AuslegungTests
         Assert.Equal({"sdaten1", "zetaeinbauten", "sdaten3", "sdaten7", "smdaten1", "smhubblock", "DruckOptionen"}, b.Geoeffnet)
     End Sub
 
-    '-- D1.1/D1.2: die EXCEL-Liste eines Ordners mit einer Sattdampf-SDIN- und einer Gas-SAPI-Auslegung
+    '-- die EXCEL-Liste eines Ordners mit einer Sattdampf-SDIN- und einer Gas-SAPI-Auslegung
     '-- (über ihre Knöpfe: alle ankreuzen, erstellen) nennt beide Ventile; die offene Gas-Auslegung ist
-    '-- danach unverändert und berechnet; F3: mit Eintrittsrohr der Gas-Auslegung trägt sie den Behälteranschluss
+    '-- danach unverändert und berechnet; mit Eintrittsrohr der Gas-Auslegung trägt sie den Behälteranschluss
     <Fact>
     Public Sub ExcelListe_DampfSDINundGasSAPI_BeideVentile_OffeneAuslegungBleibt()
         Dim Ventile As New List(Of String)
@@ -177,11 +177,11 @@ Public Class AuslegungTests
             f.ToolStripEXCEL.PerformClick()
             Dim Liste As String = File.ReadAllText(Ordner & "P0100V04_ERGEBNISLISTEN.XLS")
             Assert.True(Ventile.All(Function(v) Liste.Contains(v)), String.Join(" / ", Ventile) & vbLf & Liste)
-            '-- F3: die Textspalte Behälterstutzen Eintritt (Spalte 123) bleibt neben dem Zeta-Wert der Einbauten stehen
+            '-- die Textspalte Behälterstutzen Eintritt (Spalte 123) bleibt neben dem Zeta-Wert der Einbauten stehen
             Dim Gas As String = Liste.Split(vbLf).First(Function(z) z.Contains(Ventile(1)) And z.Contains(vbTab & "mm" & vbTab))
             Dim Zellen() As String = Split(Gas, vbTab)
             Assert.Contains(Zellen(122), {"Nein", "No"})
-            '-- G1: ein leerer Zähler (45°-Krümmer Eintritt, Spalte 114) gibt eine leere Wertzelle, die Einheit daneben
+            '-- ein leerer Zähler (45°-Krümmer Eintritt, Spalte 114) gibt eine leere Wertzelle, die Einheit daneben
             Assert.Equal({"", DRUCKDIALOG(52)}, {Zellen(113), Zellen(114)})
             Assert.Equal(Ventile(1), bau.form1_VentilBezEndauslegung)
             Assert.Equal(2, bau.Berechnet)
@@ -192,7 +192,7 @@ Public Class AuslegungTests
         Assert.Equal({"sdaten1", "sdaten3", "sdaten7", "sdindaten1", "DruckOptionen", "sdaten1", "zetaeinbauten", "sdaten2", "sdaten7", "sdaten8", "DruckOptionen", "FormExcelAusgang"}, b.Geoeffnet)
     End Sub
 
-    '-- D1.4: nach ButtonClear geht eine neue Auslegung aus der Endauslegung vorwärts zu den
+    '-- nach ButtonClear geht eine neue Auslegung aus der Endauslegung vorwärts zu den
     '-- Ausgabeeinstellungen, nicht zur Hubbegrenzung der vorigen
     <Fact>
     Public Sub ButtonClear_NeueAuslegungGehtOhneHubbegrenzungVorwaerts()

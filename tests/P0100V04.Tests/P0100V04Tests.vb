@@ -192,7 +192,7 @@ Public Class P0100V04Tests
         A_X_EN4126(Nothing, 1, 200, 600, ks, fehler)
         Assert.Equal(3011, fehler)
     End Sub
-    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
         For Each t As Type In GetType(P0100V04.START).Assembly.GetTypes()

@@ -56,7 +56,7 @@ Public Class StartHandlerTests
         End Using
     End Sub
 
-    '-- ein neues leeres Modul hat keine Datei mehr: die eben gespeicherte lädt wieder (C4.4)
+    '-- ein neues leeres Modul hat keine Datei mehr: die eben gespeicherte lädt wieder
     <Fact>
     Public Sub ButtonClear_LeertDenDatensatzNachDerRueckfrage_DieDateiLaedtWieder()
         Dim Datei As String = Ordner & "KESSELHAUS." & Utility_DatenDateiEndung

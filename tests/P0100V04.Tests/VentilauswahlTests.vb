@@ -106,7 +106,7 @@ Public Class VentilauswahlTests
         Assert.Empty(d.Meldungen)
     End Sub
 
-    '-- D1.3: Gas (ANSI): SAPI und SDIN haben keine Ventile mit offener Haube ("O"), ihre Unterseite
+    '-- Gas (ANSI): SAPI und SDIN haben keine Ventile mit offener Haube ("O"), ihre Unterseite
     '-- wird entfernt; die dann gewählte zeigt ihre Ventile, sobald ihre Serie gewählt ist
     <Fact>
     Public Sub Ventilauswahl_Gas_GewaehlteUnterseiteZeigtIhreVentile()

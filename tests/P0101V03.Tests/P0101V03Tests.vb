@@ -184,7 +184,7 @@ Public Class P0101V03Tests
         Assert.True(File.Exists(Datei))                                     '-- nur die Zwischendatei wird gelöscht
         Assert.Empty(Directory.GetFiles(Ordner, "BauteilBuffer_*"))
     End Sub
-    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
         For Each t As Type In GetType(START).Assembly.GetTypes()
@@ -319,7 +319,7 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
-    '-- C5: der Haken bei B gibt die Felder des Lastfalls frei; A und B rechnen zu zwei Ergebnissen
+    '-- der Haken bei B gibt die Felder des Lastfalls frei; A und B rechnen zu zwei Ergebnissen
     <Fact>
     Public Sub CB_B_gibtLastfallBFrei_zweiLastfaelleRechnen()
         Using d As New Dialoge, f As START = Lastfall803(New START)
@@ -339,7 +339,7 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
-    '-- C5: DN 400 nach DN 250 in LB1: Baulänge und Gewicht der DN 400, die Ausdehnung aus ihrer Länge
+    '-- DN 400 nach DN 250 in LB1: Baulänge und Gewicht der DN 400, die Ausdehnung aus ihrer Länge
     <Fact>
     Public Sub LB1_DN400nachDN250_AbmessungenUndAusdehnungFolgen()
         Using d As New Dialoge, f As START = Lastfall803(New START)
@@ -358,7 +358,7 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
-    '-- D2: Typ 802, dann DN 750 (Musterzeile ohne Operatoren): die Meldung des Codes, keine Werte der vorigen Rechnung
+    '-- Typ 802, dann DN 750 (Musterzeile ohne Operatoren): die Meldung des Codes, keine Werte der vorigen Rechnung
     <Fact>
     Public Sub LB1_DNOhneOperatoren_MeldungStattDerVorigenWerte()
         Using d As New Dialoge, f As START = Lastfall803(New START)
@@ -378,7 +378,7 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
-    '-- E2.1: Serie 802 nach einer Rechnung der 803: LB1 zeigt gleich die Nennweiten der 802, die erste
+    '-- Serie 802 nach einer Rechnung der 803: LB1 zeigt gleich die Nennweiten der 802, die erste
     '-- Rechnung gehört zur gezeigten DN 570 / d0 570 und gibt dasselbe wie die zweite
     <Fact>
     Public Sub TabControl2_SerieGewechselt_ErsteRechnungZurGezeigtenDN()
@@ -397,7 +397,7 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
-    '-- E2.2: 802 DN 750 nach DN 570: nach der Meldung des Codes zeigt die Ausdehnung nichts der DN 570
+    '-- 802 DN 750 nach DN 570: nach der Meldung des Codes zeigt die Ausdehnung nichts der DN 570
     <Fact>
     Public Sub LB1_DN750nachDN570_AusdehnungLeer()
         Using d As New Dialoge, f As START = Lastfall803(New START)
@@ -415,7 +415,7 @@ Public Class P0101V03Tests
         End Using
     End Sub
 
-    '-- E2.3: 249 bar / 380 °C liegt ausserhalb der Dampftafel: die Meldung des Codes, nicht berechnet
+    '-- 249 bar / 380 °C liegt ausserhalb der Dampftafel: die Meldung des Codes, nicht berechnet
     <Fact>
     Public Sub Berechnen_AusserhalbDerDampftafel_MeldungNichtBerechnet()
         Using d As New Dialoge, f As START = Lastfall803(New START)
@@ -439,10 +439,10 @@ Public Class P0101V03Tests
         Utility_ProgPfadSystemVorlagen = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/SYSTEM/VORLAGEN")) & Path.DirectorySeparatorChar
     End Sub
 
-    '-- C5/C1.7: Word-Dokument über den Knopf, in den Ordnern, die UTILITYVorbelegung dem Programm gibt
+    '-- Word-Dokument über den Knopf, in den Ordnern, die UTILITYVorbelegung dem Programm gibt
     '-- (Programmordner ist der des Test-Runners): erst die Druckoptionen (nur Blatt 1), dann das Dokument
     '-- zum gespeicherten Datensatz aus den mitgelieferten Vorlagen, mit den Werten beider Lastfälle.
-    '-- D2: ungespeichert keine Druckoptionen (die Meldung des Codes); Nein legt kein Dokument an, Ja legt es an
+    '-- ungespeichert keine Druckoptionen (die Meldung des Codes); Nein legt kein Dokument an, Ja legt es an
     <Fact>
     Public Sub ToolStripWORDNEU_fragtDieDruckoptionen_NeinOhneDokument_JaMitBeidenLastfaellen()
         Dim d As New Dialoge
@@ -501,7 +501,7 @@ Public Class P0101V03Tests
         End Try
     End Sub
 
-    '-- F3: die Drucktexte der Textmappe P0101V03.XLS, die die Druckoptionen (Ja) mit der Drucksprache lesen:
+    '-- die Drucktexte der Textmappe P0101V03.XLS, die die Druckoptionen (Ja) mit der Drucksprache lesen:
     '-- ein Lastfall unter 10° Öffnungswinkel trägt im Word-Dokument den Hinweis hinter "#)", nicht "#)" allein,
     '-- die Klappe mit Antrieb dessen Fabrikat, auf jedem der beiden Blätter (jedes Blatt wird für sich gefüllt)
     <Fact>

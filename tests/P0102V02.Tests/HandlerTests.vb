@@ -207,9 +207,9 @@ Public Class HandlerTests
         End Try
     End Sub
 
-    '-- D3.1: der Schnellausdruck der Ergebnisseite (Seite 3 von daten1) speichert die Zusammenfassung im Temp-Ordner und
+    '-- der Schnellausdruck der Ergebnisseite (Seite 3 von daten1) speichert die Zusammenfassung im Temp-Ordner und
     '-- druckt sie mit WordPad, das Process.Start im aktuellen Ordner findet: im Programmordner, aus dem das Programm startet
-    '-- (Stand-in: <Datei>.prn); daten1 bleibt offen; E1.3: die Werte stehen hinter den Beschriftungen der Textmappe (P0102V02.XLS)
+    '-- (Stand-in: <Datei>.prn); daten1 bleibt offen; die Werte stehen hinter den Beschriftungen der Textmappe (P0102V02.XLS)
     <Fact>
     Public Sub Schnellausdruck_SchreibtZusammenfassungUndAusdruck()
         Dim Offen As Boolean
@@ -219,7 +219,7 @@ Public Class HandlerTests
         Assert.Matches("Armatur: +VA500 01 \.\.\. 10 G S", File.ReadAllText(Ordner & "P0102V02_Quick.prn"))
     End Sub
 
-    '-- D3.2: gleich nach Word neu druckt WORDDRUCKEN das neue Dokument (Stand-in: DRUCK_<Endung>.prn neben ihm)
+    '-- gleich nach Word neu druckt WORDDRUCKEN das neue Dokument (Stand-in: DRUCK_<Endung>.prn neben ihm)
     <Fact>
     Public Sub WordDrucken_GleichNachWordNeu_DrucktDasNeueDokument()
         d.Dateiname = Ordner & "DRUCK." & Utility_DatenDateiEndung
@@ -240,7 +240,7 @@ Public Class HandlerTests
 
     '-- Schritt 2 mit dem E-Antrieb AUMA (RB1_2): Stellzeit und Nennspannung stehen vor mit denen der Armatur (Stellzeit
     '-- ihres Satzes, 100 %); mit den eingegebenen 30 s und 90 % findet die Berechnung einen Antrieb der Tabelle (für den
-    '-- Antriebskopf der Armatur, Beispieldaten); D3.3: ein zweites Berechnen gibt dasselbe Zubehör (nicht zweimal)
+    '-- Antriebskopf der Armatur, Beispieldaten); ein zweites Berechnen gibt dasselbe Zubehör (nicht zweimal)
     <Fact>
     Public Sub Antriebsbestimmung_AUMA_FindetAntriebMitEingegebenerStellzeitUndSpannung()
         Dim Vorgaben As String = "", Antrieb As String = "", Zubehoer As String = ""
@@ -273,7 +273,7 @@ Public Class HandlerTests
         Assert.Equal(Zubehoer, bau.form7_antriebsonderheit)
     End Sub
 
-    '-- E1.1: eine gespeicherte Größenbestimmung, nach einem neuen Start ohne Datei geladen (ToolStripLOAD): daten2 zeigt die
+    '-- eine gespeicherte Größenbestimmung, nach einem neuen Start ohne Datei geladen (ToolStripLOAD): daten2 zeigt die
     '-- Antriebsköpfe der Armatur, und die Berechnung mit AUMA findet einen Antrieb
     <Fact>
     Public Sub Laden_NachNeuemStart_AntriebsbestimmungFindetAntrieb()
@@ -309,11 +309,11 @@ Public Class HandlerTests
         Assert.StartsWith("AUMA / SA 10.2", Antrieb)
     End Sub
 
-    '-- E1.2: Schritt 1 mit dem ASTM-Werkstoff A-105 (RB1_1, erste Zeile von LB1_1) bei 200 °C und 40 barg: die Klassen der
+    '-- Schritt 1 mit dem ASTM-Werkstoff A-105 (RB1_1, erste Zeile von LB1_1) bei 200 °C und 40 barg: die Klassen der
     '-- ASTM-Armaturen (z.B. 2700) liegen in der ASME-Tabelle 1.1A; ein VA500 wird ohne Fehlermeldung gefunden, gespeichert und sein
     '-- Word-Dokument geschrieben, mit der erforderlichen Wanddicke des Schweißendes (ZMA/ZMP der Werkstoffdatei SA105.TXT);
-    '-- F2.2: die Klasse der Schweißenden (1.1A bei 200 °C: 40 barg zwischen CL 150 und CL 300) auf der Ergebnisseite und im
-    '-- Dokument; F2.1: #i1# und #ds1# sind gefüllt
+    '-- die Klasse der Schweißenden (1.1A bei 200 °C: 40 barg zwischen CL 150 und CL 300) auf der Ergebnisseite und im
+    '-- Dokument; #i1# und #ds1# sind gefüllt
     <Fact>
     Public Sub Groessenbestimmung_ASTM_A105_FindetVentilUndSchreibtWordDokument()
         Dim Datei As String = Ordner & "ASTM." & Utility_DatenDateiEndung
@@ -342,7 +342,7 @@ Public Class HandlerTests
         Assert.DoesNotMatch("#i1#|#ds1#", File.ReadAllText(Dokument))
     End Sub
 
-    '-- F2.3: 1.7335 bei 350 °C und 100 barg: die berechnete Druckstufe (DIN-Tabelle, Beispieldaten) steht auf der Ergebnisseite
+    '-- 1.7335 bei 350 °C und 100 barg: die berechnete Druckstufe (DIN-Tabelle, Beispieldaten) steht auf der Ergebnisseite
     '-- und im Schnellausdruck
     <Fact>
     Public Sub Groessenbestimmung_17335_350Grad_100barg_BerechnetDruckstufe()
@@ -357,7 +357,7 @@ Public Class HandlerTests
     End Sub
 
     '-- Nach Schritt 1 und 2, gespeichert: Word neu (ToolStripWORDNEU) fragt die Fußzeile (Optionen) und schreibt das
-    '-- Dokument neben den Datensatz aus den mitgelieferten Vorlagen (Blatt 1 Armatur, Blatt 2 Antrieb, Bausteine); D3.4/5: im
+    '-- Dokument neben den Datensatz aus den mitgelieferten Vorlagen (Blatt 1 Armatur, Blatt 2 Antrieb, Bausteine); im
     '-- DIN-Dokument bleibt vor der Fußzeile keine Marke #...# offen, und die Fußzeile (Rahmen dateiname_1) steht ganz hinter den Blättern
     <Fact>
     Public Sub WordNeu_NachGroessenUndAntriebsbestimmung_SchreibtArmaturUndAntrieb()
@@ -378,14 +378,14 @@ Public Class HandlerTests
         Dim Text As String = File.ReadAllText(Dokument)
         Assert.Contains("Armatur: VA500 01 ... 10 G S", Text)
         Assert.Contains("Außendurchmesser    17.20 mm", Text)
-        Assert.Contains("Medium: Gas / Dampf ", Text)                              '-- E1.3: der Mediumtext der Textmappe
+        Assert.Contains("Medium: Gas / Dampf ", Text)                              '-- der Mediumtext der Textmappe
         Assert.Contains("Handrad:   200.00 mm", Text)
         Dim Fuss As Integer = Text.IndexOf("{{dateiname_1}}#MKennung#{{/dateiname_1}}")
         Assert.True(Fuss > Text.IndexOf("Handrad:   200.00 mm"), Text)
         Assert.DoesNotMatch("#\w+#", Text.Substring(0, Fuss))
     End Sub
 
-    '-- F1: Schritt 1 nach Druckstufe (RB2_1) mit PN 40 und 1.0460: BerechGlobal1 prüft die Ventile gegen die gegebene Stufe
+    '-- Schritt 1 nach Druckstufe (RB2_1) mit PN 40 und 1.0460: BerechGlobal1 prüft die Ventile gegen die gegebene Stufe
     '-- (ohne Auslegungstemperatur), findet ohne Meldung ein VA500; sein Word-Dokument zeigt die Stufe und die zulässige
     '-- Stufe des Ventils und hält vor der Fußzeile keine Marke #...# offen
     <Fact>

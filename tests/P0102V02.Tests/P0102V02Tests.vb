@@ -96,7 +96,7 @@ Public Class P0102V02Tests
         Assert.Equal("300", klass)
         Assert.Equal(3, ASMEDSBestimmen("P0102", 2, "1.1A", 40.0F, 600.0F, klass, vorher, inter, w, w, m, code, w, w, w, w, w))
     End Sub
-    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
         For Each t As Type In GetType(P0102V02.START).Assembly.GetTypes()

@@ -117,7 +117,7 @@ Public Class P0109V04Tests
                               End Sub)
     End Sub
 
-    '-- D1.5/D1.6: eine neue SEP-Endauslegung beginnt mit den Vorgaben, die der Code nennt (60 % vom
+    '-- eine neue SEP-Endauslegung beginnt mit den Vorgaben, die der Code nennt (60 % vom
     '-- Ansprechdruck, Fail-Safe-Status Standard, Druckluft leer); mit 6 barg Druckluft wählt sie die
     '-- Pneumatik, deren Kolben-Ø (mm) die Zusatzkraft auf den Querschnitt des Ventils verlangt
     <Fact>
@@ -160,7 +160,7 @@ Public Class P0109V04Tests
         Directory.Delete(Ordner, True)
     End Sub
 
-    '-- C4: die SEP-Auslegung von START aus wie in P0100V04 (AuslegungTests): Sortiment und Medium wie
+    '-- die SEP-Auslegung von START aus wie in P0100V04 (AuslegungTests): Sortiment und Medium wie
     '-- vorgegeben (Button2), Heissdampf 10 barg, 250 °C, 1000 kg/h (Button5), das letzte Ventil der
     '-- allein gezeigten SEP-Seite (Button6), Endauslegung (Button1), Ausgabeeinstellungen (Button8); dann das WORD-Dokument und
     '-- die EXCEL-Liste zweier gespeicherter .P0109V04-Dateien aus den P0100V04-Vorlagen

@@ -115,7 +115,7 @@ Public Class REPORTV01Tests
         Assert.False(File.Exists(Ordner & "LEER_REPORTV01.DOC"))
     End Sub
 
-    '-- D4.5: "..." neben dem Ergebnisfeld vergrößert es bis zur Ergebnisleiste und stellt es wieder zurück
+    '-- "..." neben dem Ergebnisfeld vergrößert es bis zur Ergebnisleiste und stellt es wieder zurück
     <Fact>
     Public Sub ButtonErgGross_vergroessertDasErgebnisfeldUndStelltEsZurueck()
         BauBlank("SOLO")
@@ -130,7 +130,7 @@ Public Class REPORTV01Tests
         End Using
     End Sub
 
-    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
         For Each t As Type In GetType(REPORTV01.START).Assembly.GetTypes()

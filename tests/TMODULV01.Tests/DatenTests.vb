@@ -5,7 +5,7 @@ Imports Xunit
 Imports TMODULV01
 
 ''' <summary>
-''' Mitgelieferte Daten (C2): Modulgrundlagen und Modulhistorie aus SYSTEM/GRUNDLAGEN und
+''' Mitgelieferte Daten: Modulgrundlagen und Modulhistorie aus SYSTEM/GRUNDLAGEN und
 ''' SYSTEM/HISTORIE der Suite (Beispieldaten), wie das Textmodul sie über seine Werkzeugleiste zeigt.
 ''' </summary>
 Public Class DatenTests

@@ -113,7 +113,7 @@ Public Class TMODULV01Tests
         Assert.Equal("Datenblatt" & vbLf & "Werkstoff: 1.4571, Prüfdruck: 16 bar" & vbLf & "[ ]" & vbLf, File.ReadAllText(Dokument))
         Assert.Contains(UDIALOG(0, 44), d.Meldungen)
     End Sub
-    '-- D4.5: "..." neben dem Ergebnisfeld vergrößert es bis zur Ergebnisleiste und stellt es wieder zurück
+    '-- "..." neben dem Ergebnisfeld vergrößert es bis zur Ergebnisleiste und stellt es wieder zurück
     <Fact>
     Public Sub ButtonErgGross_vergroessertDasErgebnisfeldUndStelltEsZurueck()
         BauBlank("SOLO")
@@ -128,7 +128,7 @@ Public Class TMODULV01Tests
         End Using
     End Sub
 
-    '-- D4.5, C3.2: "..." neben der Bezeichnung öffnet die Modulbezeichnungen; eine Eingabe dort ändert den
+    '-- "..." neben der Bezeichnung öffnet die Modulbezeichnungen; eine Eingabe dort ändert den
     '-- Datensatz (Speicherstatus "T"), und das Formular darunter nimmt danach wieder Eingaben an
     <Fact>
     Public Sub ButtonModulBezAlle_OeffnetDieModulbezeichnungenUndMarkiertDenDatensatzGeaendert()
@@ -154,7 +154,7 @@ Public Class TMODULV01Tests
         End Using
     End Sub
 
-    '-- A4: jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
+    '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
         For Each t As Type In GetType(TMODULV01.START).Assembly.GetTypes()

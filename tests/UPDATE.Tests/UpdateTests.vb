@@ -77,7 +77,7 @@ Public Class UpdateTests
         Assert.Equal("", Rest)
     End Sub
 
-    '-- D1.7: ein Modul, das BABSY32 mit seiner Datendatei startet, schreibt seine Kommandozeile als
+    '-- ein Modul, das BABSY32 mit seiner Datendatei startet, schreibt seine Kommandozeile als
     '-- Parameter (UTILITYUpdate); UPDATE.EXE kopiert das neue Modul und startet NeuStart damit: das
     '-- Argument kommt an, wie es war (NeuStart ist hier echo, das zeigt, was ankommt)
     <Fact>
@@ -94,7 +94,7 @@ Public Class UpdateTests
         End Using
     End Sub
 
-    '-- C1.8: die Module suchen diese Programme und DLLs unter großgeschriebenem Namen im Programmordner bin/
+    '-- die Module suchen diese Programme und DLLs unter großgeschriebenem Namen im Programmordner bin/
     <Fact>
     Public Sub Programmordner_hatDieNamenDieDieModuleSuchen()
         Dim Programmordner As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../bin/")
