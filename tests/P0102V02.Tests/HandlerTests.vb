@@ -174,6 +174,15 @@ Public Class HandlerTests
         Assert.True(bau.TeilBerechnet_3 = 2, String.Join(" / ", d.Meldungen))
     End Sub
 
+    '-- speichert (ToolStripSAVE, der Name im Datei-Dialog) und legt das Word-Dokument an (ToolStripWORDNEU, die Fußzeile
+    '-- mit dem Knopf der Optionen bestätigt)
+    Private Sub SpeichernUndWordNeu(ByVal s As START, ByVal Datei As String)
+        d.Dateiname = Datei
+        C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
+        Schritt = Sub(f) CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
+        C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDNEU").PerformClick()
+    End Sub
+
     <Fact>
     Public Sub Groessenbestimmung_FindetVentil_AntriebsbestimmungLegtHandradAus()
         Using s As New START
@@ -222,14 +231,11 @@ Public Class HandlerTests
     '-- gleich nach Word neu druckt WORDDRUCKEN das neue Dokument (Stand-in: DRUCK_<Endung>.prn neben ihm)
     <Fact>
     Public Sub WordDrucken_GleichNachWordNeu_DrucktDasNeueDokument()
-        d.Dateiname = Ordner & "DRUCK." & Utility_DatenDateiEndung
         Using s As New START
             s.Show()
             Application.DoEvents()
             Groessenbestimmung(s)
-            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
-            Schritt = Sub(f) CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
-            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDNEU").PerformClick()
+            SpeichernUndWordNeu(s, Ordner & "DRUCK." & Utility_DatenDateiEndung)
             C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDDRUCKEN").PerformClick()
             UTILITYDatenUndWORDDateiENTSperren("")
         End Using
@@ -327,10 +333,7 @@ Public Class HandlerTests
                                    C(Of ListBox)(f, "LB1_1").SelectedIndex = 0
                                End Sub)
             Assert.Empty(d.Meldungen)                                              '-- keine Fehlermeldung beim Berechnen
-            d.Dateiname = Datei
-            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
-            Schritt = Sub(f) CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
-            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDNEU").PerformClick()
+            SpeichernUndWordNeu(s, Datei)
             UTILITYDatenUndWORDDateiENTSperren("")
         End Using
         Assert.Equal("ASTM", Trim(bau.form2_Norm))
@@ -367,10 +370,7 @@ Public Class HandlerTests
             Application.DoEvents()
             Groessenbestimmung(s)
             HandradBestimmung(s)
-            d.Dateiname = Datei
-            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
-            Schritt = Sub(f) CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
-            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDNEU").PerformClick()
+            SpeichernUndWordNeu(s, Datei)
             UTILITYDatenUndWORDDateiENTSperren("")                                 '-- gesperrt wie die Datendatei
         End Using
         Dim Dokument As String = Ordner & "WORD_" & Utility_DatenDateiEndung & ".DOC"
@@ -399,10 +399,7 @@ Public Class HandlerTests
                                               C(Of ListBox)(f, "LB2_0").SelectedIndex = 2   '-- PN 40
                                           End Sub)
             Assert.Empty(d.Meldungen)
-            d.Dateiname = Datei
-            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripSAVE").PerformClick()
-            Schritt = Sub(f) CType(C(Of ToolStrip)(f, "ToolStrip1").Items("ToolStripButton1"), ToolStripButton).PerformClick()
-            C(Of ToolStrip)(s, "ToolStrip1").Items("ToolStripWORDNEU").PerformClick()
+            SpeichernUndWordNeu(s, Datei)
             UTILITYDatenUndWORDDateiENTSperren("")
         End Using
         Dim Text As String = File.ReadAllText(Ordner & "PN40_" & Utility_DatenDateiEndung & ".DOC")
