@@ -19,9 +19,17 @@ Public Class FormDownload
     Public Sub doWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles worker.DoWork
 
         timer = New Stopwatch
+        curBytes = 0
+        loaded = 0
         Dim request As Net.HttpWebRequest = HttpWebRequest.Create(URL), response As Net.HttpWebResponse = request.GetResponse
         bis = New BinaryReader(response.GetResponseStream)
-        fos = New FileStream(Ziel, FileMode.Create, FileAccess.Write)
+        Try
+            fos = New FileStream(Ziel, FileMode.Create, FileAccess.Write)
+        Catch
+            bis.Close()
+            response.Close()
+            Throw
+        End Try
         totBytes = response.ContentLength
 
         timer.Start()
@@ -57,6 +65,7 @@ Public Class FormDownload
                 ' CancelAsync.
                 If worker.CancellationPending Then Exit Do
             Catch
+                Exit Do
             End Try
         Loop
 
@@ -136,9 +145,11 @@ Public Class FormDownload
     Private Function refreshGUI()
 
         ' Clamped so that Value never exceeds Maximum, which would make the progress bar throw.
-        If curBytes > totBytes Then curBytes = totBytes
-        ProgressBar1.Maximum = totBytes
-        ProgressBar1.Value = curBytes
+        If totBytes >= 0 Then
+            If curBytes > totBytes Then curBytes = totBytes
+            ProgressBar1.Maximum = totBytes \ 1024
+            ProgressBar1.Value = curBytes \ 1024
+        End If
 
         Label2.Text = FormatNumber(curBytes / 1024, 0) & " / " & FormatNumber(totBytes / 1024, 0) & vbNewLine & "@ " & speed & " KB/s"
 
@@ -213,10 +224,13 @@ Public Class FormDownload
                 Button1.Enabled = False
                 Button2.Enabled = False
                 worker.CancelAsync()
-                ' The partial file is deleted only after this pause, so the worker can leave its
-                ' loop and close the file first; if the file is still open, the delete fails
-                ' silently.
-                Thread.Sleep(3000)
+                ' The partial file is deleted only after the worker has finished, so the worker
+                ' leaves its loop and closes the file first; if the file is still open, the delete
+                ' fails silently.
+                Do While worker.IsBusy
+                    Application.DoEvents()
+                    Thread.Sleep(10)
+                Loop
                 worker.Dispose()
                 Try
                     File.Delete(Ziel)
