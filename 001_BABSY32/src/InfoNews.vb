@@ -184,9 +184,9 @@ Public Class InfoNews
                         Gelesen = UCase(Mid(InhF, X + 1))
                         InhF = Mid(InhF, 1, X - 1)
 
-                        ' Both sides are upper-cased, so the match ignores case. It is a substring
-                        ' match, so a name that is contained in a listed name also matches.
-                        X = InStr(Gelesen, UserName)
+                        ' Both sides are upper-cased, so the match ignores case. Only a whole
+                        ' name in the list matches, not a part of a longer listed name.
+                        X = If(ListeEnthaeltName(Gelesen, UserName), 1, 0)
                         If X > 0 Then
                             ' Exactly three fields (id|date|subject) get the default file name
                             ' added as a fourth. For example, "7|D|S~USER1" becomes
@@ -305,6 +305,20 @@ Public Class InfoNews
         Catch
         End Try
     End Sub
+
+    Private Function ListeEnthaeltName(ByVal Liste As String, ByVal Name As String) As Boolean
+        If Name = "" Then Return True
+        Dim IstNamensZeichen As Func(Of Char, Boolean) = Function(c) Char.IsLetterOrDigit(c) OrElse "_.-$".IndexOf(c) >= 0
+        Dim P As Integer = Liste.IndexOf(Name, StringComparison.Ordinal)
+        Do While P >= 0
+            Dim E As Integer = P + Name.Length
+            If (P = 0 OrElse Not IstNamensZeichen(Liste(P - 1))) AndAlso (E >= Liste.Length OrElse Not IstNamensZeichen(Liste(E))) Then
+                Return True
+            End If
+            P = Liste.IndexOf(Name, P + 1, StringComparison.Ordinal)
+        Loop
+        Return False
+    End Function
 
     Private Sub LV1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LV1.DoubleClick
         Dim D1 As Integer
