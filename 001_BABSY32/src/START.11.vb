@@ -224,12 +224,12 @@ Partial Public Class START
             If (CB2_22.Checked = True) Then z = z + 1
 
             Dim A() As String
-            ' Field mode uses the same word list, but the rule differs: each ticked field needs at
-            ' least one of the words, not all of them. For example, with words "PUMP 16" and boxes
+            ' Field mode uses the same words without empty ones, and the rule differs: each ticked
+            ' field needs at least one of the words, not all of them. For example, with words "PUMP 16" and boxes
             ' CB2_1 and CB2_16 ticked, z = 2. projekt "PUMP A" hits on PUMP and titel "DN 16
             ' VALVE" hits on 16, so j = 2 and the record matches. A titel containing neither word
             ' leaves j = 1 and the record is rejected.
-            A = Split(SuchText, " ")
+            A = SuchText.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
 
             j = 0
             k = UBound(A) + 1
