@@ -173,7 +173,7 @@ Partial Public Class START
             If CB1_11.Checked Then AnzahlCheckBoxes += 1
             If CB1_12.Checked Then AnzahlCheckBoxes += 1
 
-            SText1 = Split(SuchText)
+            SText1 = SuchText.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
             Pos1 = 0
             AnzSText1 = UBound(SText1) + 1
 
@@ -400,6 +400,7 @@ Partial Public Class START
         Catch ex As Exception
             ' On a read error BauDeckblatt.Initialize() is called, so callers do not work with a
             ' partly read structure.
+            If FF <> 0 Then FileClose(FF)
             BauDeckblatt.Initialize()
             VorhandeneDatenDeckblatt_Erweitert = False
         End Try
