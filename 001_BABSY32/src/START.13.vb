@@ -162,8 +162,10 @@ weiter_red1:
 
                 ' At screen widths of 1024 or less, a 7-point font is used so the longer notice
                 ' fits.
-                Dim drucktype7 As New Font("Microsoft Sans Serif", 7)
-                InfoLabel4.Font = drucktype7
+                If InfoLabel4.Font.Name <> "Microsoft Sans Serif" Or InfoLabel4.Font.Size <> 7 Then
+                    Dim drucktype7 As New Font("Microsoft Sans Serif", 7)
+                    InfoLabel4.Font = drucktype7
+                End If
             End If
 
             rvalue = [Global].MDIALOG(1, 465)
@@ -275,7 +277,7 @@ weiter_red1:
                 For testi = 0 To lvi.SubItems.Count - 1
                     ' Only cells tagged "POS" can be edited, and column 0 never is. The textbox is
                     ' laid over the clicked cell, shifted 3 pixels right.
-                    If lvih.SubItem.Tag = "POS" And lvi.SubItems(testi).Tag = "POS" Then
+                    If lvih.SubItem.Tag = "POS" And lvi.SubItems(testi) Is lvih.SubItem Then
                         Global_selCol = testi
                         If Global_selCol = 0 Then
                             Exit Sub
