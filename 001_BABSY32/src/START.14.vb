@@ -99,7 +99,7 @@ Partial Public Class START
                 ' A new Word instance is started for each file and quit after it is read.
                 AppWord = New Word.Application
             Catch ex As Exception
-                Utility_Meldung = Utility_Meldung & "[01]" & ex.Message & Utility_NL
+                Utility_Meldung = "[01]" & ex.Message & Utility_NL
                 Utility_Meldung = Utility_Meldung & Dateiname
                 RTB5.Focus()
                 RTB5.SelectionColor = Drawing.Color.Red
@@ -126,7 +126,7 @@ Partial Public Class START
                 AppWord.Documents(Dateiname).Activate()
                 AppWord.Visible = False
             Catch ex As Exception
-                Utility_Meldung = Utility_Meldung & "[02]" & "Datei : " & Dateiname & Utility_NL
+                Utility_Meldung = "[02]" & "Datei : " & Dateiname & Utility_NL
                 Utility_Meldung = Utility_Meldung & ex.ToString & Utility_NL
                 Utility_Meldung = Utility_Meldung & Dateiname
                 RTB5.Focus()
@@ -205,7 +205,7 @@ Partial Public Class START
                 Utility_ErrPos = "05.2:Vorlagensprache"
                 AppWord.ActiveWindow.Close(SaveChanges:=0)
             Catch ex As Exception
-                Utility_Meldung = Utility_Meldung & "[03]" & ex.Message & Utility_NL
+                Utility_Meldung = "[03]" & ex.Message & Utility_NL
                 Utility_Meldung = Utility_Meldung & Dateiname
                 RTB5.Focus()
                 RTB5.SelectionColor = Drawing.Color.Red
@@ -218,7 +218,7 @@ Partial Public Class START
             Utility_ErrPos = "06:Vorlagensprache"
             Try
             Catch ex As Exception
-                Utility_Meldung = Utility_Meldung & "[04]" & ex.Message & Utility_NL
+                Utility_Meldung = "[04]" & ex.Message & Utility_NL
                 Utility_Meldung = Utility_Meldung & Dateiname
                 RTB5.Focus()
                 RTB5.SelectionColor = Drawing.Color.Red
@@ -233,7 +233,7 @@ Partial Public Class START
                 AppWord.Quit()
                 AppWord = Nothing
             Catch ex As Exception
-                Utility_Meldung = Utility_Meldung & "[05]" & ex.Message & Utility_NL
+                Utility_Meldung = "[05]" & ex.Message & Utility_NL
                 Utility_Meldung = Utility_Meldung & Dateiname
                 RTB5.Focus()
                 RTB5.SelectionColor = Drawing.Color.Red
