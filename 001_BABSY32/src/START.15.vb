@@ -221,7 +221,7 @@ Partial Public Class START
 
                 For wiederholen = 0 To UBound(archivieren)
                     RL = archivieren(wiederholen)
-                    If quelldir = RL Then GoTo Weiter1
+                    If UCase(quelldir) = RL Then GoTo Weiter1
                 Next wiederholen
 
 
