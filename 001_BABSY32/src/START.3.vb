@@ -536,6 +536,8 @@ Partial Public Class START
         If (Utility_Arbeitsflaeche.Height > 770) Or (Utility_Arbeitsflaeche.Height > 768) Then
             TB = -1
             anpass = 125
+        Else
+            TB = 0
         End If
 
         If TB = -1 Then
