@@ -49,6 +49,8 @@ Partial Public Class START
           Cursor.Current = Cursors.Default
           StatusBarPanelDateinamen.Text = TempGespeichert
         Catch ex As Exception
+          Cursor.Current = Cursors.Default
+          StatusBarPanelDateinamen.Text = TempGespeichert
           Utility_Titel = MDIALOG(1, 0) & " [" & Utility_ErrPos & "]"
           Utility_Meldung = MDIALOG(1, 4) & Utility_NL
           Utility_Meldung = Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number) & Utility_NL
@@ -88,7 +90,8 @@ Partial Public Class START
       If Befehl = "[S][K]" Then
         Datei = ""
       End If
-      Process.Start(ModulName, Datei)
+      Dim myModulProcess As Process = Process.Start(ModulName, Datei)
+      If myModulProcess IsNot Nothing Then myModulProcess.Dispose()
     Catch ex As Exception
       Utility_Titel = MDIALOG(1, 0) & " [" & Utility_ErrPos & "]"
       Utility_Meldung = MDIALOG(1, 4) & Utility_NL
@@ -157,13 +160,14 @@ Partial Public Class START
     '*** PDF starten
     Try
       Utility_ErrPos = "02:ModulPDFStarten"
-      Dim myProcess As Process = New Process()
+      Using myProcess As Process = New Process()
       ' Opened through the file association, so whichever program is registered for PDF is used.
       myProcess.StartInfo.FileName = Datei
       myProcess.StartInfo.Verb = "Open"
       myProcess.StartInfo.CreateNoWindow = False
       myProcess.StartInfo.WindowStyle = ProcessWindowStyle.Maximized
       myProcess.Start()
+      End Using
       Utility_ErrPos = "03:ModulPDFStarten"
     Catch ex As Exception
       Utility_Titel = MDIALOG(1, 0) & " [" & Utility_ErrPos & "]"
