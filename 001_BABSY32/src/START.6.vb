@@ -183,18 +183,22 @@ Partial Public Class START
             '***************************************************************
             'Optionen in FREEPDF setzen für Babsy32
             '***************************************************************
+            Dim xKey As Microsoft.Win32.RegistryKey = Nothing
             Try
                 ' The key is opened writable here. Any exception while setting the options is
                 ' swallowed and does not change the returned path.
-                Dim xKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\\SHBOX\\FREEPDF", True)
+                xKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\\SHBOX\\FREEPDF", True)
                 'Genaue Vorgehensweise: 
                 '1. Der "Alle Downloads ohne Nachfrage öffnen" muss auf "Nie öffnen" gestellt werden. Somit wird verhindert, dass mehrmals das PDF angezeigt wird. 
                 '2. Der Button "Alle Dateien sofort wieder löschen" muss auf "Dateien nie löschen" gestellt werden. BABSY löscht selber!
                 xKey.SetValue("Openpdf", "false")           '(Alle Downloads ohne Nachfrage öffnen = Nie öffnen)
+                xKey.Close()
                 xKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\\SHBOX\\FREEPDF", True)
                 xKey.SetValue("NotKillPDF", "true")         '(Alle Dateien sofort wieder löschen Nie löschen)
                 xKey.Close()
             Catch
+            Finally
+                If Not xKey Is Nothing Then xKey.Close()
             End Try
 
         End If
@@ -247,6 +251,8 @@ Partial Public Class START
                 Exit For
             End If
         Next
+
+        If ix = -1 Then Exit Sub
 
         Utility_ErrPos = "03:ContextMenu1_Geprüft_Click"
         ' Subitem 8 holds the identifier and subitem 9 the stored document path.
