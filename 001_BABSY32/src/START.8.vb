@@ -52,7 +52,7 @@ Partial Public Class START
                 AltName = UTILITYPfadUCase(TreeView2.SelectedNode.Text)
 
                 'Pfad bereinigen
-                UTILITYStringReplace(AltName, "", strPath)
+                strPath = Microsoft.VisualBasic.Left(strPath, Len(strPath) - Len(AltName))
 
                 Utility_ErrPos = "02:TreeView2_AfterLabelEdit"
                 ' The user has finished editing the node.
@@ -307,7 +307,7 @@ Partial Public Class START
         strPath1 = TreeView2.SelectedNode.FullPath
         strPath2 = TreeView2.SelectedNode.Text
         FileName = strPath1
-        UTILITYStringReplace(strPath2, "", FileName)
+        FileName = Microsoft.VisualBasic.Left(FileName, Len(FileName) - Len(strPath2))
 
         fromPath = strPath1
         If Microsoft.VisualBasic.Right(fromPath, 1) <> "\" Then
