@@ -118,14 +118,14 @@ Partial Public Class START
         Button1.Visible = False
         Button7.Visible = True
 
+        ' Grid lines are turned off while rows are added and switched on again after the loop.
+        LVReport3.GridLines = False
+        LVReport3.BeginUpdate()
         Try
-            ' Grid lines are turned off while rows are added and switched on again after the loop.
-            LVReport3.GridLines = False
             PBar5.Minimum = 0
             PBar5.Maximum = Anzahl
 
             Dim i As Integer = 0
-            LVReport3.BeginUpdate()
             Do While Not EOF(DateiHandle)
 
                 ' The value runs from 0 to Anzahl-1, so it stays within Maximum only while this
@@ -230,11 +230,9 @@ Partial Public Class START
                     Exit Do
                 End If
             Loop
-            LVReport3.EndUpdate()
 
             FileClose(DateiHandle)
             PBar5.Value = 0
-            LVReport3.GridLines = True
 
         Catch ex As Exception
             Utility.Utility_Titel = MDIALOG(1, 0) & " [" & utility.utility_errpos & "]"
@@ -242,6 +240,9 @@ Partial Public Class START
             Utility.Utility_Meldung = Utility.Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number)
             Utility.Utility_Antwort = MsgBox(Utility.Utility_Meldung, MsgBoxStyle.Critical, Utility.Utility_Titel)
             GoTo L5
+        Finally
+            LVReport3.EndUpdate()
+            LVReport3.GridLines = True
         End Try
 
         Utility.Utility_ErrPos = "07:Button1_Click"
