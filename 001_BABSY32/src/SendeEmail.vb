@@ -268,7 +268,7 @@ Public Class SendeEmail
         rc = InStr(AN, ">>")
         ' This keeps only the text after ">>", so a list entry such as "MEIER               >>
         ' PC01" yields "PC01".
-        AN = Trim(Mid(AN, rc + 2))
+        If rc > 0 Then AN = Trim(Mid(AN, rc + 2))
         Text = UCase(Trim(Text2_1.Text))
         ' The sender line from Label2 and the current time are appended. For example, "HALLO"
         ' becomes "HALLO", a new line, then "(<Label2 text>,<date time>)".
@@ -339,6 +339,8 @@ Public Class SendeEmail
                 ' entries.
                 If Trim(Line) <> "" Then
                     If Mid(Line, 1, 1) <> ";" Then
+                        Name = ""
+                        PC = ""
                         r = InStr(Line, "[NWUN:")
                         If r > 0 Then
                             ' The line is cut to start at "[NWUN:", so a "[PCN:" tag placed before
@@ -419,7 +421,7 @@ Public Class SendeEmail
         PC = UCase(Trim(Text2_0.Text))
         rc = InStr(PC, ">>")
         ' This splits the target at ">>" the same way as Button2_Click.
-        PC = Trim(Mid(PC, rc + 2))
+        If rc > 0 Then PC = Trim(Mid(PC, rc + 2))
         If PC = "" Then
             Utility_Titel = UDIALOG(18, 2)
             Utility_Meldung = UDIALOG(18, 3)
