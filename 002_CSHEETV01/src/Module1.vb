@@ -354,6 +354,7 @@ ENDE:
         '
         '********************************************************************************************************************************
         Dim ii As Integer
+        Dim EinstellungenGesichert As Boolean = False
 
 
         '____________________________________________________________________________________________________
@@ -529,6 +530,7 @@ ENDE:
             ' - ...ActiveWindow
             '
             WORDEinstellungenSichernZuruecksetzen("SICHERN", Utility_ProgName, myWord, Rext)
+            EinstellungenGesichert = True
 
             ' Taskbar windows are switched off for every recognised version except 97. An empty
             ' Rext also skips this.
@@ -781,7 +783,7 @@ ENDE:
             WORDErsetzen(myWord, Dispo82, "#rev3#", 0, 10, 0, 0, 0)
 
 
-            Utility_ErrPos = "205:WordDokumentErstellen"
+            Utility_ErrPos = "207:WordDokumentErstellen"
 
             Dispo82 = bau.form1_revision4
             If Trim(Dispo82) = "" Then
@@ -1074,6 +1076,7 @@ ENDE:
             ' Register zurücksetzen
             '------------------------------------
             WORDEinstellungenSichernZuruecksetzen("ZURUECKSETZEN", Utility_ProgName, myWord, Rext)
+            EinstellungenGesichert = False
 
 
             myWord.ActiveDocument.Save()
@@ -1104,6 +1107,12 @@ ENDE:
             ' marker and the file name.
             Utility_Meldung = Utility_Meldung & ex.ToString
             Utility_Result = MessageBox.Show(sender, Utility_Meldung, Utility_Titel, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If EinstellungenGesichert = True Then
+                Try
+                    WORDEinstellungenSichernZuruecksetzen("ZURUECKSETZEN", Utility_ProgName, myWord, Rext)
+                Catch exr As Exception
+                End Try
+            End If
             Try
                 myWord.Quit()
                 myWord = Nothing
