@@ -696,10 +696,9 @@ Checken:    '-- Utility (Netzwerk) öfters mal immer nach ca. 40 sek autom. weil
             For Each p In processlist
                 ArbeitsString = Trim(p.ProcessName)
                 ArbeitsString = ArbeitsString.ToUpper()
-                ' This is a substring test on the process name without ".EXE". A module named PROG
-                ' therefore also counts as running when a process PROG2 exists. The process list
-                ' is taken again after every wait.
-                If Not ArbeitsString.IndexOf(FileNach) < 0 Then
+                ' The whole process name is compared with the module name without ".EXE". The
+                ' process list is taken again after every wait.
+                If ArbeitsString = FileNach Then
                     ruhe = ruhe + 1
                     ' ruhe is not reset when the scan restarts, so the total wait is nine
                     ' one-second pauses. On the tenth hit the user is told, and the copy is
