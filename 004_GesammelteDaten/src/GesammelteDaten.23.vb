@@ -166,7 +166,7 @@ Partial Public Class GesammelteDaten
 
         STI_OH(26) = "STI;" + _
                      "SC/V-200/65;" + _
-                     "49;" + _
+                     "40;" + _
                      "319;" + _
                      "1595;" + _
                      "3,5;" + _
@@ -242,7 +242,7 @@ Partial Public Class GesammelteDaten
         ' 330/100
         STI_OH(33) = "STI;" + _
                      "SC/V-330/100;" + _
-                     "103;" + _
+                     "30;" + _
                      "845;" + _
                      "4225;" + _
                      "3,5;" + _
@@ -256,7 +256,7 @@ Partial Public Class GesammelteDaten
 
         STI_OH(34) = "STI;" + _
                      "SC/V-330/100;" + _
-                     "103;" + _
+                     "80;" + _
                      "845;" + _
                      "4225;" + _
                      "3,5;" + _
@@ -270,7 +270,7 @@ Partial Public Class GesammelteDaten
 
         STI_OH(35) = "STI;" + _
                      "SC/V-330/100;" + _
-                     "103;" + _
+                     "100;" + _
                      "845;" + _
                      "4225;" + _
                      "3,5;" + _
