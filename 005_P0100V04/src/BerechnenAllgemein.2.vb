@@ -649,6 +649,10 @@ stegabfrage:
                daAnteil, _
                pv, _
                fehler)
+            If fehler > 0 Then
+                Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                GoTo 99999
+            End If
             dampfanteil = daAnteil
             ' dampfanteil is a fraction; only the log shows it as percent.
             Utility.UTILITYDebugAusgabe(TW, "dampfanteil in %    : " & Utility.UTILITYMyFormat(dampfanteil * 100, 20) & " |", 3, 3, 0)
@@ -744,7 +748,7 @@ stegabfrage:
                 ' VdTÜV range check on pberechnen in bar abs: outside 0.4 to 150 the run stops
                 ' with 3021.
                 If pberechnen < 0.4 Or pberechnen > 150 Then
-                    meldWert1 = 4
+                    meldWert1 = 0.4
                     meldWert2 = 150
                     fehler = 3021
                     Call A_MELD(TW, fehler, meldWert1, meldWert2, 3.0E+33F, "")
