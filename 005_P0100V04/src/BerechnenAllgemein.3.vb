@@ -1144,6 +1144,7 @@ schluederA_QM_fluess:
                     ' resulting pe.
                     A_PE(TW, Info, medium_art, "F", modus, qm, pe, pansprechrech, pansprechwirk, te, molmasse, zeta_e, drohr_e, rho_fluess)
                     pe_gas = pe
+                    pe_fluess = pe
                     A_PA(TW, Info, medium_art, "G", modus, peigengegendruck, pe_gas, qm_gas, tn_gas, pn_gas, ta_gas, pa_gas, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
                     If fehler > 0 Then GoTo schlueder
                     A_PA(TW, Info, medium_art, "F", modus, peigengegendruck, pe_fluess, qm_fluess, tn_fluess, pn_fluess, ta_fluess, pa_fluess, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
@@ -1272,6 +1273,7 @@ schluederA_QM_fluess:
                     qm_fluess = (1 - dampfanteil) * qm
                     A_PE(TW, Info, medium_art, "F", modus, qm, pe, pansprechrech, pansprechwirk, te, molmasse, zeta_e, drohr_e, rho_fluess)
                     pe_gas = pe
+                    pe_fluess = pe
                     A_PA(TW, Info, medium_art, "G", modus, peigengegendruck, pe_gas, qm_gas, tn_gas, pn_gas, ta_gas, pa_gas, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
                     If fehler > 0 Then GoTo schlueder
                     A_PA(TW, Info, medium_art, "F", modus, peigengegendruck, pe_fluess, qm_fluess, tn_fluess, pn_fluess, ta_fluess, pa_fluess, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
@@ -1329,6 +1331,7 @@ schluederA_QM_fluess:
                     qm_fluess = (1 - dampfanteil) * qm
                     A_PE(TW, Info, medium_art, "F", modus, qm, pe, pansprechrech, pansprechwirk, te, molmasse, zeta_e, drohr_e, rho_fluess)
                     pe_gas = pe
+                    pe_fluess = pe
                     A_PA(TW, Info, medium_art, "G", modus, peigengegendruck, pe_gas, qm_gas, tn_gas, pn_gas, ta_gas, pa_gas, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
                     If fehler > 0 Then GoTo schlueder
                     A_PA(TW, Info, medium_art, "F", modus, peigengegendruck, pe_fluess, qm_fluess, tn_fluess, pn_fluess, ta_fluess, pa_fluess, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
@@ -1417,6 +1420,7 @@ schluederA_QM_fluess:
                     ' pressure.
                     If rechen_art_ad = 1 Then pe_gas = pe 'Kreisel-Rechnung Eingabe PV (pv)
                     If rechen_art_ad = 2 Then pe_gas = pe 'Kreisel-Rechnung BerechnungPV (pberechnen = pe)
+                    pe_fluess = pe
                     A_PA(TW, Info, medium_art, "G", modus, peigengegendruck, pe_gas, qm_gas, tn_gas, pn_gas, ta_gas, pa_gas, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
                     If fehler > 0 Then GoTo schlueder
                     A_PA(TW, Info, medium_art, "F", modus, peigengegendruck, pe_fluess, qm_fluess, tn_fluess, pn_fluess, ta_fluess, pa_fluess, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
@@ -1493,6 +1497,7 @@ schluederA_QM_fluess:
                     A_PE(TW, Info, medium_art, "F", modus, qm, pe, pansprechrech, pansprechwirk, te, molmasse, zeta_e, drohr_e, rho_fluess)
                     If rechen_art_ad = 1 Then pe_gas = pe 'Kreisel-Rechnung Eingabe PV (pv)
                     If rechen_art_ad = 2 Then pe_gas = pe 'Kreisel-Rechnung BerechnungPV (pberechnen = pe)
+                    pe_fluess = pe
                     A_PA(TW, Info, medium_art, "G", modus, peigengegendruck, pe_gas, qm_gas, tn_gas, pn_gas, ta_gas, pa_gas, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
                     If fehler > 0 Then GoTo schlueder
                     A_PA(TW, Info, medium_art, "F", modus, peigengegendruck, pe_fluess, qm_fluess, tn_fluess, pn_fluess, ta_fluess, pa_fluess, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
@@ -1551,6 +1556,7 @@ schluederA_QM_fluess:
                     A_PE(TW, Info, medium_art, "F", modus, qm, pe, pansprechrech, pansprechwirk, te, molmasse, zeta_e, drohr_e, rho_fluess)
                     If rechen_art_ad = 1 Then pe_gas = pe 'Kreisel-Rechnung Eingabe PV (pv)
                     If rechen_art_ad = 2 Then pe_gas = pe 'Kreisel-Rechnung BerechnungPV (pberechnen = pe)
+                    pe_fluess = pe
                     A_PA(TW, Info, medium_art, "G", modus, peigengegendruck, pe_gas, qm_gas, tn_gas, pn_gas, ta_gas, pa_gas, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
                     If fehler > 0 Then GoTo schlueder
                     A_PA(TW, Info, medium_art, "F", modus, peigengegendruck, pe_fluess, qm_fluess, tn_fluess, pn_fluess, ta_fluess, pa_fluess, isex, molmasse, RealGasFaktor, te, zeta_a, drohr_a, pgegen, rho_fluess, fehler, peigengegendruck_status)
