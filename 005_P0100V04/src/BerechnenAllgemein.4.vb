@@ -60,8 +60,8 @@ Partial Module BerechnenAllgemein
                 Call UTILITYDebugAusgabe(TW, "Kv              [-        ] : " & UTILITYMyFormat(Kv, 20) & " |If r > 10000 Then Kv = 1 (Kv=Viskositaets-Korrekturfaktor)", 4, 4, 0)
             End If
             ' -------------------------------------------------------------------------------------------------------------------------------------
-            Utility_ErrPos = "99:A_KV"
         End If
+        Utility_ErrPos = "99:A_KV"
     End Sub
     Public Sub A_KW(ByVal TW As TextWriterTraceListener, ByVal ihaubetyp As Single, ByVal pansprech As Single, ByVal pa As Single, ByRef kw As Single)
         ' API RP520 Seite 69 und 70
