@@ -1694,7 +1694,7 @@ Partial Module DiaText
         info28dialog(1, 3) = ""
         info28dialog(1, 4) = ""
 
-        info28dialog(2, 0) = "API 520 vom 01.2000"
+        info28dialog(2, 0) = "API 520 vom 03.1993"
 
         info28dialog(2, 1) = ""
         info28dialog(2, 2) = ""
