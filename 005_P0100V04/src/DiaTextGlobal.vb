@@ -27,7 +27,7 @@ Module DiaTextGlobal
     Public REPORTV01EngTitel1 As String = ""
     Public pdfREPORTV01DeuTitel0 As String = "PDF-Report"
     Public pdfREPORTV01DeuTitel1 As String = ""
-    Public pdfREPORTV01EngTitel0 As String = "PDF-Repor"
+    Public pdfREPORTV01EngTitel0 As String = "PDF-Report"
     Public pdfREPORTV01EngTitel1 As String = ""
 
     ''' <summary>
@@ -320,11 +320,11 @@ Module DiaTextGlobal
     Public P0036V01DeuTitel0 As String = "Spindelmutter Gewinde {V01}"
     Public P0036V01DeuTitel1 As String = "Regelwerk : KS D 2021/50 Anhang C Rev.B (Kapitel 8.2.1)"
     Public P0036V01EngTitel0 As String = "Stem Nut Thread {V01}"
-    Public P0036V01EngTitel1 As String = "Reference : KS D 2021/50 Anhang C Rev.B (Chapter 8.2.1"
+    Public P0036V01EngTitel1 As String = "Reference : KS D 2021/50 Anhang C Rev.B (Chapter 8.2.1)"
     Public P0036V02DeuTitel0 As String = "Spindelmutter Gewinde {V02}"
     Public P0036V02DeuTitel1 As String = "Regelwerk : KS D 2021/50 Anhang C Rev.B (Kapitel 8.2.1)"
     Public P0036V02EngTitel0 As String = "Stem Nut Thread {V02}"
-    Public P0036V02EngTitel1 As String = "Reference : KS D 2021/50 Anhang C Rev.B (Chapter 8.2.1"
+    Public P0036V02EngTitel1 As String = "Reference : KS D 2021/50 Anhang C Rev.B (Chapter 8.2.1)"
 
     Public P0037V01DeuTitel0 As String = "Spindel Gewinde {V01}"
     Public P0037V01DeuTitel1 As String = "Regelwerk : KS D 2021/50 Anhang C Rev.B (Kapitel 8.2.4)"
@@ -377,7 +377,7 @@ Module DiaTextGlobal
     Public P0043V01EngTitel0 As String = "4-Rod Yoke"
     Public P0043V01EngTitel1 As String = "Reference : KS D 2021/50 Anhang C Rev.B (Chapter 8.9)"
 
-    Public P0044V01DeuTitel0 As String = "Spitzgewinde V01}"
+    Public P0044V01DeuTitel0 As String = "Spitzgewinde {V01}"
     Public P0044V01DeuTitel1 As String = "Regelwerk : KS D 2021/50 Anhang C Rev.B (Kapitel 8.1.3)"
     Public P0044V01EngTitel0 As String = "Sharp Thread {V01}"
     Public P0044V01EngTitel1 As String = "Reference : KS D 2021/50 Anhang C Rev.B (Chapter 8.1.3)"
