@@ -155,10 +155,10 @@ Public Class EingabeForm
             ' do nothing
         Else
             tastenwert = e.KeyChar
-            ' Every typed character is checked, including Backspace, so it is accepted only if it
+            ' Every typed character except Backspace is checked, so it is accepted only if it
             ' appears in the list.
             K = erlaubt1.IndexOf(tastenwert)
-            If K = -1 Then
+            If K = -1 And e.KeyChar <> ControlChars.Back Then
                 Beep()
                 e.Handled = True
             Else
