@@ -1374,8 +1374,8 @@ X:
     ''' <summary>
     ''' Writes an alternative factor set into the same arrays without clearing them. Rows it omits,
     ''' such as pressure row 16 and the Nm³ rows of group 16, keep whatever was there before.
-    ''' Several factors differ from UnitDatenBelegen, for example lbf*ft 1.355818 against 0.73756
-    ''' and ft³ 0.035315 against 35.315, so conversions depend on which routine ran last.
+    ''' Several factors differ from UnitDatenBelegen, for example atm g 0.98684 against 0.98692
+    ''' and lbm 2.204622476 against 2.2046, so conversions depend on which routine ran last.
     ''' </summary>
     Sub UnitDatenBelegen_ALT()
 
@@ -1597,7 +1597,7 @@ X:
 
         UnitWerteGruppen(11, 1) = "Momente                  |Torque                   "
         UnitWerteEinheit(11, 1) = "Nm             |1.0           |I10.00|01|Nm             |"
-        UnitWerteEinheit(11, 2) = "lbf*ft         |1.355818      |F10.01|02|lbf*ft         |"
+        UnitWerteEinheit(11, 2) = "lbf*ft         |0.73756       |F10.01|02|lbf*ft         |"
         UnitTextBemerkungDEU(11, 1) = ""
         UnitTextBemerkungDEU(11, 2) = ""
         UnitTextBemerkungENG(11, 1) = ""
@@ -1616,11 +1616,11 @@ X:
 
 
         UnitWerteGruppen(13, 1) = "Volumen                  |Volume                   "
-        UnitWerteEinheit(13, 1) = "mm³            |1000000.0     |I10.00|03|mm³            |"
-        UnitWerteEinheit(13, 2) = "cm³            |10000.0       |F10.02|02|cm³            |"
+        UnitWerteEinheit(13, 1) = "mm³            |1000000000.0  |I10.00|03|mm³            |"
+        UnitWerteEinheit(13, 2) = "cm³            |1000000.0     |F10.02|02|cm³            |"
         UnitWerteEinheit(13, 3) = "m³             |1.0           |F10.06|01|m³             |"
-        UnitWerteEinheit(13, 4) = "in³            |61.024        |F10.04|04|in³            |"
-        UnitWerteEinheit(13, 5) = "ft³            |0.035315      |F10.04|05|ft³            |"
+        UnitWerteEinheit(13, 4) = "in³            |61023.7       |F10.04|04|in³            |"
+        UnitWerteEinheit(13, 5) = "ft³            |35.315        |F10.04|05|ft³            |"
         UnitTextBemerkungDEU(13, 1) = ""
         UnitTextBemerkungDEU(13, 2) = ""
         UnitTextBemerkungDEU(13, 3) = ""
@@ -1657,7 +1657,7 @@ X:
         UnitTextBemerkungENG(15, 5) = "Centipoise2"
         UnitTextBemerkungENG(15, 6) = ""
 
-        UnitWerteGruppen(15, 1) = "Massenstrom              -Massflow                 "
+        UnitWerteGruppen(16, 1) = "Massenstrom              -Massflow                 "
         UnitWerteEinheit(16, 1) = "kg/h           |1.0           |F10.02|01|kg/h           |"
         UnitWerteEinheit(16, 2) = "kg/min         |0.016667      |F10.03|02|kg/min         |"
         UnitWerteEinheit(16, 3) = "kg/s           |0.00027778    |F10.05|03|kg/s           |"
