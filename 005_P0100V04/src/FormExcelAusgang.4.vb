@@ -472,6 +472,7 @@ Partial Public Class FormExcelAusgang
                     '###############################################################################################
                     Modulbezeichnung = ""
                     Statustext = ""
+                    Kunde_Anlage = ""
 
                     PruefungOK = 0
 
