@@ -17,13 +17,14 @@ Partial Public Class FormExcelAusgang
     Private Function VorhandeneDaten_Erweitert(Datendatei As String) As Boolean
 
         '05072008
+        Dim tmpFreeFile As Integer = 0
         Try
             Utility_ErrPos = "01:VorhandeneDaten_Erweitert"
             ' The result stays True when the file does not exist. In that case bau is left as it
             ' was.
             VorhandeneDaten_Erweitert = True
             If UTILITYFindeDatei(Datendatei, "") Then
-                Dim tmpFreeFile As Integer = FreeFile()
+                tmpFreeFile = FreeFile()
                 FileOpen(tmpFreeFile, Datendatei, OpenMode.Binary, OpenAccess.Default, OpenShare.Default, -1)
                 ' Reads the bau structure from the start of the binary file.
                 FileGet(tmpFreeFile, bau)
@@ -32,6 +33,9 @@ Partial Public Class FormExcelAusgang
         Catch ex As Exception
             ' If the read fails, bau is reset so no partly read record remains, and False is
             ' returned.
+            If tmpFreeFile <> 0 Then
+                FileClose(tmpFreeFile)
+            End If
             bau.Initialize()
             VorhandeneDaten_Erweitert = False
         End Try
@@ -192,9 +196,17 @@ Partial Public Class FormExcelAusgang
         Utility_ErrPos = "04:Button1_Click"
         ' An earlier output workbook under the same name is removed first, so only the fresh
         ' template copy gets filled.
-        If UTILITYFindeDatei(tmpZiel, "") Then
-            Kill(tmpZiel)
-        End If
+        Try
+            If UTILITYFindeDatei(tmpZiel, "") Then
+                Kill(tmpZiel)
+            End If
+        Catch
+            Utility_Titel = MDIALOG(35, 3) & " [" & Utility_ErrPos & "]"
+            Utility_Meldung = MDIALOG(35, 2) & Utility_NL
+            Utility_Meldung = Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number)
+            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
+            GoTo Button1_Click_Ende
+        End Try
         'neue vorhandene Vorlage muss angek. sein
         Utility_ErrPos = "05:Button1_Click"
         Try
