@@ -135,7 +135,7 @@ Partial Public Class FormExcelAusgang
             PBar1.Minimum = 0
             ' Value is set to i, which runs from 0 to Count - 1, so this maximum lets the bar
             ' reach its end on the last item.
-            PBar1.Maximum = LV1.Items.Count - 1
+            PBar1.Maximum = Math.Max(0, LV1.Items.Count - 1)
 
             ' Every exit path, error or not, must run through label 490 and the steps after it,
             ' because those re-enable GroupBox1, reset the bar and put back the thread culture; a
@@ -389,7 +389,7 @@ Partial Public Class FormExcelAusgang
                     Notizen = LV1.Items(i).SubItems.Item(66).Text
                     Aufbereiten_EXCELAusgabe(135, ZEILE, Notizen, ExcelAppXL_T)
 
-                    Notizen = LV1.Items(i).SubItems.Item(66).Text
+                    Notizen = LV1.Items(i).SubItems.Item(67).Text
                     Aufbereiten_EXCELAusgabe(137, ZEILE, Notizen, ExcelAppXL_T)
 
                     Notizen = LV1.Items(i).SubItems.Item(70).Text
