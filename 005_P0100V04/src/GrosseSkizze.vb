@@ -4,21 +4,28 @@ Public Class GrosseSkizze
         Handles ToolStripButton1.Click
         Utility_GrosseSkizzeSichtbar = 0
         Me.Close()
-        ' Close was cancelled by the Closing handler, so Dispose is what actually removes the
-        ' form.
+        ' Dispose also removes the form when it was shown modally, where Close only hides it.
         MyBase.Dispose()
     End Sub
 
     Private Sub grosseskizze_Closing(ByVal sender As Object,
                                      ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Utility_GrosseSkizzeSichtbar = 0
-        ' Every close is cancelled here, so Me.Close() alone never removes the form; the button
-        ' handler disposes it.
-        e.Cancel = True
+        ' The close is allowed to proceed; the button handler also disposes the form.
+        e.Cancel = False
     End Sub
 
     Private Sub grosseskizze_Closed(ByVal sender As Object,
                                     ByVal e As System.EventArgs) Handles MyBase.Closed
+        ' Only the images FormMitWertenBelegen loaded from LabelSkizze belong to this form; an
+        ' image a caller put into PB1 (006 START PB1_Click) stays the caller's.
+        If Trim(LabelSkizze.Text) = "" Then Exit Sub
+        Dim bild1 As Image = PB1.Image
+        Dim bild2 As Image = PB2.Image
+        PB1.Image = Nothing
+        PB2.Image = Nothing
+        If bild1 IsNot Nothing Then bild1.Dispose()
+        If bild2 IsNot Nothing AndAlso bild2 IsNot bild1 Then bild2.Dispose()
     End Sub
 
     Public Function FormMitWertenBelegen(woher As String) As Boolean
@@ -56,7 +63,7 @@ Public Class GrosseSkizze
                         Dim scaleheight As Single = fact / ratio
                         Dim scalewidth As Single = fact
 
-                        PB1.Image = Image.FromFile(sFileName)
+                        PB1.Image = PB2.Image
                         ' Docking must be off, or the Left, Top, Width and Height set below would
                         ' be overridden by layout.
                         Me.PB1.Dock = DockStyle.None
