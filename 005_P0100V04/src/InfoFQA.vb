@@ -295,6 +295,15 @@ On_Error_GoTo_99:
         End Try
 
         Try
+            System.Runtime.InteropServices.Marshal.FinalReleaseComObject(EX)
+        Catch
+        End Try
+        EX = Nothing
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        GC.Collect()
+
+        Try
             ' After an Excel start failure CultInfo is still Nothing; the surrounding Try absorbs
             ' that assignment.
             System.Threading.Thread.CurrentThread.CurrentCulture = CultInfo
@@ -348,7 +357,7 @@ On_Error_GoTo_99:
         Zeile = -1
         Datei = LV1.Items(zeile_ausgewaehlt).SubItems(2).Text ' entspricht Spalte 3
         Datei = Datei.ToUpper
-        If Mid(Datei, 1, 7) <> "HTTP://" Then
+        If Mid(Datei, 1, 7) <> "HTTP://" AndAlso Mid(Datei, 1, 8) <> "HTTPS://" Then
             ' The 19-character "<PRODUKTUNTERLAGEN>" prefix switches to the current product
             ' documents folder, e.g. "<PRODUKTUNTERLAGEN>A.PDF" becomes ROOT_alt & "A.PDF".
             If Mid(Datei, 1, 19) = "<PRODUKTUNTERLAGEN>" Then
@@ -407,12 +416,13 @@ On_Error_GoTo_99:
 
             Utility_ErrPos = "01:PDFStarten"
 
-            Dim p As New Process
+            Using p As New Process
             p.StartInfo.FileName = Datei
             p.StartInfo.Verb = "Open"
             p.StartInfo.CreateNoWindow = False
             p.StartInfo.WindowStyle = ProcessWindowStyle.Maximized
             p.Start()
+            End Using
 
             Utility_ErrPos = "02:PDFStarten"
         Catch ex As Exception
