@@ -59,6 +59,8 @@ Partial Module Module1
         Call WordUtility.WORDErsetzen(DOCVentil, m7, "#m7#", 0, 7, 0, 0, 0)
         Call WordUtility.WORDErsetzen(DOCVentil, m8, "#m8#", 0, 7, 0, 0, 0)
         Call WordUtility.WORDErsetzen(DOCVentil, m9, "#m9#", 0, 7, 0, 0, 0)
+        Call WordUtility.WORDErsetzen(DOCVentil, m10, "#m10#", 0, 7, 0, 0, 0)
+        Call WordUtility.WORDErsetzen(DOCVentil, m11, "#m11#", 0, 7, 0, 0, 0)
         Call WordUtility.WORDErsetzen(DOCVentil, m12, "#m12#", 0, 7, 0, 0, 0)
 
     End Sub
