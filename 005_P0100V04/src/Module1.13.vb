@@ -413,6 +413,7 @@ Partial Public Module Module1
         ' Mass and the size column of each row get the same dot replacement and trim, so both are
         ' compared in the same form.
         Utility.UTILITYStringReplace(".", " ", Mass)
+        Mass = Trim(Mass)
         DS = Trim(DS)
 
         Dim c As Integer
