@@ -476,6 +476,7 @@ Partial Public Module Module1
                 If BAU.form2_u_pansprech = 6 Then UNITEinheit = 5
                 If BAU.form2_u_pansprech = 14 Then UNITEinheit = 13
                 If BAU.form2_u_pansprech = 16 Then UNITEinheit = 15
+                UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
                 If BAU.AusgabeUnit(UNITGruppE) = 2 Then UNITEinheitNeu = 1
                 If BAU.AusgabeUnit(UNITGruppE) = 4 Then UNITEinheitNeu = 3
                 If BAU.AusgabeUnit(UNITGruppE) = 6 Then UNITEinheitNeu = 5
