@@ -155,7 +155,7 @@ Partial Public Module Module1
                     ' Only an exact match of the first two characters counts. So "7" does not
                     ' match an entry starting with "07", and a code with surrounding spaces
                     ' matches nothing.
-                    If Mid(zeile, 1, 2) <> GlobalBufferV4.bau.EndAus_MatCode Then Continue For
+                    If Mid(zeile, 1, 2) <> GlobalBufferV4.bau.EndAus_MatCode Then zeile = "" : Continue For
                     k = InStr(zeile, "|")
                     If 0 < k Then
                         zeile2 = Trim(Mid(zeile, 1, k - 1))
@@ -353,7 +353,7 @@ Partial Public Module Module1
                     ii = Val(GlobalBufferV4.bau.EndAus_MatCode)
                     For i = 0 To UBound([Global].sdin_material_ANSI)
                         zeile = [Global].sdin_material_ANSI(i)
-                        If Mid(zeile, 1, 2) <> GlobalBufferV4.bau.EndAus_MatCode Then Continue For
+                        If Mid(zeile, 1, 2) <> GlobalBufferV4.bau.EndAus_MatCode Then zeile = "" : Continue For
                         k = InStr(zeile, "|")
                         If 0 < k Then
                             zeile2 = Trim(Mid(zeile, 1, k - 1))
@@ -447,7 +447,7 @@ Partial Public Module Module1
                     ii = Val(GlobalBufferV4.bau.EndAus_MatCode)
                     For i = 0 To UBound([Global].sdin_material)
                         zeile = [Global].sdin_material(i)
-                        If Mid(zeile, 1, 2) <> GlobalBufferV4.bau.EndAus_MatCode Then Continue For
+                        If Mid(zeile, 1, 2) <> GlobalBufferV4.bau.EndAus_MatCode Then zeile = "" : Continue For
                         k = InStr(zeile, "|")
                         If 0 < k Then
                             zeile2 = Trim(Mid(zeile, 1, k - 1))
