@@ -100,6 +100,7 @@ Partial Public Module Module1
                     Exit For
                 End If
             Next i
+            If (i > UBound(sep_material)) Then ueberschrift = ""
 
             ' 1. Zeile
             If (Trim(text) = "") Then text = "~~"
@@ -271,6 +272,7 @@ Partial Public Module Module1
                     Exit For
                 End If
             Next i
+            If (i > UBound(v_material)) Then ueberschrift = ""
 
             ' 1. Zeile
             If (Trim(text) = "") Then text = "~~"
@@ -457,6 +459,7 @@ Partial Public Module Module1
                     Exit For
                 End If
             Next i
+            If (i > UBound(s_material)) Then ueberschrift = ""
 
             ' 1. Zeile
             If (Trim(text) = "") Then text = "~~"
