@@ -429,7 +429,7 @@ Partial Public Module Module1
         ' non-numeric outlet class prints the label with 0 instead of falling back to "~".
         lMAnschlussEin = DRUCKDIALOG(140) & " " & Trim$(lMAnschlussEin)
         If Mid$(lSEP, 1, 1) = "+" Then
-            lMClassEin_2 = "~"
+            lMClassEin_2 = "(" & lMAnschlussEin & ")"
             lMAnschlussEin = "..."
         End If
         If iEndAus = -1 Then lMAnschlussEin = bau.SP_Anschluss_E_Class
