@@ -489,6 +489,11 @@ Partial Public Module Module1
                 w3 = "EN"
             End If
             w2 = w1 & Utility_ProgName_OhneEndung & w3 & hilfedatei & ".RTF"
+            If Utility_Diverses = "[SEP]" Then
+                Dim stelle As Integer
+                stelle = InStr(w2, "P0109V", CompareMethod.Binary)
+                Mid(w2, stelle, 6) = "P0100V"
+            End If
             If UTILITYFindeDatei(w2, "") = False Then
                 rc = 0
             End If
