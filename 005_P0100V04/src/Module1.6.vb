@@ -122,7 +122,28 @@ Partial Module Module1
             If BreakFlag = (-1) Then
                 DOCVentil.Selection.InsertBreak(Type:=WdBreakType.wdPageBreak)
             End If
+            BreakFlag = -1
             DOCVentil.Selection.InsertFile(FileName:=TempSeite2, Range:="", ConfirmConversions:=False, Link:=False, Attachment:=False)
+        End If
+        If Trim(TempSeite3) <> "" Then
+            If BreakFlag = (-1) Then
+                DOCVentil.Selection.InsertBreak(Type:=WdBreakType.wdPageBreak)
+            End If
+            BreakFlag = -1
+            DOCVentil.Selection.InsertFile(FileName:=TempSeite3, Range:="", ConfirmConversions:=False, Link:=False, Attachment:=False)
+        End If
+        If Trim(TempSeite4) <> "" Then
+            If BreakFlag = (-1) Then
+                DOCVentil.Selection.InsertBreak(Type:=WdBreakType.wdPageBreak)
+            End If
+            BreakFlag = -1
+            DOCVentil.Selection.InsertFile(FileName:=TempSeite4, Range:="", ConfirmConversions:=False, Link:=False, Attachment:=False)
+        End If
+        If Trim(TempSeite5) <> "" Then
+            If BreakFlag = (-1) Then
+                DOCVentil.Selection.InsertBreak(Type:=WdBreakType.wdPageBreak)
+            End If
+            DOCVentil.Selection.InsertFile(FileName:=TempSeite5, Range:="", ConfirmConversions:=False, Link:=False, Attachment:=False)
         End If
     End Sub
 
