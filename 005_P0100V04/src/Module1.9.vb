@@ -107,9 +107,13 @@ Partial Public Module Module1
             UNITra = Format(bau.Ergebnis_f06, "######0.00")
             Call WORDErsetzen(DOCVentil, UNITra, "#fk06#", 0, 8, 0, 0, 0)
 
-            ' #formelinfo2# always gets DRUCKDIALOG(65), whichever of rule sets 4 or 5 filled
-            ' #formelinfo1#.
-            Call WORDErsetzen(DOCVentil, DRUCKDIALOG(65), "#formelinfo2#", 0, 7, 0, 0, 0)
+            ' #formelinfo2# gets DRUCKDIALOG(66) for rule set 5 and DRUCKDIALOG(65) for any
+            ' other rule set.
+            If bau.form2_iregelwerk = 5 Then
+                Call WORDErsetzen(DOCVentil, DRUCKDIALOG(66), "#formelinfo2#", 0, 7, 0, 0, 0)
+            Else
+                Call WORDErsetzen(DOCVentil, DRUCKDIALOG(65), "#formelinfo2#", 0, 7, 0, 0, 0)
+            End If
 
             UNITra = Format(bau.Ergebnis_f07, "######0.00")
             Call WORDErsetzen(DOCVentil, UNITra, "#fk07#", 0, 8, 0, 0, 0)
