@@ -888,11 +888,11 @@ Partial Public Class Optionen
             '#### Babsy Programmversion und Datum  ###
             '######################################################
             DateiZeit = ""
-            ' GetLastWriteTime looks up a bare file name in the current working directory. For a
+            ' GetLastWriteTime looks up the file name in the folder of the running program. For a
             ' file that does not exist it returns a placeholder time in the year 1601 instead of
             ' throwing. The Date becomes text by implicit conversion, so its format follows the
             ' current culture.
-            DateiZeit = System.IO.File.GetLastWriteTime(Utility_ProgName)
+            DateiZeit = System.IO.File.GetLastWriteTime(System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, Utility_ProgName))
 
             Dim lvi_BABSY32 As New System.Windows.Forms.ListViewItem(UDIALOG(1, 215), 0)
             lvi_BABSY32.UseItemStyleForSubItems = False
