@@ -1371,7 +1371,7 @@ Handled:
         Else
 
             ' For design codes not listed here, List3 keeps its current entries.
-            If ftyp = 1 Or ftyp = 2 Or ftyp = 3 Or ftyp = 4 Or ftyp = 6 Then
+            If ftyp = 1 Or ftyp = 2 Or ftyp = 3 Or ftyp = 4 Then
                 List3.Items.Clear()
                 List3.Items.Add(MDIALOG(2, 30))
                 List3.Items.Add(MDIALOG(2, 31))
@@ -1399,6 +1399,12 @@ Handled:
                         List3.Items.Add(MDIALOG(2, 35))
                     End If
                 End If
+            ElseIf ftyp = 6 Then
+                List3.Items.Clear()
+                List3.Items.Add(MDIALOG(2, 30))
+                List3.Items.Add(MDIALOG(2, 31))
+                List3.Items.Add(MDIALOG(2, 33))
+                List3.Items.Add(MDIALOG(2, 34))
             ElseIf ftyp = 5 Then
                 List3.Items.Clear()
                 List3.Items.Add(MDIALOG(2, 33))
@@ -1476,12 +1482,14 @@ Handled:
 
         End If
 
-        ' The V-stamp flag is cleared before the test. When it is shown again (range 16, design
-        ' code 8) it therefore always starts unchecked.
-        CB_VStamp.Checked = 0
-        bau.form2_vstamp = 0
-        CB_VStamp.Visible = False
-        PB_VStamp.Visible = False
+        ' The V-stamp flag is cleared unless range 16 with design code 8 is chosen. In that case
+        ' the stored value is shown again.
+        If bau.form1_iSortiment <> 16 Or ftyp <> 8 Then
+            CB_VStamp.Checked = 0
+            bau.form2_vstamp = 0
+            CB_VStamp.Visible = False
+            PB_VStamp.Visible = False
+        End If
 
         seleitem = List1.SelectedItem.ToString
         ftyp = Val(Mid(seleitem, 51))
@@ -1512,10 +1520,11 @@ Handled:
         seleitem = List3.SelectedItem.ToString
         ftyp = Val(Mid(seleitem, 51))
 
-        ' A fluid outside codes 1–3 drops only the second noise norm; the third stays selected.
+        ' A fluid outside codes 1–3 drops the second and third noise norms.
         If ftyp = 1 Or ftyp = 2 Or ftyp = 3 Then
         Else
             If List0.GetSelected(1) = True Then List0.SetSelected(1, 0)
+            If List0.GetSelected(2) = True Then List0.SetSelected(2, 0)
         End If
 
         Call ErgebnisClear()
