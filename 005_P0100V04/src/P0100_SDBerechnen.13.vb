@@ -322,7 +322,7 @@ Partial Module P0100_SDBerechnen
         text1(2, 6) = 250.6
         text1(3, 6) = 233
         text1(4, 6) = 225.4
-        text1(5, 6) = 210
+        text1(5, 6) = 219
         text1(6, 6) = 209.7
         text1(7, 6) = 199.1
         text1(8, 6) = 193.6
@@ -466,7 +466,7 @@ Partial Module P0100_SDBerechnen
         text2(11, 4) = 73.3
         text2(12, 4) = 70
         text2(13, 4) = 67.7
-        text2(14, 4) = 64.4
+        text2(14, 4) = 63.4
         text2(15, 4) = 51.5
         text2(16, 4) = 29.8
         text2(17, 4) = 25.4
@@ -512,7 +512,7 @@ Partial Module P0100_SDBerechnen
         text2(15, 6) = 128.6
         text2(16, 6) = 74.5
         text2(17, 6) = 63.5
-        text2(18, 6) = 44.9
+        text2(18, 6) = 44
         text2(19, 6) = 30.5
         text2(20, 6) = 21.3
         text2(21, 6) = 14.2
