@@ -5,8 +5,8 @@ Partial Module P0100_SDBerechnen
     ''' Checks each inlet flange material (slots 0 to 5) and each outlet flange material (slots 0 to
     ''' 6) against the EN 1092-1 allowable pressure at the governing temperature. It then combines
     ''' the inlet and outlet pass flags into the list of usable material codes. Results go to
-    ''' VP_SDIN(1) and to the ByRef arguments. Each pn_e/pn_a pair is computed once and then cached
-    ''' in cLBMatcode. VP_SDIN needs an element 1, with at least 6 inlet slots and 7 outlet slots in
+    ''' VP_SDIN(1) and to the ByRef arguments. Each pn_e/pn_a pair with its temperatures and pressures
+    ''' is computed once and then cached in cLBMatcode. VP_SDIN needs an element 1, with at least 6 inlet slots and 7 outlet slots in
     ''' its arrays.
     ''' </summary>
     Private Sub SD_PMAX_AlleMC_EN1092(ByVal TW As System.Diagnostics.TextWriterTraceListener, ByVal LNr As Integer, _
@@ -255,9 +255,9 @@ Partial Module P0100_SDBerechnen
             GoTo FINISH
         End If
 
-        ' Cache key "pn_e-pn_a|". The closing "|" keeps a key such as "16-4|" from matching an
-        ' entry that starts with "16-40|", because FindString matches on the start of an item.
-        str = pn_e & "-" & pn_a & "|" 'XX-XX|
+        ' Cache key "pn_e-pn_a_te_ta_pe_pa|". The separators keep a key for "16-4" from matching an
+        ' entry that starts with "16-40", because FindString matches on the start of an item.
+        str = pn_e & "-" & pn_a & "_" & te_c & "_" & ta_c & "_" & pe_bara & "_" & pa_bara & "|" 'XX-XX_T_T_P_P|
         ' FindString returns -1 when no item starts with the key.
         i = cLBMatcode.FindString(str)
 
@@ -265,13 +265,12 @@ Partial Module P0100_SDBerechnen
         '----------------------------------------------------------------
         If i <> -1 Then
 
-            ' The cache holds only the pressure class pair, so a hit reuses the stored results for
-            ' whatever temperatures and pressures this call carries.
+            ' The cache key holds the pressure class pair with the governing temperatures and
+            ' pressures, so a hit reuses results computed for the same conditions.
             str = cLBMatcode.Items(i).ToString 'XX-XX|X|X|X|X;A|....
             Dim nummern() As String = Split(str, ";") 'ZEICHENKETTE ZERLEGEN
-            ' Mid from position 9 drops the first 8 characters. The result is the code list only
-            ' when the "pn_e-pn_a|" prefix is exactly 8 characters long.
-            MatcodeEinsetzbar = Mid(nummern(0), 9)
+            ' Mid after the first "|" drops the key prefix, leaving the code list.
+            MatcodeEinsetzbar = Mid(nummern(0), InStr(nummern(0), "|") + 1)
             'Mat_Code ist alte Matnr wie wstoff 02 , 05 , 06 , unsw ---------------
             Mat_Code = Mid(MatcodeEinsetzbar, 1, 2)
 
@@ -848,7 +847,7 @@ Partial Module P0100_SDBerechnen
         End If
         '-----------------------------------------------
 
-        str = pn_e & "-" & pn_a & "|" & MatcodeEinsetzbar & ";"
+        str = pn_e & "-" & pn_a & "_" & te_c & "_" & ta_c & "_" & pe_bara & "_" & pa_bara & "|" & MatcodeEinsetzbar & ";"
         ' Numbers are written with the current culture's format and read back by implicit
         ' conversion under the same culture, so writer and reader must run with the same culture.
         str = str & VP_SDIN(1).pmax_din_pemax_barg(0) & ";"
@@ -921,7 +920,7 @@ Partial Module P0100_SDBerechnen
         str = str & VP_SDIN(1).pmax_din_sKonTempInfo_a(5) & ";"
         str = str & VP_SDIN(1).pmax_din_sKonTempInfo_a(6)
 
-        ' Added only after FindString found no entry for this key, so each pn pair is stored once.
+        ' Added only after FindString found no entry for this key, so each key is stored once.
         ' Entries are never removed here.
         cLBMatcode.Items.Add(str)
 
