@@ -181,6 +181,7 @@ Partial Module P0100_SDBerechnen
                 Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
                 Utility_Meldung = RTrim(Mid(RCMessage, 3))
                 Utility_Antwort = MsgBox(Utility_Meldung, vbCritical, Utility_Titel)
+                pemax_bara = 0
                 GoTo 99
             End If
         End If
@@ -240,6 +241,7 @@ Partial Module P0100_SDBerechnen
                 Utility_Meldung = RTrim(Mid(RCMessage, 3))
                 Utility_Antwort = MsgBox(Utility_Meldung, vbCritical, Utility_Titel)
 
+                pamax_bara = 0
                 GoTo 99
             Else
 
