@@ -338,6 +338,18 @@ Partial Module P0100_SEPBerechnen
 					zeta_summe_e = 0.02 * lrohr_e / (drohr_e / 1000) + zeta_stutzen_e + kruemmer45_e * 0.12 + kruemmer90_e * 0.2 + hosen_e * 0.4 + abzweig90_e * 1 + zeta_einbauten_e
 					zeta_summe_a = 0.02 * lrohr_a / (drohr_a / 1000) + kruemmer45_a * 0.12 + kruemmer90_a * 0.2 + hosen_a * 0.4 + abzweig90_a * 1 + zeta_einbauten_a
 
+					If zeta_summe_e > 100 Then
+						fehler = 3001
+						Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+						GoTo FEHLERSTOP
+					End If
+
+					If zeta_summe_a > 100 Then
+						fehler = 3002
+						Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+						GoTo FEHLERSTOP
+					End If
+
 					' Example: a catalogue bore of 50 mm flags any entered diameter below 45
 					' mm.
 					If drohr_e < 0.9 * drohr_e_tab Then
