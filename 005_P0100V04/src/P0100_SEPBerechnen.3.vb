@@ -610,7 +610,7 @@ Partial Module P0100_SEPBerechnen
             ' Design mode sizes for the required flow per valve. If no required flow was entered,
             ' the calculated capacity is used instead.
             qm_1 = qmerf
-            If qm_1 = 0 Then qm_1 = qmrech
+            If qm_1 = 0 Then qm_1 = anzahl_ventile * qmrech
             '**************************************************************************
             Call Utility.UTILITYDebugAusgabe(TW, "Erforderlicher Querschnitt:A0ERF (rechen_art = 1)", 0, 0, 0)
             Call A_QM(TW, Info,
