@@ -695,7 +695,7 @@ Partial Module P0100_SMBerechnen
             ' A required flow of 0 falls back to the computed flow, and the area is computed per
             ' valve.
             Dim qm_basis As Single = qmerf
-            If qm_basis = 0 Then qm_basis = qmrech
+            If qm_basis = 0 Then qm_basis = qmrech * anzahl_ventile
             BerechnenAllgemein.A_QM(TW, Info, "A0ERF", qm_basis / anzahl_ventile, a0erf_mm2, wh_1v, wh_2v, wh_3v, wh_4v, wh_5v, wh_6v, wh_7v, skb, whCountNodes1, regelwerk, sortiment, medium_art, ks, pv, g_fluess, visko, kb, kc, a0api_zoll, ind31, kd, ke, a0ist_zoll, ind32, sm2p1pw_gewaehlt, sm2p1pw_min, pe_min, zeta_e, drohr_e, rho_fluess, molmasse, RealGasFaktor, isex, te, zeta_a, drohr_a, ind, pansprech, pberechnen, peigengegendruck, peigengegendruck_status, formel, rechen_art_ad, rechen_art_ad_was_kopie, fehler, sm2q2ktht_re, lopt)
             If fehler > 0 Then
                 BerechnenAllgemein.A_MELD(TW, fehler, 3E+33, 3E+33, 3E+33, "")
@@ -901,6 +901,8 @@ Partial Module P0100_SMBerechnen
                 lpaa = lpaa_g
                 lp30 = lp30_g
                 lp1 = lp1_g
+                pwl = pwl_g
+                pslr = pslr_g
                 lp30At = lp30At_g
                 lp1At = lp1At_g
             Else
@@ -924,6 +926,8 @@ Partial Module P0100_SMBerechnen
                 lpaa = lpaa_f
                 lp30 = lp30_f
                 lp1 = lp1_f
+                pwl = pwl_f
+                pslr = pslr_f
                 lp30At = lp30At_f
                 lp1At = lp1At_f
             End If
