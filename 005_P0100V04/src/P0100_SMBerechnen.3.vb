@@ -319,6 +319,12 @@ Partial Module P0100_SMBerechnen
                         zeta_e = 0.02 * lrohr_e / (drohr_e / 1000) + zeta_stutzen + kruemmer45_e * 0.12 + kruemmer90_e * 0.2 + hosen_e * 0.4 + abzweig90_e * 1.0 + zeta_einbauten_e
                         zeta_a = 0.02 * lrohr_a / (drohr_a / 1000) + kruemmer45_a * 0.12 + kruemmer90_a * 0.2 + hosen_a * 0.4 + abzweig90_a * 1.0 + zeta_einbauten_a
 
+                        If zeta_e > 100 Or zeta_a > 100 Then
+                            If zeta_e > 100 Then fehler = 3001 Else fehler = 3002
+                            Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                            GoTo 99999
+                        End If
+
                         ' A pipe narrower than 90 % of the valve connection fails. For example,
                         ' d_eintritt 50 allows a pipe down to 45.
                         If drohr_e < 0.9 * d_eintritt Then
@@ -702,12 +708,12 @@ Partial Module P0100_SMBerechnen
                 If iwahl = 3 And IndeXmindestB_I > 0 Then MaxWahlB_TC = IndeXmindestB_I
 
                 ' Tries unit counts upward from the smallest one found, up to 9999. For each count
-                ' it scans candidates starting at the index of the fewest-unit candidate. The
+                ' it scans all candidates from the first index. The
                 ' first "FFF" candidate that is also VentilMoeglich is taken. VentilMoeglich is
                 ' not part of passt, so the fewest-unit candidate may be rejected here and a
                 ' higher count chosen.
                 For IndexTotalK = MaxWahlC_TC To ButtonSortierung_SM(iwahl)
-                    For IndexTotal = MaxWahlB_TC To feldverwaltung(iwahl, 3)
+                    For IndexTotal = 1 To feldverwaltung(iwahl, 3)
 
                         If feldverwaltung(iwahl, IndexTotal + 3) = IndexTotalK Then
                             If iwahl = 1 Then
@@ -745,7 +751,7 @@ Partial Module P0100_SMBerechnen
                 If IndeXmindestC_FTF > 0 Then MaxWahlB_TC = IndeXmindestC_FTF
 
                 For IndexTotalK = MaxWahlC_TC To ButtonSortierung_SM(iwahl)
-                    For IndexTotal = MaxWahlB_TC To feldverwaltung(iwahl, 3)
+                    For IndexTotal = 1 To feldverwaltung(iwahl, 3)
                         If feldverwaltung(iwahl, IndexTotal + 3) = IndexTotalK Then
                             If VP_SM_C(IndexTotal).passt = "FTF" And VP_SM_C(IndexTotal).VentilMoeglich Then
                                 VP_SM_C(1).Optimal = IndexTotal
@@ -766,7 +772,7 @@ Partial Module P0100_SMBerechnen
                 If IndeXmindestB_FTF > 0 Then MaxWahlB_TC = IndeXmindestB_FTF
 
                 For IndexTotalK = MaxWahlC_TC To ButtonSortierung_SM(iwahl)
-                    For IndexTotal = MaxWahlB_TC To feldverwaltung(iwahl, 3)
+                    For IndexTotal = 1 To feldverwaltung(iwahl, 3)
                         If feldverwaltung(iwahl, IndexTotal + 3) = IndexTotalK Then
                             If VP_SM_B(IndexTotal).passt = "FTF" And VP_SM_B(IndexTotal).VentilMoeglich Then
                                 VP_SM_B(1).Optimal = IndexTotal
