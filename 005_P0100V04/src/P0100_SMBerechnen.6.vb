@@ -156,14 +156,14 @@ Partial Module P0100_SMBerechnen
                     pamax_c_bara = c_ANSI / 14.504! + 1
                     pamax_b_bara = b_ANSI / 14.504! + 1
                     ' pemin is taken from the nearest lower code with a nonzero entry. If there is
-                    ' none, pemin stays 0.
+                    ' none, pemin is the minimum set pressure pansprech_min_bara.
                     For iy = ix - 1 To 1 Step -1
                         If temp_ANSI(iy) <> 0.0 Then
                             pemin_bara = temp_ANSI(iy) / 14.504! + 1
                             GoTo Norm_Bestimmen
                         End If
                     Next iy
-                    pansprech_min_bara = pansprech_min_bara
+                    pemin_bara = pansprech_min_bara
                     GoTo Norm_Bestimmen
                 End If
             Next ix
@@ -208,7 +208,7 @@ Partial Module P0100_SMBerechnen
                             GoTo Norm_Bestimmen
                         End If
                     Next iz
-                    pansprech_min_bara = pansprech_min_bara
+                    pemin_bara = pansprech_min_bara
                     GoTo Norm_Bestimmen
 
                 End If
