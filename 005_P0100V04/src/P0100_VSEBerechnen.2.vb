@@ -780,7 +780,7 @@ Partial Module P0100_VSEBerechnen
             End If
             ' Without a required flow, the area is sized from qmrech instead.
             Dim qm_basis As Single = qmerf
-            If qm_basis = 0 Then qm_basis = qmrech
+            If qm_basis = 0 Then qm_basis = qmrech * anzahl_ventile
             BerechnenAllgemein.A_QM(TW, Info, "A0ERF", qm_basis / anzahl_ventile, a0erf_mm2, u, ps, wx, tx, vw, wv, xx, skb, kd, _
                                   regelwerk, sortiment, medium_art, dampfanteil, pv, g_fluess, visko, qv_n1, qv_n2, a0api_zoll, _
                                   lp, qv_pex, rg_max, a0ist_zoll, tct_uz, lb, la, lamax, _
@@ -1094,6 +1094,8 @@ Neue_Schrittweite:
                 lp1 = lp1_gas
                 lp30At = lp30At_gas
                 lp1At = lp1At_gas
+                pwl = pwl_gas
+                pslr = pslr_gas
             Else
                 lwi = lwi_wasser
                 lwi500 = lwi500_wasser
@@ -1117,6 +1119,8 @@ Neue_Schrittweite:
                 lp1 = lp1_wasser
                 lp30At = lp30At_wasser
                 lp1At = lp1At_wasser
+                pwl = pwl_wasser
+                pslr = pslr_wasser
             End If
 
 
