@@ -195,7 +195,7 @@ Partial Module P0100_VSEBerechnen
         v_wcode(61, 5) = ""
         v_wcode(61, 6) = "1.0460 (A105) /  1.0619 (WCB)"
         v_wcode(61, 7) = "1.4980 (660A)"
-        v_wcode(61, 8) = "1.4541 (321) / 1.4571 (316Ti)1"
+        v_wcode(61, 8) = "1.4541 (321) / 1.4571 (316Ti)"
         v_wcode(61, 9) = "1.8159 (6150)"
 
         ' Every slot from 1 up first gets a placeholder with no '|' and an all-dash tail. The
@@ -231,20 +231,20 @@ Partial Module P0100_VSEBerechnen
         ' English rows state the limits in °F, where °F = °C × 9/5 + 32. For example, 400 °C
         ' becomes 752 °F, 460 °C becomes 860 °F and 550 °C becomes 1022 °F. A range changed in one
         ' language row needs the matching change in the other.
-        v_mat(2, 1) = "12   -14 °F to  +752 (860) °F                               |-1---8"
+        v_mat(2, 1) = "12   +14 °F to  +752 (860) °F                               |-1---8"
         v_mat(2, 2) = "13  +752 °F to +1022 °F                                     |-1---8"
         v_mat(2, 3) = "16 -321 °F to +392 °F                                       |0-----"
         v_mat(2, 4) = "17  +14 °F to +392 °F                                       |0-----"
-        v_mat(2, 5) = "22   -14 °F to  +752 (860) °F                               |--24--"
+        v_mat(2, 5) = "22   +14 °F to  +752 (860) °F                               |--24--"
         v_mat(2, 6) = "23  +752 °F to +1022 °F                                     |--24--"
         v_mat(2, 7) = "26  -320 °F to  +572 °F                                     |--24--"
         v_mat(2, 8) = "27   -76 °F to  +752 °F                                     |--24--"
-        v_mat(2, 9) = "29   -14 °F to  +752 (860) °F                               |--24--"
-        v_mat(2, 10) = "52   -14 °F to  +752 (860) °F                               |----5-"
+        v_mat(2, 9) = "29   +14 °F to  +752 (860) °F                               |--24--"
+        v_mat(2, 10) = "52   +14 °F to  +752 (860) °F                               |----5-"
         v_mat(2, 11) = "53  +752 °F to +1022 °F                                     |----5-"
         v_mat(2, 12) = "56  -320 °F to  +572 °F , {suitable for oxygen and sourgas} |----5-"
         v_mat(2, 13) = "57   -76 °F to  +752 °F                                     |----5-"
-        v_mat(2, 14) = "59   -14 °F to  +752 (860) °F , {nonferrous free}           |----5-"
+        v_mat(2, 14) = "59   +14 °F to  +752 (860) °F , {nonferrous free}           |----5-"
         v_mat(2, 15) = "60   -76 °F to  +752 °F , {suitable for urea}               |----5-"
         v_mat(2, 16) = "61   -76 °F to  +752 °F                                     |----5-"
 
@@ -263,7 +263,7 @@ Partial Module P0100_VSEBerechnen
         ' Layout: material number, '|', a comma-separated factor list, '~', then a rising
         ' comma-separated number list. The '&' only joins the two halves, so '~' is the one
         ' separator between the lists.
-        v_material_faltenbalg(0) = "1.4541 | 0, 1.00, 0.86, 0.81, 0.76, 0.71, 0.66, 0.64, 0.61, 0.44, 0.43, 0.27, 0.20, 0,10~" &
+        v_material_faltenbalg(0) = "1.4541 | 0, 1.00, 0.86, 0.81, 0.76, 0.71, 0.66, 0.64, 0.61, 0.44, 0.43, 0.27, 0.20, 0.10~" &
                                    "0, 20, 100, 150, 200, 250, 300, 350, 400, 450, 500, 550, 600, 650"
         ' The two lists line up entry by entry. Here both hold 13 entries, with 20 under 1.17, 100
         ' under 1.00 and 600 under 0.50.
@@ -389,7 +389,7 @@ Partial Module P0100_VSEBerechnen
             v_sonderheitALLE(9) = " 83.2 Outlet-flange with female face (DIN 2513)                                 |J DF * |"
             v_sonderheitALLE(10) = " 86.0 Ein- und Austrittsflansch nach Kundenvorgabe                              |J DF** |"
             v_sonderheitALLE(11) = " 86.1 Inlet flange acc. to customer drawing                                     |J DF*  |"
-            v_sonderheitALLE(12) = " 86.2 Outlet flange acc. to customer drawing                                    |J DF*  |"
+            v_sonderheitALLE(12) = " 86.2 Outlet flange acc. to customer drawing                                    |J DF * |"
             v_sonderheitALLE(13) = " 87.0 Flanges with convex seal acc. DIN 2696                                    |J DF** |"
             v_sonderheitALLE(14) = " 87.1 Inlet flange with convex seal acc. DIN 2696                               |J DF*  |"
             v_sonderheitALLE(15) = " 87.2 Outlet flange with convex seal acc. DIN 2696                              |J DF * |"
