@@ -320,9 +320,9 @@ Partial Module P0100_VSEBerechnen
             End If
         Next i
 
-        ' At this point matcode_in_liste holds the field of the last row scanned (row
-        ' baureihe_anzahl), not that of the matched row.
-        If matcode_in_liste = "V" Then
+        ' A matching row has its material field equal to Trim(baureihe), so this tests the
+        ' matched row. Without a match the dimensions already hold the not-available marker.
+        If Trim(baureihe) = "V" Then
             baumass_H = Val(3.0E+33)
             baumass_kH = Val(3.0E+33)
             baumass_x = Val(3.0E+33)
