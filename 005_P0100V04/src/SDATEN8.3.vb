@@ -62,13 +62,25 @@ Partial Public Class sdaten8
 
     End Sub
     Sub FormBeschriftung()
-        ' One Try covers all images and their texts, so a missing bitmap skips every line after it
-        ' in this block. The captions after the block still run.
+        ' Each image is loaded in its own Try, so a missing bitmap does not skip the texts in this
+        ' block. The captions after the block still run.
         Try
             PBErgebnisOK.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "OK.BMP")
+        Catch
+        End Try
+        Try
             PBErgebnisNO.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "NO.BMP")
+        Catch
+        End Try
+        Try
             PBErgebnisINFO.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "INFO.BMP")
+        Catch
+        End Try
+        Try
             PBergebnisWARN.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "WARN.BMP")
+        Catch
+        End Try
+        Try
             LabelErgebnisOK.Text = UDIALOG(0, 75)
             LabelErgebnisNO.Text = UDIALOG(0, 76)
             LabelErgebnisINFO.Text = UDIALOG(0, 79)
@@ -81,7 +93,13 @@ Partial Public Class sdaten8
             ToolTip1.SetToolTip(LabelErgebnisINFO, UDIALOG(0, 80))
             ToolTip1.SetToolTip(PBergebnisWARN, UDIALOG(0, 82))
             ToolTip1.SetToolTip(LabelErgebnisWARN, UDIALOG(0, 82))
+        Catch
+        End Try
+        Try
             PBergebnisOK1.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "OK1.BMP")
+        Catch
+        End Try
+        Try
             LabelErgebnisOK1.Text = UDIALOG(0, 99)
             ToolTip1.SetToolTip(PBergebnisOK1, UDIALOG(0, 100))
             ToolTip1.SetToolTip(LabelErgebnisOK1, UDIALOG(0, 100))
