@@ -89,13 +89,13 @@ Partial Public Class smdaten1
         ' Any status other than these four leaves the previous image. A missing bitmap file makes
         ' FromFile throw.
         If bau.form1_VentilStatus = "ERROR" Then
-            PBVentilStatus.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "NO.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "NO.BMP")
         ElseIf bau.form1_VentilStatus = "OK" Then
-            PBVentilStatus.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "OK.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "OK.BMP")
         ElseIf bau.form1_VentilStatus = "OK1" Then
-            PBVentilStatus.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "OK1.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "OK1.BMP")
         ElseIf bau.form1_VentilStatus = "WARNUNG" Then
-            PBVentilStatus.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "WARN.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "WARN.BMP")
         End If
 
         MyStringToolTip = bau.form1_VentilHaube
@@ -530,6 +530,12 @@ Partial Public Class smdaten1
             Utility_Meldung = MDIALOG(30, 63)
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Information, Utility_Titel)
         End If
+    End Sub
+
+    Private Sub VentilStatusBildSetzen(ByVal datei As String)
+        Dim altesBild As System.Drawing.Image = PBVentilStatus.Image
+        PBVentilStatus.Image = System.Drawing.Image.FromFile(datei)
+        If altesBild IsNot Nothing Then altesBild.Dispose()
     End Sub
 
 End Class
