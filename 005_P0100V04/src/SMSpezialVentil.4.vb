@@ -481,6 +481,7 @@ Partial Public Class SMSpezialVentil
 
         ' Default connection type: DRUCKDIALOG(49) for "FF" and DRUCKDIALOG(69) for "GG".
         If anschE_art = "" Then
+            Text = ""
             If UCase(Mid(bau.form1_VentilSerieIntern, 6, 2)) = "FF" Then
                 Text = DRUCKDIALOG(49) ' Flanschanschluß
             ElseIf UCase(Mid(bau.form1_VentilSerieIntern, 6, 2)) = "GG" Then
@@ -491,6 +492,7 @@ Partial Public Class SMSpezialVentil
         If anschE_art <> "" Then Text3_0.Text = bau.SP_Anschluss_E_Anschlussart
 
         If anschA_art = "" Then
+            Text = ""
             If UCase(Mid(bau.form1_VentilSerieIntern, 6, 2)) = "FF" Then
                 Text = DRUCKDIALOG(49) ' Flanschanschuß
             ElseIf UCase(Mid(bau.form1_VentilSerieIntern, 6, 2)) = "GG" Then
@@ -502,6 +504,7 @@ Partial Public Class SMSpezialVentil
 
         ' "FF" and "GG" build the nominal size the same way, from the inlet geometry string.
         If anschE_size_class = "" Then
+            Text = ""
             If UCase(Mid(bau.form1_VentilSerieIntern, 6, 2)) = "FF" Then
                 Text = bau.Geometrie_dn_eintritt_z
                 UTILITYStringReplace(".", " ", Text)
@@ -514,6 +517,7 @@ Partial Public Class SMSpezialVentil
         If anschE_size_class <> "" Then Text3_1.Text = bau.SP_Anschluss_E_Nennweite
 
         If anschA_size_class = "" Then
+            Text = ""
             If UCase(Mid(bau.form1_VentilSerieIntern, 6, 2)) = "FF" Then
                 Text = bau.Geometrie_dn_austritt_z
                 UTILITYStringReplace(".", " ", Text)
@@ -529,6 +533,7 @@ Partial Public Class SMSpezialVentil
         ' outlet field at Text3_6 takes AnschlussE. For a "GG" series the inlet class is
         ' blanked.
         If anschE_class = "" Then
+            Text = ""
             If UCase(Mid(bau.form1_VentilSerieIntern, 6, 2)) = "FF" Then
                 Aufbereiten_Class(Text, AnschlussE)
             ElseIf UCase(Mid(bau.form1_VentilSerieIntern, 6, 2)) = "GG" Then
