@@ -620,8 +620,8 @@ Loadarbeitenbeendet:
 
 
         If UTILITYFindeDatei(Filename, "") = True Then
-            Dim image As Bitmap = Bitmap.FromFile(Filename)
-            Clipboard.SetDataObject(image)
+            Using image As Bitmap = Bitmap.FromFile(Filename)
+            Clipboard.SetDataObject(image, True)
             Dim dataformat As DataFormats.Format = DataFormats.GetFormat(DataFormats.Bitmap)
 
             If RTB.CanPaste(dataformat) Then
@@ -631,6 +631,7 @@ Loadarbeitenbeendet:
             Else
                 wert = False
             End If
+            End Using
 
         End If
 
