@@ -304,6 +304,8 @@ Partial Public Class START
                                 Utility.Utility_Meldung = Utility.UDIALOG(0, 41) & Utility.Utility_NL
                                 Utility.Utility_Meldung = Utility.Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number)
                                 Utility.Utility_Result = MessageBox.Show(Me, Utility.Utility_Meldung, Utility.Utility_Titel, MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                                bOK = Utility.UTILITYDatenUndWORDDateiENTSperren("")
+                                bOK = Utility.UTILITYDatenUndWORDDateiSperren(Utility.Utility_AktuelleDatendatei, Utility.Utility_AktuelleWORDDatendatei)
                                 GoTo WORDDokumentAnlegen_Ende
                             End Try
                             Utility.Utility_ErrPos = "17:WORDDokumentAnlegen"
