@@ -30,7 +30,7 @@ Partial Public Class sdaten9
             efelder1(15) = "N-      0.10-      1000-01-" + Format(bau.form28_unit(15), "00")
 
             ' These are the allowed keystrokes per field: digits, space, backspace and the locale
-            ' decimal separator. A minus sign is accepted only in fields 1-3.
+            ' decimal separator. A minus sign is accepted only in fields 1-3, 11 and 13.
             erlaubt1(0) = "0123456789" + " " + Utility_sdecimal + vbBack     'Pansprech
             erlaubt1(1) = "0123456789-" + " " + Utility_sdecimal + vbBack     'Pgegen_kon
             erlaubt1(2) = "0123456789-" + " " + Utility_sdecimal + vbBack     'Pgegen_var
@@ -39,9 +39,9 @@ Partial Public Class sdaten9
             erlaubt1(5) = "0123456789" + " " + Utility_sdecimal + vbBack     'Volumenstrom
 
             erlaubt1(10) = "0123456789" + " " + Utility_sdecimal + vbBack     'ADruckEintritt
-            erlaubt1(11) = "0123456789" + " " + Utility_sdecimal + vbBack     'ATempEintritt
+            erlaubt1(11) = "0123456789-" + " " + Utility_sdecimal + vbBack     'ATempEintritt
             erlaubt1(12) = "0123456789" + " " + Utility_sdecimal + vbBack     'ADruckAustritt
-            erlaubt1(13) = "0123456789" + " " + Utility_sdecimal + vbBack     'ATempAustritt
+            erlaubt1(13) = "0123456789-" + " " + Utility_sdecimal + vbBack     'ATempAustritt
             erlaubt1(14) = "0123456789" + " " + Utility_sdecimal + vbBack     'pberechnen
             erlaubt1(15) = "0123456789" + " " + Utility_sdecimal + vbBack     'peigengegendruck
 
