@@ -401,7 +401,7 @@ Partial Public Module Utility
                 WinName = "Win7"
             ElseIf Utility_OSVersion_major = 6 AndAlso Utility_OSVersion_minor = 2 AndAlso Utility_OSVersion_build = 9200 Then
                 WinName = "Win8"
-            ElseIf Utility_OSVersion_major = 6 AndAlso Utility_OSVersion_minor = 2 AndAlso Utility_OSVersion_build = 9600 Then
+            ElseIf Utility_OSVersion_major = 6 AndAlso Utility_OSVersion_minor = 3 AndAlso Utility_OSVersion_build = 9600 Then
                 WinName = "Win8"
             ElseIf Utility_OSVersion_major = 10 AndAlso Utility_OSVersion_minor = 0 AndAlso Utility_OSVersion_build = 10240 Then
                 WinName = "Win10"
@@ -422,7 +422,7 @@ Partial Public Module Utility
             Utility_REGOSVersion_build = RegBuild
             Utility_REGOSVersion_ProductName = RegProductName
 
-            If RegVersion = "6.3" Then Win10Kennung = -1
+            If RegVersion = "6.3" AndAlso RegBuild = "9600" Then WinName = "Win8"
             If RegMajor = "10" Then Win10Kennung = -1
             If Win10Kennung = -1 Then WinName = "Win10 [R]"
 
@@ -513,9 +513,10 @@ Partial Public Module Utility
                             'Enthält das geziehlte Klassefeld: Diktator, Allesleser, Inserenz, etc.
                             Aktion_Text = UCase(Mid(Satz, posi + 1))
 
-                            posi = InStr(Aktion_Text, User)
+                            posi = If(User = "" OrElse System.Text.RegularExpressions.Regex.IsMatch(Aktion_Text, "(^|[^\p{L}\p{Nd}_.$-])" & System.Text.RegularExpressions.Regex.Escape(User) & "($|[^\p{L}\p{Nd}_.$-])"), 1, 0)
                             If posi = 0 Then
                                 rc = 0
+                                Continue Do
                             End If
                         End If
 
