@@ -137,11 +137,20 @@ Partial Public Module Utility
             fehlermeldung = "Speichern der Aufrufinformation: " & vbNewLine & "User: " & sENummer & vbNewLine & vbNewLine & "Programm: " & sProgramm & vbNewLine & vbNewLine & "Exception:" & vbNewLine & ex.Message
             Trace.WriteLine(fehlermeldung)
             MessageBox.Show(fehlermeldung, "Interner Fehler", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Try
+                If Not IsNothing(wkbBABSYExcel) Then wkbBABSYExcel.Close(SaveChanges:=False)
+            Catch exClose As Exception
+                Trace.WriteLine(exClose.Message)
+            End Try
         End Try
 
         ' Runs after the Catch as well, so the shared name is restored even when opening or saving
         ' failed.
-        Rename(sBABSYINF, BabsyDoc_EXCEL & "\BABSY_AUFRUFE.xlsx")
+        Try
+            Rename(sBABSYINF, BabsyDoc_EXCEL & "\BABSY_AUFRUFE.xlsx")
+        Catch ex As Exception
+            Trace.WriteLine("*** BabsyInfoEintraege(" & sENummer & ", " & sProgramm & "): " & ex.Message)
+        End Try
 
         If Not IsNothing(ExcelApp) Then
             Try
