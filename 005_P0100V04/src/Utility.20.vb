@@ -164,7 +164,7 @@ Partial Module Utility
         WDIALOG(0, 9) = "reserviert für weitere gruppen"
         WDIALOG(0, 10) = "reserviert für weitere gruppen"
         WDIALOG(0, 11) = "reserviert für weitere gruppen"
-        WDIALOG(0, 12) = "<Empty"
+        WDIALOG(0, 12) = "<Empty>"
         WDIALOG(0, 13) = "Temper Thickness is required."
         WDIALOG(0, 14) = "FREI"
         WDIALOG(0, 15) = "Type of material is missing."
@@ -436,7 +436,9 @@ Partial Module Utility
 
         ' Only the existence of the class key under HKEY_CLASSES_ROOT is tested. The version, and
         ' whether the application actually starts, are not checked.
-        Return (Not (objRegkey.OpenSubKey(strSubkey) Is Nothing))
+        Using objSubkey As RegistryKey = objRegkey.OpenSubKey(strSubkey)
+            Return (Not (objSubkey Is Nothing))
+        End Using
     End Function
 
     ' Returns the InstallRoot registry key value (Office/Common folder) for the specified Office version.
@@ -457,6 +459,7 @@ Partial Module Utility
             If (strInstallPath.Length = 0) Then
                 strInstallPath = CStr(objRegkey.GetValue("OfficeBin", "")) ' requires 'Path' value under common!
             End If
+            objRegkey.Close()
         End If
 
         ' Returns an empty string when the key is missing or when neither Path nor OfficeBin holds
