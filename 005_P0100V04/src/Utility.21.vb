@@ -933,10 +933,10 @@ LabelEndeEinlesen:
         If pos > 0 Then ProgSchluessel = Mid(ProgSchluessel, 1, pos - 1)
 
         UTILITYLeseVBREG("", ProgSchluessel, "FormL", "0", RegWert)
-        If Val(ProgSchluessel) <> -1 Then F.Left = CInt(Val(RegWert))
+        If Val(RegWert) <> -1 Then F.Left = CInt(Val(RegWert))
 
         UTILITYLeseVBREG("", ProgSchluessel, "FormT", "0", RegWert)
-        If Val(ProgSchluessel) <> -1 Then F.Top = CInt(Val(RegWert))
+        If Val(RegWert) <> -1 Then F.Top = CInt(Val(RegWert))
 
     End Sub
 
@@ -1066,6 +1066,8 @@ LabelEndeEinlesen:
             XMLwriter.Close()
 
         Catch ex As Exception
+
+            If XMLwriter IsNot Nothing Then XMLwriter.Close()
 
             res = False
 
