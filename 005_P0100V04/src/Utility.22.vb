@@ -64,7 +64,7 @@ Partial Public Module Utility
                 ' gives five parts, while one more pipe gives six and the entry is rejected. When
                 ' rejected, the ByRef outputs keep the caller's values.
                 If parts.Length = 5 Then  'genau (Kurzname|Vorname|Nachname|Initialen|Email)
-                    sKurzname = Trim(parts(0))
+                    sKurzname = Trim(parts(3))
                     sVorname = Trim(parts(1))
                     sNachname = Trim(parts(2))
                     sEmail = Trim(parts(4))
