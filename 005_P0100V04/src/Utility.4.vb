@@ -228,11 +228,12 @@ Endexit:
 
 				FileOpen(MyHandle, Datei, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
 				Do While Not EOF(MyHandle)
-					MyChara = UCase(Trim(LineInput(MyHandle)))
+					MyChara = LineInput(MyHandle)
 					MyZZ = MyZZ + 1
-					' Lines are stored uppercased and trimmed, so when the file is rewritten every
-					' line, including values and comments, comes back in that form.
+					' Lines are stored as read, so when the file is rewritten every line, including
+					' values and comments, keeps its case and indentation.
 					MyA0(MyZZ) = MyChara
+					MyChara = UCase(Trim(MyChara))
 					MyPos1 = InStr(MyChara, MyW)
 					' The new key goes directly after every line that starts with MyW. If no such
 					' line exists, the file is still rewritten, but without the new key.
@@ -406,8 +407,8 @@ Endexit:
 			End If
 		End If
 		If Mid(was, 1, 1) = "I" Then
-			' Format "Iww.n": right-aligned to ww. When n is 1 the result shifts one column left,
-			' so "I05.1" turns "42" into "  42 ".
+			' Format "Iww.n": right-aligned to ww. When n is 1 and there is a leading blank, the
+			' result shifts one column left, so "I05.1" turns "42" into "  42 ".
 			MyF = CInt(Val(Mid(was, 2, 2)))
 			myI2 = CInt(Val(Mid(was, 5, 2)))
 			myWert1 = Trim(wert)
@@ -416,7 +417,7 @@ Endexit:
 			End If
 			myWert1 = Space(MyF - Len(myWert1)) & myWert1
 			wert = myWert1
-			If myI2 = 1 Then
+			If myI2 = 1 And Left(wert, 1) = " " Then
 				myWert1 = Mid(wert, 2)
 				wert = myWert1 & " "
 			End If
