@@ -308,9 +308,9 @@ Partial Public Module Utility
                 Dictionary_Zeile = UCase(Trim(LineInput(datnr)))
 
                 iPosi = Dictionary_Zeile.IndexOf(";")
-                ' Text from the first ";" on is dropped. A line that begins with ";" is not cut
-                ' and is searched whole.
-                If iPosi > 0 Then
+                ' Text from the first ";" on is dropped. A line that begins with ";" becomes
+                ' empty and matches nothing.
+                If iPosi >= 0 Then
                     Dictionary_Zeile = Trim(Microsoft.VisualBasic.Mid(Dictionary_Zeile, 1, iPosi))
                 End If
 
