@@ -85,6 +85,10 @@ Partial Public Module Utility
             End Try
 
         Catch ex As Exception
+            Try
+                FileClose(fn)
+            Catch
+            End Try
         End Try
 
         ' If the first read failed, its error was ignored above, and this second read reports the
@@ -104,9 +108,14 @@ Partial Public Module Utility
             Utility_Meldung = Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number) & Utility_NL
             Utility_Meldung = Utility_Meldung & ex.Message
             Utility_Antwort = MsgBox(Utility_Meldung, vbCritical, Utility_Titel)
+            Try
+                FileClose(fn)
+            Catch
+            End Try
 
             Utility_AktuelleDatendatei = ""
             Utility_AktuelleWORDDatendatei = ""
+            GoTo Ausgang
         End Try
 
         ' Locking comes after both reads. Lock failures are shown inside the call, and its result
@@ -307,16 +316,17 @@ Ausgang:
                 Utility_ErrPos = "07:UTILITYWORDDokumentDruckenAnzeigen"
 
                 Dim oWord As Object = New Word.Application
-
+                Try
                 oWord.windowstate = Word.WdWindowState.wdWindowStateMaximize
                 oWord.visible = True
                 ' The document is opened read-only and closed without saving, so printing does not
                 ' rewrite it and its last write time stays as it was.
                 oWord.Documents.Open(filename:=Utility_AktuelleWORDDatendatei, readonly:=True)
-                oWord.ActiveDocument.PrintOut()
+                oWord.ActiveDocument.PrintOut(Background:=False)
                 oWord.ActiveDocument.Close(SaveChanges:=False)
-
-                oWord.Quit()
+                Finally
+                    oWord.Quit()
+                End Try
                 oWord = Nothing
 
                 Utility_ErrPos = "08:UTILITYWORDDokumentDruckenAnzeigen"
@@ -329,6 +339,7 @@ Ausgang:
                 Utility_Meldung = Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number) & Utility_NL
                 Utility_Meldung = Utility_Meldung & ex.Message
                 Utility_Antwort = MsgBox(Utility_Meldung, vbCritical, Utility_Titel)
+                OK = UTILITYDatenUndWORDDateiSperren(Utility_AktuelleDatendatei, Utility_AktuelleWORDDatendatei)
                 UTILITYWORDDokumentDruckenAnzeigen = 4
                 GoTo Ausgang
             End Try
@@ -378,6 +389,7 @@ Ausgang:
                 Utility_Meldung = Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number) & Utility_NL
                 Utility_Meldung = Utility_Meldung & ex.Message
                 Utility_Antwort = MsgBox(Utility_Meldung, vbCritical, Utility_Titel)
+                OK = UTILITYDatenUndWORDDateiSperren(Utility_AktuelleDatendatei, Utility_AktuelleWORDDatendatei)
                 UTILITYWORDDokumentDruckenAnzeigen = 5
                 GoTo Ausgang
             End Try

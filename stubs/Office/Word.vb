@@ -383,7 +383,7 @@ Namespace Microsoft.Office.Interop.Word
         End Sub
 
         '---- Druckdatei neben dem Dokument
-        Public Sub PrintOut()
+        Public Sub PrintOut(Optional ByVal Background As Object = Nothing)
             Global.System.IO.File.WriteAllText(Global.System.IO.Path.ChangeExtension(m_Pfad, ".prn"), m_Text, New Global.System.Text.UTF8Encoding(False))
         End Sub
 
