@@ -165,6 +165,7 @@ Partial Public Module Utility
                 If UTILITYFindeDatei(LocalWORDDatendatei, "") = True Then Utility_AktuelleWORDDatendatei = LocalWORDDatendatei
 
             Catch ex As Exception
+                If SPI > 0 Then FileClose(SPI)
                 ' After a failed write no current file remains and GoTo Ende skips the relock, so
                 ' nothing stays locked.
                 Utility_MussModulGespeichertWerden = 1
@@ -208,17 +209,17 @@ Partial Public Module Utility
             'Eine andere Datei soll mit SpeichernAls verewigt werden...
             If LocalDatendatei <> Utility_AktuelleDatendatei Then
 
-                'Wenn Neue Dateinamen die gleichen sind, wird in der Dialogbox keine Warnung ausgegeben
-                If SFDialog.OverwritePrompt = False Then
-                    'Es existiert bereits eine Datei mit diesem Namen. Wollen Sie die Datei überschreiben ?
-                    If UTILITYFindeDatei(LocalDatendatei, "") = True Then
-                        Utility_ErrPos = "11:UTILITYDatenSpeichernX"
-                        LastWriteTime = File.GetLastWriteTime(LocalDatendatei)
+                If UTILITYFindeDatei(LocalDatendatei, "") = True Then
+                    Utility_ErrPos = "11:UTILITYDatenSpeichernX"
+                    LastWriteTime = File.GetLastWriteTime(LocalDatendatei)
 
-                        'Geöffnete Datendatei ?
-                        File_Result = UTILITYDateiImZugriff(LocalDatendatei, "Überschreiben")
-                        If File_Result = True Then GoTo Ende
+                    'Geöffnete Datendatei ?
+                    File_Result = UTILITYDateiImZugriff(LocalDatendatei, "Überschreiben")
+                    If File_Result = True Then GoTo Ende
 
+                    'Wenn Neue Dateinamen die gleichen sind, wird in der Dialogbox keine Warnung ausgegeben
+                    If SFDialog.OverwritePrompt = False Then
+                        'Es existiert bereits eine Datei mit diesem Namen. Wollen Sie die Datei überschreiben ?
                         Utility_Titel = UDIALOG(0, 1)
                         Utility_Meldung = UDIALOG(0, 31) & Utility_NL  'Es existiert bereits eine Datei mit diesem Namen
                         Utility_Meldung = Utility_Meldung & UDIALOG(0, 32) & Utility_NL 'Soll sie überschrieben werden
@@ -295,6 +296,7 @@ Partial Public Module Utility
                     End If
 
                 Catch ex As Exception
+                    If SPI > 0 Then FileClose(SPI)
                     Utility_MussModulGespeichertWerden = 1
                     StatusBarPanelSpeicherstatus.Text = "T"
                     Utility_AktuelleDatendatei = ""
