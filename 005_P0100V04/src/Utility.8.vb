@@ -190,6 +190,10 @@ Partial Public Module Utility
                 End If
 
             Catch ex As Exception
+                Try
+                    If FileNummer <> 0 Then FileClose(FileNummer)
+                Catch
+                End Try
                 ' The target may already be deleted, so both current names are cleared and the
                 ' module is marked unsaved. The next save then takes the new-name path.
                 Utility_MussModulGespeichertWerden = True
@@ -251,16 +255,15 @@ Partial Public Module Utility
 
             If Datendatei <> Utility_AktuelleDatendatei Then
 
-                If SaveFileDialog_P0100.OverwritePrompt = False Then
+                If UTILITYFindeDatei(Datendatei, "") Then
+                    Utility_ErrPos = "11:UTILITYDatenSpeichern"
 
-                    If UTILITYFindeDatei(Datendatei, "") Then
-                        Utility_ErrPos = "11:UTILITYDatenSpeichern"
+                    Dateidatum = IO.File.GetLastWriteTime(Datendatei)
 
-                        Dateidatum = IO.File.GetLastWriteTime(Datendatei)
+                    SperrMessage = UTILITYDateiImZugriff(Datendatei, "Überschreiben")
+                    If SperrMessage = True Then GoTo Schluß
 
-                        SperrMessage = UTILITYDateiImZugriff(Datendatei, "Überschreiben")
-                        If SperrMessage = True Then GoTo Schluß
-
+                    If SaveFileDialog_P0100.OverwritePrompt = False Then
                         '***** frage hier nach überschreiben einer Datei mit Abfrage
                         Utility_Titel = UDIALOG(0, 1)
                         Utility_Meldung = UDIALOG(0, 31) + Utility_NL
@@ -353,6 +356,10 @@ Partial Public Module Utility
                     End If
 
                 Catch ex As Exception
+                    Try
+                        If FileNummer <> 0 Then FileClose(FileNummer)
+                    Catch
+                    End Try
                     Utility_MussModulGespeichertWerden = True
                     StatusBarPanelSpeicherstatus.Text = "T"
                     Utility_AktuelleDatendatei = ""
@@ -637,10 +644,10 @@ Weiter_RichtigerDateiname:
                 Utility_Meldung = Utility_Meldung + Datendatei
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
 
-                ' A Word file in use cancels the load. Both current names end up empty rather than
-                ' pointing at a half-opened file.
-                Utility_AktuelleDatendatei = ""
-                Utility_AktuelleWORDDatendatei = ""
+                ' A Word file in use cancels the load. Both current names go back to the previously
+                ' loaded files rather than pointing at a half-opened file.
+                Utility_AktuelleDatendatei = aktdatei
+                Utility_AktuelleWORDDatendatei = aktword
                 GoTo Schluß
             Else
                 Utility_AktuelleWORDDatendatei = WORDDatendatei
@@ -720,11 +727,11 @@ Weiter_RichtigerDateiname:
 
         InfoUnterdrücken = UCase(Trim(InfoUnterdrücken))
         BenutzerName = UCase(Trim(Utility_NWUserName))
-        EigenTümerName = bau.Benutzer
+        EigenTümerName = UCase(Trim(bau.Benutzer))
 
         If InfoUnterdrücken <> "0" Then GoTo Schluß
-        ' The stored owner is compared as stored with the trimmed, upper-cased user name, so only
-        ' an exact match skips the message.
+        ' The trimmed, upper-cased stored owner is compared with the trimmed, upper-cased user
+        ' name, so only a match skips the message.
         If EigenTümerName = BenutzerName Then GoTo Schluß
 
         InfoUnterdrücken = UDIALOG(0, 105)
