@@ -379,7 +379,7 @@ Partial Public Module Utility
         End If
 
         ' Set before the Word check. If the Word file turns out to be in use, both names are
-        ' cleared again before leaving.
+        ' restored to the previous file before leaving.
         Utility_AktuelleDatendatei = DATENDATEI
         UTILITY_ERRPos = "09:UTILITYDatenLaden"
 
@@ -399,8 +399,8 @@ Partial Public Module Utility
                 ' aktuelle Datendatei: gemeint (wird unten verwendet und
                 ' bis zu diesem zeitpunkt gibt es nur eine aktuelle Daten-
                 ' datei
-                Utility_AktuelleDatendatei = ""
-                Utility_AktuelleWORDDatendatei = ""
+                Utility_AktuelleDatendatei = AktuelleDatendatei
+                Utility_AktuelleWORDDatendatei = AktuelleWORDDatendatei
                 GoTo EndSubNoMSGBox
             Else
                 ' aktuelle WORD-Datendatei: gemeint (wird unten verwendet 
@@ -469,10 +469,10 @@ Partial Public Module Utility
 
         EigentümerInfo = UCase(Trim(EigentümerInfo))
 
-        ' The user name is trimmed and uppercased, but the owner from the loaded record is
-        ' compared as stored.
+        ' The user name and the owner from the loaded record are both trimmed and uppercased
+        ' before they are compared.
         EigentümerName = UCase(Trim(Utility_NWUserName))
-        Eigentümer = bau.Benutzer
+        Eigentümer = UCase(Trim(bau.Benutzer))
 
         If EigentümerInfo = "0" Then
 
