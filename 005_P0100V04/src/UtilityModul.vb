@@ -560,9 +560,9 @@ Partial Public Module Utility
         UTILITYBitmapEinfuegen = Nothing
         If UTILITYFindeDatei(Filename, "") = True Then
 
-            Dim aBitmap As Bitmap = Image.FromFile(Filename)
+            Using aBitmap As Bitmap = Image.FromFile(Filename)
             ' Add the required formats to the Clipboard
-            System.Windows.Forms.Clipboard.SetDataObject(aBitmap)
+            System.Windows.Forms.Clipboard.SetDataObject(aBitmap, True)
             Dim bitmapFormat As DataFormats.Format = DataFormats.GetFormat(DataFormats.Bitmap)
 
             ' Add the picture to the RichEditBox
@@ -573,6 +573,7 @@ Partial Public Module Utility
                 UTILITYBitmapEinfuegen = False
 
             End If
+            End Using
         End If
 
 
