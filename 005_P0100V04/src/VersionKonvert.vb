@@ -139,6 +139,7 @@ Ende:
             FileGet(nr, sGurkeV1)
             FileClose(nr)
         Catch ex As Exception
+            FileClose(nr)
             bBuffer = False
             Utility.Utility_Titel = Utility.UDIALOG(0, 0) & " [" & Utility.Utility_ErrPos & "]"
             Utility.Utility_Meldung = Utility.UDIALOG(0, 14) & Utility.Utility_NL        'Fehler beim Lesen von: %1 !
@@ -400,6 +401,7 @@ Ende:
             FileGet(nr, sGurkeV2)
             FileClose(nr)
         Catch ex As Exception
+            FileClose(nr)
             bBuffer = False
             Utility.Utility_Titel = Utility.UDIALOG(0, 0) & " [" & Utility.Utility_ErrPos & "]"
             Utility.Utility_Meldung = Utility.UDIALOG(0, 14) & Utility.Utility_NL        'Fehler beim Lesen von: %1 !
@@ -662,6 +664,7 @@ Ende:
             FileGet(nr, sGurkeV3)
             FileClose(nr)
         Catch ex As Exception
+            FileClose(nr)
             bBuffer = False
             Utility.Utility_Titel = Utility.UDIALOG(0, 0) & " [" & Utility.Utility_ErrPos & "]"
             Utility.Utility_Meldung = Utility.UDIALOG(0, 14) & Utility.Utility_NL        'Fehler beim Lesen von: %1 !
