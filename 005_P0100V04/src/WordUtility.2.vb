@@ -164,9 +164,9 @@ Fehler:
             .MatchAllWordForms = False
             .Replacement.font.Superscript = True
         End With
-        ' This also sets superscript on whatever is selected when the call starts, not only on the
-        ' replacement.
-        DOCVentil.Selection.font.Superscript = True
+        ' Superscript is set on the selection only when it is an insertion point, so no existing
+        ' text is reformatted.
+        If DOCVentil.Selection.Start = DOCVentil.Selection.End Then DOCVentil.Selection.font.Superscript = True
         Utility_ErrPos = "06:WORDErsetzen"
         gefunden = 0
         If DOCVentil.Selection.find.Execute = True Then gefunden = -1
