@@ -42,9 +42,10 @@ ERRORHandler:
         PrintLine(Nr, Utility_ErrPos)
         PrintLine(Nr, LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number))
         FileClose(Nr)
-        ' Resume Next continues after the failing line, so a missing shape or file never aborts
-        ' the routine. Later steps still run on whatever is selected, and each failure adds one
-        ' entry to the log.
+        ' If the shape cannot be selected, the routine ends here after logging. Otherwise Resume
+        ' Next continues after the failing line, so a missing file never aborts the routine.
+        ' Later steps still run on whatever is selected, and each failure adds one entry to the log.
+        If Utility_ErrPos = "01.00:TextBoxVorhanden" Then Exit Sub
         Resume Next
 
     End Sub
@@ -75,8 +76,8 @@ ERRORHandler:
 
         Dim Pos As Integer
 
-        Pos = InStr(Logo_In, "|")
         Logo_In = Trim(Logo_In)
+        Pos = InStr(Logo_In, "|")
         LOGO = ""
         If Pos > 0 Then
             LOGO = Trim(Mid(Logo_In, 1, Pos - 1))
