@@ -48,9 +48,9 @@ Partial Public Class sdaten5
 			erlaubt1(8) = "0123456789 " & Utility_sdecimal & Chr(8) 'min 0; max 1000; 3 Vorkommastellen; Viskosität
 			erlaubt1(9) = "0123456789 " & Utility_sdecimal & Chr(8) 'min 0; max 1000; 3 Vorkommastellen; Dampfüberdruck
 			erlaubt1(10) = "0123456789 " & Utility_sdecimal & Chr(8)
-			erlaubt1(11) = "0123456789 " & Utility_sdecimal & Chr(8)
+			erlaubt1(11) = "0123456789- " & Utility_sdecimal & Chr(8)
 			erlaubt1(12) = "0123456789 " & Utility_sdecimal & Chr(8)
-			erlaubt1(13) = "0123456789 " & Utility_sdecimal & Chr(8)
+			erlaubt1(13) = "0123456789- " & Utility_sdecimal & Chr(8)
 			erlaubt1(14) = "0123456789 " & Utility_sdecimal & Chr(8)
 			erlaubt1(15) = "0123456789 " & Utility_sdecimal & Chr(8)
 			
@@ -403,7 +403,7 @@ Partial Public Class sdaten5
 		End If
 		
 		
-		If BString = "BUTTONUNIT1_20" Then
+		If BString = "BUTTONUNIT1_20" And nach = 0 Then
 			Label1 = LabelUnit1_20
 			index = 9
 			nach = 1
