@@ -104,6 +104,9 @@ Partial Public Class sdaten5
             Else
                 If feldname = "TEXT1_22" Then Text1_21.Text = ""
             End If
+            If feldname = "TEXT1_0" Then
+                Text1_14.Text = ""
+            End If
         End If
     End Sub
 
