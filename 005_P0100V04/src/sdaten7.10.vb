@@ -1013,7 +1013,7 @@ Partial Public Class sdaten7
             End If
 
             Text1 = "   AUSTRITT"
-            Text2 = UNITra
+            Text2 = ""
             Text3 = ""
             AuswertenLVInfoBelegen(Text1, Text2, Text3, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
@@ -1207,6 +1207,8 @@ Partial Public Class sdaten7
             textRtb1 = MDIALOG(8, 45)
         ElseIf VP_SAPI(1).stellring = " " Then
             textRtb1 = MDIALOG(8, 44)
+        Else
+            textRtb1 = ""
         End If
         RTB1.SelectionFont = New Font("Courier New", 10)
         RTB1.SelectedText = textRtb1 + vbCr
@@ -1560,7 +1562,8 @@ Partial Public Class sdaten7
             UNITWert = pv_e_prozent
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITWert, Utility_sdecimal, UNITra, 0)
             text2plus = UNITra + " %"
-            text3plus = "3.00 %"
+            UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, Global_DruckverlustAmEintritt, Utility_sdecimal, UNITra, 0)
+            text3plus = UNITra + " %"
             textRtb1 = BDIALOG(97)
 
             UTILITYStringReplace("#", text2plus, textRtb1)
