@@ -458,6 +458,7 @@ Partial Public Class sdaten7
                 be1_be_po_string = ""
                 be1_be_o_string = ""
             End If
+            AuswertenLVInfoBelegen(be1_be_e_string, be1_be_u_string, be1_be_po_string, -1, "BLACK", "WHITE", "Courier New", 8.25)
 
             ' Rows with empty text and -1 act as separators between groups.
             be1_be_e_string = ""
@@ -1789,7 +1790,12 @@ Partial Public Class sdaten7
                     be1_be_o_string = "barg"
                     AuswertenLVInfoBelegen(be1_be_e_string, be1_be_u_string, be1_be_po_string, -1, "BLUE", "WHITE", "Courier New", 8.25)
 
-                    UNITra = VP_SDIN(1).pmax_din_fehler_a(i_int)
+                    If iAnsi = False Then
+                        UNITra = VP_SDIN(1).pmax_din_fehler_a(i_int)
+                    End If
+                    If iAnsi = True Then
+                        UNITra = VP_SDIN(1).pmax_ansi_fehler_a(i_int)
+                    End If
                     be1_be_e_string = "      pa > pzul_a + 1"
                     be1_be_u_string = UNITra
                     be1_be_po_string = ""
@@ -1936,6 +1942,7 @@ Partial Public Class sdaten7
             End If
 
             ' The stellring codes "*", "R" and a single space each select their own text.
+            temp1 = ""
             If VP_SDIN(1).stellring = "*" Then temp1 = MDIALOG(8, 43)
             If VP_SDIN(1).stellring = "R" Then temp1 = MDIALOG(8, 44)
             If VP_SDIN(1).stellring = " " Then temp1 = MDIALOG(8, 45)
@@ -2376,12 +2383,12 @@ Partial Public Class sdaten7
                 UNITEinheitNeu = 2
 
                 ' The value is not multiplied by 100 because pv_e_PROZENT is already a percentage.
-                ' The limit text in this warning is the fixed "3.00 %".
                 UNITWert = druckbedingungen_v_p_v_e_prozent_dbl
 
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITWert, Utility_sdecimal, UNITra, 0)
                 temp2 = UNITra + " %"
-                temp3 = "3.00 %"
+                UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, Global_DruckverlustAmEintritt, Utility_sdecimal, UNITra, 0)
+                temp3 = UNITra + " %"
 
                 temp1 = BDIALOG(97)
 
