@@ -265,6 +265,7 @@ Partial Public Class sdaten7
             sWert = Einheiten.UNITra
             sEinheit = ""
         End If
+        AuswertenLVInfoBelegen(sName, sWert, sEinheit, -1, "BLACK", "WHITE", "Courier New", 8.25F)
         ' A row with empty name, value and unit is used as a visual separator between groups.
         sName = ""
         sWert = ""
@@ -367,8 +368,7 @@ Partial Public Class sdaten7
         sEinheit = "%"
         AuswertenLVInfoBelegen(sName, sWert, sEinheit, -1, "BLACK", "WHITE", "Courier New", 8.25F)
         If [Global].VP_SEP(1).F20 = -1 Then
-            ' The threshold in this label comes from Global_DruckverlustAmEintritt. The F20 report
-            ' text further down uses its own fixed value.
+            ' The threshold in this label comes from Global_DruckverlustAmEintritt.
             sName = "   pv_e_prozent >= " & Einheiten.UNITra1 & " %"
             sWert = "True"
             sEinheit = ""
@@ -985,9 +985,8 @@ Partial Public Class sdaten7
             Einheiten.UNITWert = pv_e_prozent
             Einheiten.UNITRcode = Einheiten.UnitAufbereiten(Einheiten.UNITGruppe, Einheiten.UNITEinheitNeu, Einheiten.UNITWert, Utility.Utility_sdecimal, Einheiten.UNITra, 0)
             txt1 = Einheiten.UNITra & " %"
-            ' This text is fixed at "3.00 %" and does not follow Global_DruckverlustAmEintritt,
-            ' which the list row above uses.
-            txt2 = "3.00 %"
+            Einheiten.UNITRcode = Einheiten.UnitAufbereiten(Einheiten.UNITGruppe, Einheiten.UNITEinheitNeu, [Global].Global_DruckverlustAmEintritt, Utility.Utility_sdecimal, Einheiten.UNITra, 0)
+            txt2 = Einheiten.UNITra & " %"
             msg = [Global].BDIALOG(97)
             Utility.UTILITYStringReplace("#", txt1, msg)
             Utility.UTILITYStringReplace("~", txt2, msg)
