@@ -175,6 +175,8 @@ Partial Public Class sdaten7
             text0 = MDIALOG(8, 43)
         ElseIf VP_VSE(1).stellring = "E" Then
             text0 = MDIALOG(8, 45)
+        Else
+            text0 = ""
         End If
 
         Me.RTB1.SelectionFont = New Font("Courier New", 10)
@@ -414,12 +416,12 @@ Partial Public Class sdaten7
         If VP_VSE(1).F20 = -1 Then
             UNITGruppe = 21
             UNITEinheitNeu = 2
-            ' pv_e_PROZENT is not multiplied by 100, unlike the other percentages. The limit "3.00
-            ' %" is a fixed string, so it ignores Utility_sdecimal.
+            ' pv_e_PROZENT is not multiplied by 100, unlike the other percentages.
             UNITWert = pv_e_PROZENT
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITWert, Utility_sdecimal, UNITra, 0)
             text1 = UNITra + " %"
-            text2 = "3.00 %"
+            UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, Global_DruckverlustAmEintritt, Utility_sdecimal, UNITra, 0)
+            text2 = UNITra + " %"
             text0 = BDIALOG(97)
             Call UTILITYStringReplace("#", text1, text0)
             Call UTILITYStringReplace("~", text2, text0)
