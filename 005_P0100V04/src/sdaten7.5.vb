@@ -7,8 +7,8 @@ Partial Public Class sdaten7
     ''' </summary>
     Sub Auslesen(Optional ByVal woher As String = "")
         ' Every failing statement is skipped and the method carries on. A CInt on an empty or
-        ' non-numeric label therefore leaves that bau field at its previous value rather than
-        ' stopping the copy.
+        ' non-numeric label therefore leaves that bau field at 0, as set just before it, rather
+        ' than stopping the copy.
         On Error Resume Next
         Utility_ErrPos = "01:Auslesen"
 
@@ -18,10 +18,11 @@ Partial Public Class sdaten7
 
         bau.form1_VentilBez = Trim(LabelVentilBez.Text)
         ' A blank position becomes 0. Non-blank text that is not a number makes CInt fail, and the
-        ' old position is kept.
+        ' position stays 0.
         If Trim(LabelVentilPos.Text) = "" Then
             bau.form1_VentilPos = 0
         Else
+            bau.form1_VentilPos = 0
             bau.form1_VentilPos = CInt(LabelVentilPos.Text)
         End If
         ' Upper-casing here lets the prefix tests below match "sm…" and "sdin…" as well.
@@ -62,13 +63,17 @@ Partial Public Class sdaten7
         bau.form1_VentilClass_A = LabelVentilClass_A.Text
         bau.form1_VentilStellring = LabelVentilStellring.Text
         ' CInt rounds to even, so "2.5" gives 2 and "3.5" gives 4. Empty text fails here and
-        ' leaves the previous quantity in bau.
+        ' leaves the quantity in bau at 0.
+        bau.form1_VentilMenge = 0
         bau.form1_VentilMenge = CInt(LabelVentilMenge.Text)
         bau.form1_VentilMatCode = LabelVentilMatCode.Text
         bau.form1_VentilMatcodeEinsetzbar = LabelVentilMatcodeEinsetzbar.Text
-        ' Same rule as the quantity: the label must hold a number, or the previous value is kept.
+        ' Same rule as the quantity: the label must hold a number, or the value stays 0.
+        bau.form1_Ventiliwahl = 0
         bau.form1_Ventiliwahl = CInt(LabelVentiliwahl.Text)
+        bau.form1_Ventilifeld = 0
         bau.form1_Ventilifeld = CInt(LabelVentilifeld.Text)
+        bau.form1_VentilOptimal = 0
         bau.form1_VentilOptimal = CInt(LabelVentilOptimal.Text)
         bau.form1_VentilSchweissende = Trim(UCase(LabelVentilSchweissende.Text))
     End Sub
