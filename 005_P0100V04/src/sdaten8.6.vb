@@ -105,9 +105,9 @@ Partial Public Class sdaten8
                 Exit For
             End If
         Next
-        If (sw1 = 0) Then
-            ' With no match the first entry is selected. The list must not be empty here, because
-            ' ListBox throws when index 0 does not exist.
+        If (sw1 = 0) And (List1_0.Items.Count > 0) Then
+            ' With no match the first entry is selected if there is one, because ListBox throws
+            ' when index 0 does not exist.
             List1_0.SelectedIndex = 0
         End If
 
