@@ -174,8 +174,8 @@ Partial Public Class sdaten8
         ' The check runs only when the special area is flagged -1; any other value skips it.
         If GlobalBufferV4.bau.form2_BereichSpezial <> -1 Then Exit Sub
 
-        ' The method exits when List2_1a is empty, even though the loop reads List2_0a.
-        If List2_1a.Items.Count < 1 Then Exit Sub
+        ' The method exits when List2_0a, the list the loop reads, is empty.
+        If List2_0a.Items.Count < 1 Then Exit Sub
 
         ivm = GlobalBufferV4.bau.EndAus_MatCode
 
