@@ -21,6 +21,7 @@ Partial Public Class sdaten9
             ElseIf name = "TEXT1_5" Then
                 Text1_4.Text = ""
             End If
+            If name = "TEXT1_0" Then Text1_14.Text = ""
         End If
 
     End Sub
@@ -236,6 +237,8 @@ Partial Public Class sdaten9
             Text1_2.Enabled = True
             Text1_3.Enabled = True
         ElseIf (i = 4) Or (i = 5) Then
+            Option1_0.Visible = True
+            Option1_1.Visible = True
             ' Setting Checked here raises Option1_0_CheckedChanged, which also calls Auswerten and
             ' clears the result.
             If Option1_0.Checked = False And Option1_1.Checked = False Then
