@@ -162,9 +162,8 @@ Partial Public Class sdindaten1
                 Exit For
             End If
         Next
-        If iAnzahl = 0 Then
-            ' This needs at least one item. On an empty list, setting index 0 throws
-            ' ArgumentOutOfRangeException.
+        If iAnzahl = 0 And List1_0.Items.Count > 0 Then
+            ' An empty list is left without a selection.
             List1_0.SelectedIndex = 0
         End If
 
