@@ -425,7 +425,8 @@ Partial Public Class sdinhubblock
             UNITEinheitNeu = bau.form2_u_massenstrom
             ' The calculated flow is multiplied by the valve count before display and before it
             ' becomes the upper bound.
-            UNITWert = bau.form9_rechn_massenstrom * bau.form1_VentilMenge
+            UNITWert = bau.form9_rechn_massenstrom
+            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
             If UNITWert <> 3.0E+33F Then
                 If bau.form2_imedium = 1 Then
                     UNITRcode = UnitUmrechnen1("Form19.02:FormMitWertenBelegen", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, hmolmasse, hmolares_Normvolumen, hrho_n_gas, hman180max, voldr_alt)
@@ -493,7 +494,8 @@ Partial Public Class sdinhubblock
             UNITGruppe = 8
             UNITEinheit = 1
             UNITEinheitNeu = bau.form2_u_volumenstrom
-            UNITWert = bau.form9_rechn_volumenstrom * bau.form1_VentilMenge
+            UNITWert = bau.form9_rechn_volumenstrom
+            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
             If UNITWert <> 3.0E+33F Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, utility_sdecimal, UNITra, 0)
