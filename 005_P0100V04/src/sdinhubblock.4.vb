@@ -166,6 +166,7 @@ Partial Public Class sdinhubblock
         Utility.Utility_ErrPos = "01:SDIN_Berechnen3QausHub"
         cursor1 = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
+        Try
         RTB1.Clear()
         RTB1.ReadOnly = False
 
@@ -489,10 +490,11 @@ Partial Public Class sdinhubblock
             End If
         End If
 
-        RTB1.ReadOnly = True
-
 ENDESUB:
 
+        RTB1.ReadOnly = True
+
+        Finally
         Utility.Utility_ErrPos = "99:SDIN_Berechnen3QausHub"
         ' If myWriter is Nothing, the exception is swallowed here so that cleanup still reaches
         ' the cursor restore.
@@ -512,6 +514,7 @@ ENDESUB:
         ' Every path, including early jumps to ENDESUB, reaches this line, so the cursor saved at
         ' the start is always restored.
         Cursor.Current = cursor1
+        End Try
     End Sub
 
 End Class
