@@ -108,6 +108,7 @@ Partial Public Class sdinhubblock
         myCursor = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
 
+        Try
         Me.RTB1.Clear()
 
         Me.RTB1.ReadOnly = False
@@ -391,6 +392,7 @@ Partial Public Class sdinhubblock
             GlobalBufferV4.bau.form27_drohr_eintritt = r_drohr_eintritt
             GlobalBufferV4.bau.form27_drohr_austritt = r_drohr_austritt
             GlobalBufferV4.bau.form27_ueberdruck_austritt = r_ueberdruck_austritt
+            GlobalBufferV4.bau.form27_pamax_b_20 = r_reserve3
             GlobalBufferV4.bau.form27_reaktionsk_eintritt = r_reaktionsk_eintritt
             GlobalBufferV4.bau.form27_reaktionsk_austritt = r_reaktionsk_austritt
             GlobalBufferV4.bau.form27_lwaa = r_lwaa
@@ -626,13 +628,12 @@ Partial Public Class sdinhubblock
 
             End If
 
-            ' Read-only is set only on the success path inside the active branch.
-            RTB1.ReadOnly = True
-
         End If
 
 verlassefehler:
+        RTB1.ReadOnly = True
 
+        Finally
         Utility.Utility_ErrPos = "99:SDIN_Berechnen3"
 
         Try
@@ -654,6 +655,7 @@ verlassefehler:
         ' This is reached on the normal path and after a jump to verlassefehler, so the wait
         ' cursor is always replaced by the saved one.
         Cursor.Current = myCursor
+        End Try
     End Sub
 
 End Class
