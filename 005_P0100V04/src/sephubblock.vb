@@ -412,8 +412,9 @@ Public Class sephubblock
             ' The unblocked total is the calculated flow per valve times the number of valves,
             ' converted from unit 1. For example, 1500 per valve with 2 valves gives 3000 before
             ' conversion.
-            UNITEinheit = 1 : UNITEinheitNeu = bau.form2_u_massenstrom : UNITWert = bau.form9_rechn_massenstrom * bau.form1_VentilMenge
-            If UNITWert <> 3.0E+33 Then
+            UNITEinheit = 1 : UNITEinheitNeu = bau.form2_u_massenstrom : UNITWert = bau.form9_rechn_massenstrom
+            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
+            If UNITWert <> 3.0E+33F Then
                 If bau.form2_imedium = 1 Then
                     UNITRcode = UnitUmrechnen1("Form25.02:FormMitWertenBelegen", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, molmasse, molarenormvolumen, bez_rho_gas, bez_rho_gas_s, frei)
                 Else
@@ -460,8 +461,9 @@ Public Class sephubblock
             Label1_12.Text = UNITra
             Label1_14.Text = UNITText
             UNITGruppe = 8
-            UNITEinheit = 1 : UNITEinheitNeu = bau.form2_u_volumenstrom : UNITWert = bau.form9_rechn_volumenstrom * bau.form1_VentilMenge
-            If UNITWert <> 3.0E+33 Then
+            UNITEinheit = 1 : UNITEinheitNeu = bau.form2_u_volumenstrom : UNITWert = bau.form9_rechn_volumenstrom
+            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
+            If UNITWert <> 3.0E+33F Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
                 Call UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, UNITText, "")
@@ -601,6 +603,7 @@ Public Class sephubblock
             System.Diagnostics.Debug.Listeners.Add(mykv)
         Catch xx As Exception
         End Try
+        Try
         Utility_ErrPos = "01:Berechnen3QausHub"
         cerg = System.Windows.Forms.Cursor.Current
         Cursor.Current = Cursors.WaitCursor
@@ -867,15 +870,17 @@ Public Class sephubblock
                 End If
             End If
         End If
-        RTB1.ReadOnly = True
         ' Debugging
         '******************
 ENDE:
+        RTB1.ReadOnly = True
+        Finally
         Utility_ErrPos = "99:Berechnen3QausHub"
         Try
             mykv.Flush()
             System.Diagnostics.Debug.Listeners.Remove(mykv) : mykv.Close()
         Catch xx As Exception
+        End Try
         End Try
         ' The trace file is deleted again unless Utility_DebugLog is non-zero.
         If Utility_DebugLog = 0 Then If UTILITYFindeDatei(myfile, "") = True Then Kill(myfile)
@@ -914,6 +919,7 @@ ENDE:
             System.Diagnostics.Debug.Listeners.Add(mykv)
         Catch xx As Exception
         End Try
+        Try
         cerg = System.Windows.Forms.Cursor.Current
         Cursor.Current = Cursors.WaitCursor
         ' Min max auf 3.0E+33 setzen
@@ -922,6 +928,7 @@ ENDE:
         ' Min and max both start as 3.0E+33, so an early exit on rcode = 1 leaves them marked as
         ' not available instead of holding a previous result.
         bau.form27_HubblockInMM_Max = 3.0E+33
+        bau.form27_Hubblock30ProzentinMM = 3.0E+33
         ' Umrechnen aller Werte
         '**********************
         Utility_ErrPos = "01:Berechnen3MinMaxHub"
@@ -1010,11 +1017,13 @@ ENDE:
 ende:
         ' Debugging
         '******************
+        Finally
         Utility_ErrPos = "99:Berechnen3MinMaxHub"
         Try
             mykv.Flush()
             System.Diagnostics.Debug.Listeners.Remove(mykv) : mykv.Close()
         Catch xx As Exception
+        End Try
         End Try
         If Utility_DebugLog = 0 Then If UTILITYFindeDatei(myfile, "") = True Then Kill(myfile)
 
@@ -1049,7 +1058,7 @@ ende:
         Dim reaktionsk_eintritt, reaktionsk_austritt, lwaa, lpaa, lwi, lwi500, lwi1000, lwi2000, lwi4000, lwi8000 As Single
         Dim lwa500, lwa1000, lwa2000, lwa4000, lwa8000, lwaa500, lwaa1000, lwaa2000, lwaa4000, lwaa8000 As Single
         Dim lp30, lp1, lp30At, lp1At, pwl, pslr, druckverl_eintritt_b, druckverl_eintritt_p, teintritt_sattdampf As Single
-        Dim zeta_eintritt, zeta_austritt, ta, formel, frei3, frei4, frei5 As Single
+        Dim zeta_eintritt, zeta_austritt, ta, formel, frei3, frei4, pamax_b_20 As Single
         Dim f01, f02, f03, f04, f05, f06, f07, f08, f09, f10 As Single
         Dim f11, f12, f13, f14, f15, f16, f17, f18, f19, f20 As Single
         Dim f650_bereich As String = "" : Dim f650_formel89 As String = "" : Dim ifrei As Integer = 0
@@ -1065,6 +1074,7 @@ ende:
             System.Diagnostics.Debug.Listeners.Add(mykv)
         Catch xx As Exception
         End Try
+        Try
         Utility_ErrPos = "01:Berechnen3"
         cerg = System.Windows.Forms.Cursor.Current
         Cursor.Current = Cursors.WaitCursor
@@ -1189,7 +1199,7 @@ ende:
              reaktionsk_eintritt, reaktionsk_austritt, lwaa, lpaa, lwi, lwi500, lwi1000, lwi2000, lwi4000, lwi8000, _
              lwa500, lwa1000, lwa2000, lwa4000, lwa8000, lwaa500, lwaa1000, lwaa2000, lwaa4000, lwaa8000, _
              lp30, lp1, pwl, pslr, druckverl_eintritt_b, druckverl_eintritt_p, teintritt_sattdampf, _
-             zeta_eintritt, zeta_austritt, ta, formel, frei3, frei4, frei5, _
+             zeta_eintritt, zeta_austritt, ta, formel, frei3, frei4, pamax_b_20, _
              f01, f02, f03, f04, f05, f06, f07, f08, f09, f10, f11, f12, f13, f14, f15, f16, f17, f18, f19, f20, _
              f650_bereich, f650_formel89, ifrei, lp30At, lp1At, bau.form1_Ventild0ist)
         If rcode = 1 Then GoTo ENDE
@@ -1253,6 +1263,7 @@ ende:
         bau.form27_drohr_eintritt = drohr_eintritt
         bau.form27_drohr_austritt = drohr_austritt
         bau.form27_ueberdruck_austritt = ueberdruck_austritt
+        bau.form27_pamax_b_20 = pamax_b_20
         bau.form27_reaktionsk_eintritt = reaktionsk_eintritt
         bau.form27_reaktionsk_austritt = reaktionsk_austritt
         bau.form27_lwaa = lwaa
@@ -1392,15 +1403,17 @@ ende:
             End If
 
         End If
-        RTB1.ReadOnly = True
         ' Debugging
         '******************
 ENDE:
+        RTB1.ReadOnly = True
+        Finally
         Utility_ErrPos = "99:Berechnen3"
         Try
             mykv.Flush()
             System.Diagnostics.Debug.Listeners.Remove(mykv) : mykv.Close()
         Catch xx As Exception
+        End Try
         End Try
         If Utility_DebugLog = 0 Then If UTILITYFindeDatei(myfile, "") = True Then Kill(myfile)
         Cursor.Current = cerg
@@ -1429,7 +1442,7 @@ ENDE:
         If bau.form27_m_oder_v = 1 Then
             ' With neither a required flow nor a lift, an error is shown and focus goes to the
             ' flow box.
-            If bau.form27_qmerfblock = 3.0E+33 And bau.form27_werte1(2) = 3.0E+33 Then
+            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(25, 11)
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
@@ -1448,7 +1461,7 @@ ENDE:
             End If
         End If
         If bau.form27_m_oder_v = 2 Then
-            If bau.form27_qverfblock = 3.0E+33 And bau.form27_werte1(3) = 3.0E+33 Then
+            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(25, 11)
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
