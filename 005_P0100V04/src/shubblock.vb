@@ -445,7 +445,8 @@ Public Class shubblock
             ' The unblocked total flow is the calculated flow per valve times the number of
             ' valves, converted from unit 1 to the user's unit. Example: 2 valves at 1500 give
             ' 3000 before conversion.
-            UNITWert = bau.form9_rechn_massenstrom * bau.form1_VentilMenge
+            UNITWert = bau.form9_rechn_massenstrom
+            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
             If UNITWert <> 3.0E+33F Then
                 If bau.form2_imedium = 1 Then        ' Dampf   
                     UNITRcode = UnitUmrechnen1("Form7.02:FormMitWertenBelegen", _
@@ -518,7 +519,8 @@ Public Class shubblock
             UNITEinheit = 1
             UNITEinheitNeu = bau.form2_u_volumenstrom
             ' Same as the mass case, for the volume flow: per-valve flow times VentilMenge.
-            UNITWert = bau.form9_rechn_volumenstrom * bau.form1_VentilMenge
+            UNITWert = bau.form9_rechn_volumenstrom
+            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
             If UNITWert <> 3.0E+33F Then
                 UNITRcode = UnitUmrechnen(UNITWert, _
                 UNITEinheitNeu, UNITGruppe, _
@@ -710,6 +712,7 @@ Public Class shubblock
         End Try
         ' Debugausgaben ********************************************************************
 
+        Try
         Utility_ErrPos = "01:Berechnen3QausHub"
         strx1 = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -1026,12 +1029,13 @@ Public Class shubblock
                     End If
                 End If
             End If
-            RTB1.ReadOnly = True
         End If
 
 SR_TEXTFELDER_ENDE:
+        RTB1.ReadOnly = True
 
 
+        Finally
         Utility_ErrPos = "99:Berechnen3QausHub"
         ' Debugausgaben (Scheduled) ********************************************************
         Try
@@ -1050,6 +1054,7 @@ SR_TEXTFELDER_ENDE:
         End If
         ' Debugausgaben ********************************************************************
         System.Windows.Forms.Cursor.Current = strx1
+        End Try
         Exit Sub
 
     End Sub
@@ -1091,12 +1096,14 @@ SR_TEXTFELDER_ENDE:
         End Try
         ' Debugausgaben ********************************************************************
 
+        Try
         strx1 = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         ' Both limits start as 3E33, so a failing SBerechnen leaves "no value" and not the limits
         ' of an earlier run. If the first call fails, the maximum is not computed either.
         bau.form27_HubblockInMM_Min = 3.0E+33F
         bau.form27_HubblockInMM_Max = 3.0E+33F
+        bau.form27_Hubblock30ProzentinMM = 3.0E+33F
 
         Utility_ErrPos = "01:Berechnen3MinMaxHub"
         ' The label flows sit in qmerfblock and qverfblock only while AlleWerteAufbereiten runs,
@@ -1157,7 +1164,7 @@ SR_TEXTFELDER_ENDE:
 
 
         ' rcode 1 means the call failed. The jump skips the 30 % line below, so that value stays
-        ' as it was before this run.
+        ' 3E33 from the reset at the start of this run.
         If rcode = 1 Then
             GoTo BERECHNEN3MINMAXHUB_ENDE
         End If
@@ -1235,6 +1242,7 @@ SR_TEXTFELDER_ENDE:
         End If
 BERECHNEN3MINMAXHUB_ENDE:
 
+        Finally
         Utility_ErrPos = "99:Berechnen3MinMaxHub"
         ' Debugausgaben (Scheduled) ********************************************************
         Try
@@ -1250,6 +1258,7 @@ BERECHNEN3MINMAXHUB_ENDE:
         End If
         ' Debugausgaben ********************************************************************
         System.Windows.Forms.Cursor.Current = strx1
+        End Try
         Exit Sub
     End Sub
     ''' <summary>
@@ -1318,6 +1327,7 @@ BERECHNEN3MINMAXHUB_ENDE:
         End Try
         ' Debugausgaben ********************************************************************
 
+        Try
         Utility_ErrPos = "01:Berechnen3"
         strx1 = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -1613,6 +1623,7 @@ BERECHNEN3MINMAXHUB_ENDE:
             bau.form27_drohr_eintritt = drohr_eintritt
             bau.form27_drohr_austritt = drohr_austritt
             bau.form27_ueberdruck_austritt = ueberdruck_austritt
+            bau.form27_pamax_b_20 = pa_max_bei_60b
             bau.form27_reaktionsk_eintritt = reak_eintritt
             bau.form27_reaktionsk_austritt = reak_austritt
             bau.form27_lwaa = lwaa
@@ -1775,11 +1786,12 @@ BERECHNEN3MINMAXHUB_ENDE:
 
                 End If
             End If
-            RTB1.ReadOnly = True
 
         End If
 BERECHNEN3_ENDE:
+        RTB1.ReadOnly = True
 
+        Finally
         Utility_ErrPos = "99:Berechnen3"
         ' Debugausgaben (Scheduled) ********************************************************
         Try
@@ -1795,6 +1807,7 @@ BERECHNEN3_ENDE:
         End If
         ' Debugausgaben ********************************************************************
         System.Windows.Forms.Cursor.Current = strx1
+        End Try
         Exit Sub
 
     End Sub
@@ -1826,7 +1839,7 @@ BERECHNEN3_ENDE:
         Auslesen("BUTTON1")
         If bau.form27_m_oder_v = 1 Then
             ' Neither a flow nor a lift was given, so there is nothing to compute.
-            If bau.form27_qmerfblock = 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(27, 11) ' hubblockierung durchfluss fehler
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Utility_Titel)
@@ -1846,7 +1859,7 @@ BERECHNEN3_ENDE:
         End If
 
         If bau.form27_m_oder_v = 2 Then
-            If bau.form27_qverfblock = 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
+            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(27, 11) ' hubblockierung durchfluss fehler
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Utility_Titel)
