@@ -49,13 +49,16 @@ Partial Class smdaten1
 
     Sub FormBeschriftung()
 
-        ' A missing bitmap jumps to the empty Catch, so the remaining icons and the OK1 texts stay
-        ' unset. The MDIALOG texts below still run.
+        ' A missing bitmap jumps to the empty Catch of its block, so the icons after it in that
+        ' block stay unset. The texts are in blocks of their own and the MDIALOG texts below run.
         Try
             PBErgebnisOK.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "OK.BMP")
             PBErgebnisNO.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "NO.BMP")
             PBErgebnisINFO.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "INFO.BMP")
             PBergebnisWARN.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "WARN.BMP")
+        Catch
+        End Try
+        Try
             LabelErgebnisOK.Text = UDIALOG(0, 75)
             LabelErgebnisNO.Text = UDIALOG(0, 76)
             LabelErgebnisINFO.Text = UDIALOG(0, 79)
@@ -70,6 +73,9 @@ Partial Class smdaten1
             ToolTip1.SetToolTip(LabelErgebnisWARN, UDIALOG(0, 82))
 
             PBergebnisOK1.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "OK1.BMP")
+        Catch
+        End Try
+        Try
             LabelErgebnisOK1.Text = UDIALOG(0, 99)
             ToolTip1.SetToolTip(PBergebnisOK1, UDIALOG(0, 100))
             ToolTip1.SetToolTip(LabelErgebnisOK1, UDIALOG(0, 100))
