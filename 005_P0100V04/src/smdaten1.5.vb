@@ -85,7 +85,7 @@ Partial Public Class smdaten1
                 Exit For
             End If
         Next nix
-        If sgleich = False Then List1_0.SelectedIndex = 0
+        If sgleich = False And List1_0.Items.Count > 0 Then List1_0.SelectedIndex = 0
         List1_0.EndUpdate()
     End Sub
     ''' <summary>
