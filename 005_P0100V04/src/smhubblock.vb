@@ -564,7 +564,8 @@ Public Class smhubblock
             ' unit.
             UNITEinheit = 1
             UNITEinheitNeu = bau.form2_u_massenstrom
-            UNITWert = bau.form9_rechn_massenstrom * bau.form1_VentilMenge
+            UNITWert = bau.form9_rechn_massenstrom
+            If UNITWert <> MDEF Then UNITWert = UNITWert * bau.form1_VentilMenge
             If UNITWert <> MDEF Then
 
                 If bau.form2_imedium = 1 Then
@@ -645,7 +646,8 @@ Public Class smhubblock
             UNITGruppe = 8
             UNITEinheit = 1
             UNITEinheitNeu = bau.form2_u_volumenstrom
-            UNITWert = bau.form9_rechn_volumenstrom * bau.form1_VentilMenge
+            UNITWert = bau.form9_rechn_volumenstrom
+            If UNITWert <> MDEF Then UNITWert = UNITWert * bau.form1_VentilMenge
             If UNITWert <> MDEF Then
 
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, _
@@ -872,6 +874,7 @@ Public Class smhubblock
         Catch ex As Exception
         End Try
 
+        Try
         Utility.Utility_ErrPos = "01:SM_Berechnen3QausHub"
 
         ' Werte zur Berechnung belegen
@@ -1233,11 +1236,12 @@ Public Class smhubblock
             End If
         End If
 
-        RTB1.ReadOnly = True
 ' Reached on every path, including the early exits, so the listener is detached and the cursor
 ' restored each time.
 m100:
+        RTB1.ReadOnly = True
 
+        Finally
         Utility.Utility_ErrPos = "99:SM_Berechnen3QausHub"
         Try
             listener.Flush()
@@ -1245,6 +1249,7 @@ m100:
             listener.Close()
         Catch ex As Exception
 
+        End Try
         End Try
 
         ' Unless debug logging is on, the trace file is deleted after the run.
@@ -1308,12 +1313,14 @@ m100:
         Catch ex As Exception
         End Try
 
+        Try
         Cur = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
         ' 09.01.2012
         bau.form27_HubblockInMM_Min = MDEF
         bau.form27_HubblockInMM_Max = MDEF
+        bau.form27_Hubblock30ProzentinMM = MDEF
 
         Utility.Utility_ErrPos = "01:SM_Berechnen3MinMaxHub"
 
@@ -1503,6 +1510,7 @@ m100:
 
 m100:
 
+        Finally
         Utility.Utility_ErrPos = "99:SM_Berechnen3MinMaxHub"
         Try
             listener.Flush()
@@ -1510,6 +1518,7 @@ m100:
             listener.Close()
         Catch ex As Exception
 
+        End Try
         End Try
 
         If Utility_DebugLog = 0 Then
@@ -1604,6 +1613,7 @@ m100:
         Catch ex As Exception
         End Try
 
+        Try
         Utility.Utility_ErrPos = "01:SM_Berechnen3"
 
         ' Werte zur Berechnung belegen
@@ -1948,6 +1958,7 @@ m100:
         bau.form27_drohr_eintritt = drohr_eintritt
         bau.form27_drohr_austritt = drohr_austritt
         bau.form27_ueberdruck_austritt = ueberdruck_austritt
+        bau.form27_pamax_b_20 = pamax_b_20
         bau.form27_reaktionsk_eintritt = reaktionsk_eintritt
         bau.form27_reaktionsk_austritt = reaktionsk_austritt
         bau.form27_lwaa = lwaa
@@ -2118,9 +2129,10 @@ m100:
             End If
         End If
 
-        RTB1.ReadOnly = True
 m100:
+        RTB1.ReadOnly = True
 
+        Finally
         Utility.Utility_ErrPos = "99:SM_Berechnen3"
         Try
             listener.Flush()
@@ -2128,6 +2140,7 @@ m100:
             listener.Close()
         Catch ex As Exception
 
+        End Try
         End Try
 
         If Utility_DebugLog = 0 Then
@@ -2181,7 +2194,7 @@ m100:
         If bau.form27_m_oder_v = 1 Then
             ' With neither required flow nor lift, a message appears, focus goes to the flow box
             ' and nothing is calculated.
-            If bau.form27_qmerfblock = MDEF And _
+            If bau.form27_werte1(0) = MDEF And _
             bau.form27_werte1(2) = MDEF Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(27, 11)
@@ -2204,7 +2217,7 @@ m100:
             End If
         End If
         If bau.form27_m_oder_v = 2 Then
-            If bau.form27_qverfblock = MDEF And _
+            If bau.form27_werte1(1) = MDEF And _
             bau.form27_werte1(3) = MDEF Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(27, 11)
