@@ -41,14 +41,13 @@ Partial Public Class vdaten1
     End Sub
 
     Public Sub FormBeschriftung()
-        ' Image.FromFile throws if a bitmap file is missing. The empty Catch then skips the rest
-        ' of this block, including the UDIALOG captions and tooltips. The MDIALOG captions after
-        ' End Try are still set.
+        ' BildLaden reports a missing or unreadable bitmap file and goes on, so the UDIALOG
+        ' captions and tooltips are still set. The MDIALOG captions after End Try are set too.
         Try
-            Me.PBErgebnisOK.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "OK.BMP")
-            Me.PBErgebnisNO.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "NO.BMP")
-            Me.PBErgebnisINFO.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "INFO.BMP")
-            Me.PBergebnisWARN.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "WARN.BMP")
+            Call BildLaden(Me.PBErgebnisOK, "OK.BMP")
+            Call BildLaden(Me.PBErgebnisNO, "NO.BMP")
+            Call BildLaden(Me.PBErgebnisINFO, "INFO.BMP")
+            Call BildLaden(Me.PBergebnisWARN, "WARN.BMP")
             'Ergebnis Dialog
             Me.LabelErgebnisOK.Text = UDIALOG(0, 75)
             Me.LabelErgebnisNO.Text = UDIALOG(0, 76)
@@ -62,7 +61,7 @@ Partial Public Class vdaten1
             Me.ToolTip1.SetToolTip(Me.LabelErgebnisINFO, UDIALOG(0, 80))
             Me.ToolTip1.SetToolTip(Me.PBergebnisWARN, UDIALOG(0, 82))
             Me.ToolTip1.SetToolTip(Me.LabelErgebnisWARN, UDIALOG(0, 82))
-            Me.PBergebnisOK1.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "OK1.BMP")
+            Call BildLaden(Me.PBergebnisOK1, "OK1.BMP")
             Me.LabelErgebnisOK1.Text = UDIALOG(0, 99)
             Me.ToolTip1.SetToolTip(Me.PBergebnisOK1, UDIALOG(0, 100))
             Me.ToolTip1.SetToolTip(Me.LabelErgebnisOK1, UDIALOG(0, 100))
@@ -104,6 +103,24 @@ Partial Public Class vdaten1
         Me.ToolTip1.SetToolTip(Me.ButtonInfoAN, MDIALOG(39, 28))
         Me.ToolTip1.SetToolTip(Me.List2_0, MDIALOG(39, 31))
         Me.ToolTip1.SetToolTip(Me.List2_1, MDIALOG(39, 44))
+    End Sub
+
+    Private Sub BildLaden(ByVal pb As System.Windows.Forms.PictureBox, ByVal datei As String)
+        Dim alt As System.Drawing.Image = pb.Image
+        Try
+            Using bild As System.Drawing.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & datei)
+                pb.Image = New System.Drawing.Bitmap(bild)
+            End Using
+            If alt IsNot Nothing Then alt.Dispose()
+        Catch ex As System.Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, UDIALOG(0, 1), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Warning)
+        End Try
+    End Sub
+
+    Private Sub vdaten1_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        For Each pb As System.Windows.Forms.PictureBox In New System.Windows.Forms.PictureBox() {Me.PBErgebnisOK, Me.PBErgebnisNO, Me.PBErgebnisINFO, Me.PBergebnisWARN, Me.PBergebnisOK1}
+            If pb IsNot Nothing AndAlso pb.Image IsNot Nothing Then pb.Image.Dispose()
+        Next
     End Sub
 
     Private Sub FormPosition()
