@@ -81,9 +81,10 @@ Partial Public Class vdaten1
 
         End Try
 #End Region
+        Try
         '----------------------------------------------------------------------------------
         Utility.Utility_ErrPos = "01:VSE_Berechnen2"
-        ' The cursor is restored only at the end of the method. The method has no Finally, so an
+        ' The cursor is restored only at the end of the method, outside the Finally, so an
         ' exception between here and the end leaves the wait cursor showing.
         aCursor = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
@@ -458,12 +459,14 @@ Partial Public Class vdaten1
         '----------------------------------------------------------------------------------
         'Debug Logdatei beenden
         '----------------------------------------------------------------------------------
+        Finally
         Utility.Utility_ErrPos = "99:VSE_Berechnen2"
         Try
             objListener.Flush()
             System.Diagnostics.Debug.Listeners.Remove(objListener)
             objListener.Close()
         Catch ex As Exception
+        End Try
         End Try
 
         'Modul-Global Utility_DebugLog
