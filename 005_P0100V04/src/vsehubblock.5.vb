@@ -46,6 +46,7 @@ Partial Public Class vsehubblock
         ' LOG Ende
 
         Dim Maus As System.Windows.Forms.Cursor = System.Windows.Forms.Cursor.Current
+        Try
 
         ' The cursor saved just above is put back after Lende, so both the normal path and the
         ' early exits restore it.
@@ -58,6 +59,7 @@ Partial Public Class vsehubblock
         ' Both limits start at the undefined marker so that a failed run leaves them at 3E+33
         ' instead of a stale stroke value.
         bau.form27_HubblockInMM_Max = 3.0E+33F
+        bau.form27_Hubblock30ProzentinMM = 3.0E+33F
 
         Utility.Utility_ErrPos = "01:VSE_Berechnen3MinMaxHub"
 
@@ -121,7 +123,7 @@ Partial Public Class vsehubblock
             "", "", 0, 3.0E+33F, 3.0E+33F)
 
         ' On cErg = 1 everything up to Lende is skipped, so the minimum and maximum both stay at
-        ' the 3E+33 marker and the 30 % value is not touched here.
+        ' the 3E+33 marker, like the 30 % value.
         If cErg = 1 Then
             GoTo Lende
         End If
@@ -203,6 +205,7 @@ Partial Public Class vsehubblock
 Lende:
 
         Utility.Utility_ErrPos = "99:VSE_Berechnen3MinMaxHub"
+        Finally
 
         'LOG Start
 
@@ -227,6 +230,7 @@ Lende:
         End If
 
         System.Windows.Forms.Cursor.Current = Maus
+        End Try
 
     End Sub
 
