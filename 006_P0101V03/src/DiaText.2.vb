@@ -257,7 +257,7 @@ Partial Module DiaText
         MDIALOG(1, 118) = "N|803-333RL |Antrieb, Rechts|DIN-Flansche   |TGS 40         |0019|Rückschlagklappe    |" & "004|P0101V03_n803_m7_d.png|D|R|L|R|P0101V03_n803_m7_d.png|P0101V03_n803_m7_d.png|P0101V03_n803_m7_d.png"  ' Bild 0007
         ' ANSI-Flansche
         MDIALOG(1, 119) = "N|803-332R  |Antrieb, Rechts|ANSI-Flansche  |               |0020|Rückschlagklappe    |" & "003|P0101V03_n803_m5_a.png|A|R|N|R|P0101V03_n803_m5_a.png|P0101V03_n803_m5_a.png|P0101V03_n803_m5_a.png"  ' Bild 0003
-        MDIALOG(1, 120) = "N|803-333RL |Antrieb, Rechts|ANSI-Flansche  |TGS 40         |0021|Rückschlagklappe    |" & "004|P0101V03_n803_m7_a.png|A|R|L|R|P0101V03_n803_m7_a.png|P0101V03_n803_m7_a.png|P0101V03_n803_m5_a.png"  ' Bild 0007
+        MDIALOG(1, 120) = "N|803-333RL |Antrieb, Rechts|ANSI-Flansche  |TGS 40         |0021|Rückschlagklappe    |" & "004|P0101V03_n803_m7_a.png|A|R|L|R|P0101V03_n803_m7_a.png|P0101V03_n803_m7_a.png|P0101V03_n803_m7_a.png"  ' Bild 0007
 
         ' These appends must stay after the base assignments above. Each one extends the row
         ' already stored at that index, so moving it ahead of its base assignment would let that
@@ -376,7 +376,7 @@ Partial Module DiaText
 
         ' As in the 803 block, these appends must run after rows 190 to 210 are assigned, or the
         ' base assignment would overwrite the extended row.
-        MDIALOG(1, 190) = MDIALOG(1, 190) & "|P0101V03_802_m11.png  |P0101V03_802_m11.png  |P0101V03_n802_m11.png |P0101V03n802_m11.png  " 'Bild 0005
+        MDIALOG(1, 190) = MDIALOG(1, 190) & "|P0101V03_802_m11.png  |P0101V03_802_m11.png  |P0101V03_802_m11.png  |P0101V03_802_m11.png  " 'Bild 0005
         MDIALOG(1, 191) = MDIALOG(1, 191) & "|P0101V03_802_m16.png  |P0101V03_802_m16.png  |P0101V03_802_m16.png  |P0101V03_802_m16.png  " 'Bild 0006
         MDIALOG(1, 192) = MDIALOG(1, 192) & "|P0101V03_802_m13.png  |P0101V03_802_m13.png  |P0101V03_802_m13.png  |P0101V03_802_m13.png  " 'Bild 0005
 
