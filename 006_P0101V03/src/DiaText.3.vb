@@ -91,7 +91,7 @@ Partial Module DiaText
         MDIALOG(0, 302) = "Data sheet 1"
         MDIALOG(0, 303) = "Data sheet 2"
         MDIALOG(0, 304) = "Diagram Open Angle"
-        MDIALOG(0, 305) = "Diagramm Zeta-Value             '- blatt 4 "
+        MDIALOG(0, 305) = "Diagram Zeta-Value"
         MDIALOG(0, 306) = ""
 
         '--------- Dialogboxen zusätzlich benennen mit 100-xxx in 100er Schritten -------
@@ -432,7 +432,7 @@ Partial Module DiaText
         MDIALOG(1, 200) = "J|802-254LR |Actuator, left      |welding end    |TGS 40         |0011|Swing Check Valve   |002|P0101V03_802_m4.png    |S|L|R|R|" _
                         & "P0101V03_802_m4.png    |P0101V03_802_m4.png    |P0101V03_802_m4.png    "
 
-        MDIALOG(1, 201) = "N|802-254L  |Actuator, left      |welding end    |               |0012|Swing Check Valve   |001|P0101V03_802_m2_d.png  |D|L|N|R|" _
+        MDIALOG(1, 201) = "N|802-254L  |Actuator, left      |DIN-flange     |               |0012|Swing Check Valve   |001|P0101V03_802_m2_d.png  |D|L|N|R|" _
                         & "P0101V03_802_m2_d.png  |P0101V03_802_m2_d.png  |P0101V03_802_m2_d.png  "
 
         MDIALOG(1, 202) = "N|802-254LR |Actuator, left      |DIN-flange     |TGS 40         |0013|Swing Check Valve   |002|P0101V03_802_m4_d.png  |D|L|R|R|" _
@@ -466,7 +466,7 @@ Partial Module DiaText
 
         ' Second pass for the 802 rows at 190 to 210, same as for 803. It must run after those
         ' rows are assigned, and it brings each of them to 20 fields.
-        MDIALOG(1, 190) = MDIALOG(1, 190) & "|P0101V03_802_m11.png  |P0101V03_802_m11.png  |P0101V03_n802_m11.png |P0101V03n802_m11.png  "
+        MDIALOG(1, 190) = MDIALOG(1, 190) & "|P0101V03_802_m11.png  |P0101V03_802_m11.png  |P0101V03_802_m11.png  |P0101V03_802_m11.png  "
         MDIALOG(1, 191) = MDIALOG(1, 191) & "|P0101V03_802_m16.png  |P0101V03_802_m16.png  |P0101V03_802_m16.png  |P0101V03_802_m16.png  "
         MDIALOG(1, 192) = MDIALOG(1, 192) & "|P0101V03_802_m13.png  |P0101V03_802_m13.png  |P0101V03_802_m13.png  |P0101V03_802_m13.png  "
         MDIALOG(1, 193) = MDIALOG(1, 193) & "|P0101V03_802_m11_d.png|P0101V03_802_m11_d.png|P0101V03_802_m11_d.png|P0101V03_802_m11_d.png"
