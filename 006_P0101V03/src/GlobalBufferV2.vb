@@ -655,17 +655,17 @@ Public Module GlobalBufferV2
             ReDim StringDummy(1000)  'wir erwarten bis zu 1000 Werte
 
             Dim MaxDummy As Integer
-            MaxDummy = UBound(bau.SingleDummy)
+            MaxDummy = UBound(SingleDummy)
             For h As Integer = 0 To MaxDummy
-                bau.SingleDummy(h) = 3.0E+33F
+                SingleDummy(h) = 3.0E+33F
             Next
-            MaxDummy = UBound(bau.IntegerDummy)
+            MaxDummy = UBound(IntegerDummy)
             For h As Integer = 0 To MaxDummy
-                bau.IntegerDummy(h) = 0
+                IntegerDummy(h) = 0
             Next
-            MaxDummy = UBound(bau.StringDummy)
+            MaxDummy = UBound(StringDummy)
             For h As Integer = 0 To MaxDummy
-                bau.StringDummy(h) = ""
+                StringDummy(h) = ""
             Next
 
         End Sub
