@@ -917,16 +917,16 @@ Public Module GlobalBufferV3
             ReDim StringDummy(1000)
 
             'setzen der dummys
-            For ii = 0 To UBound(bau.SingleDummy)
-                bau.SingleDummy(ii) = 3.0E+33F
+            For ii = 0 To UBound(SingleDummy)
+                SingleDummy(ii) = 3.0E+33F
             Next
 
-            For ii = 0 To UBound(bau.IntegerDummy)
-                bau.IntegerDummy(ii) = 0
+            For ii = 0 To UBound(IntegerDummy)
+                IntegerDummy(ii) = 0
             Next
 
-            For ii = 0 To UBound(bau.StringDummy)
-                bau.StringDummy(ii) = ""
+            For ii = 0 To UBound(StringDummy)
+                StringDummy(ii) = ""
             Next
 
         End Sub
