@@ -26,7 +26,7 @@ Partial Public Module Module1
 
         '!!! ab V2.2.21
 
-        PBWord2.PerformStep()
+        pbWord.PerformStep()
 
         '   den Kopfbereich aufbauen
 
@@ -60,7 +60,7 @@ Partial Public Module Module1
 
         Utility.Utility_ErrPos = "801.00:WordDokumentErstellen"
 
-        PBWord2.PerformStep()
+        pbWord.PerformStep()
 
         ' Series numbers do not follow the table names: series 1 uses the 803 tables, 4 uses 802
         ' and 3 uses 801. Only one series block can match, because GewaehlteSerie holds a single
@@ -132,7 +132,7 @@ Partial Public Module Module1
 
         Utility.Utility_ErrPos = "802.00:WordDokumentErstellen"
 
-        PBWord2.PerformStep()
+        pbWord.PerformStep()
 
         ' This block has the same layout as the series 1 block. It reads the 802 fields and tables
         ' instead.
@@ -192,7 +192,7 @@ Partial Public Module Module1
         Utility.Utility_ErrPos = "803.00:WordDokumentErstellen"
 
 
-        PBWord2.PerformStep()
+        pbWord.PerformStep()
 
         ' This block has the same layout as the series 1 block. It reads the 801 fields and tables
         ' instead.
@@ -248,7 +248,7 @@ Partial Public Module Module1
 
         Utility.Utility_ErrPos = "804.00:WordDokumentErstellen"
 
-        PBWord2.PerformStep()
+        pbWord.PerformStep()
 
         ' Must stay after the three series blocks. It writes "~" into any actuator placeholder
         ' that is still present; run earlier, it would blank these fields before the chosen
