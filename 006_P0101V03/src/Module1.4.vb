@@ -267,6 +267,12 @@ Partial Public Module Module1
                 UNITEinheit = 1
                 UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
                 UNITWert = bau.form1_pv(row)
+                Call UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, UNITText, "") 'UNIT für Ergebnistext
+                If UNITEinheitNeu = 16 Then
+                    UNITText = Mid(UNITText, 1, 6)
+                ElseIf (UNITEinheitNeu >= 1 And UNITEinheitNeu <= 6) Or UNITEinheitNeu = 13 Or UNITEinheitNeu = 14 Then
+                    UNITText = Mid(UNITText, 1, 3)
+                End If
                 t1 = "~"
                 If seite = 4 Then
                     If bau.form1_alpha(row) < 10 Then
@@ -484,8 +490,8 @@ Partial Public Module Module1
         'Texte
 
         UTILITY_ErrPos = "902.00:WordDokumentErstellen"
-        ' These steps advance PBWord3 and PBWord1 directly, not the bar chosen by seite.
-        PBWord3.PerformStep()
+        ' These steps advance the bar chosen by seite.
+        PBWord.PerformStep()
 
 
         ' The method note *4 is filled only for series 1 and 2 with Berechnungsmethode 1. All
@@ -508,7 +514,7 @@ Partial Public Module Module1
         WordUtility.WORDErsetzen(DOCVentil, "~", "#info1#", 0, 10, 0, 0, 0)
 
         UTILITY_ErrPos = "903.00:WordDokumentErstellen"
-        PBWord1.PerformStep()
+        PBWord.PerformStep()
         ' The Petkovic note *5 is set once for the page, independent of the rows.
         If bau.form1_NachPetkovic <> 0 Then
             WordUtility.WORDErsetzen(DOCVentil, [Global].DRUCKDIALOG(8), "*5", 0, 8, 0, 0, 0)
