@@ -149,6 +149,11 @@ Partial Public Module Module1
             DOCVentil.Selection.InsertFile(FileName:=TempSeite4, Range:="", ConfirmConversions:=False, Link:=False, Attachment:=False) : pb2004 = -1 ' 2004
         End If
 
+        If Trim(TempSeite5) <> "" Then
+            If pb2004 = -1 Then DOCVentil.Selection.InsertBreak(Type:=WdBreakType.wdPageBreak)
+            DOCVentil.Selection.InsertFile(FileName:=TempSeite5, Range:="", ConfirmConversions:=False, Link:=False, Attachment:=False) : pb2004 = -1 ' 2004
+        End If
+
     End Sub
 
     ''' <summary>
