@@ -252,7 +252,7 @@ Module P0101_Berechnung1
         ' is fixed at 60 and no interpolation is done.
         If (CFM < 1.0) Then
           alphkorr = 60
-          tm = VALDIAMETER * VALC2D * VALDICHTEF * Sin((3.141592645 / 180) * (alphkorr + VALPOSWINKEL) * (1 - DICHTE / 7850))
+          tm = VALDIAMETER * VALC2D * VALDICHTEF * Sin((3.141592645 / 180) * (alphkorr + VALPOSWINKEL)) * (1 - DICHTE / 7850)
           cfkt = (-4.49811018280225E-10 * alphkorr ^ 6 + 1.09463285178783E-07 * alphkorr ^ 5 - 9.52383575318466E-06 * alphkorr ^ 4 + 0.000387439070293352 * alphkorr ^ 3 - 0.00716284808946784 * alphkorr ^ 2 + 0.069686607549934 * alphkorr - 0.154514243181791)
           CFM = tm * cfkt / GG * (VALSITZUMFANG / VALSITZDICHTR)
           tf = tm / CFM
@@ -264,7 +264,7 @@ Module P0101_Berechnung1
           ' Example: (20, 0.9) and (21, 1.1) give m = 0.2, t0 = -3.1, alpha0 = 20.5. Because y1 <
           ' 1 <= y2, m is never zero here.
           m = (y1 - y2) / (x1 - x2) : t0 = (y1 + y2 - m * (x1 + x2)) / 2 : alpha0 = (1 - t0) / m : alphkorr = alpha0
-          tm = VALDIAMETER * VALC2D * VALDICHTEF * Sin((3.141592645 / 180) * (alphkorr + VALPOSWINKEL) * (1 - DICHTE / 7850))
+          tm = VALDIAMETER * VALC2D * VALDICHTEF * Sin((3.141592645 / 180) * (alphkorr + VALPOSWINKEL)) * (1 - DICHTE / 7850)
           cfkt = (-4.49811018280225E-10 * alphkorr ^ 6 + 1.09463285178783E-07 * alphkorr ^ 5 - 9.52383575318466E-06 * alphkorr ^ 4 + 0.000387439070293352 * alphkorr ^ 3 - 0.00716284808946784 * alphkorr ^ 2 + 0.069686607549934 * alphkorr - 0.154514243181791)
           CFM = tm * cfkt / GG * (VALSITZUMFANG / VALSITZDICHTR)
           tf = tm / CFM
@@ -287,7 +287,7 @@ Module P0101_Berechnung1
         f5 = (1 - (3 + (12 * (60 - alphkorr)) / 55) / 100) * delta
         f6 = (1 + (3 + (12 * (60 - alphkorr)) / 55) / 100) * delta
 
-        tm = VALDIAMETER * VALC2D * VALDICHTEF * Sin((3.141592645 / 180) * (10 + VALPOSWINKEL) * (1 - DICHTE / 7850))
+        tm = VALDIAMETER * VALC2D * VALDICHTEF * Sin((3.141592645 / 180) * (10 + VALPOSWINKEL)) * (1 - DICHTE / 7850)
         cfkt = 0.12876425363186858
         vgfin = (tm * DICHTE * cfkt * (VALSITZUMFANG / VALSITZDICHTR) / DM07800EFF) ^ 0.5
 
