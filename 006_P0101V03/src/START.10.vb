@@ -733,7 +733,7 @@ Partial Public Class START
                                 ' Each of the 61 points (z = 0 to 60) is copied into the form
                                 ' arrays under index i. The second dimension of those arrays must
                                 ' cover 0 to 60.
-                                bau.form1_DXdia1(i, z) = DXdia5(z)
+                                bau.form1_DXdia1(i, z) = DXdia6(z)
                                 bau.form1_DYdia1(i, z) = DYdia1(z)
                                 bau.form1_DXdia2(i, z) = DXdia6(z)
                                 bau.form1_DYdia2(i, z) = DYdia2(z)
