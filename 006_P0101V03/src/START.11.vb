@@ -667,6 +667,14 @@ Partial Public Class START
             End If
         End If
 
+        UTILITYUnicode_AufString(bau.form1_AnschlusswerkstoffUnicode, bau.form1_Anschlusswerkstoff)
+        If Trim(bau.form1_Anschlusswerkstoff) <> "" Then
+            Text1_7.Text = Trim(bau.form1_Anschlusswerkstoff)
+        End If
+        UTILITYUnicode_AufString(bau.form1_GehaeuseWerkstoffUnicode, bau.form1_GehaeuseWerkstoff)
+        If Trim(bau.form1_GehaeuseWerkstoff) <> "" Then
+            Text1_8.Text = Trim(bau.form1_GehaeuseWerkstoff)
+        End If
 
 Utility_ErrPos = "09:FormMitWertenBelegen"
         '##########################################################################################
@@ -746,9 +754,9 @@ Utility_ErrPos = "09:FormMitWertenBelegen"
                 '################################################################################################
                 If OhneUebergangsringe(bau.form1_GewaehlterAnschluss803neu, Text1_7.Text, Text1_8.Text) = True Then
                     ' When OhneUebergangsringe returns True, SubItems 15 to 18 replace that name.
-                    ' At this point Text1_7 and Text1_8 still hold the combo defaults (or their
-                    ' previous text when Berechnet is 2). The stored materials are written into
-                    ' them only further down.
+                    ' At this point Text1_7 and Text1_8 hold the stored materials when these are
+                    ' not blank, and otherwise the combo defaults (or their previous text when
+                    ' Berechnet is 2).
                     If bau.form1_GewaehlterAntrieb803neu = 0 Then T5 = LV803neu.Items(i).SubItems(15).Text
                     If bau.form1_GewaehlterAntrieb803neu = 1 Then T5 = LV803neu.Items(i).SubItems(16).Text
                     If bau.form1_GewaehlterAntrieb803neu = 2 Then T5 = LV803neu.Items(i).SubItems(17).Text
@@ -782,10 +790,12 @@ Utility_ErrPos = "09:FormMitWertenBelegen"
                             ' Image.FromFile keeps the file open as long as the image exists. The
                             ' four boxes share this one Image object, so disposing it through any
                             ' box invalidates it for all of them.
+                            Dim AltesBild As Image = PB803neu.Image
                             PB803neu.Image = Image.FromFile(DateiName)
                             PBSkizze.Image = PB803neu.Image
                             PBSkizze1.Image = PB803neu.Image
                             PBSkizze2.Image = PB803neu.Image
+                            If AltesBild IsNot Nothing AndAlso Not BildGrossGezeigt(AltesBild) Then AltesBild.Dispose()
                         Else
                             ' Each box gets its own Try because a box with no image throws on
                             ' Dispose. Without separate blocks, that would skip clearing the
@@ -797,17 +807,17 @@ Utility_ErrPos = "09:FormMitWertenBelegen"
                             Catch
                             End Try
                             Try
-                                PBSkizze.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze.Image) Then PBSkizze.Image.Dispose()
                                 PBSkizze.Image = Nothing
                             Catch
                             End Try
                             Try
-                                PBSkizze1.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze1.Image) Then PBSkizze1.Image.Dispose()
                                 PBSkizze1.Image = Nothing
                             Catch
                             End Try
                             Try
-                                PBSkizze2.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze2.Image) Then PBSkizze2.Image.Dispose()
                                 PBSkizze2.Image = Nothing
                             Catch
                             End Try
@@ -921,10 +931,12 @@ Utility_ErrPos = "10:FormMitWertenBelegen"
                         Dim DateiName As String
                         DateiName = Utility_ProgPfadSystemBilder & T5
                         If UTILITYFindeDatei(DateiName, "") = True Then
+                            Dim AltesBild As Image = PB803alt.Image
                             PB803alt.Image = Image.FromFile(DateiName)
                             PBSkizze.Image = PB803alt.Image
                             PBSkizze1.Image = PB803alt.Image
                             PBSkizze2.Image = PB803alt.Image
+                            If AltesBild IsNot Nothing AndAlso Not BildGrossGezeigt(AltesBild) Then AltesBild.Dispose()
                         Else
                             Try
                                 PB803alt.Image.Dispose()
@@ -932,17 +944,17 @@ Utility_ErrPos = "10:FormMitWertenBelegen"
                             Catch
                             End Try
                             Try
-                                PBSkizze.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze.Image) Then PBSkizze.Image.Dispose()
                                 PBSkizze.Image = Nothing
                             Catch
                             End Try
                             Try
-                                PBSkizze1.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze1.Image) Then PBSkizze1.Image.Dispose()
                                 PBSkizze1.Image = Nothing
                             Catch
                             End Try
                             Try
-                                PBSkizze2.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze2.Image) Then PBSkizze2.Image.Dispose()
                                 PBSkizze2.Image = Nothing
                             Catch
                             End Try
@@ -1048,10 +1060,12 @@ Utility_ErrPos = "11:FormMitWertenBelegen"
                         Dim DateiName As String
                         DateiName = Utility_ProgPfadSystemBilder & T5
                         If UTILITYFindeDatei(DateiName, "") = True Then
+                            Dim AltesBild As Image = PB801.Image
                             PB801.Image = Image.FromFile(DateiName)
                             PBSkizze.Image = PB801.Image
                             PBSkizze1.Image = PB801.Image
                             PBSkizze2.Image = PB801.Image
+                            If AltesBild IsNot Nothing AndAlso Not BildGrossGezeigt(AltesBild) Then AltesBild.Dispose()
                         Else
                             Try
                                 PB801.Image.Dispose()
@@ -1059,17 +1073,17 @@ Utility_ErrPos = "11:FormMitWertenBelegen"
                             Catch
                             End Try
                             Try
-                                PBSkizze.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze.Image) Then PBSkizze.Image.Dispose()
                                 PBSkizze.Image = Nothing
                             Catch
                             End Try
                             Try
-                                PBSkizze1.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze1.Image) Then PBSkizze1.Image.Dispose()
                                 PBSkizze1.Image = Nothing
                             Catch
                             End Try
                             Try
-                                PBSkizze2.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze2.Image) Then PBSkizze2.Image.Dispose()
                                 PBSkizze2.Image = Nothing
                             Catch
                             End Try
@@ -1191,10 +1205,12 @@ Utility_ErrPos = "12:FormMitWertenBelegen"
                         Dim DateiName As String
                         DateiName = Utility_ProgPfadSystemBilder & T5
                         If UTILITYFindeDatei(DateiName, "") = True Then
+                            Dim AltesBild As Image = PB802.Image
                             PB802.Image = Image.FromFile(DateiName)
                             PBSkizze.Image = PB802.Image
                             PBSkizze1.Image = PB802.Image
                             PBSkizze2.Image = PB802.Image
+                            If AltesBild IsNot Nothing AndAlso Not BildGrossGezeigt(AltesBild) Then AltesBild.Dispose()
                         Else
                             Try
                                 PB802.Image.Dispose()
@@ -1202,17 +1218,17 @@ Utility_ErrPos = "12:FormMitWertenBelegen"
                             Catch
                             End Try
                             Try
-                                PBSkizze.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze.Image) Then PBSkizze.Image.Dispose()
                                 PBSkizze.Image = Nothing
                             Catch
                             End Try
                             Try
-                                PBSkizze1.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze1.Image) Then PBSkizze1.Image.Dispose()
                                 PBSkizze1.Image = Nothing
                             Catch
                             End Try
                             Try
-                                PBSkizze2.Image.Dispose()
+                                If Not BildEinerSerie(PBSkizze2.Image) Then PBSkizze2.Image.Dispose()
                                 PBSkizze2.Image = Nothing
                             Catch
                             End Try
@@ -1366,6 +1382,15 @@ Utility_ErrPos = "99:FormMitWertenBelegen"
         End If
 
         Return cret
+    End Function
+
+    Private Function BildEinerSerie(ByVal Bild As Image) As Boolean
+        Return Bild IsNot Nothing AndAlso (Bild Is PB803neu.Image OrElse Bild Is PB803alt.Image OrElse Bild Is PB801.Image OrElse Bild Is PB802.Image)
+    End Function
+
+    ' The large sketch (PB1_Click) shows the clicked box's own image, which stays in use while it is open.
+    Private Function BildGrossGezeigt(ByVal Bild As Image) As Boolean
+        Return Application.OpenForms.OfType(Of GrosseSkizze).Any(Function(g) g.PB1.Image Is Bild)
     End Function
 
 End Class
