@@ -453,6 +453,9 @@ Partial Public Class START
                 Utility.Utility_Result = System.Windows.Forms.MessageBox.Show(Me, _
                 Utility.Utility_Meldung, Utility.Utility_Titel, System.Windows.Forms.MessageBoxButtons.OK, system.Windows.Forms.MessageBoxIcon.Error)
                 '
+                rcB = UTILITYDatenUndWORDDateiENTSperren("")
+                rcB = UTILITYDatenUndWORDDateiSperren(Utility.Utility_AktuelleDatendatei, Utility.Utility_AktuelleWORDDatendatei)
+                '
                 GoTo EndLabel
             End Try
             '
