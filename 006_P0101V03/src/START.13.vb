@@ -382,7 +382,7 @@ Partial Public Class START
 
                 '- a1
                 j = 17
-                If OhneUebergangsringe(form1_GewaehlterAnschluss803neu, form1_Anschlusswerkstoff, form1_GehaeuseWerkstoff) = True Then
+                If OhneUebergangsringe(form1_GewaehlterAnschluss802, form1_Anschlusswerkstoff, form1_GehaeuseWerkstoff) = True Then
                     j = 25
                 End If
 
@@ -441,7 +441,7 @@ Partial Public Class START
                 '- h7
                 j = 105
                 dx = Val(Mid(c, j, 7))
-                WertAufbereiten1(dx, efelder3(13), Text5_13, 0)
+                WertAufbereiten1(dx, efelder5(13), Text5_13, 0)
 
                 '- h8
                 j = 113
