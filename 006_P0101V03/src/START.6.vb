@@ -258,6 +258,8 @@ Partial Public Class START
                 ' XX is 6, the upper bound of CHART_YMAX.
                 XX = UBound(CHART_YMAX)
 
+                INDEX = -1
+                If X <= 6 Then
                 For INDEXN = 4 To 60
 
                     INDEX = INDEX + 1
@@ -273,16 +275,16 @@ Partial Public Class START
                     End If
 
                 Next
+                End If
 
                 ' UTILITYMaxWert is called with CHART_YMAX and XX, and its result is read from
                 ' ZX_POINTS. The two steps after it round that result to a multiple of 10 and then
-                ' apply the factor: 37 gives Int(46 / 10) * 10 = 40, and 40 * 2 = 80. For whole
-                ' numbers this is the next multiple of 10 (40 stays 40). A fraction just above a
-                ' multiple, such as 40.5, also gives 40.
+                ' apply the factor: 37 gives Ceiling(37 / 10) * 10 = 40, and 40 * 2 = 80. Whole
+                ' multiples of 10 stay (40 stays 40); 40.5 gives 50.
                 Utility.UTILITYMaxWert(CHART_YMAX, XX, ZX_POINTS, AAGEB1)
 
                 'Hochrechnen auf die Grundeinheit 10
-                YMAX = Int((ZX_POINTS + 9) / 10) * 10
+                YMAX = Ceiling(ZX_POINTS / 10) * 10
 
                 '23.02.2023 Einheitenumrechnung beachten 
                 YMAX = CSng(YMAX * Val(CHA))
@@ -616,10 +618,10 @@ Partial Public Class START
             CHA = ""
             UTILITYLeseVBREG("", "P0101", "YDiaMax1", "", CHA)
             ' With no stored YDiaMax1, the maximum of the dia9 curve is lifted to a multiple of
-            ' 10: 23 gives Int(32 / 10) * 10 = 30.
+            ' 10: 23 gives Ceiling(23 / 10) * 10 = 30.
             If CHA = "" Then
                 'Hochrechnen auf die Grundeinheit 10
-                extrema_dg7 = (Int((extrema_dg7 + 9) / 10)) * 10
+                extrema_dg7 = Ceiling(extrema_dg7 / 10) * 10
                 YMAX = CSng(extrema_dg7)
             Else
                 YMAX = CSng(Val(CHA))
