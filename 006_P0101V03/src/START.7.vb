@@ -24,13 +24,13 @@ Partial Public Class START
         Try
             ' The bitmap names are appended directly, so Utility_ProgPfadSystemBilder must end
             ' with a path separator. Image.FromFile keeps the file open for as long as the image
-            ' lives. A missing or unreadable bitmap throws, and the empty Catch then skips every
-            ' later line of this block, so the result labels and their tool tips stay unset too;
-            ' the rest of the method still runs.
-            PBErgebnisOK.Image = System.Drawing.Image.FromFile(Utility.Utility_ProgPfadSystemBilder & "OK.BMP")
-            PBErgebnisNO.Image = System.Drawing.Image.FromFile(Utility.Utility_ProgPfadSystemBilder & "NO.BMP")
-            PBErgebnisINFO.Image = System.Drawing.Image.FromFile(Utility.Utility_ProgPfadSystemBilder & "INFO.BMP")
-            PBergebnisWARN.Image = System.Drawing.Image.FromFile(Utility.Utility_ProgPfadSystemBilder & "WARN.BMP")
+            ' lives. A missing or unreadable bitmap is written as a trace warning and its picture
+            ' keeps its previous image; the other bitmaps, the result labels and their tool tips
+            ' are still set.
+            PBErgebnisOK.Image = LadeStatusBild("OK.BMP", PBErgebnisOK.Image)
+            PBErgebnisNO.Image = LadeStatusBild("NO.BMP", PBErgebnisNO.Image)
+            PBErgebnisINFO.Image = LadeStatusBild("INFO.BMP", PBErgebnisINFO.Image)
+            PBergebnisWARN.Image = LadeStatusBild("WARN.BMP", PBergebnisWARN.Image)
             'Caption Property
             LabelErgebnisOK.Text = UDIALOG(0, 75)
             LabelErgebnisNO.Text = UDIALOG(0, 76)
@@ -312,5 +312,14 @@ Partial Public Class START
         ' ----------------------------
 
     End Sub
+
+    Private Function LadeStatusBild(ByVal Datei As String, ByVal Vorher As System.Drawing.Image) As System.Drawing.Image
+        Try
+            Return System.Drawing.Image.FromFile(Utility.Utility_ProgPfadSystemBilder & Datei)
+        Catch ex As Exception
+            System.Diagnostics.Trace.TraceWarning(Utility.Utility_ProgPfadSystemBilder & Datei & ": " & ex.Message)
+            Return Vorher
+        End Try
+    End Function
 
 End Class
