@@ -154,6 +154,7 @@ lblVERSIONEND:
             FileClose(FileNumber)
         Catch ex As Exception
             KonvertOK = False
+            If FileNumber > 0 Then FileClose(FileNumber)
             P0101V03.Utility_Titel = P0101V03.UDIALOG(0, 0) & " [" & P0101V03.Utility_ErrPos & "]"
             P0101V03.Utility_Meldung = P0101V03.UDIALOG(0, 14) & P0101V03.Utility_NL
             P0101V03.Utility_Meldung = P0101V03.Utility_Meldung & "Datei : " & DatenDatei & P0101V03.Utility_NL
@@ -433,6 +434,7 @@ lblVERSIONEND:
             FileClose(FileNumber)
         Catch ex As Exception
             KonvertOK = False
+            If FileNumber > 0 Then FileClose(FileNumber)
             P0101V03.Utility_Titel = P0101V03.UDIALOG(0, 0) & " [" & P0101V03.Utility_ErrPos & "]"
             P0101V03.Utility_Meldung = P0101V03.UDIALOG(0, 9) & P0101V03.Utility_NL
             P0101V03.Utility_Meldung = P0101V03.Utility_Meldung & "Datei : " & DatenDatei & P0101V03.Utility_NL
@@ -507,6 +509,7 @@ lblBAUTEILBUFFERKONVERT_V1_AUF_V2_Ende:
             FileClose(FileNumber)
         Catch ex As Exception
             KonvertOK = False
+            If FileNumber > 0 Then FileClose(FileNumber)
             P0101V03.Utility_Titel = P0101V03.UDIALOG(0, 0) & " [" & P0101V03.Utility_ErrPos & "]"
             P0101V03.Utility_Meldung = P0101V03.UDIALOG(0, 14) & P0101V03.Utility_NL
             P0101V03.Utility_Meldung = P0101V03.Utility_Meldung & "Datei : " & DatenDatei & P0101V03.Utility_NL
