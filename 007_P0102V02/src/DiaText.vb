@@ -579,7 +579,7 @@ Module DiaText
         MDIALOG(1, 42) = "First valve sizing is required." '42
 
         MDIALOG(1, 48) = "Test pressure determination is started !"
-        MDIALOG(1, 49) = P0082V01DeuTitel0 & Utility_NL & "[" & P0082V01DeuTitel1 & "]"
+        MDIALOG(1, 49) = P0082V01EngTitel0 & Utility_NL & "[" & P0082V01EngTitel1 & "]"
         MDIALOG(1, 50) = "Test pressure : # barg"
         MDIALOG(1, 51) = "Test pressure could not be determined !"
         MDIALOG(1, 52) = "Temperature Reduction -> "
