@@ -11,6 +11,9 @@ Partial Public Class START
             PBErgebnisNO.Image = Bitmap.FromFile(Utility_ProgPfadSystemBilder & "NO.BMP")
             PBErgebnisINFO.Image = Bitmap.FromFile(Utility_ProgPfadSystemBilder & "INFO.BMP")
             PBergebnisWARN.Image = Bitmap.FromFile(Utility_ProgPfadSystemBilder & "WARN.BMP")
+        Catch
+        End Try
+        Try
             LabelErgebnisOK.Text = UDIALOG(0, 75)
             LabelErgebnisNO.Text = UDIALOG(0, 76)
             LabelErgebnisINFO.Text = UDIALOG(0, 79)

@@ -265,14 +265,17 @@ Partial Public Class START
 
         Utility_ErrPos = "01:FormBeschriftung"
 
-        ' If an image file is missing, the rest of this block is skipped, including the result
-        ' captions and tooltips. The MDIALOG captions below are still set.
+        ' If an image file is missing, only the images after it in its Try are skipped; the result
+        ' captions and tooltips and the MDIALOG captions below are still set.
         Try
             ' Image.FromFile keeps each bitmap file locked for as long as the image is in use.
             PBErgebnisOK.Image = Global.System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder + "OK.BMP")
             PBErgebnisNO.Image = Global.System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder + "NO.BMP")
             PBErgebnisINFO.Image = Global.System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder + "INFO.BMP")
             PBergebnisWARN.Image = Global.System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder + "WARN.BMP")
+        Catch
+        End Try
+        Try
 
             LabelErgebnisOK.Text = UDIALOG(0, 75)
             LabelErgebnisNO.Text = UDIALOG(0, 76)
@@ -289,6 +292,9 @@ Partial Public Class START
             ToolTip1.SetToolTip(LabelErgebnisWARN, UDIALOG(0, 82))
 
             PBergebnisOK1.Image = Global.System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder + "OK1.BMP")
+        Catch
+        End Try
+        Try
             LabelErgebnisOK1.Text = UDIALOG(0, 99)
             ToolTip1.SetToolTip(PBergebnisOK1, UDIALOG(0, 100))
             ToolTip1.SetToolTip(LabelErgebnisOK1, UDIALOG(0, 100))

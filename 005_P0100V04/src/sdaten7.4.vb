@@ -163,13 +163,16 @@ Partial Public Class sdaten7
     Sub FormBeschriftung()
         'Grafikdateien zuweisen
         Try
-            ' Image.FromFile throws if a file is missing. The empty Catch then skips every later
-            ' image, label and tooltip inside this block, while the captions after End Try are
-            ' still set. A loaded image also keeps its file open while the image exists.
+            ' Image.FromFile throws if a file is missing. The empty Catch then skips the later
+            ' images of its block only, so the labels and tooltips are still set. A loaded image
+            ' also keeps its file open while the image exists.
             PBErgebnisOK.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "OK.BMP")
             PBErgebnisNO.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "NO.BMP")
             PBErgebnisINFO.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "INFO.BMP")
             PBergebnisWARN.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "WARN.BMP")
+        Catch
+        End Try
+        Try
 
             LabelErgebnisOK.Text = UDIALOG(0, 75)       'OK?"                            ' Zeile 6 ab Spalte 1 (für Buttons)
             LabelErgebnisNO.Text = UDIALOG(0, 76)       'KEIN"                           ' Zeile 6 ab Spalte 1 (für Buttons)
@@ -186,6 +189,9 @@ Partial Public Class sdaten7
             ToolTip1.SetToolTip(LabelErgebnisWARN, UDIALOG(0, 82))
 
             PBergebnisOK1.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "OK1.BMP")
+        Catch
+        End Try
+        Try
             LabelErgebnisOK1.Text = UDIALOG(0, 99)      'OK1"
             ToolTip1.SetToolTip(PBergebnisOK1, UDIALOG(0, 100))
             ToolTip1.SetToolTip(LabelErgebnisOK1, UDIALOG(0, 100))

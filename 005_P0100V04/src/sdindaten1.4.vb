@@ -80,13 +80,16 @@ Partial Public Class sdindaten1
 
     End Sub
     Sub FormBeschriftung()
-        ' A missing or unreadable picture ends this block early, so the labels and tooltips after
-        ' it are left unset. The MDIALOG texts below are outside the block and are always set.
+        ' A missing or unreadable picture skips only the later pictures of its block, so the labels
+        ' and tooltips are still set. The MDIALOG texts below are outside the blocks.
         Try
             PBErgebnisOK.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "OK.BMP")
             PBErgebnisNO.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "NO.BMP")
             PBErgebnisINFO.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "INFO.BMP")
             PBergebnisWARN.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "WARN.BMP")
+        Catch ex As Exception
+        End Try
+        Try
             LabelErgebnisOK.Text = UDIALOG(0, 75)
             LabelErgebnisNO.Text = UDIALOG(0, 76)
             LabelErgebnisINFO.Text = UDIALOG(0, 79)
@@ -100,6 +103,9 @@ Partial Public Class sdindaten1
             ToolTip1.SetToolTip(PBergebnisWARN, UDIALOG(0, 82))
             ToolTip1.SetToolTip(LabelErgebnisWARN, UDIALOG(0, 82))
             PBergebnisOK1.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "OK1.BMP")
+        Catch ex As Exception
+        End Try
+        Try
             LabelErgebnisOK1.Text = UDIALOG(0, 99)
             ToolTip1.SetToolTip(PBergebnisOK1, UDIALOG(0, 100))
             ToolTip1.SetToolTip(LabelErgebnisOK1, UDIALOG(0, 100))

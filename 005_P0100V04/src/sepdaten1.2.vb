@@ -68,12 +68,15 @@ Partial Public Class sepdaten1
 
         'Ergebnisanzeige
         Try
-            ' A missing bitmap ends this block at that line, so the captions and tooltips after it
-            ' keep their designer text. The captions below the Try are set regardless.
+            ' A missing bitmap ends its block at that line, so the icons after it in that block
+            ' stay unset. The captions and tooltips are in blocks of their own.
             Me.PBErgebnisOK.Image = Image.FromFile(UTILITY_PROGPFADSYSTEMBILDER & "OK.BMP")
             Me.PBErgebnisNO.Image = Image.FromFile(UTILITY_PROGPFADSYSTEMBILDER & "NO.BMP")
             Me.PBErgebnisINFO.Image = Image.FromFile(UTILITY_PROGPFADSYSTEMBILDER & "INFO.BMP")
             Me.PBergebnisWARN.Image = Image.FromFile(UTILITY_PROGPFADSYSTEMBILDER & "WARN.BMP")
+        Catch
+        End Try
+        Try
             Me.LabelErgebnisOK.Text = UDIALOG(0, 75)
             Me.LabelErgebnisNO.Text = UDIALOG(0, 76)
             Me.LabelErgebnisINFO.Text = UDIALOG(0, 79)
@@ -87,6 +90,9 @@ Partial Public Class sepdaten1
             Me.ToolTip1.SetToolTip(PBergebnisWARN, UDIALOG(0, 82))
             Me.ToolTip1.SetToolTip(LabelErgebnisWARN, UDIALOG(0, 82))
             Me.PBergebnisOK1.Image = Image.FromFile(UTILITY_PROGPFADSYSTEMBILDER & "OK1.BMP")
+        Catch
+        End Try
+        Try
             Me.LabelErgebnisOK1.Text = UDIALOG(0, 99)
             Me.ToolTip1.SetToolTip(PBergebnisOK1, UDIALOG(0, 100))
             Me.ToolTip1.SetToolTip(LabelErgebnisOK1, UDIALOG(0, 100))

@@ -6,14 +6,17 @@ Partial Public Class START
         a = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly().Location).LegalCopyright
         LabelCopyright.Text = a
 
-        ' If a bitmap is missing, the exception skips every later line in this block, so the
-        ' result labels and tooltips keep their designer text.
+        ' If a bitmap is missing, the exception skips the later bitmaps of its block only, so the
+        ' result labels and tooltips are still set.
         Try
             ' Bilder den Labels zuordnen 
             PBErgebnisOK.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "OK.BMP")
             PBErgebnisNO.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "NO.BMP")
             PBErgebnisINFO.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "INFO.BMP")
             PBergebnisWARN.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "WARN.BMP")
+        Catch
+        End Try
+        Try
             LabelErgebnisOK.Text = UDIALOG(0, 75)
             LabelErgebnisNO.Text = UDIALOG(0, 76)
             LabelErgebnisINFO.Text = UDIALOG(0, 79)

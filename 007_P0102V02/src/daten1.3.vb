@@ -91,12 +91,15 @@ Partial Public Class daten1
     Sub FormBeschriftung()
         ' Fill your Form-Elements with Text
         Try
-            ' A missing bitmap throws and jumps straight to Catch, which skips every label text
-            ' and tooltip after it in this block.
+            ' A missing bitmap throws and jumps straight to Catch, which skips the later bitmaps
+            ' of this block only; the label texts and tooltips are still set.
             PBErgebnisOK.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "OK.BMP")
             PBErgebnisNO.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "NO.BMP")
             PBErgebnisINFO.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "INFO.BMP")
             PBergebnisWARN.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "WARN.BMP")
+        Catch
+        End Try
+        Try
 
             LabelErgebnisOK.Text = UDIALOG(0, 75)
             LabelErgebnisNO.Text = UDIALOG(0, 76)

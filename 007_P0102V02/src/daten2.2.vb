@@ -145,14 +145,17 @@ Partial Public Class daten2
     ''' index, so GB1/GB6/GB7/GB8 and the LabelX_n rows always read the same.
     ''' </summary>
     Private Sub FormBeschriftung()
-        ' An image that fails to load jumps to the Catch, so every caption and tooltip after it in
-        ' this block is skipped as well; the remaining steps still run.
+        ' An image that fails to load jumps to the Catch, so only the later images of its block
+        ' are skipped; the captions, tooltips and remaining steps still run.
         Try
             'TOOLTIP
             PBErgebnisOK.Image = System.Drawing.Image.FromFile(Utility.Utility_ProgPfadSystemBilder + "OK.BMP")
             PBErgebnisNO.Image = System.Drawing.Image.FromFile(Utility.Utility_ProgPfadSystemBilder + "NO.BMP")
             PBErgebnisINFO.Image = System.Drawing.Image.FromFile(Utility.Utility_ProgPfadSystemBilder + "INFO.BMP")
             PBergebnisWARN.Image = System.Drawing.Image.FromFile(Utility.Utility_ProgPfadSystemBilder + "WARN.BMP")
+        Catch ex As Exception
+        End Try
+        Try
 
             LabelErgebnisOK.Text = UDIALOG(0, 75)
             LabelErgebnisNO.Text = UDIALOG(0, 76)

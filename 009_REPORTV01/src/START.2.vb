@@ -398,13 +398,16 @@ Partial Public Class START
 
     Sub FormBeschriftung()
 
-        ' One Try holds all the images and captions, so a missing bitmap skips every caption and
-        ' tooltip after it in this block.
+        ' The images have a Try of their own, so a missing bitmap skips only the later images,
+        ' not the captions and tooltips.
         Try
             PBErgebnisOK.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "OK.BMP")
             PBErgebnisNO.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "NO.BMP")
             PBErgebnisINFO.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "INFO.BMP")
             PBergebnisWARN.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "WARN.BMP")
+        Catch
+        End Try
+        Try
             LabelErgebnisOK.Text = UDIALOG(0, 75)
             LabelErgebnisNO.Text = UDIALOG(0, 76)
             LabelErgebnisINFO.Text = UDIALOG(0, 79)
