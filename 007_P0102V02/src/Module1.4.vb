@@ -75,6 +75,7 @@ Partial Public Module Module1
         Dim i_spelling As Integer
         Dim FILENR As Integer
         Dim datum As String
+        Dim EinstellungenGesichert As Boolean = False
 
         ' Taken once, so all three WORDFusszeilen calls get the same timestamp in the format
         ' dd.MM.yyyy-HH:mm:ss.
@@ -251,9 +252,9 @@ Partial Public Module Module1
             '-----
             Utility.Utility_ErrPos = "15:WordDokumentErstellen"
             ' Paired with the "ZURUECKSETZEN" call before the final save, and both take
-            ' iWordJahrzahl. The Catch does not make the reset call, so only a run that reaches
-            ' the end restores the saved settings.
+            ' iWordJahrzahl. After an error the Catch makes the reset call too.
             Call WORDEinstellungenSichernZuruecksetzen("SICHERN", Utility.Utility_ProgName, oWordApp, iWordJahrzahl)
+            EinstellungenGesichert = True
 
             ' ShowWindowsInTaskbar is switched off for every recognized version. An unrecognized
             ' version leaves it unchanged.
@@ -843,6 +844,7 @@ Partial Public Module Module1
             Utility.Utility_ErrPos = "999:WordDokumentErstellen"
             ' Restores the settings saved with "SICHERN" before the report gets its final save.
             Call WORDEinstellungenSichernZuruecksetzen("ZURUECKSETZEN", Utility.Utility_ProgName, oWordApp, iWordJahrzahl)
+            EinstellungenGesichert = False
 
             oWordApp.ActiveDocument.Save()
             oWordApp.ActiveWindow.Close()
@@ -867,6 +869,12 @@ Partial Public Module Module1
             Utility_Result = MessageBox.Show(sender, Utility_Meldung, Utility_Titel, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             '---------------------------------------------------------
+            If EinstellungenGesichert = True Then
+                Try
+                    Call WORDEinstellungenSichernZuruecksetzen("ZURUECKSETZEN", Utility.Utility_ProgName, oWordApp, iWordJahrzahl)
+                Catch exr As Exception
+                End Try
+            End If
             Try
                 ' Quit runs in its own Try and any failure is ignored, so the dialog above stays
                 ' the only error report and False is returned.

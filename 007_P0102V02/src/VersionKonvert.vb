@@ -92,6 +92,7 @@ Ende:
             FileGet(iy, bauv1)  'Buffer einlesen
             Call FileClose(iy)
         Catch ex As Exception
+            Call FileClose(iy)
             BauteilbufferKonvert_V1_auf_Aktuell = False
             ' The title carries Utility_ErrPos. It still reads "02:..." for failures in both the
             ' read and the conversion block, because no later step updates it.

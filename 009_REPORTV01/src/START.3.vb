@@ -398,6 +398,8 @@ WORDDokumentVorbereiten_Ende:
                 Utility_Meldung = UDIALOG(0, 41) & Utility_NL
                 Utility_Meldung = Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number)
                 Utility_Result = MessageBox.Show(Me, Utility_Meldung, Utility_Titel, MessageBoxButtons.OK, MessageBoxIcon.Stop)
+                Entsperrt = UTILITYDatenUndWORDDateiENTSperren("")
+                Entsperrt = UTILITYDatenUndWORDDateiSperren(Utility_AktuelleDatendatei, Utility_AktuelleWORDDatendatei)
                 GoTo WORDDokumentAnlegen_Ende
             End Try
             '
