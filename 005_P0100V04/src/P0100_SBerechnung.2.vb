@@ -624,8 +624,8 @@ Partial Module P0100_SBerechnung
             ' rewrites every other valve data output here.
             If hubblockierung = 1 Then S_READ(TW, regelwerk, medium_art, sortiment, iwahl, ifeld, class_e, class_a, skb, ds, a0api, a0api_zoll, a0ist, a0ist_zoll, frei3, frei4, d0, frei5, hub_max, alphag, alphaf, kdg, kdf, frei6, frei7, pmin, pmax, dn_e, dn_a, dn_e_zoll, dn_a_zoll, baumass_a, baumass_as, baumass_b, baumass_c, baumass_s, masse, sd_text1, sd_text2, zulassung, pamax_c, pamax_b)
             qm_basis = qmerf
-            ' With qmerf = 0 the required area is based on qmrech.
-            If qm_basis = 0 Then qm_basis = qmrech
+            ' With qmerf = 0 the required area is based on qmrech, the flow of each valve.
+            If qm_basis = 0 Then qm_basis = qmrech * anzahl_ventile
             UTILITYDebugAusgabe(TW, "Erforderlicher Querschnitt:A0ERF (rechen_art = 1)", 0, 0, 0)
             BerechnenAllgemein.A_QM(TW, Info, "A0ERF", qm_basis / anzahl_ventile, a0erf_mm2, dummy1, dummy2, dummy3, dummy4, dummy5, dummy6, dummy7, skb, kennung, regelwerk, sortiment, medium_art, dampfanteil, pv, g_fluess, visko, alphag, alphaf, a0api_zoll, a0api, kdg, kdf, a0ist_zoll, a0ist, pb, p0, pa, zeta_e, drohr_e, rho_fluess, molmasse, RealGasFaktor, isex, te, zeta_a, drohr_a, ventiltyp_nr, pansprech, pberechnen, peigengegendruck, peigengegendruck_status, formel, rechen_art_ad, rechenschalter, fehler, frei1, frei2)
             If fehler > 0 Then
@@ -816,6 +816,8 @@ ITERATION_START:
                 lp1 = gas_lp1
                 lp30At = gas_lp30At
                 lp1At = gas_lp1At
+                pwl = gas_pwl
+                pslr = gas_pslr
             Else
                 lwi = fl_lwi
                 lwi500 = fl_lwi500
@@ -839,6 +841,8 @@ ITERATION_START:
                 lp1 = fl_lp1
                 lp30At = fl_lp30At
                 lp1At = fl_lp1At
+                pwl = fl_pwl
+                pslr = fl_pslr
             End If
         End If
 

@@ -487,6 +487,18 @@ Partial Module P0100_SBerechnung
                         du_zu_p = (0.02 * lrohr_e / (drohr_e / 1000) + stutzen + kruemmer45_e * 0.12 + kruemmer90_e * 0.2 + hosen_e * 0.4 + abzweig90_e * 1.0 + zeta_einbauten_e)
                         du_ab_p = (0.02 * lrohr_a / (drohr_a / 1000) + kruemmer45_a * 0.12 + kruemmer90_a * 0.2 + hosen_a * 0.4 + abzweig90_a * 1.0 + zeta_einbauten_a)
 
+                        If du_zu_p > 100 Then
+                            fehler = 3001
+                            A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                            GoTo 99999
+                        End If
+
+                        If du_ab_p > 100 Then
+                            fehler = 3002
+                            A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                            GoTo 99999
+                        End If
+
                         ' A pipe narrower than 90 percent of the valve connection fails; with
                         ' drohr_e_vent = 50, anything below 45 fails.
                         If drohr_e < 0.9 * drohr_e_vent Then
@@ -580,13 +592,14 @@ Partial Module P0100_SBerechnung
                         End If
 
                         ' Entry layout is seat|qmrech|pe_teuer|pewirk|pawirk with fixed-width
-                        ' numbers. It is written after every valve computed by A_QM.
+                        ' numbers. It is written after every valve computed by A_QM without error
+                        ' 3013.
                         strVergleich = Sitzkennbuchstabe_Sitz & "|" & Format(qmrech, "0000000000.0000") & "|"
                         strVergleich = strVergleich & Format(pe_teuer, "0000000000.0000") & "|"
                         strVergleich = strVergleich & Format(pewirk, "0000000000.0000") & "|"
                         strVergleich = strVergleich & Format(pawirk, "0000000000.0000")
 
-                        cLBMassenstrom.Items.Add(strVergleich)
+                        If ergQMWIRKIstKleiner = 0 Then cLBMassenstrom.Items.Add(strVergleich)
 
                     End If
 

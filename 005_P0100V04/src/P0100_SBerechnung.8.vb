@@ -105,7 +105,7 @@ Partial Module P0100_SBerechnung
 			If Temperatur <= pTB(1, 0) Then
 				pzul = pTB(1, Col)
 			ElseIf Temperatur = pTB(UBound(pTB, 1), 0) Then
-				pzul = pTB(1, Col)
+				pzul = pTB(UBound(pTB, 1), Col)
 			Else
 				UB = UBound(pTB, 1)
 

@@ -515,7 +515,7 @@ Partial Module P0100_SBerechnung
 
             ' Because formel is in parentheses, it is passed as a copy and keeps its value even if
             ' the parameter is ByRef. pa_berechnet and te_berechnet are filled only on this path.
-            FormelBelegen(TW, (formel), f01, f02, f03, f04, f05, f06, f07, f08, f09, f10, f11, f12, f13, f14, f15, f16, f17, f18, f19, 20, f650_formel89X, f650_bereichX, pa_berechnet, te_berechnet)
+            FormelBelegen(TW, (formel), f01, f02, f03, f04, f05, f06, f07, f08, f09, f10, f11, f12, f13, f14, f15, f16, f17, f18, f19, f20, f650_formel89X, f650_bereichX, pa_berechnet, te_berechnet)
 
         End If
 
