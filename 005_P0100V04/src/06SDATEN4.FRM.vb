@@ -649,9 +649,9 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
             erlaubt1(4) = "0123456789 " & Utility_sdecimal & Chr(8)
 
             erlaubt1(10) = "0123456789 " & Utility_sdecimal & Chr(8)
-            erlaubt1(11) = "0123456789 " & Utility_sdecimal & Chr(8)
+            erlaubt1(11) = "0123456789- " & Utility_sdecimal & Chr(8)
             erlaubt1(12) = "0123456789 " & Utility_sdecimal & Chr(8)
-            erlaubt1(13) = "0123456789 " & Utility_sdecimal & Chr(8)
+            erlaubt1(13) = "0123456789- " & Utility_sdecimal & Chr(8)
 
             erlaubt1(14) = "0123456789 " & Utility_sdecimal & Chr(8)
             erlaubt1(15) = "0123456789 " & Utility_sdecimal & Chr(8)
@@ -1066,10 +1066,11 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
         TextboxName = sender.name
         TextboxName = TextboxName.ToUpper
 
-        ' Delete does not raise KeyPress, so results are cleared here for it; other edits clear
-        ' them in KeyPress.
+        ' Delete does not raise KeyPress, so results, and Text1_14 for Text1_0, are cleared here for
+        ' it; other edits clear them in KeyPress.
         If e.KeyCode = Keys.Delete Then
             Call ErgebnisClear()
+            If TextboxName = "TEXT1_0" Then Text1_14.Text = ""
         End If
 
     End Sub

@@ -1702,7 +1702,7 @@ Partial Module DiaText
         info28dialog(1, 4) = ""
 
         'Back Pressure Calculation (API 520)
-        info28dialog(2, 0) = "API 520 vom 01.2003"
+        info28dialog(2, 0) = "API 520 vom 03.1993"
         info28dialog(2, 1) = ""
         info28dialog(2, 2) = ""
         info28dialog(2, 3) = ""

@@ -42,6 +42,8 @@ Partial Class sdaten2
             erlaubt1(1) = "0123456789- " & Utility_sdecimal & Chr(8)
             erlaubt1(2) = "0123456789- " & Utility_sdecimal & Chr(8)
             erlaubt1(3) = "0123456789- " & Utility_sdecimal & Chr(8)
+            erlaubt1(11) = "0123456789- " & Utility_sdecimal & Chr(8)
+            erlaubt1(13) = "0123456789- " & Utility_sdecimal & Chr(8)
 
             UTILITYUnicode_AufString(bau.form3_MediumUnicode, bau.form3_Medium)
             Text2_0.Text = Trim(bau.form3_Medium)

@@ -101,6 +101,7 @@ Partial Class sdaten2
         If e.KeyCode = Keys.Delete Then
             Call ErgebnisClear()
             Call PartnerfeldLeeren(feldname.ToUpper())
+            If feldname.ToUpper() = "TEXT1_0" Then Text1_14.Text = ""
         End If
     End Sub
 

@@ -531,9 +531,9 @@ Public Class sdaten3
             erlaubt1(3) = "0123456789- " & Utility_sdecimal & Chr(8)
 
             erlaubt1(10) = "0123456789 " & Utility_sdecimal & Chr(8)
-            erlaubt1(11) = "0123456789 " & Utility_sdecimal & Chr(8)
+            erlaubt1(11) = "0123456789- " & Utility_sdecimal & Chr(8)
             erlaubt1(12) = "0123456789 " & Utility_sdecimal & Chr(8)
-            erlaubt1(13) = "0123456789 " & Utility_sdecimal & Chr(8)
+            erlaubt1(13) = "0123456789- " & Utility_sdecimal & Chr(8)
 
             erlaubt1(14) = "0123456789 " & Utility_sdecimal & Chr(8)
             erlaubt1(15) = "0123456789 " & Utility_sdecimal & Chr(8)
@@ -895,9 +895,10 @@ Public Class sdaten3
         i = sender.name
         i = i.ToUpper()
 
-        ' Delete does not raise KeyPress, so the result is cleared here instead.
+        ' Delete does not raise KeyPress, so the result and Text1_14 are cleared here instead.
         If e.KeyCode = Keys.Delete Then
             Call ErgebnisClear()
+            If i = "TEXT1_0" Then Text1_14.Text = ""
         End If
 
     End Sub

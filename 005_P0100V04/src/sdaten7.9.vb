@@ -1761,10 +1761,9 @@ Partial Public Class sdaten7
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITWert, Utility_sdecimal, UNITra, 0)
             Masseinheit1 = UNITra & " %"
             '-------------------
-            Masseinheit2 = "3.00 %"
+            UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, Global_DruckverlustAmEintritt, Utility_sdecimal, UNITra, 0)
+            Masseinheit2 = UNITra & " %"
 
-            ' The limit in this warning is the fixed text "3.00 %", while the F20 list row takes
-            ' it from Global_DruckverlustAmEintritt. A change to one does not reach the other.
             Meldung = BDIALOG(97)
             UTILITYStringReplace("#", Masseinheit1, Meldung)
             UTILITYStringReplace("~", Masseinheit2, Meldung)
