@@ -142,13 +142,13 @@ Partial Public Class sdindaten1
         ' An unknown status leaves the previous image in place. Image.FromFile throws if the
         ' bitmap file is missing.
         If bau.form1_VentilStatus = "ERROR" Then
-            PBVentilStatus.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "NO.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder + "NO.BMP")
         ElseIf bau.form1_VentilStatus = "OK" Then
-            PBVentilStatus.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "OK.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder + "OK.BMP")
         ElseIf bau.form1_VentilStatus = "OK1" Then
-            PBVentilStatus.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "OK1.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder + "OK1.BMP")
         ElseIf bau.form1_VentilStatus = "WARNUNG" Then
-            PBVentilStatus.Image = Image.FromFile(Utility_ProgPfadSystemBilder + "WARN.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder + "WARN.BMP")
         End If
 
         'Tooltip:
@@ -670,5 +670,11 @@ Partial Public Class sdindaten1
 
 
     End Sub 'ergebnis clear
+
+    Private Sub VentilStatusBildSetzen(ByVal datei As String)
+        Dim altesBild As System.Drawing.Image = PBVentilStatus.Image
+        PBVentilStatus.Image = System.Drawing.Image.FromFile(datei)
+        If altesBild IsNot Nothing Then altesBild.Dispose()
+    End Sub
 
 End Class

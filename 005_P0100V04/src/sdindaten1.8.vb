@@ -200,6 +200,7 @@ Partial Public Class sdindaten1
 
         End Try
         '
+        Try
         Utility_ErrPos = "01:SDIN_Berechnen2"
 
         ' The caller's cursor is kept here and put back as the last step of the method.
@@ -529,6 +530,7 @@ Partial Public Class sdindaten1
         '---------------------------------------------------------------------------------------------------
         ' Writer wieder schliessen
         '
+        Finally
         Utility_ErrPos = "99:SDIN_Berechnen2"
         '
         Try
@@ -549,6 +551,7 @@ Partial Public Class sdindaten1
         End If
         '
         Windows.Forms.Cursor.Current = mycursor
+        End Try
     End Sub
 
     ''' <summary>

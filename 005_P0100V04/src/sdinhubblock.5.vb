@@ -65,6 +65,7 @@ Partial Public Class sdinhubblock
 
         ' The previous cursor is kept so it can be put back once both passes are done.
         myCursor = System.Windows.Forms.Cursor.Current
+        Try
         ' Setting Cursor.Current only holds while the UI thread is busy. It stays visible here
         ' because both calculations run synchronously.
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -79,6 +80,7 @@ Partial Public Class sdinhubblock
         ' Both results start at 3.0E+33F. If a pass fails, the value it would have filled keeps
         ' this marker. A failed first pass leaves both at the marker.
         bau.form27_HubblockInMM_Max = 3.0E+33F
+        bau.form27_Hubblock30ProzentinMM = 3.0E+33F
 
         '*****************************************************
         'vorsorglich die energetischen Input-Werte aufheben
@@ -302,7 +304,7 @@ Partial Public Class sdinhubblock
         UTILITYDebugAusgabe(myStream1, "bau.form27_HubblockInMM_Min : " & Hblockmin & " mm", 0, 0, 0)
         UTILITYDebugAusgabe(myStream1, "#####", 0, 0, 0)
         ' On failure nothing is stored and the maximum pass is skipped.
-        ' bau.form27_Hubblock30ProzentinMM keeps whatever value it had before this method ran.
+        ' bau.form27_Hubblock30ProzentinMM keeps the 3.0E+33F marker set at the start.
         If erg0 = 1 Then
             UTILITYDebugAusgabe(myStream1, "SDIN_Berechnen3MinMaxHub = ES IST EIN FEHLER AUFGETRETEN", 0, 0, 0)
         Else
@@ -419,7 +421,7 @@ Partial Public Class sdinhubblock
             UTILITYDebugAusgabe(myStream1, "bau.form27_HubblockInMM_Max : " & Hblockmax & " mm", 0, 0, 0)
             UTILITYDebugAusgabe(myStream1, "#####", 0, 0, 0)
             ' On failure the maximum keeps the 3.0E+33F marker, while the minimum stored above
-            ' stays. The 30 % value is left untouched.
+            ' stays. The 30 % value keeps the marker as well.
             If erg0 = 1 Then
                 UTILITYDebugAusgabe(myStream1, "SDIN_Berechnen3MinMaxHub = ES IST EIN FEHLER AUFGETRETEN", 0, 0, 0)
             Else
@@ -441,6 +443,7 @@ Partial Public Class sdinhubblock
         End If
 
         '***************************************************************************************************************************************
+        Finally
         Utility.Utility_ErrPos = "99:SDIN_Berechnen3MinMaxHub"
 
         ' If the log never opened, myStream1 is Nothing and Flush throws. The empty Catch absorbs
@@ -463,6 +466,7 @@ Partial Public Class sdinhubblock
         '***************************************************************************************************************************************
         System.Windows.Forms.Cursor.Current = myCursor
         '***************************************************************************************************************************************
+        End Try
     End Sub
 
 

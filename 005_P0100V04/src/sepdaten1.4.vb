@@ -90,13 +90,13 @@ Partial Public Class sepdaten1
 		
 		' A status other than these four leaves the previous image in place.
 		If bau.form1_VentilStatus = "ERROR" Then
-			PBVentilStatus.Image = System.Drawing.Image.FromFile((Utility_ProgPfadSystemBilder & "NO.BMP"))
+			Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "NO.BMP")
 		ElseIf bau.form1_VentilStatus = "OK" Then
-			PBVentilStatus.Image = System.Drawing.Image.FromFile((Utility_ProgPfadSystemBilder & "OK.BMP"))
+			Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "OK.BMP")
 		ElseIf bau.form1_VentilStatus = "OK1" Then
-			PBVentilStatus.Image = System.Drawing.Image.FromFile((Utility_ProgPfadSystemBilder & "OK1.BMP"))
+			Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "OK1.BMP")
 		ElseIf bau.form1_VentilStatus = "WARNUNG" Then
-			PBVentilStatus.Image = System.Drawing.Image.FromFile((Utility_ProgPfadSystemBilder & "WARN.BMP"))
+			Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "WARN.BMP")
 		End If
 		
 		ToolTipBez = MDIALOG(33, 9) & bau.form1_VentilSKB & " , "
@@ -597,6 +597,12 @@ Partial Public Class sepdaten1
 		
 		List1_0.EndUpdate()
 		
+	End Sub
+	
+	Private Sub VentilStatusBildSetzen(ByVal datei As String)
+		Dim altesBild As System.Drawing.Image = PBVentilStatus.Image
+		PBVentilStatus.Image = System.Drawing.Image.FromFile(datei)
+		If altesBild IsNot Nothing Then altesBild.Dispose()
 	End Sub
 	
 End Class

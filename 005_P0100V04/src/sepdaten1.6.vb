@@ -68,6 +68,7 @@ Partial Public Class sepdaten1
         Catch fehler
         End Try
 
+        Try
         Utility.Utility_ErrPos = "01:SEP_Berechnen2"
         SaveCursor = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -346,6 +347,7 @@ Partial Public Class sepdaten1
             End If
         End If
 
+        Finally
         Utility.Utility_ErrPos = "99:SEP_Berechnen2"
         ' When the listener was never created, Flush raises NullReferenceException. The exception
         ' is caught here, so cleanup does not fail.
@@ -354,6 +356,7 @@ Partial Public Class sepdaten1
             Debug.Listeners.Remove(debugListener)
             debugListener.Close()
         Catch ex As Exception
+        End Try
         End Try
 
         ' The file is deleted only after the listener has been flushed and closed above; an open

@@ -64,6 +64,7 @@ Partial Public Class smdaten1
         Catch ex As Exception
         End Try
 
+        Try
         Utility.Utility_ErrPos = "01:SM_Berechnen2"
         cursor_alt = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -328,6 +329,7 @@ Partial Public Class smdaten1
             End If
         End If
 
+        Finally
         Utility.Utility_ErrPos = "99:SM_Berechnen2"
         ' Flush and Remove before Close, so the Debug trace no longer writes to a closed writer.
         ' Exceptions are swallowed, including the one when the listener was never created.
@@ -336,6 +338,7 @@ Partial Public Class smdaten1
             Debug.Listeners.Remove(debugListener)
             debugListener.Close()
         Catch ex As Exception
+        End Try
         End Try
 
         ' With Utility_DebugLog = 0 the log is deleted after each run. Deletion only works after

@@ -169,13 +169,13 @@ Partial Public Class vdaten1
         ' Only these four status values set an icon; any other status leaves the previous image.
         ' Image.FromFile throws FileNotFoundException if a bitmap is missing.
         If bau.form1_VentilStatus = "ERROR" Then
-            PBVentilStatus.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "NO.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "NO.BMP")
         ElseIf bau.form1_VentilStatus = "OK" Then
-            PBVentilStatus.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "OK.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "OK.BMP")
         ElseIf bau.form1_VentilStatus = "OK1" Then
-            PBVentilStatus.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "OK1.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "OK1.BMP")
         ElseIf bau.form1_VentilStatus = "WARNUNG" Then
-            PBVentilStatus.Image = System.Drawing.Image.FromFile(Utility_ProgPfadSystemBilder & "WARN.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "WARN.BMP")
         End If
 		
 		'ToolTip für Haube
@@ -606,6 +606,12 @@ Partial Public Class vdaten1
 	
 	Private Sub kappe_belegen()
 		'*******Kappe*******
+	End Sub
+	
+	Private Sub VentilStatusBildSetzen(ByVal datei As String)
+		Dim altesBild As System.Drawing.Image = PBVentilStatus.Image
+		PBVentilStatus.Image = System.Drawing.Image.FromFile(datei)
+		If altesBild IsNot Nothing Then altesBild.Dispose()
 	End Sub
 	
 End Class

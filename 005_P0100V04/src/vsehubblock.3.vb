@@ -377,7 +377,8 @@ Partial Public Class vsehubblock
             ' The computed flow is held in unit 1 and is converted to the user's mass unit.
             UNITEinheit = 1
             UNITEinheitNeu = bau.form2_u_massenstrom
-            UNITWert = bau.form9_rechn_massenstrom * bau.form1_VentilMenge
+            UNITWert = bau.form9_rechn_massenstrom
+            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
 
             If UNITWert <> 3.0E+33F Then
                 If bau.form2_imedium = 1 Then
@@ -462,7 +463,8 @@ Partial Public Class vsehubblock
             ' unit.
             UNITEinheit = 1
             UNITEinheitNeu = bau.form2_u_volumenstrom
-            UNITWert = bau.form9_rechn_volumenstrom * bau.form1_VentilMenge
+            UNITWert = bau.form9_rechn_volumenstrom
+            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
 
             If UNITWert <> 3.0E+33F Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)

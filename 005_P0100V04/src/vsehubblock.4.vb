@@ -36,6 +36,7 @@ Partial Public Class vsehubblock
             Debug.Listeners.Add(traceListener)
         Catch ex As Exception
         End Try
+        Try
         Utility.Utility_ErrPos = "01:VSE_Berechnen3QausHub"
         altCursor = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
@@ -317,12 +318,14 @@ Partial Public Class vsehubblock
                 RTB1.ReadOnly = True
             End If
         End If
+        Finally
         Utility.Utility_ErrPos = "99:VSE_Berechnen3QausHub"
         Try
             traceListener.Flush()
             Debug.Listeners.Remove(traceListener)
             traceListener.Close()
         Catch ex As Exception
+        End Try
         End Try
         ' The log is deleted unless Utility_DebugLog is non-zero. This happens after Close, so the
         ' file is no longer held open by the listener.

@@ -177,6 +177,7 @@ Partial Public Class vsehubblock
         Catch ex As Exception
         End Try
 
+        Try
         '////////////////////////////////////////////////// 
         ' // Alle Eingabewerte aufbereiten (Umrechnung)     
         Utility_ErrPos = "01:VSE_Berechnen3"
@@ -885,16 +886,15 @@ Partial Public Class vsehubblock
                 RTB1.SelectedText = s & vbCr
             End If
         End If
-        ' The early jumps to weiter2 pass over this line, so on those paths RTB1 keeps the
-        ' ReadOnly = False set at the start.
-        RTB1.ReadOnly = True
 ' Every early exit lands here, so closing the log and restoring the cursor run on those paths as
 ' well.
 weiter2:
+        RTB1.ReadOnly = True
         '
         '//////////////////////////////////////////////////////////////////
         ' End of VSE_Berechnen3
 
+        Finally
         Utility_ErrPos = "99:VSE_Berechnen3"
         ' Log schliessen
         Try
@@ -906,6 +906,7 @@ weiter2:
             log.Close()
         Catch ex As Exception
             'nothing
+        End Try
         End Try
         ' The log file is kept only when debug logging is switched on. Otherwise it is deleted
         ' after each run.

@@ -131,13 +131,13 @@ public partial class vdaten1 : Form
 	    // Any status other than these four leaves the previous image in place. A missing bitmap
 	    // file makes Image.FromFile throw.
 	    if (Operators.CompareString(GlobalBufferV4.bau.form1_VentilStatus, "ERROR", false) == 0)
-		    PBVentilStatus.Image = Image.FromFile(Utility.Utility_ProgPfadSystemBilder + "NO.BMP");
+		    VentilStatusBildSetzen(Utility.Utility_ProgPfadSystemBilder + "NO.BMP");
 	    else if (Operators.CompareString(GlobalBufferV4.bau.form1_VentilStatus, "OK", false) == 0)
-		    PBVentilStatus.Image = Image.FromFile(Utility.Utility_ProgPfadSystemBilder + "OK.BMP");
+		    VentilStatusBildSetzen(Utility.Utility_ProgPfadSystemBilder + "OK.BMP");
 	    else if (Operators.CompareString(GlobalBufferV4.bau.form1_VentilStatus, "OK1", false) == 0)
-		    PBVentilStatus.Image = Image.FromFile(Utility.Utility_ProgPfadSystemBilder + "OK1.BMP");
+		    VentilStatusBildSetzen(Utility.Utility_ProgPfadSystemBilder + "OK1.BMP");
 	    else if (Operators.CompareString(GlobalBufferV4.bau.form1_VentilStatus, "WARNUNG", false) == 0)
-		    PBVentilStatus.Image = Image.FromFile(Utility.Utility_ProgPfadSystemBilder + "WARN.BMP");
+		    VentilStatusBildSetzen(Utility.Utility_ProgPfadSystemBilder + "WARN.BMP");
 	    text = GlobalBufferV4.bau.form1_VentilHaube;
 	    if (Operators.CompareString(text, "0", false) == 0)
 		    text = Global.MDIALOG[39, 12] + text + Global.MDIALOG[8, 166];
@@ -453,5 +453,13 @@ public partial class vdaten1 : Form
 
     private void kappe_belegen()
     {
+    }
+
+    private void VentilStatusBildSetzen(string datei)
+    {
+	    Image altesBild = PBVentilStatus.Image;
+	    PBVentilStatus.Image = Image.FromFile(datei);
+	    if (altesBild != null)
+		    altesBild.Dispose();
     }
 }
