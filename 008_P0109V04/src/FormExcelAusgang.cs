@@ -27,6 +27,7 @@ namespace P0109V04
   {
     // System-Babsy aus P0100 lesen, wg. erweiterten Strukturen
     bool b;
+    int finr = 0;
         try
         {
             U.Utility_ErrPos = "01:VorhandeneDaten_Erweitert";
@@ -35,7 +36,6 @@ namespace P0109V04
             // returns true.
             if (U.UTILITYFindeDatei(Datendatei))
             {
-                int finr;
                 finr = FileSystem.FreeFile();
                 FileSystem.FileOpen(finr, Datendatei, OpenMode.Binary, OpenAccess.Default, OpenShare.Default, -1);
                 ValueType puffer = GL.bau;
@@ -52,6 +52,8 @@ namespace P0109V04
             Exception e = exc;
             // Any read error resets GL.bau and returns false, so callers never keep a partly read
             // buffer.
+            if (finr != 0)
+                FileSystem.FileClose(finr);
             GL.bau.Initialize();
             b = false;
             ProjectData.ClearProjectError();
@@ -199,13 +201,14 @@ namespace P0109V04
             {
                 U.Utility_ErrPos = "04:Button1_Click";
                 // Any earlier copy in the temp folder is removed first, so the list filling always
-                // starts from a fresh copy of the template.
-                if (U.UTILITYFindeDatei(Ziel))
-                    FileSystem.Kill(Ziel);
-                U.Utility_ErrPos = "05:Button1_Click";
+                // starts from a fresh copy of the template. A copy still open elsewhere fails here
+                // and is reported like a failed copy.
                 bool kopiert = true;
                 try
                 {
+                    if (U.UTILITYFindeDatei(Ziel))
+                        FileSystem.Kill(Ziel);
+                    U.Utility_ErrPos = "05:Button1_Click";
                     File.Copy(Vorlage, Ziel, true);
                     // The copy takes the template's attributes, so a read-only template would give
                     // a read-only target; resetting them lets the copy be written afterwards.
