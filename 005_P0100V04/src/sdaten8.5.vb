@@ -86,16 +86,16 @@ Partial Public Class sdaten8
         'SStatusAnzeigen
         If bau.form1_VentilStatus = "ERROR" Then
             ' An unknown status leaves the previous image in place.
-            PBVentilStatus.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "NO.BMP")
+            Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "NO.BMP")
         Else
             If bau.form1_VentilStatus = "OK" Then
-                PBVentilStatus.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "OK.BMP")
+                Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "OK.BMP")
             Else
                 If bau.form1_VentilStatus = "OK1" Then
-                    PBVentilStatus.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "OK1.BMP")
+                    Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "OK1.BMP")
                 Else
                     If bau.form1_VentilStatus = "WARNUNG" Then
-                        PBVentilStatus.Image = Image.FromFile(Utility_ProgPfadSystemBilder & "WARN.BMP")
+                        Call VentilStatusBildSetzen(Utility_ProgPfadSystemBilder & "WARN.BMP")
                     End If
                 End If
             End If
@@ -640,6 +640,12 @@ Partial Public Class sdaten8
             Utility_Meldung = MDIALOG(9, 63)
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Information, Utility_Titel)
         End If
+    End Sub
+
+    Private Sub VentilStatusBildSetzen(ByVal datei As String)
+        Dim altesBild As System.Drawing.Image = PBVentilStatus.Image
+        PBVentilStatus.Image = System.Drawing.Image.FromFile(datei)
+        If altesBild IsNot Nothing Then altesBild.Dispose()
     End Sub
 
 End Class

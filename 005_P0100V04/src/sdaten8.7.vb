@@ -169,6 +169,7 @@ Partial Public Class sdaten8
 
         End Try
 
+        Try
         Utility_ErrPos = "01:Berechnen2"
 
         '---Cursor-Shape-Änderung merken
@@ -496,6 +497,7 @@ Partial Public Class sdaten8
             End If
         End If
 
+        Finally
         Utility_ErrPos = "99:Berechnen2"
         ' The writer is flushed before removal and closed only after removal, so no Debug output
         ' reaches a closed writer. The Try covers the case where the writer was never created.
@@ -505,6 +507,7 @@ Partial Public Class sdaten8
             FDebug_Writer.Close()
         Catch ex As Exception
 
+        End Try
         End Try
 
         ' geöffnete Debugdatei wieder löschen
