@@ -292,6 +292,31 @@ Public Class HandlerTests
         End Using
     End Sub
 
+    '-- beim Start zeigt BABSY32 die ungelesenen Nachrichten aus BABSY32_NEWS.DAT; eine Nachricht nur
+    '-- für einen anderen Benutzer, dessen Name den eigenen enthält, ist nicht dabei
+    <Fact>
+    Public Sub News_beimStartNurDieNachrichtenDesBenutzers()
+        Dim Betreffe As New List(Of String)
+        Using d As New Dialoge
+            MyWait = New WAIT
+            UTILITYVorbelegung()
+            Dim Benutzer As String = UCase(If(Utility_NWUserName = "-/-", Utility_UserName, Utility_NWUserName))
+            Dim News As String = Utility_ProgPfadDaten & "BABSY32_NEWS.DAT"
+            File.WriteAllLines(News, {"1|01.02.2026|Fuer alle", "2|02.02.2026|Fuer einen anderen~" & Benutzer & "HOFER", "3|03.02.2026|Fuer mich~MUELLER " & Benutzer})
+            Try
+                Using w As New Fenster(Of InfoNews)(Sub(x)
+                                                        Betreffe.AddRange(x.LV1.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+                                                        x.Close()
+                                                    End Sub), f As START = Gestartet()
+                    Assert.Equal(1, w.Gesehen)
+                End Using
+            Finally
+                File.Delete(News)
+            End Try
+        End Using
+        Assert.Equal({"Fuer alle", "Fuer mich"}, Betreffe)
+    End Sub
+
     '-- "Als geprüft kennzeichnen" gibt es nur mit dem Recht REPORTPRUEFEN; es zeigt die PDF-Optionen
     '-- zur Kopie des Worddokuments; mit "In PDF-Report übernehmen" werden Prüfer und Datum in die Kopie
     '-- geschrieben und sie wird gedruckt (PDF-Report)

@@ -124,4 +124,18 @@ Public Class PfadeTests
             Assert.Contains(f.LVReport2.Items.Cast(Of ListViewItem), Function(x) x.SubItems(21).Text.TrimEnd("\"c, "/"c).EndsWith("Teil"))
         End Using
     End Sub
+
+    '-- Suchen nur im Feld Kunde: ein doppeltes Leerzeichen zwischen den Wörtern findet kein fremdes Deckblatt
+    <Fact>
+    Public Sub Deckblattsuche_imFeldKundeMitDoppeltemLeerzeichen_findetNurBeta()
+        Using d As New Dialoge, f As START = Gestartet()
+            BABSY32Tests.Deckblatt(Ordner & "C.CSHEETV01", "", "Kunde Alpha")
+            f.TabControlBABSY.SelectedTab = f.TabPageSuchen
+            f.RB1_0.Checked = True
+            f.CB1_3.Checked = True
+            f.Text1_0.Text = "Beta  Gamma"
+            f.Button2.PerformClick()
+            Assert.Equal({"Kunde Beta"}, f.LVReport2.Items.Cast(Of ListViewItem).Where(Function(x) x.SubItems(22).Text.Contains(Name)).Select(Function(x) x.SubItems(3).Text.Trim()))
+        End Using
+    End Sub
 End Class
