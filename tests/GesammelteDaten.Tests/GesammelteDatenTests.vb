@@ -93,6 +93,25 @@ Public Class GesammelteDatenTests
         Assert.Contains(Enumerable.Range(0, Zeilen.Length), Function(i) Abschnitt(i) = "SN" And Zeilen(i).StartsWith("ok;"))
     End Sub
 
+    '-- die DIN-Armaturdateien, die OriVendat_P0102 schreibt: daten1 ArmaturenDatenAufbereiten sucht das Ventil (Name und
+    '-- Werkstoff-Endung, 14 Zeichen) erst in {BAUTEILE}, dann in {DIN-PN}; beide Blöcke führen dieselben Ventile in derselben Folge
+    <Theory>
+    <InlineData("A0201")>
+    <InlineData("A0301")>
+    Public Sub LeseArmaturenDaten_schreibtJedesVentilInBauteileUndDINPN(ByVal was As String)
+        Dim Fehler As Integer = -1
+        Assert.Equal(0, New Global.GesammelteDaten.GesammelteDaten().LeseArmaturenDaten(was, 1, "P0102V02" & was & "$00.ADA", Ordner, "P0102V02", Fehler))
+        Dim Zeilen() As String = File.ReadAllLines(Ordner & "P0102V02" & was & "$00.ADA")
+        Assert.Equal(Ventile(Zeilen, "{BAUTEILE}"), Ventile(Zeilen, "{DIN-PN}"))
+    End Sub
+
+    '-- wie Module0 ArmaturenBlockDaten: die Zeilen nach dem Kopf bis {EOB} ohne ";"-, Leer- und AD/AE/BD/BE-Zeilen
+    Private Shared Function Ventile(ByVal Zeilen() As String, ByVal Kopf As String) As String()
+        Return Zeilen.SkipWhile(Function(z) z.Trim() <> Kopf).Skip(1).Select(Function(z) z.TrimStart()).TakeWhile(Function(z) z.TrimEnd() <> "{EOB}") _
+                     .Where(Function(z) z <> "" AndAlso Not z.StartsWith(";") AndAlso Not {"AD=", "AE=", "BD=", "BE="}.Contains(Left(z, 3).ToUpper())) _
+                     .Select(Function(z) Left(z, 14)).ToArray()
+    End Function
+
     <Fact>
     Public Sub LeseArmaturenDaten_unbekannterCodeSchreibtNichtsUndGibtNullZurueck()
         Dim Fehler As Integer = 7
