@@ -262,4 +262,41 @@ Public Class AuslegungTests
         End Using
         Assert.Equal({"sdaten1", "sdaten2", "sdaten7", "smdaten1", "smhubblock", "DruckOptionen"}, b.Geoeffnet)
     End Sub
+
+    '-- Sattdampf mit einem Eintrittsrohr, dessen Widerstandsbeiwert über 100 liegt (150 mm, 780 m:
+    '-- 0,02 * 780 / 0,15 = 104; Austritt wie in Rohre): die SM-Auslegung endet mit Fehler 3001 und
+    '-- listet keine Ventile
+    <Fact>
+    Public Sub Sattdampf_EintrittsrohrZetaUeber100_Fehler3001KeineSMVentile()
+        Dim SMVentile As Integer = -1
+        b.Schritt(Of sdaten1)(Sub(x)
+                                  x.LV1.Items(0).Selected = True
+                                  x.List3.SelectedIndex = 2
+                                  Bediener.Knopf(x.ToolBar1, 0)
+                              End Sub)
+        b.Schritt(Of zetaeinbauten)(Sub(x)
+                                        x.Check1.Checked = True
+                                        x.Text1_0.Text = "150"
+                                        x.Text1_1.Text = "780000"                         '-- mm
+                                        x.Text1_7.Text = "100"
+                                        Bediener.Knopf(x.ToolBar1, 0)
+                                    End Sub)
+        b.Schritt(Of sdaten7)(Sub(x)
+                                  SMVentile = x.LV_SM_C.Items.Count + x.LV_SM_B.Items.Count
+                                  x.Close()
+                              End Sub)
+        Using f As New START
+            f.Show()
+            Application.DoEvents()
+            f.Button2.PerformClick()
+            f.Button3.PerformClick()
+            f.Button5.PerformClick()
+            f.Button6.PerformClick()
+            Utility_MussModulGespeichertWerden = False
+            f.Close()
+        End Using
+        Assert.Equal({"sdaten1", "zetaeinbauten", "sdaten3", "sdaten7"}, b.Geoeffnet)
+        Assert.Equal(0, SMVentile)
+        Assert.Contains(BDIALOG(1), d.Meldungen)
+    End Sub
 End Class

@@ -116,6 +116,20 @@ Public Class P0100V04Tests
         Assert.Empty(d.Meldungen)
     End Sub
 
+    '-- der erste Start eines Moduls trägt es in die Benutzer-INI des Datenordners ein (PROG_STATISTIK);
+    '-- die Zeilen, die BABSY32 dort geschrieben hat, bleiben, wie sie sind
+    <Fact>
+    Public Sub Start_ErsterStartDesModuls_LaesstDieBenutzerINIWieSieIst()
+        Dim INI As String = Utility_ProgPfadDaten & If(Utility_NWUserName = "-/-", Utility_UserName, Utility_NWUserName) & ".INI"
+        Dim Vorher() As String = If(File.Exists(INI), File.ReadAllLines(INI), Nothing)
+        Dim Zeile As String = "01=17.12.2026 08:15:00:Druckereintrag FreePDF ist vorhanden"
+        File.WriteAllLines(INI, {"[FREEPDF]", Zeile})
+        Directory.Delete(Vorbelegung(), True)
+        Dim Zeilen() As String = File.ReadAllLines(INI)
+        If Vorher Is Nothing Then File.Delete(INI) Else File.WriteAllLines(INI, Vorher)
+        Assert.Contains(Zeile, Zeilen)
+    End Sub
+
     '-- ruft eine Lese-Routine eines Serienmoduls (auch Private): Paare Parametername, Wert; die übrigen
     '-- Parameter bekommen ihren Leerwert. Gibt alle Parameter nach dem Aufruf zurück.
     Private Shared Function Rufe(ByVal Modul As String, ByVal Name As String, ByVal ParamArray Werte() As Object) As Dictionary(Of String, Object)
@@ -149,6 +163,14 @@ Public Class P0100V04Tests
         r = Rufe("P0100_SDBerechnen", "SD_READ", "sortiment", 5.0F, "iFeldPos", 4)
         Assert.Equal("", r("skb"))
         Assert.Equal(0.0F, r("dn_e"))
+    End Sub
+
+    <Fact>
+    Public Sub Tabellen_SD_ANSI_WC6_ZulaessigerDruck()
+        Dim r = Rufe("P0100_SDBerechnen", "SD_ANSI_PressureTemperatureRatingsForMaterials", "Werkstoff", "WC6", "Temperatur", 475.0F, "Klasse", 600.0F)
+        Assert.Equal(63.4F, CSng(r("pzul")), 2)                                                '-- Class 600 bei 475 °C
+        r = Rufe("P0100_SDBerechnen", "SD_ANSI_PressureTemperatureRatingsForMaterials", "Werkstoff", "WC6", "Temperatur", 575.0F, "Klasse", 1500.0F)
+        Assert.Equal(44.0F, CSng(r("pzul")), 2)                                                '-- Class 1500 bei 575 °C
     End Sub
 
     <Fact>
