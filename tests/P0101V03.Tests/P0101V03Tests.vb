@@ -89,6 +89,7 @@ Public Class P0101V03Tests
         Assert.Equal(1, bau.form1_NachPetkovic)
         Assert.InRange(bau.form1_alpha(1), 3.0F, 60.0F)
         Assert.True(bau.form1_m10Grad(1) > 0 And bau.form1_m10Grad(1) < 3.0E+33)
+        Assert.Equal(1.0, bau.form1_m10Grad(1) / (10 * Math.Sqrt(bau.form1_DYdia4(1, 10))), 5) '-- 10°: Cfm = 1 bei m10Grad
         Assert.Equal(10.0, bau.form1_DXdia1(1, 10))
         Assert.True(bau.form1_DYdia3(1, 30) > 0)                             '-- Tm bei 30°
     End Sub
