@@ -195,21 +195,14 @@ Partial Public Class FormExcelAusgang
         'Alten vorhandenen entfernen
         Utility_ErrPos = "04:Button1_Click"
         ' An earlier output workbook under the same name is removed first, so only the fresh
-        ' template copy gets filled.
+        ' template copy gets filled. A workbook still open elsewhere fails here and is reported like
+        ' a failed copy.
         Try
             If UTILITYFindeDatei(tmpZiel, "") Then
                 Kill(tmpZiel)
             End If
-        Catch
-            Utility_Titel = MDIALOG(35, 3) & " [" & Utility_ErrPos & "]"
-            Utility_Meldung = MDIALOG(35, 2) & Utility_NL
-            Utility_Meldung = Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number)
-            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
-            GoTo Button1_Click_Ende
-        End Try
         'neue vorhandene Vorlage muss angek. sein
         Utility_ErrPos = "05:Button1_Click"
-        Try
             System.IO.File.Copy(tmpVorlage, tmpZiel, True)
             ' Clearing the attributes drops a read-only flag copied from the template, so the
             ' workbook can be written and later deleted by Kill.
