@@ -136,9 +136,9 @@ Public Class ModulVGWST
       ohneMenue_AktuelleAufloesung.X = (Utility_Arbeitsflaeche.Width - Me.Width) / 2
       ohneMenue_AktuelleAufloesung.Y = (Utility_Arbeitsflaeche.Height - Me.Height) / 2
 
-      ' The full working-area size is still capped by the MaximumSize of 912x400 set above.
-      ohneMenue_AktuelleAufloesung.Width = Utility_Arbeitsflaeche.Width
-      ohneMenue_AktuelleAufloesung.Height = Utility_Arbeitsflaeche.Height
+      ' Keeps the window size set above, so the centring stays valid.
+      ohneMenue_AktuelleAufloesung.Width = Me.Width
+      ohneMenue_AktuelleAufloesung.Height = Me.Height
 
       Me.DesktopBounds = ohneMenue_AktuelleAufloesung
 
