@@ -864,16 +864,17 @@ FEHLER:
         Erase mfabrikat
         Exit Sub
 
-' Shows the message and resumes with the statement after the failing one, so the remaining records
-' are still built. fehler is not set here and stays 0.
+' Shows the message, passes the error number to fehler and resumes at FEHLER, which closes the
+' file.
 ERRORHANDLING:
+        fehler = Err.Number
         Utility_Titel = UDIALOG(0, 0) + " [" + Utility_ErrPos + "]"
         Utility_Meldung = MDIALOG(2, 61) + Utility_NL
         Utility_Meldung = Utility_Meldung + Utility_NL + MDIALOG(2, 62) + Format(spos_anschluss, "###") + Utility_NL
         Utility_Meldung = Utility_Meldung + LTrim(Str(Err.Number)) + " : " + ErrorToString(Err.Number)
 
         Utility_Antwort = MsgBox(Utility_Meldung, vbCritical, Utility_Titel)
-        Resume Next
+        Resume FEHLER
 
     End Sub
 
@@ -962,9 +963,9 @@ ERRORHANDLING:
                     UTILITYStringReplace("**********", "", sZeile)
                     txt = Trim(sZeile)
                 End If
-                ' s is reused from line to line, so a line with fewer fields keeps the trailing
-                ' values of an earlier, longer line. Fields past index 99 are dropped; only s(0)
-                ' to s(58) are shown.
+                ' s is cleared for each line, so a line with fewer fields shows empty trailing
+                ' fields. Fields past index 99 are dropped; only s(0) to s(58) are shown.
+                Array.Clear(s, 0, s.Length)
                 limit = UBound(q)
                 If limit > 99 Then limit = 99
                 For k = 0 To limit
