@@ -202,6 +202,7 @@ Partial Module Module1
 		UNITEinheit = 1
 		UNITEinheitNeu = CInt(GlobalBufferV2.bau.AusgabeUnit(UNITGruppe))
 		
+		zahl1 = 3.0E+33F
 		UNITWert = GlobalBufferV2.bau.form2_vmax
 		If UNITWert <> 3.0E+33F Then
 			UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
