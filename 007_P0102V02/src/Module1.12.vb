@@ -123,7 +123,7 @@ Partial Module Module1
             UTILITYStringReplace("~", "", snorm)
             WORDUtility_SWert1 = snorm
             snorm = "~"
-            If GlobalBufferV2.bau.form2_diINL <> 3.0E+33F Then snorm = Trim(Format(GlobalBufferV2.bau.form2_diINL, "###0.00")) & " in"
+            If GlobalBufferV2.bau.form2_diINR <> 3.0E+33F Then snorm = Trim(Format(GlobalBufferV2.bau.form2_diINR, "###0.00")) & " in"
             WORDErsetzen(DOCVentil, snorm, "#asndi#", 0, 8, 0, 0, 0)
             UTILITYStringReplace("~", "", snorm)
             WORDUtility_SWert2 = snorm
