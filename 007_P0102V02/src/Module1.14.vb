@@ -220,9 +220,10 @@ Partial Public Module Module1
         UNITEinheitNeu = CInt(bau.AusgabeUnit(UNITGruppe))
         UNITWert = bau.form2_AWandst
         ' When bau.form2_ianschlussR(6) is -1, the value comes from form2_EWandst instead.
-        ' UNITEinheit is still taken from form2_uAWandst.
+        ' UNITEinheit is then taken from form2_uEWandst.
         If bau.form2_ianschlussR(6) = -1 Then
             UNITWert = bau.form2_EWandst
+            UNITEinheit = bau.form2_uEWandst
         End If
 
         ' For the value 3.0E+33, no conversion happens and both placeholders receive the initial
