@@ -341,10 +341,10 @@ Partial Module Module1
             Dim stest2 As Single
             If Trim(GlobalBufferV2.bau.form2_Norm) = "DIN" Then
                 stest2 = GlobalBufferV2.bau.form2_ds_druckstufe
-                WordUtility.WORDUtility_SWert = "PN " & CStr(stest2)
+                WordUtility.WORDUtility_SWert = IIf(stest2 <> 3.0E+33F, "PN " & CStr(stest2), "")
             ElseIf Trim(GlobalBufferV2.bau.form2_Norm) = "ASTM" Then
                 stest2 = GlobalBufferV2.bau.form2_ds_class
-                WordUtility.WORDUtility_SWert = "CL " & CStr(stest2)
+                WordUtility.WORDUtility_SWert = IIf(stest2 <> 3.0E+33F, "CL " & CStr(stest2), "")
             End If
             If stest2 <> 3.0E+33F Then
                 stest = CStr(stest2)
