@@ -48,9 +48,9 @@ Module Module1
             Exit Sub
         End If
         Utility_ErrPos = "03:Ausgabe_sonderheitantrieb"
-        ' The added space lets the last code in the field match too, since each key is compared
-        ' with a trailing space.
-        ANSWERTFELD = RTrim(bau.form7_antriebsonderheit) & " " 'Hole Feld Sonderheit
+        ' The added spaces let the first and last code in the field match too, since each key is
+        ' compared with a space on each side.
+        ANSWERTFELD = " " & RTrim(bau.form7_antriebsonderheit) & " " 'Hole Feld Sonderheit
         ' C is emptied so the gearbox data below is not added to rows from an earlier call.
         C.Items.Clear() 'Combo löschen
         Utility_ErrPos = "04:Ausgabe_sonderheitantrieb"
@@ -68,9 +68,9 @@ Module Module1
         For i = 0 To LB.Items.Count - 1
             Zeile = LB.Items(i).ToString
             zeile4 = Trim(Mid(Zeile, 1, 10))
-            ' The trailing space keeps a short code from matching inside a longer one: with the
-            ' field "A12 B3 ", the key "A1 " is not found but "A12 " is.
-            zeile4 = zeile4 + " "
+            ' The surrounding spaces keep a short code from matching inside a longer one: with the
+            ' field " A12 B3 ", the key " A1 " is not found but " A12 " is.
+            zeile4 = " " + zeile4 + " "
             If InStr(ANSWERTFELD, zeile4) > 0 Then
                 If j = 0 Then Call WORDErsetzen(DOCVentil, Zeile, "#azube0#", 0, 8, 0, 0, 0)
                 If j = 1 Then Call WORDErsetzen(DOCVentil, Zeile, "#azube1#", 0, 8, 0, 0, 0)
@@ -90,7 +90,7 @@ Module Module1
         For i = 0 To LB.Items.Count - 1
             Zeile = LB.Items(i).ToString
             zeile4 = Trim(Mid(Zeile, 1, 10))
-            zeile4 = zeile4 + " "
+            zeile4 = " " + zeile4 + " "
             If InStr(ANSWERTFELD, zeile4) > 0 Then
                 If j = 0 Then Call WORDErsetzen(DOCVentil, Zeile, "#azube0#", 0, 8, 0, 0, 0)
                 If j = 1 Then Call WORDErsetzen(DOCVentil, Zeile, "#azube1#", 0, 8, 0, 0, 0)
@@ -110,7 +110,7 @@ Module Module1
         For i = 0 To LB.Items.Count - 1
             Zeile = LB.Items(i).ToString
             zeile4 = Trim(Mid(Zeile, 1, 10))
-            zeile4 = zeile4 + " "
+            zeile4 = " " + zeile4 + " "
             If InStr(ANSWERTFELD, zeile4) > 0 Then
                 If j = 0 Then Call WORDErsetzen(DOCVentil, Zeile, "#azube0#", 0, 8, 0, 0, 0)
                 If j = 1 Then Call WORDErsetzen(DOCVentil, Zeile, "#azube1#", 0, 8, 0, 0, 0)
