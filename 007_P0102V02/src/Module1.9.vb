@@ -75,41 +75,41 @@ Partial Module Module1
             'Suchstring ist pur z.B. Z010
             anzeigestring = Trim(Mid(suchdat, 1, 10))
             anzeigestring = anzeigestring & " "
-            ' Matches fill #azube0# to #azube9# in list order. An eleventh or later match still
+            ' Matches fill #gzube0# to #gzube9# in list order. An eleventh or later match still
             ' raises FirstFlag but writes nothing.
             If InStr(pruefstring, anzeigestring) > 0 Then
                 'der string ist enthalten
                 If FirstFlag = 0 Then
                     ' The whole list entry goes into the document, though only its first 10
                     ' characters are compared.
-                    WORDErsetzen(DOCVentil, suchdat, "#azube0#", 0, 8, 0, 0, 0)
+                    WORDErsetzen(DOCVentil, suchdat, "#gzube0#", 0, 8, 0, 0, 0)
                 End If
                 If FirstFlag = 1 Then
-                    WORDErsetzen(DOCVentil, suchdat, "#azube1#", 0, 8, 0, 0, 0)
+                    WORDErsetzen(DOCVentil, suchdat, "#gzube1#", 0, 8, 0, 0, 0)
                 End If
                 If FirstFlag = 2 Then
-                    WORDErsetzen(DOCVentil, suchdat, "#azube2#", 0, 8, 0, 0, 0)
+                    WORDErsetzen(DOCVentil, suchdat, "#gzube2#", 0, 8, 0, 0, 0)
                 End If
                 If FirstFlag = 3 Then
-                    WORDErsetzen(DOCVentil, suchdat, "#azube3#", 0, 8, 0, 0, 0)
+                    WORDErsetzen(DOCVentil, suchdat, "#gzube3#", 0, 8, 0, 0, 0)
                 End If
                 If FirstFlag = 4 Then
-                    WORDErsetzen(DOCVentil, suchdat, "#azube4#", 0, 8, 0, 0, 0)
+                    WORDErsetzen(DOCVentil, suchdat, "#gzube4#", 0, 8, 0, 0, 0)
                 End If
                 If FirstFlag = 5 Then
-                    WORDErsetzen(DOCVentil, suchdat, "#azube5#", 0, 8, 0, 0, 0)
+                    WORDErsetzen(DOCVentil, suchdat, "#gzube5#", 0, 8, 0, 0, 0)
                 End If
                 If FirstFlag = 6 Then
-                    WORDErsetzen(DOCVentil, suchdat, "#azube6#", 0, 8, 0, 0, 0)
+                    WORDErsetzen(DOCVentil, suchdat, "#gzube6#", 0, 8, 0, 0, 0)
                 End If
                 If FirstFlag = 7 Then
-                    WORDErsetzen(DOCVentil, suchdat, "#azube7#", 0, 8, 0, 0, 0)
+                    WORDErsetzen(DOCVentil, suchdat, "#gzube7#", 0, 8, 0, 0, 0)
                 End If
                 If FirstFlag = 8 Then
-                    WORDErsetzen(DOCVentil, suchdat, "#azube8#", 0, 8, 0, 0, 0)
+                    WORDErsetzen(DOCVentil, suchdat, "#gzube8#", 0, 8, 0, 0, 0)
                 End If
                 If FirstFlag = 9 Then
-                    WORDErsetzen(DOCVentil, suchdat, "#azube9#", 0, 8, 0, 0, 0)
+                    WORDErsetzen(DOCVentil, suchdat, "#gzube9#", 0, 8, 0, 0, 0)
                 End If
                 FirstFlag = FirstFlag + 1
             End If
