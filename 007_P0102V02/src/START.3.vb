@@ -208,7 +208,8 @@ Partial Public Class START
         Else
             ' CSng uses the current culture, so the decimal separator must be the one in
             ' Utility_sdecimal. If the text does not parse, the error is resumed in Auslesen and
-            ' werte keeps the value read for the previous box.
+            ' werte keeps the blank marker, so the box is treated as blank.
+            wert = 3.0E+33!
             wert = CSng(C.Text)
         End If
     End Sub
