@@ -130,6 +130,9 @@ Public Class SpezifikationsListe
 
         Fehler = 0
 
+        Dim sr As IO.StreamReader = Nothing
+        Dim UpdateAktiv As Boolean = False
+
         Try
 
             Utility_ErrPos = "02:Spezifikationen"
@@ -147,6 +150,7 @@ Public Class SpezifikationsListe
             Utility_ErrPos = "03:Spezifikationen"
 
             Me.ListBox2.BeginUpdate()
+            UpdateAktiv = True
             Me.ListBox2.Items.Clear()
             ' Items go in unsorted in file order, then get sorted once after the read instead of
             ' on every Add.
@@ -156,7 +160,7 @@ Public Class SpezifikationsListe
 
             ' Code page 1252 is single-byte, so each character position matches a byte position of
             ' the fixed-width record.
-            Dim sr As New IO.StreamReader(Utility_SpezIDX, System.Text.Encoding.GetEncoding(1252))
+            sr = New IO.StreamReader(Utility_SpezIDX, System.Text.Encoding.GetEncoding(1252))
             Dim Spezbz As String
             AA = sr.ReadLine
             While Not AA Is Nothing
@@ -185,6 +189,7 @@ Public Class SpezifikationsListe
             sr.Close()
             If Me.ListBox2.Items.Count > 1 Then Me.ListBox2.Sorted = True
             Me.ListBox2.EndUpdate()
+            UpdateAktiv = False
 
 
             Utility_ErrPos = "06:Spezifikationen"
@@ -193,8 +198,11 @@ Public Class SpezifikationsListe
 
         Catch ex As System.Exception
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
-            Utility_Meldung = Utility_Meldung & ex.ToString
+            Utility_Meldung = ex.ToString
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
+        Finally
+            If sr IsNot Nothing Then sr.Close()
+            If UpdateAktiv Then Me.ListBox2.EndUpdate()
         End Try
 
         Exit Sub
@@ -305,6 +313,7 @@ Public Class SpezifikationsListe
             ' On the first item the range runs from -1 to 0 with step -1. The loop then runs zero
             ' times and the not-found message follows. Down from the last item behaves the same.
             StartIdx = Me.ListBox2.SelectedIndex - 1
+            If StartIdx < -1 Then StartIdx = -1
             Schritt = -1
             ' Maximum becomes the number of loop passes. Example: selected 5 searching up gives
             ' start 4, end 0, anz 4, Maximum 5 and five passes. With a single item left, anz 0
