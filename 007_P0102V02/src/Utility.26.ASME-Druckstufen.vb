@@ -144,8 +144,8 @@ Partial Module UtilityASMEDruckstufen
                     '
                     If Trim(cont) = "" Then
                         ' A blank line ends the table, and this drops the empty slot reserved for
-                        ' the next row. The table must be followed by a blank line for the slot to
-                        ' go. TabIdx keeps its slot, so it stays one longer than Tab.
+                        ' the next row. If the file ends instead, the slot is dropped after the
+                        ' loop. TabIdx keeps its slot, so it stays one longer than Tab.
                         ReDim Preserve Tab(rto - 1)
                         Exit Do
                     Else
@@ -169,8 +169,12 @@ Partial Module UtilityASMEDruckstufen
                     End If
                 End If
             Loop
+            If rt = -1 And UBound(Tab) = rto Then
+                ReDim Preserve Tab(rto - 1)
+            End If
             FileClose(FL)
         Catch ex As Exception
+            FileClose(FL)
             ASMEDSBestimmen = 9
             GoTo Ende
         End Try
