@@ -45,16 +45,17 @@ Partial Module UtilityAntriebe
             Dim daten As String
             ' Reads lines until the first one that starts with "D". AntriebIndex is not reset
             ' here, so it keeps counting from the caller's value and includes the "D" line.
-            Do
+            daten = ""
+            Do Until Mid(daten, 1, 1) = "D" Or EOF(EDAFile)
                 daten = Trim(LineInput(EDAFile))
                 AntriebIndex = AntriebIndex + 1
 
-            Loop Until Mid(daten, 1, 1) = "D" Or EOF(EDAFile)
+            Loop
 
             '////////////////////////////////////////////////////
             '// Erstes "D" Satz gefunden: Gleich mal loslegen  //
             '////////////////////////////////////////////////////
-            If Not EOF(EDAFile) Then
+            If Mid(daten, 1, 1) = "D" Then
 
                 ' Val gives 0 for a non-numeric column instead of failing, so a bad catalogue
                 ' field turns into a zero value.
