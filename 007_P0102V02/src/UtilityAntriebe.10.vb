@@ -141,6 +141,12 @@ Partial Module UtilityAntriebe
                         Exit Do
                     End If
                 Loop
+            ElseIf hk1 <> True Then
+                DatenVA5xx = 1
+                GoTo 99
+            Else
+                DatenVA5xx = 2
+                GoTo 99
             End If
         Catch ex As Exception
             Utility_Titel = Utility.UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
