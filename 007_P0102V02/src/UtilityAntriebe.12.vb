@@ -63,7 +63,7 @@ Partial Module UtilityAntriebe
         Catch ex As Exception
             RemResult = 2
             Utility.Utility_Titel = Utility.UDIALOG(0, 0) & " [" & Utility.Utility_ErrPos & "]"
-            Utility.Utility_Meldung = Utility.Utility_Meldung & ex.ToString()
+            Utility.Utility_Meldung = ex.ToString()
             Utility.Utility_Antwort = MsgBox(Utility.Utility_Meldung, MsgBoxStyle.Critical, Utility.Utility_Titel)
             Return RemResult
         End Try
