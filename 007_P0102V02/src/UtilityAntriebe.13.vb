@@ -113,12 +113,13 @@ Partial Module UtilityAntriebe
         Try
             ' Every line read, including skipped ones, increments the ByRef GetriebeIndex, so the
             ' caller's value keeps counting across calls.
-            Do
+            LeseString = ""
+            Do Until (Mid(LeseString, 1, 2) = "ST") Or (EOF(GDAFile))         'Datei kann auch nur einen Satz enthalten
                 LeseString = Trim(LineInput(GDAFile))
                 GetriebeIndex = GetriebeIndex + 1
-            Loop Until (Mid(LeseString, 1, 2) = "ST") Or (EOF(GDAFile))         'Datei kann auch nur einen Satz enthalten
+            Loop
 
-            If Not EOF(GDAFile) Then
+            If Mid(LeseString, 1, 2) = "ST" Then
                 Getriebetyp = "Sempell / " + ColRead(LeseString, 1)
                 Ksv = ColRead(LeseString, 2)
 
@@ -208,12 +209,13 @@ Partial Module UtilityAntriebe
         Utility_ErrPos = "01:GetriebeSempellKG"
 
         Try
-            Do
+            LeseString = ""
+            Do Until (Mid(LeseString, 1, 2) = "KG") Or (EOF(GDAFile))         'Datei kann auch nur einen Satz enthalten
                 LeseString = Trim(LineInput(GDAFile))
                 GetriebeIndex = GetriebeIndex + 1
-            Loop Until (Mid(LeseString, 1, 2) = "KG") Or (EOF(GDAFile))         'Datei kann auch nur einen Satz enthalten
+            Loop
 
-            If Not EOF(GDAFile) Then
+            If Mid(LeseString, 1, 2) = "KG" Then
                 Getriebetyp = "Sempell / " + ColRead(LeseString, 1)
                 Ksv = ColRead(LeseString, 2)
 
