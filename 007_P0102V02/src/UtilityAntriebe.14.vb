@@ -70,6 +70,7 @@ Partial Module UtilityAntriebe
                     Call AntriebEmgD(Woher, Was, ws, n, UN, AntriebOpt2Text, Antriebstyp, n50Hz, nvorh, Mkipp, Meinmin, Meinmax, i1, cmw, selbsthemmend, AntriebIndex)
                 Else
                     Utility.Utility_ErrPos = "02.1:AuswahlEAntrieb"
+                    FileClose(n)
                     GoTo Ende
                 End If
                 Utility.Utility_ErrPos = "03:AuswahlEAntrieb"
@@ -171,7 +172,7 @@ Partial Module UtilityAntriebe
                     Call AntriebEmgD(Woher, Was, ws, n, UN, AntriebOpt2Text, Antriebstyp, n50Hz, nvorh, Mkipp, Meinmin, Meinmax, i1, cmw, selbsthemmend, AntriebIndex)
                 Else
                     Utility.Utility_ErrPos = "04.1:AuswahlEAntrieb"
-                    GoTo Ende
+                    GoTo DateienSchliessen
                 End If
                 Utility.Utility_ErrPos = "05:AuswahlEAntrieb"
                 If ws = "READOK" Then
@@ -194,7 +195,7 @@ Partial Module UtilityAntriebe
                                     Call GetriebeSempellKG(Woher, Was, wsGetriebe, m, GetriebeTyp, dspmgds, Mspmgds, nspmgds, n50Hzgds, igds, is2, csp, uGetriebe, GetriebeIndex)
                                 Else
                                     Utility.Utility_ErrPos = "05.1:AuswahlEAntrieb"
-                                    GoTo Ende
+                                    GoTo DateienSchliessen
                                 End If
                                 Utility.Utility_ErrPos = "06:AuswahlEAntrieb"
                                 If wsGetriebe = "READOK" Then
@@ -213,13 +214,13 @@ Partial Module UtilityAntriebe
                                         ' taken. A value of 0 means no fit. Later lines override
                                         ' earlier ones. Example: with range 1.5 to 4, the window 2
                                         ' to 2.5 gives 2.25.
-                                        If Uge < dAntrieb Then Uebersetzung = 0
                                         If dAntrieb < dspmgds And Uge < dspmgds Then Uebersetzung = 0
                                         If dAntrieb <= dspmgds And Uge >= dspmgds And Uge <= Mspmgds Then Uebersetzung = (dspmgds + Uge) / 2
                                         If dAntrieb <= dspmgds And Uge >= Mspmgds Then Uebersetzung = (dspmgds + Mspmgds) / 2
                                         If dAntrieb >= dspmgds And dAntrieb <= Mspmgds And Uge <= Mspmgds Then Uebersetzung = (dAntrieb + Uge) / 2
                                         If dAntrieb >= dspmgds And dAntrieb <= Mspmgds And Uge >= Mspmgds Then Uebersetzung = (dAntrieb + Mspmgds) / 2
                                         If dAntrieb > Mspmgds And Uge > Mspmgds Then Uebersetzung = 0
+                                        If Uge < dAntrieb Then Uebersetzung = 0
 
                                         If Uebersetzung > 0 Then
                                             For k = LBound(i1) To UBound(i1)
@@ -240,7 +241,7 @@ Partial Module UtilityAntriebe
                                                                 i4 = Mid(AnschlussformText, 1, 1)
                                                                 i5 = Mid(AnschlussArmatur(k1), 15, 1)
                                                                 i6 = Mid(AnschlussArmatur(k1), 14, 2)
-                                                                i7 = Mid(AnschlussArmatur(j), 14, 2)
+                                                                i7 = Mid(AnschlussArmatur(k1), 14, 2)
                                                                 ' GetriebeTyp is rebuilt from characters 1-15, the
                                                                 ' two valve characters 14-15, and its own characters
                                                                 ' 18-21. The result is 21 characters long, so
@@ -416,12 +417,13 @@ Ende:
         Utility.Utility_ErrPos = "01:AntriebAumaSA"
         Try
 
-            ' A record that ends the file is reported as EOF, not READOK.
-            Do
+            ' The end of the file without a further record is reported as EOF.
+            s1 = ""
+            Do Until Mid(s1, 1, 2) = "SA" Or EOF(EDAFile)
                 s1 = Trim(LineInput(EDAFile))
                 AntriebIndex = AntriebIndex + 1
-            Loop Until Mid(s1, 1, 2) = "SA" Or EOF(EDAFile)
-            If Not EOF(EDAFile) Then
+            Loop
+            If Mid(s1, 1, 2) = "SA" Then
                 Antriebstyp = "AUMA / " & ColRead(s1, 1)
                 ' Unused flange slots hold "******", which no 6-character flange code here
                 ' matches.
