@@ -904,6 +904,11 @@ Partial Module UtilityAntriebe
                 ' trace lines.
                 myReturn = 1
 
+                Try
+                    If myFileNrADatenbank > 0 Then FileClose(myFileNrADatenbank)
+                Catch
+                End Try
+
                 Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
                 Utility_Meldung = Utility_Meldung & ex.ToString
 
