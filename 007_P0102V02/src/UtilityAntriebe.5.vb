@@ -99,6 +99,7 @@ Partial Module UtilityAntriebe
             FileClose(FileNr)
         Catch ex As Exception
             result = 1
+            FileClose(FileNr)
             Utility_Titel = UDIALOG(0, 0) + " [" + Utility_ErrPos + "]"
             ' += appends to whatever Utility_Meldung already holds.
             Utility_Meldung += ex.ToString()
@@ -277,6 +278,7 @@ Partial Module UtilityAntriebe
                     Utility_Titel = UDIALOG(0, 0) + " [" + Utility_ErrPos + "]"
                     Utility_Meldung += ex.ToString()
                     Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Utility_Titel)
+                    FileClose(FileNr)
                     GoTo Fehler
                 End Try
 
@@ -291,6 +293,7 @@ Partial Module UtilityAntriebe
                     Utility_Titel = UDIALOG(0, 0) + " [" + Utility_ErrPos + "]"
                     Utility_Meldung += ex.ToString()
                     Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Utility_Titel)
+                    FileClose(FileNr)
                     GoTo Fehler
                 End Try
 
@@ -474,6 +477,7 @@ Partial Module UtilityAntriebe
                 Utility_Meldung += ex.Message
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Utility_Titel)
                 result = 1
+                FileClose(FileNr)
                 GoTo Fehler
             End Try
 
@@ -616,6 +620,7 @@ Partial Module UtilityAntriebe
                     FileClose(FileNr)
                 Catch ex As Exception
                     result = 1
+                    FileClose(FileNr)
                     Utility_Titel = UDIALOG(0, 0) + " [" + Utility_ErrPos + "]"
                     Utility_Meldung += ex.ToString()
                     Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Utility_Titel)
