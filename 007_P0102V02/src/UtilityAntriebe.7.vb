@@ -153,6 +153,8 @@ Partial Module UtilityAntriebe
             Utility_Meldung &= ex.ToString
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
 
+            FileClose(FileNr)
+
             Exit Function
 
         End Try
@@ -286,7 +288,7 @@ Partial Module UtilityAntriebe
         ' Cross-section area times position/10, as IspindelAussen above does with Startposition.
         ' Example: Spindeldurchmesser 20 and Verfahrweg 50 give 314.16 · 5 ≈ 1570.8.
         IspindelInnen = Spindeldurchmesser ^ 2 * 3.1415927F / 4 * (Verfahrweg / 10)
-        IspindelGes = Spindeldurchmesser ^ 2 * 3.1415927F / 4 * (Verfahrweg / 10)
+        IspindelGes = IspindelAussen + IspindelInnen
 
         '--------------------------------------------------------------------------------------------------------------------------------------------------
         'Grundlagen:    6.  Reibmomente berechnen
