@@ -211,6 +211,7 @@ Partial Module UtilityAntriebe
             PraeferenzBaugruppe = CInt(LineInput(FileNr))
             FileClose(FileNr)
         Catch exp As Exception
+            If FileNr <> 0 Then FileClose(FileNr)
             VA5xx = 1
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
             ' The exception text is appended to whatever Utility_Meldung already holds.
