@@ -1082,7 +1082,7 @@ lExit:
         a = pv.IndexOf("~")
         If a >= 0 Then
             pv = Trim(pv.Substring(a + 1))
-            pdummy = Trim(pi(0).Substring(a + 1))
+            pdummy = Trim(Mid(pi(0), a + 2))
         End If
 
         Utility_ErrPos = "08:WAPRWDatenRestWerte"
@@ -1344,16 +1344,16 @@ lExit:
         a = pt.IndexOf("~")
         If a >= 0 Then
             pt = Trim(pt.Substring(a + 1))
-            pw = Trim(pi(0).Substring(a + 1))
+            pw = Trim(Mid(pi(0), a + 2))
         End If
 
 
         Utility_ErrPos = "09:WAPRWDatenZMA_ZMP"
         ' The ZMP rows have their own "~" column, separate from the ZMA rows.
-        a = pv.IndexOf("~")
+        a = InStr(pv, "~") - 1
         If a >= 0 Then
             pv = Trim(pv.Substring(a + 1))
-            py = Trim(pj(0).Substring(a + 1))
+            py = Trim(Mid(pj(0), a + 2))
         End If
 
 
@@ -1748,7 +1748,7 @@ lExit:
                 .Items.Clear()
 
                 'Input-File auf
-                Dim sr = New IO.StreamReader(Utility_WerkIDX, System.Text.Encoding.GetEncoding(1252))
+                Using sr = New IO.StreamReader(Utility_WerkIDX, System.Text.Encoding.GetEncoding(1252))
                 Zeile = sr.ReadLine
                 Do Until Zeile Is Nothing
 
@@ -1814,6 +1814,7 @@ lExit:
                     Zeile = sr.ReadLine
                 Loop
                 sr.Close()
+                End Using
                 '---------------------------------------------------------------------------------------------------------------
 
                 .EndUpdate()
@@ -1825,6 +1826,7 @@ lExit:
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
             Utility_Meldung = Utility_Meldung & ex.ToString
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
+            C.EndUpdate()
             GoTo lExit
         End Try
 
@@ -2391,7 +2393,7 @@ lExit:
                 .Items.Clear()
 
                 'Input-File auf
-                Dim sr = New IO.StreamReader(Utility_SpezIDX, System.Text.Encoding.GetEncoding(1252))
+                Using sr = New IO.StreamReader(Utility_SpezIDX, System.Text.Encoding.GetEncoding(1252))
                 Zeile = sr.ReadLine
                 Do Until Zeile Is Nothing
 
@@ -2429,6 +2431,7 @@ lEND:
                     Zeile = sr.ReadLine
                 Loop
                 sr.Close()
+                End Using
                 '---------------------------------------------------------------------------------------------------------------
                 .EndUpdate()
 
@@ -2439,6 +2442,7 @@ lEND:
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
             Utility_Meldung = Utility_Meldung & ex.ToString
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
+            C.EndUpdate()
         End Try
 
 lExit:
