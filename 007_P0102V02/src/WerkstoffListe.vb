@@ -3,8 +3,7 @@ Imports DatenLibrary.Utility
 Public Class WerkstoffListe 'Werkstoffliste (von Wprases aus)
 
     ''' <summary>
-    ''' Sized to indices 0 to 1000 in Load. A 1002nd matching record fails on the array index and
-    ''' ends the read in the Catch.
+    ''' Sized to indices 0 to 1000 in Load and enlarged in Werkstoffe when more records match.
     ''' </summary>
     Dim ErzeugnisForm() As String
 
@@ -277,6 +276,8 @@ Public Class WerkstoffListe 'Werkstoffliste (von Wprases aus)
         Dim z As Integer
         Dim AW As String = ""
         Dim IWert As Integer
+        Dim FILEWSTIDX As System.IO.StreamReader = Nothing
+        Dim UpdateOffen As Boolean = False
 
         Utility_ErrPos = "01:Werkstoffe"
         Fehler = 0
@@ -302,13 +303,14 @@ Public Class WerkstoffListe 'Werkstoffliste (von Wprases aus)
             Utility_ErrPos = "03:Werkstoffe"
 
             ListBox2.BeginUpdate()
+            UpdateOffen = True
             ListBox2.Items.Clear()
             ListBox2.Sorted = fAlse
 
             Utility_ErrPos = "04:Werkstoffe"
 
             ' The index file is read as Windows-1252 text and reopened on every group change.
-            Dim FILEWSTIDX As New System.IO.StreamReader(Utility_WerkIDX, System.Text.Encoding.GetEncoding(1252))
+            FILEWSTIDX = New System.IO.StreamReader(Utility_WerkIDX, System.Text.Encoding.GetEncoding(1252))
             inhalt = FILEWSTIDX.ReadLine
             While Not inhalt Is Nothing
 
@@ -349,6 +351,7 @@ Verfuegbar:
 
                 Utility_ErrPos = "07:Werkstoffe"
 
+                If i > UBound(ErzeugnisForm) Then ReDim Preserve ErzeugnisForm(i)
                 ErzeugnisForm(i) = ""
                 ' Bit 7 of Anw overrides bits 0-4: the entry then lists only the UDIALOG(3, 45)
                 ' form. Bits 0-4 map in order to UDIALOG(3, 46) to (3, 50). Each word is followed
@@ -387,6 +390,7 @@ Nichtverfuegbar:
             ' move but their "|nnnnn" tags stay valid.
             If ListBox2.Items.Count > 1 Then ListBox2.Sorted = True
             ListBox2.EndUpdate()
+            UpdateOffen = False
 
             Utility_ErrPos = "10:Werkstoffe"
 
@@ -407,9 +411,11 @@ Nichtverfuegbar:
 
         Catch ex As Exception
 
+            If Not FILEWSTIDX Is Nothing Then FILEWSTIDX.Close()
+            If UpdateOffen Then ListBox2.EndUpdate()
             Utility_Titel = UDIALOG(0, 0) & " " & "[" & Utility_ErrPos & "]"
             'Gib die MeldungNr aus Protokoll aus
-            Utility_Meldung = Utility_Meldung & ex.ToString()
+            Utility_Meldung = ex.ToString()
             'Zeige die Dialogbox an und warte weiter auf die Benutzereingabe
             Utility_Antwort = MsgBox(Utility_Meldung, CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), Utility_Titel)
 
