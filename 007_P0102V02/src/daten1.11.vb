@@ -16,7 +16,7 @@ Partial Public Class daten1
         Dim strahl As Single
 
         ' Every runtime error below shows a message with the current Utility_ErrPos in its title.
-        ' The ProgFehler checks jump to the same handler.
+        ' The ProgFehler checks set EndFehler and leave the sub.
         On Error GoTo ERR_DREHPI
 
         ' Utility_ErrPos is set before each section, so the error dialog names the last step
@@ -35,7 +35,7 @@ Partial Public Class daten1
 
         ' This stops before any visible list is cleared, so on failure the screen keeps the
         ' previous run's values.
-        If ProgFehler <> 0 Then GoTo ERR_DREHPI
+        If ProgFehler <> 0 Then EndFehler = ProgFehler : Exit Sub
 
         ' All visible lists are cleared first, so each run replaces their contents instead of
         ' appending to them.
@@ -182,12 +182,12 @@ Partial Public Class daten1
             Utility_Meldung = MDIALOG(2, 132) & Utility_NL
             Utility_Meldung = Utility_Meldung & MDIALOG(2, 133)
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
-            ' EndFehler is set to 1 only on this path, when there are no results.
+            ' EndFehler is set to 1 on this path, when there are no results.
             EndFehler = 1
         Else
             'Ergebnisse auswerten
             AuswertenErgebnis(TW, ProgFehler, norm, mwandlung, strahl, 0)
-            If ProgFehler <> 0 Then GoTo ERR_DREHPI
+            If ProgFehler <> 0 Then EndFehler = ProgFehler : Exit Sub
         End If
 
         Utility_ErrPos = "99:EndAuswertung"
@@ -275,7 +275,9 @@ ERR_DREHPI:
         ' Colour and font are set after the icon is inserted, so they apply to the text inserted
         ' next at the caret.
         RTB1.SelectionColor = dircolor
-        RTB1.SelectionFont = New System.Drawing.Font(zeichensatz, groesse)
+        Using selFont As New System.Drawing.Font(zeichensatz, groesse)
+            RTB1.SelectionFont = selFont
+        End Using
         'Text einfügen
         RTB1.SelectedText = newtext & vbCr
     End Sub
