@@ -232,7 +232,7 @@ Partial Public Class daten1
         For i = 1 To max
             bauteilstr = Trim(Mid(vendat, xstrpo, 19))
             bauteilwert18 = 3.0E+33
-            If bauteilstr <> Space(19) Then
+            If bauteilstr <> "" Then
                 bauteilwert18 = Val(bauteilstr)
             End If
             Temperg_18.Items.Add(LTrim(Str(bauteilwert18)))
