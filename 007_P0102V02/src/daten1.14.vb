@@ -200,7 +200,7 @@ Partial Public Class daten1
                 End If
                 If irech = 3 Then
                     Call UTILITYDebugAusgabe(TW, "##", 2, 0, 0)
-                    Call UTILITYDebugAusgabe(TW, "Error:" & MDIALOG(2, 152) & WDIALOG(0, 23), 2, 0, 0)
+                    Call UTILITYDebugAusgabe(TW, "Error:" & MDIALOG(2, 152) & SDIALOG(0, 23), 2, 0, 0)
                     Call UTILITYDebugAusgabe(TW, "##", 2, 0, 0)
                 End If
                 If irech = 4 Then
@@ -246,7 +246,7 @@ Partial Public Class daten1
                     Call UTILITYDebugAusgabe(TW, "code1   [          ]: " & UTILITYMyFormat(Werkstoffcode, 20) & " |", 2, 0, 0)
                     Call UTILITYDebugAusgabe(TW, "w1      [          ]: " & UTILITYMyFormat(ZCG, 20) & " |bau.wstnr1_rp2at", 2, 0, 0)
                     Call UTILITYDebugAusgabe(TW, "w2      [          ]: " & UTILITYMyFormat(APDRUCK, 20) & " |bau.wstnr1_rmeht", 2, 0, 0)
-                    If ZCG = 3.0E+33 And APDRUCK = 3.0E+33 Then
+                    If ZCG = 3.0E+33F And APDRUCK = 3.0E+33F Then
                         rwert = 3.0E+33
                         Call UTILITYDebugAusgabe(TW, "Rwert   [N/mm2     ]: " & UTILITYMyFormat(rwert, 20) & " |", 2, 0, 0)
                     Else
@@ -258,7 +258,7 @@ Partial Public Class daten1
                         Call UTILITYDebugAusgabe(TW, "code1   [          ]: " & UTILITYMyFormat(Werkstoffcode, 20) & " |", 2, 0, 0)
                         Call UTILITYDebugAusgabe(TW, "w1      [          ]: " & UTILITYMyFormat(ZCG, 20) & " |bau.wstnr1_rp2at", 2, 0, 0)
                         Call UTILITYDebugAusgabe(TW, "w2      [          ]: " & UTILITYMyFormat(APDRUCK, 20) & " |bau.wstnr1_rmeht", 2, 0, 0)
-                        If ZCG = 3.0E+33 And APDRUCK = 3.0E+33 Then
+                        If ZCG = 3.0E+33F And APDRUCK = 3.0E+33F Then
                             rwert = 3.0E+33
                             Call UTILITYDebugAusgabe(TW, "Rwert   [N/mm2     ]: " & UTILITYMyFormat(rwert, 20) & " |", 2, 0, 0)
                         Else
@@ -275,7 +275,7 @@ Partial Public Class daten1
                         If vgwerkstoff = "RP2ATRMEHT" Then
                             Call UTILITYDebugAusgabe(TW, "w1      [          ]: " & UTILITYMyFormat(ZCG, 20) & " |bau.wstnr1_rp2at", 2, 0, 0)
                             Call UTILITYDebugAusgabe(TW, "w2      [          ]: " & UTILITYMyFormat(APDRUCK, 20) & " |bau.wstnr1_rmeht", 2, 0, 0)
-                            If ZCG = 3.0E+33 And APDRUCK = 3.0E+33 Then
+                            If ZCG = 3.0E+33F And APDRUCK = 3.0E+33F Then
                                 rwert = 3.0E+33
                                 Call UTILITYDebugAusgabe(TW, "Rwert   [N/mm2     ]: " & UTILITYMyFormat(rwert, 20) & " |", 2, 0, 0)
                             Else
@@ -289,14 +289,14 @@ Partial Public Class daten1
                 End If
 
                 '**** Test ****
-                If rwert <= 0 Or rwert = 3.0E+33 Then
+                If rwert <= 0 Or rwert = 3.0E+33F Then
                     Call UTILITYDebugAusgabe(TW, "##", 2, 0, 0)
                     Call UTILITYDebugAusgabe(TW, "Error:" & MDIALOG(2, 152) & MDIALOG(2, 150), 2, 0, 0)
                     Call UTILITYDebugAusgabe(TW, "##", 2, 0, 0)
                 End If
 
                 '**** lw_wstnr_fehler anzeigen und Berechnung ueberspringen ****
-                If rwert <= 0 Or rwert = 3.0E+33 Then
+                If rwert <= 0 Or rwert = 3.0E+33F Then
                     Call FehlerInfoText(3, "NO.BMP", MDIALOG(2, 152), MDIALOG(2, 150), "", 0, "", "")
 
                     '**** Ruecksprung ****
