@@ -256,6 +256,7 @@ Partial Public Class daten1
             End If             'of wapr-w-datendatei anlegen 
         End If
 
+99:
         Utility_ErrPos = "99:WSTNRDat1"
         UTILITYDebugAusgabe(TW, "[" & Utility_ErrPos & "]", 1, 0, 0)
         On Error GoTo 0
@@ -266,9 +267,9 @@ ErrorHandler:
         Utility_Meldung = UDIALOG(0, 9) & Utility_NL
         Utility_Meldung = Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number)
         Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
-        ' Resume Next continues with the statement after the one that failed, so the remaining
-        ' steps still run after the message and fehler keeps the value it had.
-        Resume Next
+        ' After the message the remaining steps are skipped and fehler carries the error number.
+        fehler = Err.Number
+        Resume 99
 
     End Sub
 
