@@ -202,13 +202,13 @@ Partial Public Class daten1
             ' Each call adds one row to each list, either the value or the placeholder.
             Temperg_20.Items.Add(Format(d3L, "######0.00"))
         Else
-            Temperg_20.Items.Add("3E+00     ")
+            Temperg_20.Items.Add("3E+33     ")
         End If
         VA500_VA510_d3("R", norm, ADS, dn, ds, DNflanschR, DNmuffeR, dinnenR, DaussenR, d3R)
         If d3R <> 3.0E+33! Then
             Temperg_21.Items.Add(Format(d3R, "######0.00"))
         Else
-            Temperg_21.Items.Add("3E+00     ")
+            Temperg_21.Items.Add("3E+33     ")
         End If
 
         ' The sentinel exceeds any real bore, so d3 stays 3.0E+33 only if both sides failed.
