@@ -68,6 +68,7 @@ Partial Public Class daten1
 
         Dim h As String     'Hilfstext
         Dim l As String
+        Dim lL As String
         Dim ps As Integer
 
         On Error Resume Next
@@ -128,10 +129,12 @@ Partial Public Class daten1
             End If
         End If
 
+        lL = l
+
         If UCase(norm) = "DIN" Then
             If Mid$(ADS, 2, 1) = "F" Then
+                l = MDIALOG(2, 228)
                 If Mid$(bau.form2_anschlusstextR, 1, Len("EN")) = "EN" Then
-                    l = MDIALOG(2, 228)
                     ps = InStr(bau.form2_anschlusstextR, "PN", vbBinaryCompare)
                     ps = ps + Len("PN")
                     t5 = Mid$(bau.form2_anschlusstextR, ps, 4)
@@ -198,14 +201,14 @@ Partial Public Class daten1
         If CSng(t3) <> 3.0E+33F Then
             If Val(t1) <= Val(t3) Then
                 h = MDIALOG(2, 223)
-                Utility.UTILITYStringReplace("*", l, h)
+                Utility.UTILITYStringReplace("*", lL, h)
                 Utility.UTILITYStringReplace("#", Trim(t1), h)
                 Utility.UTILITYStringReplace("~", Trim(t3), h)
                 t2 = nein
                 FehlerInfoText(2, "OK.BMP", h, "", "", 0, "", "")
             Else
                 h = MDIALOG(2, 224)
-                Utility.UTILITYStringReplace("*", l, h)
+                Utility.UTILITYStringReplace("*", lL, h)
                 Utility.UTILITYStringReplace("#", Trim(t1), h)
                 Utility.UTILITYStringReplace("~", Trim(t3), h)
                 t2 = ja
