@@ -271,12 +271,19 @@ Partial Public Class daten1
             End If
             Utility_ErrPos = "21:ErgBelegen"
             ' The four bore values sit in 10-character fields at characters 24, 35, 46 and 57,
-            ' each separated by one character. These reads have no Count check, unlike the status
-            ' read above.
-            bau.form2_daMML = Strings.Mid(Temperg_15.Items(pos).ToString, 24, 10)
-            bau.form2_diMML = Strings.Mid(Temperg_15.Items(pos).ToString, 35, 10)
-            bau.form2_daINL = Strings.Mid(Temperg_15.Items(pos).ToString, 46, 10)
-            bau.form2_diINL = Strings.Mid(Temperg_15.Items(pos).ToString, 57, 10)
+            ' each separated by one character. An empty list marks them with 3 * 10 ^ 33, like
+            ' the status read above.
+            If Temperg_15.Items.Count > 0 Then
+                bau.form2_daMML = Strings.Mid(Temperg_15.Items(pos).ToString, 24, 10)
+                bau.form2_diMML = Strings.Mid(Temperg_15.Items(pos).ToString, 35, 10)
+                bau.form2_daINL = Strings.Mid(Temperg_15.Items(pos).ToString, 46, 10)
+                bau.form2_diINL = Strings.Mid(Temperg_15.Items(pos).ToString, 57, 10)
+            Else
+                bau.form2_daMML = 3 * 10 ^ 33
+                bau.form2_diMML = 3 * 10 ^ 33
+                bau.form2_daINL = 3 * 10 ^ 33
+                bau.form2_diINL = 3 * 10 ^ 33
+            End If
             If bau.form2_iausleg(1) = -1 Then
                 If RTrim(bau.form2_Norm) = "DIN" Then
                     Utility_ErrPos = "22:ErgBelegen"
@@ -344,10 +351,17 @@ Partial Public Class daten1
                 End If
             End If
             Utility_ErrPos = "26:ErgBelegen"
-            bau.form2_daMMR = Strings.Mid(Temperg_16.Items(pos).ToString, 24, 10)
-            bau.form2_diMMR = Strings.Mid(Temperg_16.Items(pos).ToString, 35, 10)
-            bau.form2_daINR = Strings.Mid(Temperg_16.Items(pos).ToString, 46, 10)
-            bau.form2_diINr = Strings.Mid(Temperg_16.Items(pos).ToString, 57, 10)
+            If Temperg_16.Items.Count > 0 Then
+                bau.form2_daMMR = Strings.Mid(Temperg_16.Items(pos).ToString, 24, 10)
+                bau.form2_diMMR = Strings.Mid(Temperg_16.Items(pos).ToString, 35, 10)
+                bau.form2_daINR = Strings.Mid(Temperg_16.Items(pos).ToString, 46, 10)
+                bau.form2_diINr = Strings.Mid(Temperg_16.Items(pos).ToString, 57, 10)
+            Else
+                bau.form2_daMMR = 3 * 10 ^ 33
+                bau.form2_diMMR = 3 * 10 ^ 33
+                bau.form2_daINR = 3 * 10 ^ 33
+                bau.form2_diINr = 3 * 10 ^ 33
+            End If
             If bau.form2_iausleg(1) = -1 Then
                 If RTrim(bau.form2_Norm) = "DIN" Then
                     Utility_ErrPos = "27:ErgBelegen"
