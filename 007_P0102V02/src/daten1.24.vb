@@ -483,7 +483,7 @@ ERROR_Renamed:
         UNITEinheitNeu = bau.AusgabeUnit(14)
         UNITEinheit = 1
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-        UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITWert, Utility_sdecimal, UNITra, 0)
+        UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
         Text1_8.Text = UNITra
     End Sub
 
