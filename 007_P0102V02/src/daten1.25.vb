@@ -129,6 +129,7 @@ Partial Public Class daten1
             h = WORDUtility_SWert & " " & WORDUtility_SWert1
             h = Mid(h & vor, 1, ABSTANDNorm)
             Ausgabe_berechpn(sspada)
+            h1 = ""
             If Trim(WORDUtility_SWert) <> "" Then
                 h1 = WORDUtility_SWert & " " & WORDUtility_SWert1
             End If
