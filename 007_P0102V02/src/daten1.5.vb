@@ -292,7 +292,7 @@ Partial Public Class daten1
         ErgLabel_27.Text = ""
         ErgLabel_28.Text = ""
         ErgLabel_29.Text = ""
-        ErgLabel_20.Text = ""
+        ErgLabel_30.Text = ""
         ErgLabel_31.Text = ""
         ErgLabel_32.Text = ""
         ErgLabel_33.Text = ""
