@@ -519,17 +519,19 @@ Partial Public Class daten2
         End If
 BerechGlobalEND:
         Utility_ErrPos = "99:BerechGlobal"
-        UTILITYDebugAusgabe(ModulTrace, " ", 0, 0, 0)
-        UTILITYDebugAusgabe(ModulTrace, "############################################", 0, 0, 0)
-        UTILITYDebugAusgabe(ModulTrace, "## Subroutine FORM3.BerechGlobal          ##", 0, 0, 0)
-        UTILITYDebugAusgabe(ModulTrace, "## Ende  : " & Now & "            ##", 0, 0, 0)
-        UTILITYDebugAusgabe(ModulTrace, "############################################", 0, 0, -1)
-        ModulTrace.Flush()
-        Debug.Listeners.Remove(ModulTrace)
-        ModulTrace.Close()
-        ' Runs after Close because the open listener still holds the trace file.
-        If Utility_DebugLog = 0 Then
-            If UTILITYFindeDatei(ModulTraceFile, "") Then Kill(ModulTraceFile)
+        If ModulTrace IsNot Nothing Then
+            UTILITYDebugAusgabe(ModulTrace, " ", 0, 0, 0)
+            UTILITYDebugAusgabe(ModulTrace, "############################################", 0, 0, 0)
+            UTILITYDebugAusgabe(ModulTrace, "## Subroutine FORM3.BerechGlobal          ##", 0, 0, 0)
+            UTILITYDebugAusgabe(ModulTrace, "## Ende  : " & Now & "            ##", 0, 0, 0)
+            UTILITYDebugAusgabe(ModulTrace, "############################################", 0, 0, -1)
+            ModulTrace.Flush()
+            Debug.Listeners.Remove(ModulTrace)
+            ModulTrace.Close()
+            ' Runs after Close because the open listener still holds the trace file.
+            If Utility_DebugLog = 0 Then
+                If UTILITYFindeDatei(ModulTraceFile, "") Then Kill(ModulTraceFile)
+            End If
         End If
         On Error GoTo 0
         ' Closes the input or output file when an error jumped out between FileOpen and FileClose.
