@@ -382,9 +382,9 @@ end_proc:
 
         'Welchen Ordner wählen
         ordnerpfad = Utility_ProgPfadSystemBilder
-        ' ordner is not trimmed or upper-cased, so only the exact string "TEMP" picks the temp
+        ' ordner is trimmed and upper-cased, so "TEMP" in any case or with spaces picks the temp
         ' directory. Anything else uses the system picture folder.
-        If ordner = UCase(Trim("TEMP")) Then ordnerpfad = Utility_Lokal_Babsy32TempDir
+        If UCase(Trim(ordner)) = "TEMP" Then ordnerpfad = Utility_Lokal_Babsy32TempDir
 
         'fokus
         RTB1.Focus()
