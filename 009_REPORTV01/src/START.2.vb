@@ -525,7 +525,7 @@ Partial Public Class START
             PF8.Image.Save(Utility_Lokal_Babsy32TempDir & "pf8.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
             PF9.Image.Save(Utility_Lokal_Babsy32TempDir & "pf9.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
             PF10.Image.Save(Utility_Lokal_Babsy32TempDir & "pf10.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
-            PBWord.Image.Save(Utility_Lokal_Babsy32TempDir & "pword.bmp", System.Drawing.Imaging.ImageFormat.Icon)
+            PBWord.Image.Save(Utility_Lokal_Babsy32TempDir & "pword.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
 
         Catch
         End Try
