@@ -18,7 +18,7 @@ Partial Public Class START
         WORDDokumentVorbereiten = 0
         '
         RTB1.ReadOnly = False
-        ' The result is -1 once the contents template has been found and 0 on every early exit.
+        ' The result is -1 once the contents template has been found and copied and 0 on every early exit.
         ' The log view stays editable during the build and is set read-only at the end of
         ' WORDDokumentAnlegen.
         RTB1.Clear()
@@ -183,7 +183,13 @@ Partial Public Class START
                     System.IO.File.SetAttributes(DATEITO, System.IO.FileAttributes.Normal)
                 Next Y
             Catch ex As Exception
-
+                ADS = MDIALOG(1, 12) & DATEI & " -> " & DATEITO
+                UTILITYBitmapEinfuegen(RTB1, Utility_ProgPfadSystemBilder & "NO.BMP")
+                RTB1.SelectionColor = System.Drawing.Color.Red
+                RTB1.SelectionFont = New System.Drawing.Font("Courier New", 8)
+                RTB1.SelectedText = ADS & vbCr
+                RTB1.Refresh()
+                GoTo WORDDokumentVorbereiten_Ende
             End Try
         Else
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
