@@ -713,6 +713,8 @@ lbl_Ausdruck:
             Utility_Meldung &= ex.ToString
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
 
+            FileClose(FileNr)
+
             Exit Function
 
         End Try

@@ -602,6 +602,7 @@ Partial Module UtilityAntriebe
 
                             FileClose(FileNr)
                         Catch exp As Exception
+                            FileClose(FileNr)
                             VA5xx = 1
                             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
                             Utility_Meldung = Utility_Meldung & exp.ToString
