@@ -730,6 +730,7 @@ Partial Module UtilityAntriebe
                 ' writing leaves it empty or partly written. The function returns 1 after the
                 ' message box.
                 Fehler = 1
+                FileClose(Handle)
                 Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
                 Utility_Meldung = Utility_Meldung + ex.ToString
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
