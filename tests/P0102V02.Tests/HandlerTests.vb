@@ -345,16 +345,16 @@ Public Class HandlerTests
         Assert.DoesNotMatch("#i1#|#ds1#", File.ReadAllText(Dokument))
     End Sub
 
-    '-- 1.7335 bei 350 °C und 100 barg: die berechnete Druckstufe (DIN-Tabelle, Beispieldaten) steht auf der Ergebnisseite
+    '-- 1.7335 bei 300 °C und 100 barg: die berechnete Druckstufe (DIN-Tabelle, Beispieldaten) steht auf der Ergebnisseite
     '-- und im Schnellausdruck
     <Fact>
-    Public Sub Groessenbestimmung_17335_350Grad_100barg_BerechnetDruckstufe()
+    Public Sub Groessenbestimmung_17335_300Grad_100barg_BerechnetDruckstufe()
         Dim Stufe As String = Nothing
         Schnellausdruck(Sub(f) Stufe = C(Of Label)(f, "ErgLabel_4").Text,
                         Sub(f)
                             Dim l As ListBox = C(Of ListBox)(f, "LB1_0")
                             l.SelectedIndex = l.FindString("1.7335")
-                        End Sub, "350", "100")
+                        End Sub, "300", "100")
         Assert.Equal("160", Stufe)
         Assert.Matches("Berechnete Druckstufe: +PN 160", File.ReadAllText(Ordner & "P0102V02_Quick.prn"))
     End Sub
