@@ -612,6 +612,7 @@ kein_Draht:
                 ' Starts one row above the current selection, so repeated clicks move on to the
                 ' next hit instead of finding the same row again.
                 MinText = ListBox2.SelectedIndex() - 1 'Es wird schon im aktuellen Eintrag gesucht
+                If MinText < -1 Then MinText = -1
                 Schritt = -1
 
                 'ProgressBar sichtbar machen und initialisieren
