@@ -1824,7 +1824,7 @@ lExit:
         Catch ex As Exception
             WAPRWerkstoffKomplettBelegen = False
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
-            Utility_Meldung = Utility_Meldung & ex.ToString
+            Utility_Meldung = ex.ToString
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
             C.EndUpdate()
             GoTo lExit
@@ -2440,7 +2440,7 @@ lEND:
         Catch ex As Exception
             WAPRSpezifikationenKomplettBelegen = False
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
-            Utility_Meldung = Utility_Meldung & ex.ToString
+            Utility_Meldung = ex.ToString
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
             C.EndUpdate()
         End Try
