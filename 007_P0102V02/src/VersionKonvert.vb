@@ -39,8 +39,8 @@ Module VersionKonvert
         ' The two version fields only line up if Utility_DatenDateiEndung has one character fewer
         ' before its digits than GetExtension returns.
         Dim vza As Integer = Val(Mid(Utility_DatenDateiEndung, 7, 2))
-        ' A file newer than this program is refused with a message, and this is the only path
-        ' where the function returns False. Equal or older versions fall through.
+        ' A file newer than this program is refused with a message and the function returns
+        ' False. Equal or older versions fall through.
         If vs > vza Then
             BauteilbufferKonvert = False
             Utility_Titel = UDIALOG(0, 1)
@@ -52,7 +52,10 @@ Module VersionKonvert
         Utility_ErrPos = "03:BauteilbufferKonvert"
         ' Only version 1 has a converter. Any other version not above the current one, including 0
         ' from an unreadable extension, leaves bau untouched and the function still returns True.
-        If vs = 1 Then erg = BauteilbufferKonvert_V1_auf_Aktuell("", quelldatei)
+        If vs = 1 Then
+            erg = BauteilbufferKonvert_V1_auf_Aktuell("", quelldatei)
+            BauteilbufferKonvert = erg
+        End If
 
 Ende:
         Utility_ErrPos = "99:BauteilbufferKonvert"
