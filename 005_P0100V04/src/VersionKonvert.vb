@@ -16,7 +16,7 @@ Module VersionKonvert
                                          ByVal Datei As String) As Boolean
         Dim bBuffer As Boolean
         Dim nr As Integer
-        Dim antw As Boolean
+        Dim antw As Boolean = True
         Dim DatenDatei As String = ""
         Dim DatenDateiEx As String = ""
         Dim DatenVersion As Integer
@@ -101,8 +101,8 @@ Ende:
         Utility.Utility_ErrPos = "99:BauteilbufferKonvert"
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         ' bBuffer is set False only by the version check. Failures inside the steps are reported
-        ' by their own message boxes, and their results in antw do not change what is returned.
-        Return bBuffer
+        ' by their own message boxes, and a failed step in antw also makes the result False.
+        Return bBuffer And antw
     End Function
 
     ''' <summary>

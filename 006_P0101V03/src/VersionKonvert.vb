@@ -19,7 +19,7 @@ Module VersionKonvert
         Dim DatenDateiEndung As String = ""
         Dim DatenDateiVersion As Integer
         Dim ProgDateiVersion As Integer
-        Dim VersionOK As Boolean
+        Dim VersionOK As Boolean = True
 
         '### Prozedur ###
         P0101V03.Utility_ErrPos = "01:BauteilbufferKonvert"
@@ -99,7 +99,7 @@ lblVERSIONEND:
         ' The nested conversions already set the cursor back to Default when they return, so the
         ' wait cursor is not held through the delete step.
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-        BauteilbufferKonvert = KonvertOK
+        BauteilbufferKonvert = KonvertOK And VersionOK
 
     End Function
 
