@@ -489,8 +489,8 @@ lw_err_std:
         Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
 
         ' Resume Next goes on with the statement after the one that failed, so the loop keeps
-        ' running after the message. Values set before the failure are kept and may be used
-        ' further on.
+        ' running after the message; fehler carries the error number, so the caller skips the valve.
+        fehler = Err.Number
         Resume Next
 
     End Sub
