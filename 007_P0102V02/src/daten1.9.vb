@@ -32,9 +32,9 @@ Partial Public Class daten1
             ' Counts the entered fields among outer diameter, inner diameter and wall thickness.
             ' At least two are required, e.g. outer and wall entered with inner empty gives anzahl
             ' = 2 and passes.
-            If bau.form2_AAussenD <> 3.0E+33 Then anzahl = anzahl + 1
-            If bau.form2_AInnenD <> 3.0E+33 Then anzahl = anzahl + 1
-            If bau.form2_AWandst <> 3.0E+33 Then anzahl = anzahl + 1
+            If bau.form2_AAussenD <> 3.0E+33F Then anzahl = anzahl + 1
+            If bau.form2_AInnenD <> 3.0E+33F Then anzahl = anzahl + 1
+            If bau.form2_AWandst <> 3.0E+33F Then anzahl = anzahl + 1
 
             If anzahl < 2 Then
                 ' Focus goes to the outlet field on tab 1, switching tabs first if needed, before
@@ -73,7 +73,7 @@ Partial Public Class daten1
             ' is what gets converted.
             Call Auslesen("LOGIK_DA_DI_SE")
 
-            If bau.form2_AAussenD = 3.0E+33 Then
+            If bau.form2_AAussenD = 3.0E+33F Then
                 ' A dimension left empty after passing the checks above becomes 0.0, not 3.0E+33,
                 ' so "weld end with this field open" differs from "no weld end".
                 daussenR = 0.0
@@ -88,7 +88,7 @@ Partial Public Class daten1
                 Dummy = UnitUmrechnen(Dummy2, 3, 3, Dummy1, daussenR)
             End If
 
-            If bau.form2_AInnenD = 3.0E+33 Then
+            If bau.form2_AInnenD = 3.0E+33F Then
                 dinnenR = 0.0
             Else
                 Dim Dummy1 As Integer
@@ -99,7 +99,7 @@ Partial Public Class daten1
                 Dummy = UnitUmrechnen(Dummy2, 3, 3, Dummy1, dinnenR)
             End If
 
-            If bau.form2_AWandst = 3.0E+33 Then
+            If bau.form2_AWandst = 3.0E+33F Then
                 wandstR = 0.0
             Else
                 Dim Dummy1 As Integer
@@ -155,9 +155,9 @@ Fehler:
 
         If bau.form2_ianschlussL(0) = -1 Then
             anzahl = 0
-            If bau.form2_EAussenD <> 3.0E+33 Then anzahl = anzahl + 1
-            If bau.form2_EInnenD <> 3.0E+33 Then anzahl = anzahl + 1
-            If bau.form2_EWandst <> 3.0E+33 Then anzahl = anzahl + 1
+            If bau.form2_EAussenD <> 3.0E+33F Then anzahl = anzahl + 1
+            If bau.form2_EInnenD <> 3.0E+33F Then anzahl = anzahl + 1
+            If bau.form2_EWandst <> 3.0E+33F Then anzahl = anzahl + 1
 
             If anzahl < 2 Then
                 If TabControl1.SelectedIndex = 1 Then
@@ -190,7 +190,7 @@ Fehler:
 
             Call Auslesen("LOGIK_DA_DI_SE")
 
-            If bau.form2_EAussenD = 3.0E+33 Then
+            If bau.form2_EAussenD = 3.0E+33F Then
                 daussenL = 0.0
             Else
                 Dim Dummy1 As Integer
@@ -201,7 +201,7 @@ Fehler:
                 Dummy = UnitUmrechnen(Dummy2, 3, 3, Dummy1, daussenL)
             End If
 
-            If bau.form2_EInnenD = 3.0E+33 Then
+            If bau.form2_EInnenD = 3.0E+33F Then
                 dinnenL = 0.0
             Else
                 Dim Dummy1 As Integer
@@ -212,7 +212,7 @@ Fehler:
                 Dummy = UnitUmrechnen(Dummy2, 3, 3, Dummy1, dinnenL)
             End If
 
-            If bau.form2_EWandst = 3.0E+33 Then
+            If bau.form2_EWandst = 3.0E+33F Then
                 wandstL = 0.0
             Else
                 Dim Dummy1 As Integer
@@ -263,7 +263,7 @@ Fehler:
         Dim r3 As Integer = bau.form2_uDichte
         Dim r4 As Integer = 1
         Dim dummy As Integer
-        If r1 <> 3.0E+33 Then
+        If r1 <> 3.0E+33F Then
             dummy = UnitUmrechnen(r1, r4, r2, r3, a)
             rho = a
         End If
@@ -273,7 +273,7 @@ Fehler:
         r2 = 7
         r3 = bau.form2_uMassenstrom
         r4 = 1
-        If r1 <> 3.0E+33 Then
+        If r1 <> 3.0E+33F Then
             dummy = UnitUmrechnen(r1, r4, r2, r3, a)
             massenstrom = a
         End If
