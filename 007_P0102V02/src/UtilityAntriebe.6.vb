@@ -122,8 +122,7 @@ Partial Module UtilityAntriebe
 
             Utility_ErrPos = "05:DatenGA35x"
 
-            ' If either marker is missing, ad_K1, ad_B1 and ad_B2 stay Nothing. The fields below
-            ' then parse as empty and 0, and no error is raised.
+            ' A missing {KONSTRUKTION} returns 1, a missing armature section 2.
             If konstruktion_Status = -1 And Armatur_Status = -1 Then
 
                 Do Until EOF(ADAFile)
@@ -164,6 +163,12 @@ Partial Module UtilityAntriebe
 
                 Loop
 
+            ElseIf konstruktion_Status <> -1 Then
+                DatenGA35x = 1
+                GoTo 99
+            Else
+                DatenGA35x = 2
+                GoTo 99
             End If
 
         Catch ex As Exception

@@ -105,8 +105,7 @@ Partial Module UtilityAntriebe
             End While
 
             Utility.Utility_ErrPos = "05:DatenGA25x"
-            ' If either marker is missing, nothing is read and the function still returns 0, with
-            ' every output left at 0 or empty.
+            ' A missing {KONSTRUKTION} returns 1, a missing armature section 2.
             If BereichKONSTRUKTION = True And BereichARMATUR = True Then
                 'Bis zum nächsten Abschnitt lesen und suchen
                 While Not EOF(ADA)
@@ -135,6 +134,12 @@ Partial Module UtilityAntriebe
                     ' appear more than once, the last line wins.
                     If Mid(TextZeile, 1, 1) = "[" Or Mid(TextZeile, 1, 1) = "{" Then Exit While
                 End While
+            ElseIf BereichKONSTRUKTION <> True Then
+                DatenGA25x = 1
+                GoTo 99
+            Else
+                DatenGA25x = 2
+                GoTo 99
             End If
         Catch ex As Exception
             Utility.Utility_Titel = UDIALOG(0, 0) + " [" + Utility.Utility_ErrPos + "]"
