@@ -54,7 +54,7 @@ Partial Module Utility
         ' Max und Position auf den ersten Feldwert setzen (aber keine 3e+33 - Werte)
         For i = 0 To groesse
             eval = feld(i)
-            If eval <> 3.0E+33 Then
+            If eval <> 3.0E+33F Then
                 max = eval
                 pos = i
                 Exit For
@@ -66,7 +66,7 @@ Partial Module Utility
         ' whatever the caller passed in.
         For j = i To groesse
             eval = feld(j)
-            If eval <> 3.0E+33 Then
+            If eval <> 3.0E+33F Then
                 ' The strict comparison keeps the first position on ties. Example: feld = {2, 5,
                 ' 5}, groesse = 2 gives max = 5, pos = 1.
                 If eval > max Then
@@ -113,7 +113,7 @@ Partial Module Utility
 
         For i = 0 To groesse
             eval = feld(i)
-            If eval <> 3.0E+33 Then
+            If eval <> 3.0E+33F Then
                 min = eval
                 pos = i
                 Exit For
@@ -123,7 +123,7 @@ Partial Module Utility
         For j = i To groesse
             eval = feld(j)
 
-            If eval <> 3.0E+33 Then
+            If eval <> 3.0E+33F Then
                 If eval < min Then
                     min = eval
                     pos = j
@@ -817,7 +817,7 @@ LabelEndeEinlesen:
 
         If IsNumeric(wert) Then
             ' The value 3.0E+33 prints as anz spaces.
-            If CSng(wert) = 3.0E+33 Then wert = ""
+            If CSng(wert) = 3.0E+33F Then wert = ""
         End If
 
         widy = ""
