@@ -1438,7 +1438,7 @@ Handled:
         If ftyp = 6 Then P1 = 10
         If ftyp = 7 Then P1 = 10
         If ftyp = 8 Then P1 = 3
-        If P1 <> 3.0E+33 Then
+        If P1 <> 3.0E+33F Then
             Call WertAufbereiten1(P1, efelder1(0), Text1_0)
         End If
 
@@ -1451,7 +1451,7 @@ Handled:
         If ftyp = 6 Then P1 = 0.1
         If ftyp = 7 Then P1 = 0.1
         If ftyp = 8 Then P1 = 0.1
-        If P1 <> 3.0E+33 Then
+        If P1 <> 3.0E+33F Then
             bau.form2_u_ueberdruckbar = Einheiten.EinheitEingabe(17)
             Mid(efelder1(1), 28, 2) = Format(bau.form2_u_ueberdruckbar, "00")
             Call UnitLabelBelegen(LabelUnit1_1, Utility.Utility_Sprache, 17, bau.form2_u_ueberdruckbar)
