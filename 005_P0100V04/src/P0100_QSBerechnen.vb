@@ -199,7 +199,7 @@ Module P0100_QSBerechnen
                ' This is the diameter of the circle with area a0erf_mm2. For example, a0eff_mm2 =
                ' 100 and alphawert = 0.8 give a0erf_mm2 = 125 and d0erf_mm = sqrt(500 / 3.1415927)
                ' ≈ 12.62.
-               d0erf_mm = Math.Sqrt(a0erf_mm2 * 4 / 3.1415927F)
+               d0erf_mm = Math.Sqrt(a0erf_mm2 * 4 / PI)
             End If
          End If
 

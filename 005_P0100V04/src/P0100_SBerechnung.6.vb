@@ -191,8 +191,8 @@ Partial Module P0100_SBerechnung
             ' a0api is entered directly and matches a0api_zoll × 645.16 only up to rounding (0.196
             ' gives 126.45, stored as 126).
             a0api_zoll = 0.196
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 126
             alpha_gas_api = 0.5521084
             alpha_fluess_api = 0.3897414
@@ -222,8 +222,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "E" Then
             a0api_zoll = 0.196
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 126
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -245,8 +245,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "F" Then
             a0api_zoll = 0.307
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 198
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -268,8 +268,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "G" Then
             a0api_zoll = 0.503
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 325
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -292,8 +292,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "H" Then
             a0api_zoll = 0.785
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 506
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -316,8 +316,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "J" Then
             a0api_zoll = 1.287
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 830
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -340,8 +340,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "K" Then
             a0api_zoll = 1.838
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 1186
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -364,8 +364,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "L" Then
             a0api_zoll = 2.853
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 1841
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -388,8 +388,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "M" Then
             a0api_zoll = 3.6
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 2323
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -412,8 +412,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "N" Then
             a0api_zoll = 4.34
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 2800
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -436,8 +436,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "P" Then
             a0api_zoll = 6.38
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 4116
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -460,8 +460,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "Q" Then
             a0api_zoll = 11.05
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 7129
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -484,8 +484,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "R" Then
             a0api_zoll = 16
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 10323
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -508,8 +508,8 @@ Partial Module P0100_SBerechnung
 
         ElseIf Trim(skb) = "T" Then
             a0api_zoll = 26
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 16774
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685

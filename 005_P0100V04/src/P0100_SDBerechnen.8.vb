@@ -282,8 +282,8 @@ SD_ANSI_Fertig:
             ' a0api is entered directly and matches a0api_zoll × 645.16 only up to rounding (0.196
             ' gives 126.45, stored as 126).
             a0api_zoll = 0.196
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 126
             alpha_gas_api = 0.5521084
             alpha_fluess_api = 0.3897414
@@ -313,8 +313,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "E" Then
             a0api_zoll = 0.196
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 126
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -336,8 +336,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "F" Then
             a0api_zoll = 0.307
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 198
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -359,8 +359,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "G" Then
             a0api_zoll = 0.503
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 325
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -383,8 +383,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "H" Then
             a0api_zoll = 0.785
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 506
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -407,8 +407,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "J" Then
             a0api_zoll = 1.287
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 830
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -431,8 +431,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "K" Then
             a0api_zoll = 1.838
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 1186
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -455,8 +455,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "L" Then
             a0api_zoll = 2.853
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 1841
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -479,8 +479,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "M" Then
             a0api_zoll = 3.6
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 2323
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -503,8 +503,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "N" Then
             a0api_zoll = 4.34
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 2800
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -527,8 +527,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "P" Then
             a0api_zoll = 6.38
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 4116
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -551,8 +551,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "Q" Then
             a0api_zoll = 11.05
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 7129
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -575,8 +575,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "R" Then
             a0api_zoll = 16
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 10323
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685
@@ -599,8 +599,8 @@ SD_ANSI_Fertig:
 
         ElseIf Trim(skb) = "T" Then
             a0api_zoll = 26
-            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
-            d0api = Math.Sqrt(a0api_zoll * 4 / 3.1415927F) * 25.4
+            d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
+            d0api = Math.Sqrt(a0api_zoll * 4 / PI) * 25.4
             a0api = 16774
             alpha_gas_api = 0.975
             alpha_fluess_api = 0.685

@@ -153,15 +153,15 @@ Partial Module P0100_VSEBerechnen
         ' rather than an error.
         alpha_fluess_api = alpha_fluess_ist * alpha_gas_api / alpha_gas_ist ' nicht wirklich; siehe S0102 VSE-Katalog HP
         d0ist_zoll = d0ist / 25.4
-        a0ist = d0ist ^ 2 * 3.1415927F / 4
-        a0ist_zoll = d0ist_zoll ^ 2 * 3.1415927F / 4
+        a0ist = d0ist ^ 2 * PI / 4
+        a0ist_zoll = d0ist_zoll ^ 2 * PI / 4
         ' The area is scaled so that a0api*0.975 equals a0ist*alpha_gas_ist. Example: d0ist=20 mm
         ' gives a0ist=314.16 mm². With alpha 0.78 this gives a0api=251.33 mm² and d0api=17.89 mm.
         a0api = a0ist * alpha_gas_ist / alpha_gas_api
         ' 645.16 is 25.4², the number of mm² per square inch.
         a0api_zoll = a0api / 645.16
-        d0api = Math.Sqrt(a0api * 4 / 3.1415927F)
-        d0api_zoll = Math.Sqrt(a0api_zoll * 4 / 3.1415927F)
+        d0api = Math.Sqrt(a0api * 4 / PI)
+        d0api_zoll = Math.Sqrt(a0api_zoll * 4 / PI)
 
         ' The minimum set pressure already includes the added 1 bar.
         pansprech_min = pemin

@@ -302,7 +302,7 @@ Module P0101_Berechnung1
         If (UTILITYSingleErrorKontrolle(zetaDN) > 0) Then p = 1
         ' DN/2000 turns a diameter in mm into a radius in m. For example, DN = 200 gives r = 0.1 m
         ' and an area of about 0.0314 m^2.
-        vDN = mass1 / (DICHTE * (((DN / 2000) ^ 2) * 3.1415927410125732)) : vD0 = mass1 / (DICHTE * (((D0 / 2000) ^ 2) * 3.1415927410125732))
+        vDN = mass1 / (DICHTE * (((DN / 2000) ^ 2) * PI)) : vD0 = mass1 / (DICHTE * (((D0 / 2000) ^ 2) * PI))
         If (UTILITYSingleErrorKontrolle(vDN) > 0) Then p = 1
         If (UTILITYSingleErrorKontrolle(vD0) > 0) Then p = 1
         pv = delta : M10Grad = vgfin

@@ -284,11 +284,11 @@ Partial Module UtilityAntriebe
                             d2, Phi, AN, WN, dK, AK, WK, HGKerf, HIKerf, HGKmin, HIKmin)
 
         'Sitz
-        Aauf = dPi * dPi * 3.1415927F / 4
+        Aauf = dPi * dPi * PI / 4
         ' Areas are in mm²: dPi 20 gives Aauf ≈ 314.16 and dm 50 gives ASitz ≈ 1963.5. Pressures
         ' are in bar, and / 10 turns them into N/mm². So Aauf * pBs / 10 is a force in N, e.g.
         ' 314.16 * 40 / 10 ≈ 1256.6 N.
-        ASitz = dm * dm * 3.1415927F / 4
+        ASitz = dm * dm * PI / 4
 
         'Schliessen
         HS1 = 2 * FST
@@ -299,7 +299,7 @@ Partial Module UtilityAntriebe
         ' myk * tan(Keilwinkel) reaches 1, the denominator is zero or negative. Single division
         ' does not throw, so HS3 then becomes Infinity or changes sign instead of raising an
         ' error.
-        HS3 = FST + Aauf * pBs / 10 + ASitz * (dPs / 10) * myk / (Cos(Keilwinkel * 3.1415927F / 180) - myk * Sin(Keilwinkel * 3.1415927F / 180))
+        HS3 = FST + Aauf * pBs / 10 + ASitz * (dPs / 10) * myk / (Cos(Keilwinkel * PI / 180) - myk * Sin(Keilwinkel * PI / 180))
         HS4 = FST
 
         ' The sign of the force picks the thread factor. Positive forces use HGKerf; zero or
@@ -382,7 +382,7 @@ Partial Module UtilityAntriebe
         ' For opening, the denominator adds myk · sin α, so it stays positive for the same inputs
         ' (0.9962 + 0.0262 = 1.0223 for α = 5° and myk = 0.3). The line pressure force is
         ' subtracted here, so HO2 drops below zero once Aauf * pBo / 10 exceeds FST.
-        HO3 = FST - Aauf * pBo / 10 + ASitz * (dPo / 10) * myk / (Cos(Keilwinkel * 3.1415927F / 180) + myk * Sin(Keilwinkel * 3.1415927F / 180))
+        HO3 = FST - Aauf * pBo / 10 + ASitz * (dPo / 10) * myk / (Cos(Keilwinkel * PI / 180) + myk * Sin(Keilwinkel * PI / 180))
         HO4 = FST
 
         ' Opening can give negative forces (see HO2), so here the HIKerf branch is really taken.

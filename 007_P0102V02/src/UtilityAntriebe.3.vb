@@ -332,19 +332,19 @@ Partial Module UtilityAntriebe
         ' myFaltenbalg of 0 takes dPi, and any other value takes dw. Example: dPi 20 mm gives
         ' 314.16 mm².
         If myFaltenbalg = 0 Then
-            myA = mydPi * mydPi * 3.1415927F / 4
+            myA = mydPi * mydPi * PI / 4
             myAuf = "Aauf = dPi * dPi * PI / 4"
         End If
 
         If myFaltenbalg <> 0 Then
-            myA = mydw * mydw * 3.1415927F / 4
+            myA = mydw * mydw * PI / 4
             myAuf = "Aauf = dw * dw * PI / 4"
         End If
 
         Dim myASitz As Single
         Dim myARing As Single
 
-        myASitz = mydm * mydm * 3.1415927F / 4
+        myASitz = mydm * mydm * PI / 4
         ' ARing becomes negative when Aauf exceeds ASitz, which reverses the effect of every ring
         ' term.
         myARing = myASitz - myA

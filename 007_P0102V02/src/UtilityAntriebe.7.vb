@@ -284,10 +284,10 @@ Partial Module UtilityAntriebe
         ' Grundlagen:   5. Masse berechnen
         '--------------------------------------------------------------------------------------------------------------------------------------------------
 
-        IspindelAussen = Spindeldurchmesser ^ 2 * 3.1415927F / 4 * (Startposition / 10)
+        IspindelAussen = Spindeldurchmesser ^ 2 * PI / 4 * (Startposition / 10)
         ' Cross-section area times position/10, as IspindelAussen above does with Startposition.
         ' Example: Spindeldurchmesser 20 and Verfahrweg 50 give 314.16 · 5 ≈ 1570.8.
-        IspindelInnen = Spindeldurchmesser ^ 2 * 3.1415927F / 4 * (Verfahrweg / 10)
+        IspindelInnen = Spindeldurchmesser ^ 2 * PI / 4 * (Verfahrweg / 10)
         IspindelGes = IspindelAussen + IspindelInnen
 
         '--------------------------------------------------------------------------------------------------------------------------------------------------
@@ -302,16 +302,16 @@ Partial Module UtilityAntriebe
 
         ' b) Antriebsseite und Rücklaufseite
 
-        FnRad = Gewindedurchmesser ^ 2 * 3.1415927F / 4 * (Endposition / 10) *
-            Reibwert / (Math.Cos(Steigungswinkel * 3.1415927F / 180) - Reibwert * Math.Sin(Steigungswinkel * 3.1415927F / 180))
+        FnRad = Gewindedurchmesser ^ 2 * PI / 4 * (Endposition / 10) *
+            Reibwert / (Math.Cos(Steigungswinkel * PI / 180) - Reibwert * Math.Sin(Steigungswinkel * PI / 180))
 
         ' FnRad above is area πd²/4 times Endposition/10 times μ/(cos α − μ·sin α), with α in
         ' degrees. This line divides by cos α + μ·sin α instead, so its factor is the smaller one.
         ' Example: α 5° and μ 0.25 give 0.25/0.9744 ≈ 0.257 for the drive side and 0.25/1.0180 ≈
         ' 0.246 here. Where cos α equals μ·sin α the drive divisor is zero and FnRad becomes
         ' infinite instead of raising an error.
-        FtRad = Gewindedurchmesser ^ 2 * 3.1415927F / 4 * (Weiterfahrweg / 10) *
-            Reibwert / (Math.Cos(Steigungswinkel * 3.1415927F / 180) + Reibwert * Math.Sin(Steigungswinkel * 3.1415927F / 180))
+        FtRad = Gewindedurchmesser ^ 2 * PI / 4 * (Weiterfahrweg / 10) *
+            Reibwert / (Math.Cos(Steigungswinkel * PI / 180) + Reibwert * Math.Sin(Steigungswinkel * PI / 180))
 
         '--------------------------------------------------------------------------------------------------------------------------------------------------
         'Grundlagen:   4. Lasten berechnen

@@ -293,19 +293,19 @@ Partial Module UtilityAntriebe
 
             ' Circle area of DKArmatur times HS/10. For example, DKArmatur = 20 and HS = 16 give
             ' 314.16 * 1.6 = 502.7.
-            FlaecheHSP = DKArmatur ^ 2 * 3.1415927! / 4 * (HS / 10)
+            FlaecheHSP = DKArmatur ^ 2 * PI / 4 * (HS / 10)
             ' Uses HS minus the magnitude of Wa, so the sign of Wa does not matter here. The sign
             ' decides further down which of the two areas is used.
-            FlaecheHSD = DKArmatur ^ 2 * 3.1415927! / 4 * (HS / 10 - Math.Abs(Wa / 10))
-            FlaecheHWP = DKArmatur ^ 2 * 3.1415927! / 4 * (HWD / 10)
-            FlaecheHWD = DKArmatur ^ 2 * 3.1415927! / 4 * (HWD / 10 - Math.Abs(Wi / 10))
-            FlaecheHSI = DKArmatur ^ 2 * 3.1415927! / 4 * Math.Abs(Wi / 10)
+            FlaecheHSD = DKArmatur ^ 2 * PI / 4 * (HS / 10 - Math.Abs(Wa / 10))
+            FlaecheHWP = DKArmatur ^ 2 * PI / 4 * (HWD / 10)
+            FlaecheHWD = DKArmatur ^ 2 * PI / 4 * (HWD / 10 - Math.Abs(Wi / 10))
+            FlaecheHSI = DKArmatur ^ 2 * PI / 4 * Math.Abs(Wi / 10)
             Lv0 = 1
             FMSs = BerechneFST(TW, AufrufVonWelchemModul, Lv0, Was, Pu, DKArmatur, Whs, MtFs, Lv1, Lv2)
             ' Annulus area between DKAussen and DKArmatur times Wa/10. For example, 30 and 20 give
             ' (900 - 400) * pi / 4 = 392.7. A negative Wa makes both hold-down forces negative.
-            NiederhalteKraftArmatur = (DKAussen ^ 2 - DKArmatur ^ 2) * 3.1415927! / 4 * (Wa / 10)
-            NiederhalteKraftAntrieb = (DKAussen ^ 2 - DKArmatur ^ 2) * 3.1415927! / 4 * (Wi / 10)
+            NiederhalteKraftArmatur = (DKAussen ^ 2 - DKArmatur ^ 2) * PI / 4 * (Wa / 10)
+            NiederhalteKraftAntrieb = (DKAussen ^ 2 - DKArmatur ^ 2) * PI / 4 * (Wi / 10)
 
             Dichtkraft = 0.0
             DichtkraftArmaturSchliessen(TW, AufrufVonWelchemModul, Was, Baugroesse, Dichtungsart, Dichtkraft)
