@@ -556,20 +556,20 @@ ByVal BufferSchreiben As Integer)
             For i = 0 To 60
                 ' This Double is the same marker as 3.0E+33 once converted to Single, so the CSng
                 ' check in MyFormat treats it as blank too.
-                GlobalBufferV3.bau.form1_DXdia1(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DYdia1(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DXdia2(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DYdia2(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DXdia3(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DYdia3(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DXdia4(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DYdia4(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DXdia5(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DYdia5(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DXdia6(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DYdia6(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DXdia7(j, i) = 3.0000000608584343E+33
-                GlobalBufferV3.bau.form1_DYdia7(j, i) = 3.0000000608584343E+33
+                GlobalBufferV3.bau.form1_DXdia1(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DYdia1(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DXdia2(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DYdia2(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DXdia3(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DYdia3(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DXdia4(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DYdia4(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DXdia5(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DYdia5(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DXdia6(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DYdia6(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DXdia7(j, i) = 3.0E+33F
+                GlobalBufferV3.bau.form1_DYdia7(j, i) = 3.0E+33F
             Next
         Next
 

@@ -47,7 +47,7 @@ Module P0101_Berechnung
         If (IF97_Tzweck = 3) Then medium_art = 2
         If (IF97_Tzweck = 4) Then medium_art = 1
         If (IF97_Tzweck = 2) Then medium_art = 4
-        If (IF97_td = 3.0000000608584343E+33) Then
+        If (IF97_td = 3.0E+33F) Then
             DebugAusgabe(TW, "Es ist ein Fehler in den Dampftafelroutinen aufgetreten: " & IF97_Fehler, 0, 0, -1)
             p = 1 : GoTo ENDE
         End If
@@ -78,7 +78,7 @@ Module P0101_Berechnung
         End If
         If Berechnungsmethode = 1 Then
             KlappenBerechnungsDaten(TW, CInt(DN), CInt(D0), 10, 60, dZeta, dCf, dOCf, dCf10, F2, 0)
-            If dCf = 3.0000000608584343E+33 Then
+            If dCf = 3.0E+33F Then
                 DebugAusgabe(TW, "Keine Messdaten fuer DN=" & DN & " , D0=" & D0, 0, 0, -1)
                 p = 1 : GoTo ENDE
             End If

@@ -114,7 +114,7 @@ Module P0101_Berechnung1
       If (IF97_Tzweck = 2) Then medium_art = 4
       ' Failure detection relies on IF97_td equalling this exact value. The comparison is exact
       ' floating-point equality.
-      If (IF97_td = 3.0000000608584343E+33) Then
+      If (IF97_td = 3.0E+33F) Then
         Fehler = 3018
         DebugAusgabe(TW, "##########", 0, 0, 0)
         DebugAusgabe(TW, "Es ist ein Fehler in den Dampftafelroutinen aufgetreten", 0, 0, 0)
@@ -367,7 +367,7 @@ Module P0101_Berechnung1
     Dim MomentTyp As String = "-/-"
     Fehler1 = 1
     ' For any pair not listed below, every output keeps this marker value.
-    dZeta = 3.0000000608584343E+33 : dCf = 3.0000000608584343E+33 : dOCf = 3.0000000608584343E+33 : dCf10 = 3.0000000608584343E+33 : F2 = 3.0000000608584343E+33
+    dZeta = 3.0E+33F : dCf = 3.0E+33F : dOCf = 3.0E+33F : dCf10 = 3.0E+33F : F2 = 3.0E+33F
     If (KonDN = 250 And KonDN1 = 200) Then
       MomentTyp = "803"
       Fehler1 = 0
