@@ -253,9 +253,9 @@ Partial Public Class START
         ' --------------------------------
         RTBInfo.SelectionIndent = 5
         ' SelectionIndent, set just above in pixels, applies to every paragraph inserted after it.
-        ' 8.25 pt is the usual default control font size of Windows Forms; CSng is needed because
-        ' Font takes a Single.
-        RTBInfo.SelectionFont = New Drawing.Font("Arial", CSng(8.25#))
+        ' 8.25 pt is the usual default control font size of Windows Forms; the size is a Single
+        ' because Font takes one.
+        RTBInfo.SelectionFont = New Drawing.Font("Arial", 8.25!)
         ' Each SelectedText assignment inserts at the caret and leaves the caret after the new
         ' text, so entries 69 to 79 appear in the order written, each in the font and colour set
         ' just before it. The box is not cleared first, so any text already in it stays in front.
@@ -278,11 +278,11 @@ Partial Public Class START
 
         ' Entries 78 and 79 switch to 10 pt red; these settings stay in effect for later inserts
         ' until changed again.
-        RTBInfo.SelectionFont = New Drawing.Font("Arial", CSng(10))
+        RTBInfo.SelectionFont = New Drawing.Font("Arial", 10)
         RTBInfo.SelectionColor = System.Drawing.Color.Red
         RTBInfo.SelectedText = MDIALOG(1, 78) & Chr(13)
         '
-        RTBInfo.SelectionFont = New Drawing.Font("Arial", CSng(10))
+        RTBInfo.SelectionFont = New Drawing.Font("Arial", 10)
         RTBInfo.SelectionColor = System.Drawing.Color.Red
         ' The last entry gets no Chr(13), so the box does not end in an empty line.
         RTBInfo.SelectedText = MDIALOG(1, 79)
@@ -292,20 +292,20 @@ Partial Public Class START
         ' --------------------------------
         RTBInfo1.SelectionIndent = 5
         '
-        RTBInfo1.SelectionFont = New Drawing.Font("Arial", CSng(10))
+        RTBInfo1.SelectionFont = New Drawing.Font("Arial", 10)
         ' RTBInfo1 is a separate box and carries its own formatting: entries 322 to 324 keep the
         ' box's default colour, 325 and 326 are red, all in 10 pt Arial.
         RTBInfo1.SelectedText = MDIALOG(1, 322) & Chr(13)
-        RTBInfo1.SelectionFont = New Drawing.Font("Arial", CSng(10))
+        RTBInfo1.SelectionFont = New Drawing.Font("Arial", 10)
         RTBInfo1.SelectedText = MDIALOG(1, 323) & Chr(13)
-        RTBInfo1.SelectionFont = New Drawing.Font("Arial", CSng(10))
+        RTBInfo1.SelectionFont = New Drawing.Font("Arial", 10)
         RTBInfo1.SelectedText = MDIALOG(1, 324) & Chr(13)
 
-        RTBInfo1.SelectionFont = New Drawing.Font("Arial", CSng(10))
+        RTBInfo1.SelectionFont = New Drawing.Font("Arial", 10)
         RTBInfo1.SelectionColor = System.Drawing.Color.Red
         RTBInfo1.SelectedText = MDIALOG(1, 325) & Chr(13)
         '
-        RTBInfo1.SelectionFont = New Drawing.Font("Arial", CSng(10))
+        RTBInfo1.SelectionFont = New Drawing.Font("Arial", 10)
         RTBInfo1.SelectionColor = System.Drawing.Color.Red
         ' No Chr(13) after the last entry, as in RTBInfo, so no empty line follows it.
         RTBInfo1.SelectedText = MDIALOG(1, 326)
