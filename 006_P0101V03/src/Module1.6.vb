@@ -57,7 +57,7 @@ Partial Module Module1
             ' Stored entries equal to 3.0E+33 are skipped, so wert keeps the caller's value.
             If bau.form1_werte4(i) <> 3.0E+33F Then
                 If bau.form1_werte4(i) <> wert Then
-                    wert = CSng(bau.form1_werte4(i))
+                    wert = bau.form1_werte4(i)
                     ' geaendert is only ever set to -1 (True) here and never reset, so the caller
                     ' must start it at 0; across several calls it reports whether any value
                     ' changed.
