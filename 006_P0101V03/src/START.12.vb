@@ -361,7 +361,7 @@ Partial Public Class START
         Catch ex As Exception
             Utility.Utility_Titel = Utility.UDIALOG(0, 0) & " [" & Utility.Utility_ErrPos & "]"                     'Fenstertitel
             Utility.Utility_Meldung = Utility.UDIALOG(0, 38) & Utility.Utility_NL
-            Utility.Utility_Meldung = Utility.Utility_Meldung & CStr(LTrim(Str(Err.Number))) & " : " & ErrorToString(Err.Number)
+            Utility.Utility_Meldung = Utility.Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number)
             Utility.Utility_Result = System.Windows.Forms.MessageBox.Show(Me, _
             Utility.Utility_Meldung, Utility.Utility_Titel, System.Windows.Forms.MessageBoxButtons.OK, system.Windows.Forms.MessageBoxIcon.Error)
             ' Word1 is cleared first so the relock covers only the data file and not a half-copied
@@ -429,7 +429,7 @@ Partial Public Class START
             Catch ex As System.Exception
                 Utility.Utility_Titel = Utility.UDIALOG(0, 0) & " [" & Utility.Utility_ErrPos & "]"                     'Fenstertitel
                 Utility.Utility_Meldung = Utility.UDIALOG(0, 41) & Utility.Utility_NL
-                Utility.Utility_Meldung = Utility.Utility_Meldung & CStr(LTrim(Str(Err.Number))) & " : " & ErrorToString(Err.Number)
+                Utility.Utility_Meldung = Utility.Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number)
                 Utility.Utility_Result = System.Windows.Forms.MessageBox.Show(Me, _
                 Utility.Utility_Meldung, Utility.Utility_Titel, System.Windows.Forms.MessageBoxButtons.OK, system.Windows.Forms.MessageBoxIcon.Error)
                 '
@@ -449,7 +449,7 @@ Partial Public Class START
             Catch ex As System.Exception
                 Utility.Utility_Titel = Utility.UDIALOG(0, 0) & " [" & Utility.Utility_ErrPos & "]"                     'Fenstertitel
                 Utility.Utility_Meldung = Utility.UDIALOG(0, 41) & Utility.Utility_NL
-                Utility.Utility_Meldung = Utility.Utility_Meldung & CStr(LTrim(Str(Err.Number))) & " : " & ErrorToString(Err.Number)
+                Utility.Utility_Meldung = Utility.Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number)
                 Utility.Utility_Result = System.Windows.Forms.MessageBox.Show(Me, _
                 Utility.Utility_Meldung, Utility.Utility_Titel, System.Windows.Forms.MessageBoxButtons.OK, system.Windows.Forms.MessageBoxIcon.Error)
                 '
