@@ -34,7 +34,7 @@ Module P0101_Berechnung
         Dim vals() As String
 
         Rho = 3.0E+33F : alpha = 3.0E+33F : vDN = 3.0E+33F : vD0 = 3.0E+33F : pv = 3.0E+33F : zetaDN = 3.0E+33F : zetaD0 = 3.0E+33F
-        DebugAusgabe(TW, "Start P0101BerechnenVB fuer Lastfall: " & Chr(CInt(iLastfall + 64)) & " , Methode " & Berechnungsmethode & " , " & Now(), 0, 0, 0)
+        DebugAusgabe(TW, "Start P0101BerechnenVB fuer Lastfall: " & Chr(iLastfall + 64) & " , Methode " & Berechnungsmethode & " , " & Now(), 0, 0, 0)
         Utility.Utility_ErrPos = "00:P0101BerechnenVB"
 
         '---- Medium und Dichte

@@ -41,7 +41,7 @@ Module P0101_Berechnung1
 
 		DebugAusgabe(TW, "***************************************************************************************************** ", 0, 0, 0)
 		' Load case numbers map to letters: 1 becomes "A", 2 becomes "B".
-		DebugAusgabe(TW, "Start P0101BerechnenVB1 fuer Lastfall: " & Chr(CInt(iLastfall + 64)) & " , " & Now(), 0, 0, 0)
+		DebugAusgabe(TW, "Start P0101BerechnenVB1 fuer Lastfall: " & Chr(iLastfall + 64) & " , " & Now(), 0, 0, 0)
 		DebugAusgabe(TW, "***************************************************************************************************** ", 0, 0, 0)
 		DebugAusgabe(TW, " ", 0, 0, 0)
 
@@ -344,7 +344,7 @@ Module P0101_Berechnung1
 
     DebugAusgabe(TW, " ", 0, 0, 0)
     DebugAusgabe(TW, "**************************************************************************************************** ", 0, 0, 0)
-    DebugAusgabe(TW, "Ende P0101BerechnenVB1 fuer Lastfall: " & Chr(CInt(iLastfall + 64)) & " , " & Now(), 0, 0, 0)
+    DebugAusgabe(TW, "Ende P0101BerechnenVB1 fuer Lastfall: " & Chr(iLastfall + 64) & " , " & Now(), 0, 0, 0)
     DebugAusgabe(TW, "**************************************************************************************************** ", 0, 0, 0)
     DebugAusgabe(TW, " ", 0, 0, -1)
     Utility.Utility_ErrPos = "99:P0101BerechnenVB"
