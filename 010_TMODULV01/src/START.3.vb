@@ -117,12 +117,12 @@ Partial Public Class START
         ' Each file is closed in its own Try, so a failure on the data file does not skip the Word
         ' file. Errors are dropped silently.
         Try
-            FileClose(CInt(Utility_AktuelleDatendateiOpenIO))
+            FileClose(Utility_AktuelleDatendateiOpenIO)
             UTILITYDateiImZugriffDatenbank(1, Utility_AktuelleDatendatei)
         Catch
         End Try
         Try
-            FileClose(CInt(Utility_AktuelleWORDDatendateiOpenIO))
+            FileClose(Utility_AktuelleWORDDatendateiOpenIO)
             UTILITYDateiImZugriffDatenbank(1, Utility_AktuelleWORDDatendatei)
         Catch
         End Try
