@@ -370,7 +370,7 @@ ENDE:
 
         Dim Fileno As Integer
         ' The timestamp is taken once at the start and reused in the footer label.
-        Dim today As String = CStr(Format(Now, "dd.MM.yyyy-HH:mm:ss"))
+        Dim today As String = Format(Now, "dd.MM.yyyy-HH:mm:ss")
         Utility_ErrPos = "02:WordDokumentErstellen"
         ' The log file is recreated for each run with only a header line, and
         ' Utility_WordLogDateiGeschrieben starts as False.
