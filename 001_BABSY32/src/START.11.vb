@@ -31,7 +31,7 @@ Partial Public Class START
         ' A blank search matches every record. The fields are still parsed, so the record can be
         ' shown. KomPos keeps its case here, whereas the search path below returns it uppercased.
         If Trim(SuchText) = "" Then
-            KomPos = Trim(Mid(lesen, 1, Transparent))
+            KomPos = Trim(Mid(lesen, 1, 32))
             ' lesen is ByVal, so cutting off the first 32 characters changes only the local copy.
             ' All later offsets count from character 33 of the record. For example, projekt at
             ' offset 1 is record characters 33–62, and ordner at 463–466 is record characters
@@ -72,7 +72,7 @@ Partial Public Class START
 
         ' This layout must stay identical to the blank-search block above, or the two paths return
         ' different field values for the same record.
-        KomPos = UCase(Trim(Mid(lsuch, 1, Transparent)))
+        KomPos = UCase(Trim(Mid(lsuch, 1, 32)))
         lsuch = Mid(lsuch, 33)
         projekt = Trim(Mid(lsuch, 1, 30))
         doku_nr = Trim(Mid(lsuch, 31, 30))
