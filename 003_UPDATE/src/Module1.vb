@@ -355,9 +355,9 @@ Module Module1
                 MyWait.Close()
                 Try '--- TRY 1
                     Utility_ErrPos = "19:MAIN"
-                    ' An empty restart path makes
-                    ' Process.Start throw, which lands in the handler below. Mono splits the
-                    ' arguments like a shell, where "\" escapes the next character: doubled, it arrives.
+                    ' An empty restart path makes Process.Start throw, which lands in the handler below.
+                    ' Mono splits the arguments like a shell, where "\" escapes the next character:
+                    ' doubled, it arrives.
                     If IO.Path.DirectorySeparatorChar <> "\"c Then KopiereParameter = KopiereParameter.Replace("\", "\\")
                     Process.Start(KopiereNeuStart, KopiereParameter)
                     End
