@@ -369,14 +369,14 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
 
         RangeOK = -1    'ok
 
-        If GlobalBufferV4.bau.form5_werte1(0) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form5_werte1(0) = MDEF Then
             RangeOK = 0
             Text1_0.Focus()
         End If
 
         ' Auslesen copies the set pressure into an empty calculation pressure, so this field stays
         ' empty only when the set pressure is empty too.
-        If GlobalBufferV4.bau.form5_werte1(14) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form5_werte1(14) = MDEF Then
             RangeOK = 0
             Text1_14.Focus()
         End If
@@ -393,7 +393,7 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
             Text1_14.Focus()
         End If
 
-        If GlobalBufferV4.bau.form5_werte1(1) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form5_werte1(1) = MDEF Then
             RangeOK = 0
             Text1_1.Focus()
         End If
@@ -412,17 +412,17 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
 
         End If
 
-        If GlobalBufferV4.bau.form5_werte1(2) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form5_werte1(2) = MDEF Then
             RangeOK = 0
             Text1_2.Focus()
         End If
 
-        If GlobalBufferV4.bau.form5_werte1(3) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form5_werte1(3) = MDEF Then
             RangeOK = 0
             Text1_3.Focus()
         End If
 
-        If GlobalBufferV4.bau.form5_werte1(4) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form5_werte1(4) = MDEF Then
             RangeOK = 0
             Text1_4.Focus()
         End If
@@ -535,11 +535,11 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
 
         ' Wenn leer, auf 0 setzen
         '----------------------------------
-        If GlobalBufferV4.bau.form5_werte1(1) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form5_werte1(1) = MDEF Then
             ' An empty back pressure is stored and shown as zero in the field's unit instead of
             ' the empty marker.
             UNITRcode = UnitUmrechnen(0, GlobalBufferV4.bau.form5_unit(1), 1, 1, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
 
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             UNITErgebnis = UNITra
@@ -548,9 +548,9 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
             Call WertAufbereiten1(GlobalBufferV4.bau.form5_werte1(1), efelder1(1), Text1_1)
         End If
 
-        If GlobalBufferV4.bau.form5_werte1(2) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form5_werte1(2) = MDEF Then
             UNITRcode = UnitUmrechnen(0, GlobalBufferV4.bau.form5_unit(2), 1, 1, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
 
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             UNITErgebnis = UNITra
@@ -561,7 +561,7 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
 
         ' An empty calculation pressure takes both the value and the text of the set pressure;
         ' both share the pressure unit.
-        If GlobalBufferV4.bau.form5_werte1(14) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form5_werte1(14) = MDEF Then
             GlobalBufferV4.bau.form5_werte1(14) = GlobalBufferV4.bau.form5_werte1(0)
             Text1_14.Text = Text1_0.Text
         End If
@@ -599,7 +599,7 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
 
         GlobalBufferV4.bau.form27_m_oder_v = 0
         ' form27_m_oder_v is 1 when a mass flow is entered, and 0 otherwise.
-        If GlobalBufferV4.bau.form2_massenstrom <> 3.0E+33F Then
+        If GlobalBufferV4.bau.form2_massenstrom <> MDEF Then
             GlobalBufferV4.bau.form27_m_oder_v = 1
         End If
 
@@ -677,10 +677,10 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
             Dim AllesLeer As Integer = 0
             ' The design-data box opens only when at least one of the four inlet/outlet values
             ' holds a real value. All four at 3.0E+33 means nothing was entered.
-            If GlobalBufferV4.bau.form5_werte1(10) <> 3.0E+33F Then AllesLeer = -1
-            If GlobalBufferV4.bau.form5_werte1(11) <> 3.0E+33F Then AllesLeer = -1
-            If GlobalBufferV4.bau.form5_werte1(12) <> 3.0E+33F Then AllesLeer = -1
-            If GlobalBufferV4.bau.form5_werte1(13) <> 3.0E+33F Then AllesLeer = -1
+            If GlobalBufferV4.bau.form5_werte1(10) <> MDEF Then AllesLeer = -1
+            If GlobalBufferV4.bau.form5_werte1(11) <> MDEF Then AllesLeer = -1
+            If GlobalBufferV4.bau.form5_werte1(12) <> MDEF Then AllesLeer = -1
+            If GlobalBufferV4.bau.form5_werte1(13) <> MDEF Then AllesLeer = -1
 
             If AllesLeer = 0 Then
                 GroupBox2.Height = 16
@@ -798,7 +798,7 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
 
         Dim s As String = ""
         ' A value of 3.0E+33 is shown as an empty box and is not formatted.
-        If wert <> 3.0E+33F Then
+        If wert <> MDEF Then
             ' Group and unit come from columns 25-26 and 28-29 of the spec string. They are passed
             ' through the shared UNIT* variables, and the formatted text comes back in UNITra.
             UNITGruppe = Val(Mid$(Efeld, 25, 2))
@@ -818,7 +818,7 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
         ' A text of only spaces, including an empty one, counts as empty and is stored as 3.0E+33
         ' rather than parsed.
         If C.Text = Space(Len(C.Text)) Then
-            wert = 3.0E+33F
+            wert = MDEF
             Exit Sub
         End If
 
@@ -846,9 +846,9 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
         LabelQS2_1.Text = ""
         LabelQS2_2.Text = ""
 
-        GlobalBufferV4.bau.form2_QS_a0eff_mm2 = 3.0E+33F
-        GlobalBufferV4.bau.form2_QS_a0erf_mm2 = 3.0E+33F
-        GlobalBufferV4.bau.form2_QS_d0erf_mm = 3.0E+33F
+        GlobalBufferV4.bau.form2_QS_a0eff_mm2 = MDEF
+        GlobalBufferV4.bau.form2_QS_a0erf_mm2 = MDEF
+        GlobalBufferV4.bau.form2_QS_d0erf_mm = MDEF
 
         Utility_ErrPos = "02:ErgebnisClear"
 
@@ -1365,7 +1365,7 @@ Sub EndKontrolle(Optional ByVal woher As String = "")
 
 
         ' An empty Alphawert is taken as 1 and shown in the box.
-        If GlobalBufferV4.bau.form2_QSAlphawert = 3.0E+33F Then GlobalBufferV4.bau.form2_QSAlphawert = 1 : Call WertAufbereiten1(GlobalBufferV4.bau.form2_QSAlphawert, efelder2(1), Text2_1)
+        If GlobalBufferV4.bau.form2_QSAlphawert = MDEF Then GlobalBufferV4.bau.form2_QSAlphawert = 1 : Call WertAufbereiten1(GlobalBufferV4.bau.form2_QSAlphawert, efelder2(1), Text2_1)
 
         Dim QSBer_Notwendig As Integer = 0
         Dim QSBer_Vorhanden As Integer = 0

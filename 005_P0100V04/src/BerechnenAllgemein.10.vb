@@ -48,14 +48,14 @@ Partial Module BerechnenAllgemein
         End If
 
         ' The exact Single comparison works because the defaults use this same literal.
-        If w1 = 3.0E+33F And w2 = 3.0E+33F And w3 = 3.0E+33F Then
+        If w1 = MDEF And w2 = MDEF And w3 = MDEF Then
             Utility_Titel = titeldialog
             Utility_Meldung = meld
             Utility_Antwort = MsgBox(Utility_Meldung, stil, Utility_Titel)
             UTILITYDebugAusgabe(TW, "A_MELD=" & Utility_Meldung, 0, 0, 0)
         Else
             ' --------------------------------------------------------------------------------
-            If (w1 <> 3.0E+33F) Then  '--------------------------------------------------------
+            If (w1 <> MDEF) Then  '--------------------------------------------------------
                 'wenn ungleich, also ein wert uebergeben wurde, dann
                 'den Platzhalter z.b. "[W1:DT]" ersetzen
                 m = InStr(VB.UCase(meld), "[W1")
@@ -116,7 +116,7 @@ Partial Module BerechnenAllgemein
                 UTILITYDebugAusgabe(TW, "A_MELD=" & Utility_Meldung, 0, 0, 0)
             End If
             '-------------------------------------------------------------------------------
-            If (w2 <> 3.0E+33F) Then  '--------------------------------------------------------
+            If (w2 <> MDEF) Then  '--------------------------------------------------------
                 'wenn ungleich, also ein wert uebergeben wurde, dann
                 'den Platzhalter z.b. "[W2:DT]" ersetzen
                 m = InStr(VB.UCase(meld), "[W2")
@@ -163,7 +163,7 @@ Partial Module BerechnenAllgemein
                 UTILITYDebugAusgabe(TW, "A_MELD=" & Utility_Meldung, 0, 0, 0)
             End If
             '-------------------------------------------------------------------------------
-            If (w3 <> 3.0E+33F) Then  '--------------------------------------------------------
+            If (w3 <> MDEF) Then  '--------------------------------------------------------
                 'wenn ungleich, also ein wert uebergeben wurde, dann
                 'den Platzhalter z.b. "[W3:DT]" ersetzen
                 m = InStr(VB.UCase(meld), "[W3")

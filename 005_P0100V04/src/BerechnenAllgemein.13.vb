@@ -74,33 +74,33 @@ Partial Module BerechnenAllgemein
         ' only some slots. An unused slot therefore always holds 3.0E+33 and never a value left in
         ' the caller's variable from an earlier call. The number still fits a Single, whose limit
         ' is about 3.4E+38. Callers must read 3.0E+33 as "not set", not as a result.
-        f01 = 3.0E+33F ' AP a      inch2
-        f02 = 3.0E+33F ' AP W      [lbs/ft3] (K) Dichte Fluss-Fest- , Gasströmung Dampf-Festwert
-        f03 = 3.0E+33F ' AP c      [ft3/s]  für Diagramm (K)
-        f04 = 3.0E+33F ' W kd              (K)
-        f05 = 3.0E+33F ' AP p1s            (K)
-        f06 = 3.0E+33F ' AP kb             (K) Gasströmung: Kompressibilitäts-Korrekturfaktor des Ventils bei KP-Verhältnis
-        f07 = 3.0E+33F ' W ksc      ORG    (K)
-        f08 = 3.0E+33F ' W kbc      ORG    (K) Dampfströmung: Kompressibilitäts-Korrekturfaktor des Ventils bei Kritisches Druckverhältnis
-        f09 = 3.0E+33F ' ksh      ORG    (K)
-        f10 = 3.0E+33F ' ksc      ORG    (K)
-        f11 = 3.0E+33F ' ksc      ORG    (K)
-        f12 = 3.0E+33F ' ksc      ORG    (K)
-        f13 = 3.0E+33F ' ksc      ORG    (K)
-        f14 = 3.0E+33F ' ksc      ORG    (K)
-        f15 = 3.0E+33F ' ksc      ORG    (K)
-        f16 = 3.0E+33F ' ksc      ORG    (K)
-        f17 = 3.0E+33F ' ksc      ORG    (K)
-        f18 = 3.0E+33F ' ksc      ORG    (K)
-        f19 = 3.0E+33F ' ksc      ORG    (K)
-        f20 = 3.0E+33F ' ksc      ORG    (K)
+        f01 = MDEF ' AP a      inch2
+        f02 = MDEF ' AP W      [lbs/ft3] (K) Dichte Fluss-Fest- , Gasströmung Dampf-Festwert
+        f03 = MDEF ' AP c      [ft3/s]  für Diagramm (K)
+        f04 = MDEF ' W kd              (K)
+        f05 = MDEF ' AP p1s            (K)
+        f06 = MDEF ' AP kb             (K) Gasströmung: Kompressibilitäts-Korrekturfaktor des Ventils bei KP-Verhältnis
+        f07 = MDEF ' W ksc      ORG    (K)
+        f08 = MDEF ' W kbc      ORG    (K) Dampfströmung: Kompressibilitäts-Korrekturfaktor des Ventils bei Kritisches Druckverhältnis
+        f09 = MDEF ' ksh      ORG    (K)
+        f10 = MDEF ' ksc      ORG    (K)
+        f11 = MDEF ' ksc      ORG    (K)
+        f12 = MDEF ' ksc      ORG    (K)
+        f13 = MDEF ' ksc      ORG    (K)
+        f14 = MDEF ' ksc      ORG    (K)
+        f15 = MDEF ' ksc      ORG    (K)
+        f16 = MDEF ' ksc      ORG    (K)
+        f17 = MDEF ' ksc      ORG    (K)
+        f18 = MDEF ' ksc      ORG    (K)
+        f19 = MDEF ' ksc      ORG    (K)
+        f20 = MDEF ' ksc      ORG    (K)
         ' The two strings are filled only by formula 650; for every other formula they stay empty.
         f650_formel89X = ""
         f650_bereichX = ""
         ' Only formulas 651 and 652 write pa_berechnet and te_berechnet; for all others both stay
         ' at 3.0E+33.
-        pa_berechnet = 3.0E+33F
-        te_berechnet = 3.0E+33F
+        pa_berechnet = MDEF
+        te_berechnet = MDEF
 
         ' The header is written on every call, before any branch, so even a formel that matches
         ' nothing leaves an entry in the trace.

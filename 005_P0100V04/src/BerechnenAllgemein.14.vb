@@ -45,10 +45,10 @@ Partial Module BerechnenAllgemein
 
         Utility_ErrPos = "01:A_X_EN4126"
         fehler = 0
-        ks = 3.0E+33F
+        ks = MDEF
 
         Dim xsatt As Single = A_X_TabelleLesen(X_EN4126_Feld_Part1, pe, 2)
-        If xsatt = 3.0E+33F Then fehler = 3011 : GoTo Ende
+        If xsatt = MDEF Then fehler = 3011 : GoTo Ende
         ks = xsatt
 
         If medium_art = 3 Then
@@ -61,7 +61,7 @@ Partial Module BerechnenAllgemein
             If tc <= t0 Then GoTo Ende
             For j = 1 To UBound(temp) - 1
                 Dim xj As Single = A_X_TabelleLesen(X_EN4126_Feld_Part2_3_4_5, pe, j)
-                If xj <> 3.0E+33F Then
+                If xj <> MDEF Then
                     Dim tj As Single = Val(temp(j))
                     If tc <= tj Then
                         ks = x0 + (xj - x0) * (tc - t0) / (tj - t0)
@@ -70,7 +70,7 @@ Partial Module BerechnenAllgemein
                     x0 = xj : t0 = tj
                 End If
             Next j
-            ks = 3.0E+33F
+            ks = MDEF
             fehler = 3011
         End If
 
@@ -110,7 +110,7 @@ Ende:
     ' wenn pe ausserhalb liegt oder eine der beiden Zeilen dort leer ist.
     Private Function A_X_TabelleLesen(ByVal feld() As String, ByVal pe As Single, ByVal spalte As Integer) As Single
         Dim i As Integer
-        Dim p0 As Single = 3.0E+33F
+        Dim p0 As Single = MDEF
         Dim x0 As String = ""
         For i = 0 To UBound(feld)
             If Trim(feld(i)) <> "" And Mid(Trim(feld(i)), 1, 1) <> ";" And InStr(feld(i), "°") = 0 Then
@@ -119,13 +119,13 @@ Ende:
                 Dim x As String = Trim(teile(spalte))
                 If pe = p And x <> "" Then Return Val(x)
                 If pe < p Then
-                    If p0 = 3.0E+33F Or x0 = "" Or x = "" Then Return 3.0E+33F
+                    If p0 = MDEF Or x0 = "" Or x = "" Then Return MDEF
                     Return Val(x0) + (Val(x) - Val(x0)) * (pe - p0) / (p - p0)
                 End If
                 p0 = p : x0 = x
             End If
         Next i
-        Return 3.0E+33F
+        Return MDEF
     End Function
 
 End Module

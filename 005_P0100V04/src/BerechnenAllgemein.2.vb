@@ -139,7 +139,7 @@ Partial Module BerechnenAllgemein
         pberechnen = pberechnen + 1
         ' 3.0E+33 marks "no input" (logged as Keine Eingabe). It must stay unconverted so that
         ' later tests still recognise it.
-        If peigengegendruck <> 3.0E+33F Then
+        If peigengegendruck <> MDEF Then
             peigengegendruck = peigengegendruck + 1
         End If
         pgegen_kon = pgegen_kon + 1
@@ -183,7 +183,7 @@ Partial Module BerechnenAllgemein
 
         Utility.UTILITYDebugAusgabe(TW, "pansprech       [bar abs] : " & Utility.UTILITYMyFormat(pansprech, 20) & " |", 2, 2, 0)
         Utility.UTILITYDebugAusgabe(TW, "pberechnen      [bar abs] : " & Utility.UTILITYMyFormat(pberechnen, 20) & " |Eingabe:Bezugsdruck zur Berechnung (bei nicht Eingabe wird er auf Ansprechdruck gesetzt)", 2, 2, 0)
-        If (peigengegendruck <> 3.0E+33F) Then
+        If (peigengegendruck <> MDEF) Then
             Utility.UTILITYDebugAusgabe(TW, "peigengegendruck[bar abs] : " & Utility.UTILITYMyFormat(peigengegendruck, 20) & " |", 2, 2, 0)
         Else
             Utility.UTILITYDebugAusgabe(TW, "peigengegendruck[bar abs] : " & Utility.UTILITYMyFormat("Keine Eingabe", 20) & " |", 2, 2, 0)
@@ -260,7 +260,7 @@ stegabfrage:
                 If fehler > 0 Then
                     ' 3.0E+33 fills the unused message value slots, the same marker used for "no
                     ' input".
-                    Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                    Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     GoTo 99999
                 End If
                 te = tSatt + 273.15
@@ -367,7 +367,7 @@ stegabfrage:
             tafelCode = 9
             Call IADAMTAF(TW, "dt_v", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
             If fehler > 0 Then
-                Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo 99999
             End If
             v_dampf = spezVolumen
@@ -384,7 +384,7 @@ stegabfrage:
             isexFaktor = 1.0
             Call IAISEX(TW, isexDruck, isexTemp, isexFaktor, isexWert, fehler)
             If fehler > 0 Then
-                Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo 99999
             End If
             isex = isexWert
@@ -418,11 +418,11 @@ stegabfrage:
                 If fehlerKsh > 0 And fehlerKsc > 0 Then
                     If fehlerKsh > 0 Then
                         fehler = fehlerKsh
-                        Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     End If
                     If fehlerKsc > 0 Then
                         fehler = fehlerKsc
-                        Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     End If
                     GoTo 99999
                 End If
@@ -440,11 +440,11 @@ stegabfrage:
                 If fehlerKsh > 0 And fehlerKsc > 0 Then
                     If fehlerKsh > 0 Then
                         fehler = fehlerKsh
-                        Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     End If
                     If fehlerKsc > 0 Then
                         fehler = fehlerKsc
-                        Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     End If
                     GoTo 99999
                 End If
@@ -460,7 +460,7 @@ stegabfrage:
                 Utility.UTILITYDebugAusgabe(TW, "Subroutine A_X (mit pansprechrech) wird hier zur FEHLER-Auswertung aufgerufen", 2, 2, 0)
                 Call A_X(TW, pansprechrech, pgegen, hilfsWert, medium_art, te, isex, fehler)
                 If fehler > 0 Then
-                    Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                    Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     GoTo 99999
                 End If
             End If
@@ -469,7 +469,7 @@ stegabfrage:
                 Utility.UTILITYDebugAusgabe(TW, "Subroutine A_X_EN4126 (mit pansprechrech) wird hier zur FEHLER-Auswertung aufgerufen", 2, 2, 0)
                 Call A_X_EN4126(TW, medium_art, pansprechrech, te, hilfsWert, fehler)
                 If fehler > 0 Then
-                    Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                    Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     GoTo 99999
                 End If
             End If
@@ -519,7 +519,7 @@ stegabfrage:
                     xGehalt = 0
                     Call IADAMTAF(TW, "dt_tk", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
                     If fehler > 0 Then
-                        Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                         GoTo 99999
                     End If
                     te = tSatt + 273.15
@@ -530,7 +530,7 @@ stegabfrage:
                     xGehalt = 0
                     Call IADAMTAF(TW, "dt_pk", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
                     If fehler > 0 Then
-                        Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                         GoTo 99999
                     End If
                     pberechnen = pSatt
@@ -541,7 +541,7 @@ stegabfrage:
                     pansprechwirk = ((100 + overpressure) / 100 * (pberechnen - 1)) + 1
                 Else
                     fehler = 3019
-                    Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                    Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     GoTo 99999
                 End If
             End If
@@ -552,7 +552,7 @@ stegabfrage:
             tafelCode = 4
             Call IADAMTAF(TW, "dt_medium_art", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
             If fehler > 0 Then
-                Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo 99999
             End If
 
@@ -562,12 +562,12 @@ stegabfrage:
                 xGehalt = 0
                 Call IADAMTAF(TW, "dt_tk", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
                 If fehler > 0 Then
-                    Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                    Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     GoTo 99999
                 End If
                 meldWert1 = tSatt
                 fehler = 3025
-                Call A_MELD(TW, fehler, meldWert1, 3.0E+33F, 3.0E+33F, "")
+                Call A_MELD(TW, fehler, meldWert1, MDEF, MDEF, "")
                 GoTo 99999
             End If
 
@@ -580,7 +580,7 @@ stegabfrage:
 
             Call IADAMTAF(TW, "dt_v", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
             If fehler > 0 Then
-                Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo 99999
             End If
             rho_fluess = 1 / spezVolumen
@@ -593,7 +593,7 @@ stegabfrage:
             tafelCode = 1
             Call IADAMTAF(TW, "dt_pk", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
             If fehler > 0 Then
-                Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo 99999
             End If
             pv = pSatt
@@ -607,7 +607,7 @@ stegabfrage:
             '
             Call IADAMTAF(TW, "dt_vg|dt_vf", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
             If fehler > 0 Then
-                Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo 99999
             End If
             v_dampf = vDampfTafel
@@ -622,7 +622,7 @@ stegabfrage:
             isexFaktor = 1.0
             Call IAISEX(TW, isexDruck, isexTemp, isexFaktor, isexWert, fehler)
             If fehler > 0 Then
-                Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo 99999
             End If
             isex = isexWert
@@ -650,7 +650,7 @@ stegabfrage:
                pv, _
                fehler)
             If fehler > 0 Then
-                Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo 99999
             End If
             dampfanteil = daAnteil
@@ -676,7 +676,7 @@ stegabfrage:
 
                     Call IADAMTAF(TW, "dt_hg|dt_hf", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
                     If fehler > 0 Then
-                        Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                         GoTo 99999
                     End If
 
@@ -703,7 +703,7 @@ stegabfrage:
                     tafelCode = 512
                     Call IADAMTAF(TW, "dt_h", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
                     If fehler > 0 Then
-                        Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                         GoTo 99999
                     End If
 
@@ -714,7 +714,7 @@ stegabfrage:
                     tafelCode = 1024
                     Call IADAMTAF(TW, "dt_t", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
                     If fehler > 0 Then
-                        Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                         GoTo 99999
                     End If
 
@@ -727,7 +727,7 @@ stegabfrage:
 
                     Call IADAMTAF(TW, "dt_v", tafelCode, tempC, druck, xGehalt, tSatt, pSatt, spezVolumen, vDampfTafel, vFluessTafel, enthalpie, enthalpieDampf, enthalpieFluess, zustand, fehler)
                     If fehler > 0 Then
-                        Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                         GoTo 99999
                     End If
 
@@ -751,14 +751,14 @@ stegabfrage:
                     meldWert1 = 0.4
                     meldWert2 = 150
                     fehler = 3021
-                    Call A_MELD(TW, fehler, meldWert1, meldWert2, 3.0E+33F, "")
+                    Call A_MELD(TW, fehler, meldWert1, meldWert2, MDEF, "")
                     GoTo 99999
                 End If
             ElseIf (rechen_art_ad = 5) Then 'ASME
                 If (pberechnen - 1) * 14.503774389728312 < 0 Then
                     meldWert1 = 1
                     fehler = 3022
-                    Call A_MELD(TW, fehler, meldWert1, 3.0E+33F, 3.0E+33F, "")
+                    Call A_MELD(TW, fehler, meldWert1, MDEF, MDEF, "")
                     GoTo 99999
                 End If
             End If

@@ -406,7 +406,7 @@ Er0:
 
         ' The comparison runs in Single precision, the precision of the literal, and a Double
         ' 3.0E+33 rounds to that same Single.
-        If CSng(dt_mkisex) = 3.0E+33F Then
+        If CSng(dt_mkisex) = MDEF Then
             UTILITYDebugAusgabe(TW, "Es ist ein Fehler aufgetreten nochmal Rechnen mit F97Wahl=3", 3, 3, 0)
             UTILITYDebugAusgabe(TW, "IF97Wahl                  : 3=Temperatur und Druck", 3, 3, 0)
             ' The retry uses the same inputs and only the mode changes; the outputs of the first
@@ -444,7 +444,7 @@ Er0:
                                             dt_cp,
                                             dt_indexd_khi,
                                             dt_cv)
-            If CSng(dt_mkisex) = 3.0E+33F Then
+            If CSng(dt_mkisex) = MDEF Then
                 fehler = 3018
                 dt_mkisex = 0.0
                 UTILITYDebugAusgabe(TW, "Es ist ein ENTGUELTIGER Fehler aufgetreten isex wird auf 0 (Null) gesetzt", 3, 3, 0)
@@ -567,7 +567,7 @@ ENDE:
 
             ' Only the value named by funktion is tested for 3.0E+33; other outputs may hold it
             ' without raising an error.
-            If dt_pk = 3.0E+33F Then fehler = 3018
+            If dt_pk = MDEF Then fehler = 3018
             GoTo Monster
         End If
 
@@ -612,7 +612,7 @@ ENDE:
                                             dt_indexd_khi,
                                             dt_cv)
 
-            If dt_tk = 3.0E+33F Then fehler = 3018
+            If dt_tk = MDEF Then fehler = 3018
             GoTo Monster
         End If
 
@@ -720,13 +720,13 @@ ENDE:
             ' For 8 and 9, an error is raised only if Woher names DT_V or DT_VG|DT_VF; any other
             ' Woher gets no check.
             If Woher = "DT_V" Then
-                If dt_v = 3.0E+33F Then fehler = 3018
+                If dt_v = MDEF Then fehler = 3018
             End If
 
             If Woher = "DT_VG|DT_VF" Then
-                If dt_vg = 3.0E+33F Then fehler = 3018
+                If dt_vg = MDEF Then fehler = 3018
                 If Woher = "DT_VG|DT_VF" Then
-                    If dt_vf = 3.0E+33F Then fehler = 3018
+                    If dt_vf = MDEF Then fehler = 3018
                 End If
             End If
 
@@ -777,12 +777,12 @@ ENDE:
             ' The same rule holds for 512: only DT_H or DT_HG|DT_HF are checked, and A_DAMPFANTEIL
             ' uses both names.
             If Woher = "DT_H" Then
-                If dt_h = 3.0E+33F Then fehler = 3018
+                If dt_h = MDEF Then fehler = 3018
             End If
             If Woher = "DT_HG|DT_HF" Then
-                If dt_hg = 3.0E+33F Then fehler = 3018
+                If dt_hg = MDEF Then fehler = 3018
                 If Woher = "DT_HG|DT_HF" Then
-                    If dt_hf = 3.0E+33F Then fehler = 3018
+                    If dt_hf = MDEF Then fehler = 3018
                 End If
             End If
             GoTo Monster
@@ -833,7 +833,7 @@ ENDE:
                                             dt_indexd_khi,
                                             dt_cv)
 
-            If dt_tk = 3.0E+33F Then fehler = 3018
+            If dt_tk = MDEF Then fehler = 3018
 
             GoTo Monster
         End If
@@ -856,7 +856,7 @@ Monster:
         ' Pressure and temperature pass straight through, without the minus 1 applied in the
         ' IF97DampfTafel calls.
         cp_cp = WaDa.Cp_pT(cp_p, cp_t)
-        If cp_cp = 3.0E+33F Then
+        If cp_cp = MDEF Then
         End If
 Monster:
 

@@ -863,7 +863,7 @@ Partial Public Class FormExcelAusgang
                         ' The stored flow is compared as a Single with exact equality, so only a
                         ' value of exactly 3.0E+33 blanks the mass flow cells in columns 36 and
                         ' 37. The volume flow check below does the same for columns 38 and 39.
-                        If bau.form2_massenstrom = 3.0E+33F Then
+                        If bau.form2_massenstrom = MDEF Then
                             Zeile68 = ""
                             Zeile69 = ""
                             Zeile70 = ""
@@ -876,7 +876,7 @@ Partial Public Class FormExcelAusgang
                         '###############################################################################################
                         Call Aufbereiten_RStrom("RVS", Zeile72, Zeile73)
                         Call Aufbereiten_WStrom("WVS", Zeile74, Zeile75)
-                        If bau.form2_volumenstrom = 3.0E+33F Then
+                        If bau.form2_volumenstrom = MDEF Then
                             Zeile72 = ""
                             Zeile73 = ""
                             Zeile74 = ""

@@ -29,7 +29,7 @@ Partial Module Module1
             UNITWert = bau.Ergebnis_max_zeta_eintritt
             ' This check runs before conversion, so nothing is formatted for this value and both
             ' outputs keep "~".
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             ' The target unit is passed before the source unit in this call.
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
@@ -43,7 +43,7 @@ Partial Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = bau.Ergebnis_max_le_de_eintritt
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             SWert1 = "-"
@@ -58,7 +58,7 @@ Partial Module Module1
             ' value is in.
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
             UNITWert = bau.Ergebnis_max_le_eintritt
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -81,7 +81,7 @@ Partial Module Module1
                 UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
             End If
             ' Placed after the fallback, this check applies to whichever diameter was picked.
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -104,7 +104,7 @@ Partial Module Module1
                 UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
             End If
 
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -117,7 +117,7 @@ Partial Module Module1
             UNITEinheit = bau.form21_unit(1)
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
             UNITWert = bau.form21_werte1(1)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -129,7 +129,7 @@ Partial Module Module1
             UNITEinheit = bau.form21_unit(3)
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
             UNITWert = bau.form21_werte1(8)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -144,7 +144,7 @@ Partial Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = bau.form21_werte1(6)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             SWert1 = "-"
@@ -156,7 +156,7 @@ Partial Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = bau.form21_werte1(13)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             SWert1 = "-"
@@ -168,7 +168,7 @@ Partial Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = bau.Ergebnis_zeta_eintritt
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             SWert1 = "-"
@@ -180,7 +180,7 @@ Partial Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = bau.Ergebnis_zeta_austritt
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             SWert1 = "-"
@@ -194,7 +194,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.form21_werte1(2)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -206,7 +206,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.form21_werte1(9)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -218,7 +218,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.form21_werte1(3)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -230,7 +230,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.form21_werte1(10)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -242,7 +242,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.form21_werte1(4)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -254,7 +254,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.form21_werte1(11)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -266,7 +266,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.form21_werte1(5)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -278,7 +278,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.form21_werte1(12)
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -292,7 +292,7 @@ Partial Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = bau.Ergebnis_druckverl_eintritt_p
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")

@@ -28,7 +28,7 @@ Partial Public Module Module1
 
             ' A stored value of exactly 3.0E+33F is never formatted, and both outputs stay "~".
             ' The same check recurs in every branch below.
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
             SWert1 = "-"
@@ -55,7 +55,7 @@ Partial Public Module Module1
 
             UNITWert = bau.Ergebnis_wirkl_massenstrom
 
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             If bau.form2_imedium = 1 Then
                 UNITRcode = UnitUmrechnen1("Module1.01:Aufbereiten_WStrom", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, molmasse, MolaresNormvolumen, bez_rho_gas, VI, ML)
             Else
@@ -72,7 +72,7 @@ Partial Public Module Module1
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
 
             UNITWert = bau.Ergebnis_wirkl_volumenstrom
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1)
@@ -105,7 +105,7 @@ Partial Public Module Module1
             UNITEinheit = 3
             UNITEinheitNeu = 3
             UNITWert = bau.form9_rechn_alphawert
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
             SWert1 = "-"
@@ -114,7 +114,7 @@ Partial Public Module Module1
             UNITEinheit = 3
             UNITEinheitNeu = 3
             UNITWert = bau.Ergebnis_rechn_alphawert
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
             SWert1 = "-"
@@ -136,7 +136,7 @@ Partial Public Module Module1
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
 
             UNITWert = bau.Ergebnis_rechn_massenstrom
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             If bau.form2_imedium = 1 Then
                 UNITRcode = UnitUmrechnen1("Module1.01:Aufbereiten_RStrom", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, molmasse, MolaresNormvolumen, bez_rho_gas, r_ppum, r_hpum)
             Else
@@ -150,7 +150,7 @@ Partial Public Module Module1
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
 
             UNITWert = bau.Ergebnis_rechn_volumenstrom
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
             UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1)
@@ -176,7 +176,7 @@ Partial Public Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = bau.form2_QS_a0eff_mm2
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
             SWert1 = "mm²"
@@ -186,7 +186,7 @@ Partial Public Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = bau.form2_QS_a0erf_mm2
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
             SWert1 = "mm²"
@@ -196,7 +196,7 @@ Partial Public Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = bau.form2_QS_d0erf_mm
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
             SWert1 = "mm"
@@ -226,7 +226,7 @@ Partial Public Module Module1
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
 
             UNITWert = bau.Ergebnis_erf_querschnitt
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
 
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
@@ -265,13 +265,13 @@ Partial Public Module Module1
                 ' Option 1 ignores the formula marker and converts the required area from unit 1
                 ' to unit 4. A missing or zero area yields "MM".
                 a0erf = bau.Ergebnis_erf_querschnitt
-                If (a0erf = 3.0E+33F) Or (a0erf = 0) Then SWert = "MM" : Exit Sub
+                If (a0erf = MDEF) Or (a0erf = 0) Then SWert = "MM" : Exit Sub
 
                 UNITGruppe = 4
                 UNITEinheit = 1
                 UNITEinheitNeu = 4
                 UNITWert = a0erf
-                If UNITWert = 3.0E+33F Then Exit Sub
+                If UNITWert = MDEF Then Exit Sub
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
                 UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1)
@@ -287,13 +287,13 @@ Partial Public Module Module1
                 ' the conversion.
                 a0erf = bau.Ergebnis_f01
                 If SWert = "MM" Then Exit Sub
-                If (a0erf = 3.0E+33F) Or (a0erf = 0) Then SWert = "MM" : Exit Sub
+                If (a0erf = MDEF) Or (a0erf = 0) Then SWert = "MM" : Exit Sub
 
                 UNITGruppe = 4
                 UNITEinheit = 4
                 UNITEinheitNeu = 4
                 UNITWert = a0erf
-                If UNITWert = 3.0E+33F Then Exit Sub
+                If UNITWert = MDEF Then Exit Sub
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
                 UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1)
@@ -309,7 +309,7 @@ Partial Public Module Module1
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
 
             UNITWert = bau.Ergebnis_vorh_querschnitt 'Criptnadeln
-            If UNITWert = 3.0E+33F Then Exit Sub
+            If UNITWert = MDEF Then Exit Sub
 
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
@@ -370,17 +370,17 @@ Partial Public Module Module1
                     UNITEinheit = 4
                 End If
 
-                If (a0erf = 3.0E+33F) Or (a0erf = 0) Then 'Nie erfolgen oder wegen Pulsationsnadeln oder API521 nimmt man (immer den vorh, da DROPS auf den vorh. ausgerichtet ist)
+                If (a0erf = MDEF) Or (a0erf = 0) Then 'Nie erfolgen oder wegen Pulsationsnadeln oder API521 nimmt man (immer den vorh, da DROPS auf den vorh. ausgerichtet ist)
                     ' The fallback value is in unit 1, so UNITEinheit must be reset with it.
                     ' Otherwise the value would be converted as if it were already in unit 4.
                     a0erf = bau.Ergebnis_vorh_querschnitt : UNITEinheit = 1
                 End If
-                If (a0erf = 3.0E+33F) Or (a0erf = 0) Then SWert = "MM" : Exit Sub
+                If (a0erf = MDEF) Or (a0erf = 0) Then SWert = "MM" : Exit Sub
 
                 UNITGruppe = 4
                 UNITEinheitNeu = 4
                 UNITWert = a0erf
-                If UNITWert = 3.0E+33F Then Exit Sub
+                If UNITWert = MDEF Then Exit Sub
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
                 UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1)
@@ -410,13 +410,13 @@ Partial Public Module Module1
                 End If
 
                 If SWert = "MM" Then Exit Sub
-                If (a0erf = 3.0E+33F) Or (a0erf = 0) Then SWert = "MM" : Exit Sub
+                If (a0erf = MDEF) Or (a0erf = 0) Then SWert = "MM" : Exit Sub
 
                 UNITGruppe = 4
                 UNITEinheit = 4
                 UNITEinheitNeu = 4
                 UNITWert = a0erf
-                If UNITWert = 3.0E+33F Then Exit Sub
+                If UNITWert = MDEF Then Exit Sub
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert)
                 UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1)

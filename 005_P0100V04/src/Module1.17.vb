@@ -28,7 +28,7 @@ Partial Module Module1
             UNITWert = bau.Ergebnis_reaktionsk_eintritt
             ' A value equal to 3.0E+33 counts as not computed; nothing is converted and both
             ' outputs keep "~".
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 ' The UNIT variables are shared module state, so every branch sets group, source
                 ' unit, target unit and value before converting.
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
@@ -43,7 +43,7 @@ Partial Module Module1
             UNITEinheit = 1
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
             UNITWert = bau.Ergebnis_reaktionsk_austritt
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
                 UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -59,7 +59,7 @@ Partial Module Module1
             UNITEinheit = 1
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
             UNITWert = bau.Ergebnis_ta
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
                 UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -87,7 +87,7 @@ Partial Module Module1
             UNITEinheit = 1
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
             UNITWert = bau.Ergebnis_ueberdruck_eintritt
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
                 UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -102,7 +102,7 @@ Partial Module Module1
             UNITEinheit = 1
             UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
             UNITWert = bau.Ergebnis_ueberdruck_austritt
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
                 UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -154,7 +154,7 @@ Partial Module Module1
 
         If bau.form2_imedium = 1 Then
             UNITWert = bau.Ergebnis_rechn_massenstrom_norm
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 ' Default is a whole number, e.g. 1234.6 gives "1235". Values strictly between 0
                 ' and 10 get two decimals (4.5 gives "4.50"). Values strictly between 10 and 100
                 ' get one decimal (25.37 gives "25.4"). Exactly 10 keeps the whole-number format.
@@ -169,7 +169,7 @@ Partial Module Module1
 
         ElseIf bau.form2_imedium = 2 Then
             UNITWert = bau.Ergebnis_rechn_massenstrom_norm
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITra = Format(UNITWert, "##########")
                 If UNITWert > 0.0# And UNITWert < 10 Then UNITra = Format(UNITWert, "#.00")
                 If UNITWert > 10 And UNITWert < 100 Then UNITra = Format(UNITWert, "##.0")
@@ -181,7 +181,7 @@ Partial Module Module1
 
         ElseIf bau.form2_imedium = 3 Then
             UNITWert = bau.Ergebnis_rechn_massenstrom_norm
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITra = Format(UNITWert, "##########")
                 If UNITWert > 0.0# And UNITWert < 10 Then UNITra = Format(UNITWert, "#.00")
                 If UNITWert > 10 And UNITWert < 100 Then UNITra = Format(UNITWert, "##.0")
@@ -204,7 +204,7 @@ Partial Module Module1
 
         ElseIf bau.form2_imedium = 4 Or bau.form2_imedium = 5 Or bau.form2_imedium = 6 Then
             UNITWert = bau.Ergebnis_rechn_volumenstrom_norm
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITra = Format(UNITWert, "##########")
                 If UNITWert > 0.0# And UNITWert < 10 Then UNITra = Format(UNITWert, "#.00")
                 If UNITWert > 10 And UNITWert < 100 Then UNITra = Format(UNITWert, "##.0")
@@ -239,7 +239,7 @@ Partial Module Module1
                 UNITEinheit = bau.form2_u_dampfueberdruck
                 UNITEinheitNeu = bau.AusgabeUnit(UNITGruppe)
                 UNITWert = bau.form2_dampfueberdruck
-                If Not UNITWert = 3.0E+33F Then
+                If Not UNITWert = MDEF Then
                     UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                     UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
                     UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, SWert1, "")
@@ -258,7 +258,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_lwaa
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If
@@ -268,7 +268,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_lwaa500
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If
@@ -279,7 +279,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_lwaa1000
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If
@@ -289,7 +289,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_lwaa2000
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If
@@ -299,7 +299,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_lwaa4000
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If
@@ -310,7 +310,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_lwaa8000
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If
@@ -321,7 +321,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_lpaa
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If
@@ -331,7 +331,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_lp30
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If
@@ -339,7 +339,7 @@ Partial Module Module1
             ' checked for 3.0E+33 on its own, so either output can stay "~" independently. Group
             ' and units set above are reused.
             UNITWert = bau.Ergebnis_lp30At
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert1, 0)
             End If
@@ -348,13 +348,13 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_lp1
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If
             ' Same as LP30: the second value is formatted into SWert1 and checked separately.
             UNITWert = bau.Ergebnis_lp1At
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert1, 0)
             End If
@@ -364,7 +364,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_pwl
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If
@@ -373,7 +373,7 @@ Partial Module Module1
             UNITEinheit = 9
             UNITEinheitNeu = 9
             UNITWert = bau.Ergebnis_pslr
-            If Not UNITWert = 3.0E+33F Then
+            If Not UNITWert = MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, SWert, 0)
             End If

@@ -89,7 +89,7 @@ Partial Public Module Module1
             UNITWert = BAU.form2_QSAlphawert
             ' 3.0E+33F marks a value that has not been set. The exact Single comparison only works
             ' while every writer stores this same literal.
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
@@ -109,7 +109,7 @@ Partial Public Module Module1
                 UNITEinheit = 3
                 UNITEinheitNeu = 3
                 UNITWert = BAU.form2_MolaresNormvolumen
-                If UNITWert = 3.0E+33F Then
+                If UNITWert = MDEF Then
                     'nichts
                 Else
                     UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
@@ -126,7 +126,7 @@ Partial Public Module Module1
             UNITEinheit = 3
             UNITEinheitNeu = 3
             UNITWert = BAU.form2_molmasse
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
@@ -142,7 +142,7 @@ Partial Public Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = BAU.form2_bez_rho_gas
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
@@ -155,7 +155,7 @@ Partial Public Module Module1
             UNITEinheit = 3
             UNITEinheitNeu = 3
             UNITWert = BAU.form2_isex
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
@@ -169,7 +169,7 @@ Partial Public Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = BAU.form2_RealGasFaktor
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -184,7 +184,7 @@ Partial Public Module Module1
             ' group number. The source unit is the one stored with the input value.
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_rho_fluess
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -199,7 +199,7 @@ Partial Public Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = BAU.form2_bez_rho_fluess
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -215,14 +215,14 @@ Partial Public Module Module1
             ' zero.
             molmasse = BAU.form2_rho_fluess
             molvolumen = BAU.form2_bez_rho_fluess
-            If molmasse = 0.0F Then molmasse = 3.0E+33F
-            If molvolumen = 0.0F Then molvolumen = 3.0E+33F
+            If molmasse = 0.0F Then molmasse = MDEF
+            If molvolumen = 0.0F Then molvolumen = MDEF
 
             UNITGruppE = 15
             UNITEinheit = BAU.form2_u_visco
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_visco
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 ' Viscosity uses its own conversion routine because it also needs the two density
@@ -238,7 +238,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_ADruckEintritt
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_ADruckEintritt
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -251,7 +251,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_ADruckAustritt
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_ADruckAustritt
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -265,7 +265,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_ATempEintritt
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_ATempEintritt
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -278,7 +278,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_ATempAustritt
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_ATempAustritt
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -292,7 +292,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_temp
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_temp
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -311,7 +311,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_massenstrom
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_massenstrom
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 If BAU.form2_imedium = 1 Then
@@ -331,7 +331,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_volumenstrom
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_volumenstrom
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -344,7 +344,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_pansprech
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_pansprech
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -360,7 +360,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_pansprech
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.EndAus_PneumatikDruck
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -375,7 +375,7 @@ Partial Public Module Module1
             UNITEinheit = 1
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.EndAus_Pneumatik_DiffDruck_barg
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -393,7 +393,7 @@ Partial Public Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = BAU.EndAus_PneumatikDruckProzent
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -412,7 +412,7 @@ Partial Public Module Module1
             ' Negative results are clamped to 0 before the unset check. The 3.0E+33F marker is
             ' positive, so the clamp never hides it.
             If UNITWert < 0.0 Then UNITWert = 0.0
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -427,7 +427,7 @@ Partial Public Module Module1
             UNITWert = BAU.SingleDummy003
             ' This applies the same clamp to 0 as PNEUDRUCKFO.
             If UNITWert < 0.0 Then UNITWert = 0.0
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -441,7 +441,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_peigengegendruck
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_peigengegendruck
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -455,7 +455,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_pberechnen
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_pberechnen
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -483,7 +483,7 @@ Partial Public Module Module1
                 If BAU.AusgabeUnit(UNITGruppE) = 14 Then UNITEinheitNeu = 13
                 If BAU.AusgabeUnit(UNITGruppE) = 16 Then UNITEinheitNeu = 15
                 UNITWert = BAU.form2_cold_diffUeberdruck
-                If UNITWert = 3.0E+33F Then
+                If UNITWert = MDEF Then
                     'nichts
                 Else
                     UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -497,7 +497,7 @@ Partial Public Module Module1
                 UNITEinheit = BAU.form2_u_pansprech
                 UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
                 UNITWert = BAU.form2_cold_diffUeberdruck
-                If UNITWert = 3.0E+33F Then
+                If UNITWert = MDEF Then
                     'nichts
                 Else
                     UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -515,7 +515,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_pgegen_kon
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_pgegen_kon
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -528,7 +528,7 @@ Partial Public Module Module1
             UNITEinheit = BAU.form2_u_pgegen_var
             UNITEinheitNeu = CInt(BAU.AusgabeUnit(UNITGruppE))
             UNITWert = BAU.form2_pgegen_var
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -542,7 +542,7 @@ Partial Public Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = BAU.form2_ueberdruck
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)
@@ -555,7 +555,7 @@ Partial Public Module Module1
             UNITEinheit = 2
             UNITEinheitNeu = 2
             UNITWert = BAU.EndAus_blowdown
-            If UNITWert = 3.0E+33F Then
+            If UNITWert = MDEF Then
                 'nichts
             Else
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppE, UNITEinheit, UNITErgebnis)

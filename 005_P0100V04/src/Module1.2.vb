@@ -148,32 +148,32 @@ Partial Public Module Module1
             ' field it blanks, here and throughout the result section. Code reading these fields
             ' must treat it as no value rather than a magnitude. When adding a blanked numeric
             ' field, use the same literal so that it matches the others.
-            bau.form2_pansprech = 3.0E+33!
-            bau.form2_pgegen_kon = 3.0E+33!
-            bau.form2_pgegen_var = 3.0E+33!
-            bau.form2_pberechnen = 3.0E+33!
-            bau.form2_peigengegendruck = 3.0E+33!
-            bau.form2_temp = 3.0E+33!
-            bau.form2_massenstrom = 3.0E+33!
-            bau.form2_volumenstrom = 3.0E+33!
-            bau.form2_molmasse = 3.0E+33!
+            bau.form2_pansprech = MDEF
+            bau.form2_pgegen_kon = MDEF
+            bau.form2_pgegen_var = MDEF
+            bau.form2_pberechnen = MDEF
+            bau.form2_peigengegendruck = MDEF
+            bau.form2_temp = MDEF
+            bau.form2_massenstrom = MDEF
+            bau.form2_volumenstrom = MDEF
+            bau.form2_molmasse = MDEF
             ' Unlike its neighbours, this is a real default rather than a blank: 22.4, the molar
             ' volume in l/mol of an ideal gas at 0 °C and 1 atm.
             bau.form2_MolaresNormvolumen = 22.4!
-            bau.form2_rho_fluess = 3.0E+33!
-            bau.form2_bez_rho_gas = 3.0E+33!
-            bau.form2_isex = 3.0E+33!
-            bau.form2_RealGasFaktor = 3.0E+33!
-            bau.form2_dampfueberdruck = 3.0E+33!
-            bau.form2_bez_rho_fluess = 3.0E+33!
-            bau.form2_visco = 3.0E+33!
+            bau.form2_rho_fluess = MDEF
+            bau.form2_bez_rho_gas = MDEF
+            bau.form2_isex = MDEF
+            bau.form2_RealGasFaktor = MDEF
+            bau.form2_dampfueberdruck = MDEF
+            bau.form2_bez_rho_fluess = MDEF
+            bau.form2_visco = MDEF
 
-            bau.form2_ADruckEintritt = 3.0E+33!
-            bau.form2_ATempEintritt = 3.0E+33!
-            bau.form2_ADruckAustritt = 3.0E+33!
-            bau.form2_ATempAustritt = 3.0E+33!
+            bau.form2_ADruckEintritt = MDEF
+            bau.form2_ATempEintritt = MDEF
+            bau.form2_ADruckAustritt = MDEF
+            bau.form2_ATempAustritt = MDEF
 
-            bau.form2_QSAlphawert = 3.0E+33!
+            bau.form2_QSAlphawert = MDEF
             bau.form2_QSTypBezeichnung = ""
             bau.form2_QSFabrikat = ""
 
@@ -224,7 +224,7 @@ Partial Public Module Module1
             ' UBound makes each of these loops cover the whole array from index 0, whatever size
             ' the array was declared with.
             For i = 0 To UBound(bau.form3_werte1)
-                bau.form3_werte1(i) = 3.0E+33!
+                bau.form3_werte1(i) = MDEF
             Next i
 
             'Form4
@@ -244,7 +244,7 @@ Partial Public Module Module1
             bau.form4_unit(15) = Einheiten.EinheitEingabe(1)
 
             For i = 0 To UBound(bau.form4_werte1)
-                bau.form4_werte1(i) = 3.0E+33!
+                bau.form4_werte1(i) = MDEF
             Next i
 
             'Form5
@@ -264,7 +264,7 @@ Partial Public Module Module1
             bau.form5_unit(15) = Einheiten.EinheitEingabe(1)
 
             For i = 0 To UBound(bau.form5_werte1)
-                bau.form5_werte1(i) = 3.0E+33!
+                bau.form5_werte1(i) = MDEF
             Next i
 
             'Form6
@@ -290,7 +290,7 @@ Partial Public Module Module1
             bau.form6_unit(15) = Einheiten.EinheitEingabe(1)
 
             For i = 0 To UBound(bau.form6_werte1)
-                bau.form6_werte1(i) = 3.0E+33!
+                bau.form6_werte1(i) = MDEF
             Next i
 
 
@@ -540,14 +540,14 @@ Partial Public Module Module1
             bau.form21_stutzeneintritt = 0
 
             For i = 0 To UBound(bau.form21_werte1)
-                bau.form21_werte1(i) = 3.0E+33!
+                bau.form21_werte1(i) = MDEF
             Next i
 
             bau.form27_qm_oder_hub = 1 '0 = Hub, 1=qm 
             bau.form27_m_oder_v = 0
 
             For i = 0 To UBound(bau.form27_werte1)
-                bau.form27_werte1(i) = 3.0E+33!
+                bau.form27_werte1(i) = MDEF
             Next i
 
             'Berechnungsform28
@@ -571,7 +571,7 @@ Partial Public Module Module1
 
             ' Initialisierung der Werte
             For i = 0 To UBound(bau.form28_werte1)
-                bau.form28_werte1(i) = 3.0E+33!
+                bau.form28_werte1(i) = MDEF
             Next i
 
             ' Berechnungsform 24
@@ -581,7 +581,7 @@ Partial Public Module Module1
             bau.form24_unit(1) = 21
 
             For i = 0 To UBound(bau.form24_werte1)
-                bau.form24_werte1(i) = 3.0E+33!
+                bau.form24_werte1(i) = MDEF
             Next i
 
             ' This block is applied after all the general defaults so that its values overwrite
@@ -657,10 +657,10 @@ Partial Public Module Module1
         bau.form1_VentilSchweissende = ""
         ' This is the only numeric form1 valve field in this block; the others are texts blanked
         ' with "" or indexes set to 0.
-        bau.form1_Ventild0ist = 3.0E+33!
+        bau.form1_Ventild0ist = MDEF
 
-        bau.form2_cold_diffUeberdruck = 3.0E+33!
-        bau.form2_cold_diffUeberdruck_save = 3.0E+33!
+        bau.form2_cold_diffUeberdruck = MDEF
+        bau.form2_cold_diffUeberdruck_save = MDEF
 
         bau.form2_Ueberkritisch_Dampf_ASME = 0
 
@@ -671,49 +671,49 @@ Partial Public Module Module1
         bau.Geometrie_baumass_b_z = ""
         bau.Geometrie_baumass_c_z = ""
         bau.Geometrie_baumass_s_z = ""
-        bau.Geometrie_dn_eintritt_m = 3.0E+33!
-        bau.Geometrie_dn_austritt_m = 3.0E+33!
-        bau.Geometrie_baumass_a_m = 3.0E+33!
-        bau.Geometrie_baumass_as_m = 3.0E+33!
-        bau.Geometrie_baumass_b_m = 3.0E+33!
-        bau.Geometrie_baumass_c_m = 3.0E+33!
-        bau.Geometrie_baumass_s_m = 3.0E+33!
-        bau.Geometrie_masse_lbs = 3.0E+33!
-        bau.Geometrie_masse_kg = 3.0E+33!
+        bau.Geometrie_dn_eintritt_m = MDEF
+        bau.Geometrie_dn_austritt_m = MDEF
+        bau.Geometrie_baumass_a_m = MDEF
+        bau.Geometrie_baumass_as_m = MDEF
+        bau.Geometrie_baumass_b_m = MDEF
+        bau.Geometrie_baumass_c_m = MDEF
+        bau.Geometrie_baumass_s_m = MDEF
+        bau.Geometrie_masse_lbs = MDEF
+        bau.Geometrie_masse_kg = MDEF
         ' The class values here are numeric and blanked with 3.0E+33. The form1_VentilClass_E and
         ' _A texts above are blanked with "".
-        bau.Geometrie_iclass_e = 3.0E+33!
-        bau.Geometrie_iclass_a = 3.0E+33!
-        bau.Geometrie_baumass_bs_m = 3.0E+33!
-        bau.Geometrie_baumass_h1_m = 3.0E+33!
+        bau.Geometrie_iclass_e = MDEF
+        bau.Geometrie_iclass_a = MDEF
+        bau.Geometrie_baumass_bs_m = MDEF
+        bau.Geometrie_baumass_h1_m = MDEF
         bau.Geometrie_v_bild = ""
-        bau.Geometrie_v_masse_kg = 3.0E+33!
-        bau.Geometrie_v_H = 3.0E+33!
-        bau.Geometrie_v_kh = 3.0E+33!
-        bau.Geometrie_v_x = 3.0E+33!
-        bau.Geometrie_v_PN = 3.0E+33!
-        bau.Geometrie_v_0 = 3.0E+33!  'V-Stammumfang
-        bau.Geometrie_v_1 = 3.0E+33!  'V-Fortumfang
-        bau.Geometrie_v_2 = 3.0E+33!  'V-Eckahöhe
-        bau.Geometrie_v_3 = 3.0E+33!
-        bau.Geometrie_v_4 = 3.0E+33!  'V-Stutzendurchmesser
-        bau.Geometrie_v_5 = 3.0E+33!  'V-Übertstufenlänge
-        bau.Geometrie_v_6 = 3.0E+33!  'V-Stegöffnung
+        bau.Geometrie_v_masse_kg = MDEF
+        bau.Geometrie_v_H = MDEF
+        bau.Geometrie_v_kh = MDEF
+        bau.Geometrie_v_x = MDEF
+        bau.Geometrie_v_PN = MDEF
+        bau.Geometrie_v_0 = MDEF  'V-Stammumfang
+        bau.Geometrie_v_1 = MDEF  'V-Fortumfang
+        bau.Geometrie_v_2 = MDEF  'V-Eckahöhe
+        bau.Geometrie_v_3 = MDEF
+        bau.Geometrie_v_4 = MDEF  'V-Stutzendurchmesser
+        bau.Geometrie_v_5 = MDEF  'V-Übertstufenlänge
+        bau.Geometrie_v_6 = MDEF  'V-Stegöffnung
 
 
-        bau.EndAus_pa_berechnet = 3.0E+33!
-        bau.EndAus_te_berechnet = 3.0E+33!
+        bau.EndAus_pa_berechnet = MDEF
+        bau.EndAus_te_berechnet = MDEF
         bau.EndAus_Seat = ""
         bau.EndAus_Cap = ""
         bau.EndAus_FailSafeStatus = ""
         bau.EndAus_Pneumatik = ""
         bau.EndAus_Pneumatik_H1_mm = ""
         bau.EndAus_Pneumatik_G_kg = ""
-        bau.EndAus_PneumatikDruckProzent = 3.0E+33!
-        bau.EndAus_PneumatikDruck = 3.0E+33!
-        bau.EndAus_Pneumatik_DK_mm = 3.0E+33!
-        bau.EndAus_Pneumatik_DKBerechnet_mm = 3.0E+33!
-        bau.EndAus_Pneumatik_DiffDruck_barg = 3.0E+33!
+        bau.EndAus_PneumatikDruckProzent = MDEF
+        bau.EndAus_PneumatikDruck = MDEF
+        bau.EndAus_Pneumatik_DK_mm = MDEF
+        bau.EndAus_Pneumatik_DKBerechnet_mm = MDEF
+        bau.EndAus_Pneumatik_DiffDruck_barg = MDEF
         ' The method index is 0, while the pneumatic values around it use the blank literal.
         bau.EndAus_Pneumatik_WieBerechnet = 0
         bau.EndAus_FlangeE = ""
@@ -733,7 +733,7 @@ Partial Public Module Module1
         bau.EndAus_MatcodeMark = 0
         ' PneumatikMark starts at -1, while MatcodeMark and the other marks here start at 0.
         bau.EndAus_PneumatikMark = -1
-        bau.EndAus_blowdown = 3.0E+33!
+        bau.EndAus_blowdown = MDEF
 
         bau.EndAus_SpezialVentilAktiviert = 0
         bau.EndAus_SpezialVentilMatZube = 0
@@ -802,261 +802,261 @@ Partial Public Module Module1
         ' The form9 results are blanked on every non-special reset. The form27 and Ergebnis blocks
         ' below repeat most of these names, and each block is cleared separately, so a field added
         ' to one block is not cleared in the others automatically.
-        bau.form9_rechn_massenstrom_norm = 3.0E+33!
-        bau.form9_rechn_volumenstrom_norm = 3.0E+33!
-        bau.form9_vorh_querschnitt = 3.0E+33!
-        bau.form9_vorh_querschnitt_a0api_zoll = 3.0E+33!
-        bau.form9_vorh_querschnitt_a0ist_zoll = 3.0E+33!
-        bau.form9_erf_querschnitt = 3.0E+33!
+        bau.form9_rechn_massenstrom_norm = MDEF
+        bau.form9_rechn_volumenstrom_norm = MDEF
+        bau.form9_vorh_querschnitt = MDEF
+        bau.form9_vorh_querschnitt_a0api_zoll = MDEF
+        bau.form9_vorh_querschnitt_a0ist_zoll = MDEF
+        bau.form9_erf_querschnitt = MDEF
         bau.form9_VentilDurchFlaechenvergleich = 0
-        bau.form9_rechn_massenstrom = 3.0E+33!    ' bereits in Frm1
-        bau.form9_rechn_volumenstrom = 3.0E+33!
-        bau.form9_rechn_alphawert = 3.0E+33!
-        bau.form9_wirkl_massenstrom = 3.0E+33!
-        bau.form9_wirkl_volumenstrom = 3.0E+33!
-        bau.form9_wirkl_alphawert = 3.0E+33!
-        bau.form9_ueberdruck_eintritt = 3.0E+33!
-        bau.form9_max_zeta_eintritt = 3.0E+33!
-        bau.form9_max_le_de_eintritt = 3.0E+33!
-        bau.form9_max_le_eintritt = 3.0E+33!
-        bau.form9_drohr_eintritt = 3.0E+33!
-        bau.form9_drohr_austritt = 3.0E+33!
-        bau.form9_ueberdruck_austritt = 3.0E+33!
-        bau.form9_pamax_b_20 = 3.0E+33!
-        bau.form9_pfabanormal = 3.0E+33!
-        bau.form9_pfabaverstaerkt = 3.0E+33!
-        bau.form9_reaktionsk_eintritt = 3.0E+33!
-        bau.form9_reaktionsk_austritt = 3.0E+33!
+        bau.form9_rechn_massenstrom = MDEF    ' bereits in Frm1
+        bau.form9_rechn_volumenstrom = MDEF
+        bau.form9_rechn_alphawert = MDEF
+        bau.form9_wirkl_massenstrom = MDEF
+        bau.form9_wirkl_volumenstrom = MDEF
+        bau.form9_wirkl_alphawert = MDEF
+        bau.form9_ueberdruck_eintritt = MDEF
+        bau.form9_max_zeta_eintritt = MDEF
+        bau.form9_max_le_de_eintritt = MDEF
+        bau.form9_max_le_eintritt = MDEF
+        bau.form9_drohr_eintritt = MDEF
+        bau.form9_drohr_austritt = MDEF
+        bau.form9_ueberdruck_austritt = MDEF
+        bau.form9_pamax_b_20 = MDEF
+        bau.form9_pfabanormal = MDEF
+        bau.form9_pfabaverstaerkt = MDEF
+        bau.form9_reaktionsk_eintritt = MDEF
+        bau.form9_reaktionsk_austritt = MDEF
 
-        bau.form9_lwaa = 3.0E+33!
-        bau.form9_lpaa = 3.0E+33!
-        bau.form9_lwi = 3.0E+33!
-        bau.form9_lwi500 = 3.0E+33!
-        bau.form9_lwi1000 = 3.0E+33!
-        bau.form9_lwi2000 = 3.0E+33!
-        bau.form9_lwi4000 = 3.0E+33!
-        bau.form9_lwi8000 = 3.0E+33!
-        bau.form9_lwa500 = 3.0E+33!
-        bau.form9_lwa1000 = 3.0E+33!
-        bau.form9_lwa2000 = 3.0E+33!
-        bau.form9_lwa4000 = 3.0E+33!
-        bau.form9_lwa8000 = 3.0E+33!
-        bau.form9_lwaa500 = 3.0E+33!
-        bau.form9_lwaa1000 = 3.0E+33!
-        bau.form9_lwaa2000 = 3.0E+33!
-        bau.form9_lwaa4000 = 3.0E+33!
-        bau.form9_lwaa8000 = 3.0E+33!
-        bau.form9_lp30 = 3.0E+33!
-        bau.form9_lp1 = 3.0E+33!
-        bau.form9_lp30At = 3.0E+33!
-        bau.form9_lp1At = 3.0E+33!
-        bau.form9_pwl = 3.0E+33!
-        bau.form9_pslr = 3.0E+33!
-        bau.form9_druckverl_eintritt_b = 3.0E+33!
-        bau.form9_druckverl_eintritt_p = 3.0E+33!
-        bau.form9_teintritt_sattdampf = 3.0E+33!
-        bau.form9_zeta_eintritt = 3.0E+33!
-        bau.form9_zeta_austritt = 3.0E+33!
-        bau.form9_ta = 3.0E+33!
+        bau.form9_lwaa = MDEF
+        bau.form9_lpaa = MDEF
+        bau.form9_lwi = MDEF
+        bau.form9_lwi500 = MDEF
+        bau.form9_lwi1000 = MDEF
+        bau.form9_lwi2000 = MDEF
+        bau.form9_lwi4000 = MDEF
+        bau.form9_lwi8000 = MDEF
+        bau.form9_lwa500 = MDEF
+        bau.form9_lwa1000 = MDEF
+        bau.form9_lwa2000 = MDEF
+        bau.form9_lwa4000 = MDEF
+        bau.form9_lwa8000 = MDEF
+        bau.form9_lwaa500 = MDEF
+        bau.form9_lwaa1000 = MDEF
+        bau.form9_lwaa2000 = MDEF
+        bau.form9_lwaa4000 = MDEF
+        bau.form9_lwaa8000 = MDEF
+        bau.form9_lp30 = MDEF
+        bau.form9_lp1 = MDEF
+        bau.form9_lp30At = MDEF
+        bau.form9_lp1At = MDEF
+        bau.form9_pwl = MDEF
+        bau.form9_pslr = MDEF
+        bau.form9_druckverl_eintritt_b = MDEF
+        bau.form9_druckverl_eintritt_p = MDEF
+        bau.form9_teintritt_sattdampf = MDEF
+        bau.form9_zeta_eintritt = MDEF
+        bau.form9_zeta_austritt = MDEF
+        bau.form9_ta = MDEF
 
-        bau.form9_formel = 3.0E+33!
-        bau.form9_f01 = 3.0E+33!
-        bau.form9_f02 = 3.0E+33!
-        bau.form9_f03 = 3.0E+33!
-        bau.form9_f04 = 3.0E+33!
-        bau.form9_f05 = 3.0E+33!
-        bau.form9_f06 = 3.0E+33!
-        bau.form9_f07 = 3.0E+33!
-        bau.form9_f08 = 3.0E+33!
-        bau.form9_f09 = 3.0E+33!
-        bau.form9_f10 = 3.0E+33!
-        bau.form9_f11 = 3.0E+33!
-        bau.form9_f12 = 3.0E+33!
-        bau.form9_f13 = 3.0E+33!
-        bau.form9_f14 = 3.0E+33!
-        bau.form9_f15 = 3.0E+33!
-        bau.form9_f16 = 3.0E+33!
-        bau.form9_f17 = 3.0E+33!
-        bau.form9_f18 = 3.0E+33!
-        bau.form9_f19 = 3.0E+33!
-        bau.form9_f20 = 3.0E+33!
+        bau.form9_formel = MDEF
+        bau.form9_f01 = MDEF
+        bau.form9_f02 = MDEF
+        bau.form9_f03 = MDEF
+        bau.form9_f04 = MDEF
+        bau.form9_f05 = MDEF
+        bau.form9_f06 = MDEF
+        bau.form9_f07 = MDEF
+        bau.form9_f08 = MDEF
+        bau.form9_f09 = MDEF
+        bau.form9_f10 = MDEF
+        bau.form9_f11 = MDEF
+        bau.form9_f12 = MDEF
+        bau.form9_f13 = MDEF
+        bau.form9_f14 = MDEF
+        bau.form9_f15 = MDEF
+        bau.form9_f16 = MDEF
+        bau.form9_f17 = MDEF
+        bau.form9_f18 = MDEF
+        bau.form9_f19 = MDEF
+        bau.form9_f20 = MDEF
         bau.form9_f650_bereich = ""   ' nicht gerechnet
         bau.form9_f650_formel89 = ""   ' nicht gerechnet
 
         ' Hubblock Variable
-        bau.form27_werte1(0) = 3.0E+33!      ' Aufteilung Ventilköpfe pneumatische Versorgung           PMax Hubblock über den Antrieb 
+        bau.form27_werte1(0) = MDEF      ' Aufteilung Ventilköpfe pneumatische Versorgung           PMax Hubblock über den Antrieb 
         ' The full-reset loop over form27_werte1 already sets these four entries. Assigning them
         ' again here also clears them on a NURBERECHNETEWERTE reset; in that mode the other
         ' form27_werte1 entries keep their values.
-        bau.form27_werte1(1) = 3.0E+33!      ' Aufteilung Ventilköpfe pneumatische Quersteifigkeit      PMax Hubblock über den Antrieb 
-        bau.form27_werte1(2) = 3.0E+33!      ' Aufteilung Ventilköpfe pneumatische Versorgung           PMax Hubblock gegen den Sitz
-        bau.form27_werte1(3) = 3.0E+33!      ' Aufteilung Ventilköpfe pneumatische Quersteifigkeit      PMax Hubblock gegen den Sitz 
+        bau.form27_werte1(1) = MDEF      ' Aufteilung Ventilköpfe pneumatische Quersteifigkeit      PMax Hubblock über den Antrieb 
+        bau.form27_werte1(2) = MDEF      ' Aufteilung Ventilköpfe pneumatische Versorgung           PMax Hubblock gegen den Sitz
+        bau.form27_werte1(3) = MDEF      ' Aufteilung Ventilköpfe pneumatische Quersteifigkeit      PMax Hubblock gegen den Sitz 
 
         ' These Hubblock results are cleared on every non-special reset, separately from the
         ' form27_werte1 inputs.
-        bau.form27_qmerfblock = 3.0E+33!
-        bau.form27_qverfblock = 3.0E+33!
-        bau.form27_HubblockInMM = 3.0E+33!
-        bau.form27_HubblockInMM_Min = 3.0E+33!
-        bau.form27_HubblockInMM_Max = 3.0E+33!
-        bau.form27_Hubblock30ProzentinMM = 3.0E+33!
+        bau.form27_qmerfblock = MDEF
+        bau.form27_qverfblock = MDEF
+        bau.form27_HubblockInMM = MDEF
+        bau.form27_HubblockInMM_Min = MDEF
+        bau.form27_HubblockInMM_Max = MDEF
+        bau.form27_Hubblock30ProzentinMM = MDEF
 
 
-        bau.form27_rechn_massenstrom_norm = 3.0E+33!
-        bau.form27_rechn_volumenstrom_norm = 3.0E+33!
-        bau.form27_vorh_querschnitt = 3.0E+33!
-        bau.form27_vorh_querschnitt_a0api_zoll = 3.0E+33!
-        bau.form27_vorh_querschnitt_a0ist_zoll = 3.0E+33!
-        bau.form27_erf_querschnitt = 3.0E+33!
-        bau.form27_rechn_massenstrom = 3.0E+33!    ' bereits in Frm1
-        bau.form27_rechn_volumenstrom = 3.0E+33!
-        bau.form27_rechn_alphawert = 3.0E+33!
-        bau.form27_wirkl_massenstrom = 3.0E+33!
-        bau.form27_wirkl_volumenstrom = 3.0E+33!
-        bau.form27_wirkl_alphawert = 3.0E+33!
-        bau.form27_ueberdruck_eintritt = 3.0E+33!
-        bau.form27_max_zeta_eintritt = 3.0E+33!
-        bau.form27_max_le_de_eintritt = 3.0E+33!
-        bau.form27_max_le_eintritt = 3.0E+33!
-        bau.form27_drohr_eintritt = 3.0E+33!
-        bau.form27_drohr_austritt = 3.0E+33!
-        bau.form27_ueberdruck_austritt = 3.0E+33!
-        bau.form27_pamax_b_20 = 3.0E+33!
-        bau.form27_pfabanormal = 3.0E+33!
-        bau.form27_pfabaverstaerkt = 3.0E+33!
-        bau.form27_reaktionsk_eintritt = 3.0E+33!
-        bau.form27_reaktionsk_austritt = 3.0E+33!
+        bau.form27_rechn_massenstrom_norm = MDEF
+        bau.form27_rechn_volumenstrom_norm = MDEF
+        bau.form27_vorh_querschnitt = MDEF
+        bau.form27_vorh_querschnitt_a0api_zoll = MDEF
+        bau.form27_vorh_querschnitt_a0ist_zoll = MDEF
+        bau.form27_erf_querschnitt = MDEF
+        bau.form27_rechn_massenstrom = MDEF    ' bereits in Frm1
+        bau.form27_rechn_volumenstrom = MDEF
+        bau.form27_rechn_alphawert = MDEF
+        bau.form27_wirkl_massenstrom = MDEF
+        bau.form27_wirkl_volumenstrom = MDEF
+        bau.form27_wirkl_alphawert = MDEF
+        bau.form27_ueberdruck_eintritt = MDEF
+        bau.form27_max_zeta_eintritt = MDEF
+        bau.form27_max_le_de_eintritt = MDEF
+        bau.form27_max_le_eintritt = MDEF
+        bau.form27_drohr_eintritt = MDEF
+        bau.form27_drohr_austritt = MDEF
+        bau.form27_ueberdruck_austritt = MDEF
+        bau.form27_pamax_b_20 = MDEF
+        bau.form27_pfabanormal = MDEF
+        bau.form27_pfabaverstaerkt = MDEF
+        bau.form27_reaktionsk_eintritt = MDEF
+        bau.form27_reaktionsk_austritt = MDEF
 
-        bau.form27_lwaa = 3.0E+33!
-        bau.form27_lpaa = 3.0E+33!
-        bau.form27_lwi = 3.0E+33!
-        bau.form27_lwi500 = 3.0E+33!
-        bau.form27_lwi1000 = 3.0E+33!
-        bau.form27_lwi2000 = 3.0E+33!
-        bau.form27_lwi4000 = 3.0E+33!
-        bau.form27_lwi8000 = 3.0E+33!
-        bau.form27_lwa500 = 3.0E+33!
-        bau.form27_lwa1000 = 3.0E+33!
-        bau.form27_lwa2000 = 3.0E+33!
-        bau.form27_lwa4000 = 3.0E+33!
-        bau.form27_lwa8000 = 3.0E+33!
-        bau.form27_lwaa500 = 3.0E+33!
-        bau.form27_lwaa1000 = 3.0E+33!
-        bau.form27_lwaa2000 = 3.0E+33!
-        bau.form27_lwaa4000 = 3.0E+33!
-        bau.form27_lwaa8000 = 3.0E+33!
-        bau.form27_lp30 = 3.0E+33!
-        bau.form27_lp1 = 3.0E+33!
-        bau.form27_lp30At = 3.0E+33!
-        bau.form27_lp1At = 3.0E+33!
-        bau.form27_pwl = 3.0E+33!
-        bau.form27_pslr = 3.0E+33!
-        bau.form27_druckverl_eintritt_b = 3.0E+33!
-        bau.form27_druckverl_eintritt_p = 3.0E+33!
-        bau.form27_teintritt_sattdampf = 3.0E+33!
-        bau.form27_zeta_eintritt = 3.0E+33!
-        bau.form27_zeta_austritt = 3.0E+33!
-        bau.form27_ta = 3.0E+33!
+        bau.form27_lwaa = MDEF
+        bau.form27_lpaa = MDEF
+        bau.form27_lwi = MDEF
+        bau.form27_lwi500 = MDEF
+        bau.form27_lwi1000 = MDEF
+        bau.form27_lwi2000 = MDEF
+        bau.form27_lwi4000 = MDEF
+        bau.form27_lwi8000 = MDEF
+        bau.form27_lwa500 = MDEF
+        bau.form27_lwa1000 = MDEF
+        bau.form27_lwa2000 = MDEF
+        bau.form27_lwa4000 = MDEF
+        bau.form27_lwa8000 = MDEF
+        bau.form27_lwaa500 = MDEF
+        bau.form27_lwaa1000 = MDEF
+        bau.form27_lwaa2000 = MDEF
+        bau.form27_lwaa4000 = MDEF
+        bau.form27_lwaa8000 = MDEF
+        bau.form27_lp30 = MDEF
+        bau.form27_lp1 = MDEF
+        bau.form27_lp30At = MDEF
+        bau.form27_lp1At = MDEF
+        bau.form27_pwl = MDEF
+        bau.form27_pslr = MDEF
+        bau.form27_druckverl_eintritt_b = MDEF
+        bau.form27_druckverl_eintritt_p = MDEF
+        bau.form27_teintritt_sattdampf = MDEF
+        bau.form27_zeta_eintritt = MDEF
+        bau.form27_zeta_austritt = MDEF
+        bau.form27_ta = MDEF
 
-        bau.form27_formel = 3.0E+33!
-        bau.form27_f01 = 3.0E+33!
-        bau.form27_f02 = 3.0E+33!
-        bau.form27_f03 = 3.0E+33!
-        bau.form27_f04 = 3.0E+33!
-        bau.form27_f05 = 3.0E+33!
-        bau.form27_f06 = 3.0E+33!
-        bau.form27_f07 = 3.0E+33!
-        bau.form27_f08 = 3.0E+33!
-        bau.form27_f09 = 3.0E+33!
-        bau.form27_f10 = 3.0E+33!
-        bau.form27_f11 = 3.0E+33!
-        bau.form27_f12 = 3.0E+33!
-        bau.form27_f13 = 3.0E+33!
-        bau.form27_f14 = 3.0E+33!
-        bau.form27_f15 = 3.0E+33!
-        bau.form27_f16 = 3.0E+33!
-        bau.form27_f17 = 3.0E+33!
-        bau.form27_f18 = 3.0E+33!
-        bau.form27_f19 = 3.0E+33!
-        bau.form27_f20 = 3.0E+33!
+        bau.form27_formel = MDEF
+        bau.form27_f01 = MDEF
+        bau.form27_f02 = MDEF
+        bau.form27_f03 = MDEF
+        bau.form27_f04 = MDEF
+        bau.form27_f05 = MDEF
+        bau.form27_f06 = MDEF
+        bau.form27_f07 = MDEF
+        bau.form27_f08 = MDEF
+        bau.form27_f09 = MDEF
+        bau.form27_f10 = MDEF
+        bau.form27_f11 = MDEF
+        bau.form27_f12 = MDEF
+        bau.form27_f13 = MDEF
+        bau.form27_f14 = MDEF
+        bau.form27_f15 = MDEF
+        bau.form27_f16 = MDEF
+        bau.form27_f17 = MDEF
+        bau.form27_f18 = MDEF
+        bau.form27_f19 = MDEF
+        bau.form27_f20 = MDEF
         bau.form27_f650_bereich = ""  ' nicht gerechnet
         bau.form27_f650_formel89 = ""  ' nicht gerechnet
 
         ' Ergebnisvariable
-        bau.Ergebnis_formel = 3.0E+33!
-        bau.Ergebnis_f01 = 3.0E+33!
-        bau.Ergebnis_f02 = 3.0E+33!
-        bau.Ergebnis_f03 = 3.0E+33!
-        bau.Ergebnis_f04 = 3.0E+33!
-        bau.Ergebnis_f05 = 3.0E+33!
-        bau.Ergebnis_f06 = 3.0E+33!
-        bau.Ergebnis_f07 = 3.0E+33!
-        bau.Ergebnis_f08 = 3.0E+33!
-        bau.Ergebnis_f09 = 3.0E+33!
-        bau.Ergebnis_f10 = 3.0E+33!
-        bau.Ergebnis_f11 = 3.0E+33!
-        bau.Ergebnis_f12 = 3.0E+33!
-        bau.Ergebnis_f13 = 3.0E+33!
-        bau.Ergebnis_f14 = 3.0E+33!
-        bau.Ergebnis_f15 = 3.0E+33!
-        bau.Ergebnis_f16 = 3.0E+33!
-        bau.Ergebnis_f17 = 3.0E+33!
-        bau.Ergebnis_f18 = 3.0E+33!
-        bau.Ergebnis_f19 = 3.0E+33!
-        bau.Ergebnis_f20 = 3.0E+33!
+        bau.Ergebnis_formel = MDEF
+        bau.Ergebnis_f01 = MDEF
+        bau.Ergebnis_f02 = MDEF
+        bau.Ergebnis_f03 = MDEF
+        bau.Ergebnis_f04 = MDEF
+        bau.Ergebnis_f05 = MDEF
+        bau.Ergebnis_f06 = MDEF
+        bau.Ergebnis_f07 = MDEF
+        bau.Ergebnis_f08 = MDEF
+        bau.Ergebnis_f09 = MDEF
+        bau.Ergebnis_f10 = MDEF
+        bau.Ergebnis_f11 = MDEF
+        bau.Ergebnis_f12 = MDEF
+        bau.Ergebnis_f13 = MDEF
+        bau.Ergebnis_f14 = MDEF
+        bau.Ergebnis_f15 = MDEF
+        bau.Ergebnis_f16 = MDEF
+        bau.Ergebnis_f17 = MDEF
+        bau.Ergebnis_f18 = MDEF
+        bau.Ergebnis_f19 = MDEF
+        bau.Ergebnis_f20 = MDEF
         bau.Ergebnis_f650_bereich = ""   ' nicht gerechnet
         bau.Ergebnis_f650_formel89 = ""   ' nicht gerechnet
 
-        bau.Ergebnis_vorh_querschnitt = 3.0E+33!
-        bau.Ergebnis_vorh_querschnitt_a0api_zoll = 3.0E+33!
-        bau.Ergebnis_vorh_querschnitt_a0ist_zoll = 3.0E+33!
-        bau.Ergebnis_erf_querschnitt = 3.0E+33!
-        bau.Ergebnis_rechn_alphawert = 3.0E+33!
-        bau.Ergebnis_rechn_massenstrom = 3.0E+33!
-        bau.Ergebnis_rechn_volumenstrom = 3.0E+33!
-        bau.Ergebnis_wirkl_alphawert = 3.0E+33!
-        bau.Ergebnis_wirkl_massenstrom = 3.0E+33!
-        bau.Ergebnis_wirkl_volumenstrom = 3.0E+33!
-        bau.Ergebnis_ueberdruck_eintritt = 3.0E+33!
-        bau.Ergebnis_max_zeta_eintritt = 3.0E+33!
-        bau.Ergebnis_max_le_de_eintritt = 3.0E+33!
-        bau.Ergebnis_max_le_eintritt = 3.0E+33!
-        bau.Ergebnis_ueberdruck_austritt = 3.0E+33!
-        bau.Ergebnis_drohr_eintritt = 3.0E+33!
-        bau.Ergebnis_drohr_austritt = 3.0E+33!
-        bau.Ergebnis_zeta_eintritt = 3.0E+33!
-        bau.Ergebnis_zeta_austritt = 3.0E+33!
-        bau.Ergebnis_reaktionsk_eintritt = 3.0E+33!
-        bau.Ergebnis_reaktionsk_austritt = 3.0E+33!
+        bau.Ergebnis_vorh_querschnitt = MDEF
+        bau.Ergebnis_vorh_querschnitt_a0api_zoll = MDEF
+        bau.Ergebnis_vorh_querschnitt_a0ist_zoll = MDEF
+        bau.Ergebnis_erf_querschnitt = MDEF
+        bau.Ergebnis_rechn_alphawert = MDEF
+        bau.Ergebnis_rechn_massenstrom = MDEF
+        bau.Ergebnis_rechn_volumenstrom = MDEF
+        bau.Ergebnis_wirkl_alphawert = MDEF
+        bau.Ergebnis_wirkl_massenstrom = MDEF
+        bau.Ergebnis_wirkl_volumenstrom = MDEF
+        bau.Ergebnis_ueberdruck_eintritt = MDEF
+        bau.Ergebnis_max_zeta_eintritt = MDEF
+        bau.Ergebnis_max_le_de_eintritt = MDEF
+        bau.Ergebnis_max_le_eintritt = MDEF
+        bau.Ergebnis_ueberdruck_austritt = MDEF
+        bau.Ergebnis_drohr_eintritt = MDEF
+        bau.Ergebnis_drohr_austritt = MDEF
+        bau.Ergebnis_zeta_eintritt = MDEF
+        bau.Ergebnis_zeta_austritt = MDEF
+        bau.Ergebnis_reaktionsk_eintritt = MDEF
+        bau.Ergebnis_reaktionsk_austritt = MDEF
 
-        bau.Ergebnis_druckverl_eintritt_b = 3.0E+33!
-        bau.Ergebnis_druckverl_eintritt_p = 3.0E+33!
-        bau.Ergebnis_rechn_massenstrom_norm = 3.0E+33!
-        bau.Ergebnis_rechn_volumenstrom_norm = 3.0E+33!
-        bau.Ergebnis_lwaa = 3.0E+33!
-        bau.Ergebnis_lpaa = 3.0E+33!
-        bau.Ergebnis_lwi = 3.0E+33!
-        bau.Ergebnis_lwi500 = 3.0E+33!
-        bau.Ergebnis_lwi1000 = 3.0E+33!
-        bau.Ergebnis_lwi2000 = 3.0E+33!
-        bau.Ergebnis_lwi4000 = 3.0E+33!
-        bau.Ergebnis_lwi8000 = 3.0E+33!
-        bau.Ergebnis_lwa500 = 3.0E+33!
-        bau.Ergebnis_lwa1000 = 3.0E+33!
-        bau.Ergebnis_lwa2000 = 3.0E+33!
-        bau.Ergebnis_lwa4000 = 3.0E+33!
-        bau.Ergebnis_lwa8000 = 3.0E+33!
-        bau.Ergebnis_lwaa500 = 3.0E+33!
-        bau.Ergebnis_lwaa1000 = 3.0E+33!
-        bau.Ergebnis_lwaa2000 = 3.0E+33!
-        bau.Ergebnis_lwaa4000 = 3.0E+33!
-        bau.Ergebnis_lwaa8000 = 3.0E+33!
-        bau.Ergebnis_lp30 = 3.0E+33!
-        bau.Ergebnis_lp1 = 3.0E+33!
-        bau.Ergebnis_lp30At = 3.0E+33!
-        bau.Ergebnis_lp1At = 3.0E+33!
-        bau.Ergebnis_teintritt_sattdampf = 3.0E+33!
-        bau.Ergebnis_ta = 3.0E+33!
+        bau.Ergebnis_druckverl_eintritt_b = MDEF
+        bau.Ergebnis_druckverl_eintritt_p = MDEF
+        bau.Ergebnis_rechn_massenstrom_norm = MDEF
+        bau.Ergebnis_rechn_volumenstrom_norm = MDEF
+        bau.Ergebnis_lwaa = MDEF
+        bau.Ergebnis_lpaa = MDEF
+        bau.Ergebnis_lwi = MDEF
+        bau.Ergebnis_lwi500 = MDEF
+        bau.Ergebnis_lwi1000 = MDEF
+        bau.Ergebnis_lwi2000 = MDEF
+        bau.Ergebnis_lwi4000 = MDEF
+        bau.Ergebnis_lwi8000 = MDEF
+        bau.Ergebnis_lwa500 = MDEF
+        bau.Ergebnis_lwa1000 = MDEF
+        bau.Ergebnis_lwa2000 = MDEF
+        bau.Ergebnis_lwa4000 = MDEF
+        bau.Ergebnis_lwa8000 = MDEF
+        bau.Ergebnis_lwaa500 = MDEF
+        bau.Ergebnis_lwaa1000 = MDEF
+        bau.Ergebnis_lwaa2000 = MDEF
+        bau.Ergebnis_lwaa4000 = MDEF
+        bau.Ergebnis_lwaa8000 = MDEF
+        bau.Ergebnis_lp30 = MDEF
+        bau.Ergebnis_lp1 = MDEF
+        bau.Ergebnis_lp30At = MDEF
+        bau.Ergebnis_lp1At = MDEF
+        bau.Ergebnis_teintritt_sattdampf = MDEF
+        bau.Ergebnis_ta = MDEF
 
 
     End Sub

@@ -183,12 +183,12 @@ Texte_XLS_ENDE:
                 If bau.form28_bmethodewas = Enumerations.BMETHODEWAS.UBERTEMPERATUR Then
                     te = te_berechnet
                     ' 3.0E+33 marks a missing calculated value and becomes 0.
-                    If te = 3.0E+33F Then
+                    If te = MDEF Then
                         te = 0
                     End If
                 ElseIf bau.form28_bmethodewas = Enumerations.BMETHODEWAS.UBERDRUCK Then
                     pa = pa_berechnet
-                    If pa = 3.0E+33F Then
+                    If pa = MDEF Then
                         pa = 0
                     End If
                 End If
@@ -209,7 +209,7 @@ Texte_XLS_ENDE:
         ' Converts the stored temperature from its unit into unit 1 of the temperature group.
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
         ' The 3.0E+33 marker is turned into 0 before rounding.
-        If UNITErgebnis = 3.0E+33F Then
+        If UNITErgebnis = MDEF Then
             UNITErgebnis = 0
         End If
         '######################

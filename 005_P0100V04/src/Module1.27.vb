@@ -40,7 +40,7 @@ Partial Public Module Module1
             ' The overpressure is taken as stored, with no unit conversion; only UnitAufbereiten
             ' is applied.
             UNITErgebnis = bau.form2_ueberdruck
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 2, UNITErgebnis, Utility_sdecimal, UNITra)
             ' Each output receives the rounded value from UnitAufbereiten, not the raw conversion.
             ' Callers therefore get values at the precision set by Utility_sdecimal.
@@ -55,7 +55,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_ueberdruckbar
             UNITWert = bau.form2_ueberdruckbar
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UnitBestimmenText(Utility_DruckSprache, UNITGruppe, UNITEinheitNeu, UNITText, "")
             UNITErgebnis = (UNITra)
@@ -67,7 +67,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_pansprech
             UNITWert = bau.form2_pansprech
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             pansprech = UNITErgebnis
@@ -78,7 +78,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_pberechnen
             UNITWert = bau.form2_pberechnen
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             pberechnen = UNITErgebnis
@@ -106,7 +106,7 @@ Partial Public Module Module1
             ' The design inlet and outlet pressures and temperatures map a 3.0E+33 result to
             ' -3.0E+33 instead of 0. This keeps such a result distinguishable from a genuine 0 in
             ' pe_design, pa_design, te_design and ta_design.
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = -3.0E+33
+            If UNITErgebnis = MDEF Then UNITErgebnis = -3.0E+33
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             pe_design = UNITErgebnis
@@ -117,7 +117,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_ADruckAustritt
             UNITWert = bau.form2_ADruckAustritt
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = -3.0E+33
+            If UNITErgebnis = MDEF Then UNITErgebnis = -3.0E+33
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             pa_design = UNITErgebnis
@@ -128,7 +128,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_pgegen_kon
             UNITWert = bau.form2_pgegen_kon
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             pgegen_kon = UNITErgebnis
@@ -139,7 +139,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_pgegen_var
             UNITWert = bau.form2_pgegen_var
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             pgegen_var = UNITErgebnis
@@ -150,7 +150,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_dampfueberdruck
             UNITWert = bau.form2_dampfueberdruck
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             pv = UNITErgebnis
@@ -161,7 +161,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_temp
             UNITWert = bau.form2_temp
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             te = UNITErgebnis
@@ -174,7 +174,7 @@ Partial Public Module Module1
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             ' Same -3.0E+33 mapping as the design pressures, not the 0 used for the other
             ' temperature.
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = -3.0E+33
+            If UNITErgebnis = MDEF Then UNITErgebnis = -3.0E+33
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             te_design = UNITErgebnis 'temperatureintrittstrich
@@ -185,7 +185,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_ATempAustritt
             UNITWert = bau.form2_ATempAustritt
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = -3.0E+33
+            If UNITErgebnis = MDEF Then UNITErgebnis = -3.0E+33
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             ta_design = UNITErgebnis
@@ -207,7 +207,7 @@ Partial Public Module Module1
                 UNITGruppe = 16
                 UNITEinheitNeu = 1
                 UNITRcode = UnitUmrechnen1("Module1.15:AllewerteAufbereiten", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, molmasse, MolaresNormvolumen, bez_rho_gas, scfm_faktor, ncmh_faktor)
-                If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+                If UNITErgebnis = MDEF Then UNITErgebnis = 0
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
                 UNITErgebnis = (UNITra)
                 qmerf = UNITErgebnis
@@ -215,7 +215,7 @@ Partial Public Module Module1
                 UNITGruppe = 7
                 UNITEinheitNeu = 1
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-                If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+                If UNITErgebnis = MDEF Then UNITErgebnis = 0
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
                 UNITErgebnis = (UNITra)
                 qmerf = UNITErgebnis
@@ -229,7 +229,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_volumenstrom
             UNITWert = bau.form2_volumenstrom
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             qverf = UNITErgebnis
@@ -240,7 +240,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form2_u_rho_fluess
             UNITWert = bau.form2_rho_fluess
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             rho_fluess = UNITErgebnis
@@ -250,28 +250,28 @@ Partial Public Module Module1
             ' exponent are also taken as stored and only rounded. Molar mass, molar volume and
             ' isentropic exponent pass 3 as the second argument, the others pass 2.
             UNITErgebnis = bau.form2_bez_rho_fluess
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 2, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             bez_rho_fluess = UNITErgebnis
             'Bezugsgrösse für Dichte Gase
             Utility_ErrPos = "19:AlleWerteAufbereiten"
             UNITErgebnis = bau.form2_bez_rho_gas
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 2, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             bez_rho_gas = UNITErgebnis
             'Molmasse
             Utility_ErrPos = "20:AlleWerteAufbereiten"
             UNITErgebnis = bau.form2_molmasse
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 3, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             molmasse = UNITErgebnis
             'Molares Normvolumen
             Utility_ErrPos = "21:AlleWerteAufbereiten"
             UNITErgebnis = bau.form2_MolaresNormvolumen
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 3, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             MolaresNormvolumen = UNITErgebnis
@@ -284,7 +284,7 @@ Partial Public Module Module1
             UNITEinheitNeu = bau.form2_u_visco
             UNITEinheit = bau.form2_u_visco
             UNITErgebnis = bau.form2_visco
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UnitBestimmenText(Utility_DruckSprache, UNITGruppe, UNITEinheitNeu, UNITText, "")
             UNITErgebnis = (UNITra)
@@ -292,14 +292,14 @@ Partial Public Module Module1
             'Realgasfaktor
             Utility_ErrPos = "23:AlleWerteAufbereiten"
             UNITErgebnis = bau.form2_RealGasFaktor
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 2, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             RealGasFaktor = UNITErgebnis
             'Isentropenexponent
             Utility_ErrPos = "24:AlleWerteAufbereiten"
             UNITErgebnis = bau.form2_isex
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 3, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             isex = UNITErgebnis
@@ -327,7 +327,7 @@ Partial Public Module Module1
             UNITWert = bau.form21_werte1(0)
             'drohr_e defaultwert
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             drohr_e = UNITErgebnis
@@ -338,7 +338,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form21_unit(1)
             UNITWert = bau.form21_werte1(1)
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             lrohr_e = UNITErgebnis
@@ -355,7 +355,7 @@ Partial Public Module Module1
             ' have no unit slot.
             UNITWert = bau.form21_werte1(7)
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             drohr_a = UNITErgebnis
@@ -366,7 +366,7 @@ Partial Public Module Module1
             UNITEinheit = bau.form21_unit(3)
             UNITWert = bau.form21_werte1(8)
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             lrohr_a = UNITErgebnis
@@ -374,7 +374,7 @@ Partial Public Module Module1
             ' Stutzen-Eintritt
             Utility_ErrPos = "29:AlleWerteAufbereiten"
             UNITErgebnis = bau.form21_stutzeneintritt
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 9, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             stutzen_e = UNITErgebnis
@@ -384,14 +384,14 @@ Partial Public Module Module1
             ' Utility_ErrPos is not updated for the remaining fittings, so an error in any fitting
             ' up to the outlet internals is reported as step 30.
             UNITErgebnis = bau.form21_werte1(2)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             kruemmer45_e = UNITErgebnis
 
             ' Krümmer 90 - Eintritt
             UNITErgebnis = bau.form21_werte1(3)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             kruemmer90_e = UNITErgebnis
@@ -399,7 +399,7 @@ Partial Public Module Module1
 
             ' Hosen Rohr - Eintritt
             UNITErgebnis = bau.form21_werte1(4)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             hosen_e = UNITErgebnis
@@ -407,7 +407,7 @@ Partial Public Module Module1
 
             ' Abzweig 90 - Eintritt
             UNITErgebnis = bau.form21_werte1(5)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             abzweig90_e = UNITErgebnis
@@ -415,7 +415,7 @@ Partial Public Module Module1
 
             'Einbauten - Eintritt
             UNITErgebnis = bau.form21_werte1(6)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             zeta_einbauten_e = UNITErgebnis
@@ -423,7 +423,7 @@ Partial Public Module Module1
 
             ' Krümmer 45 - Austritt
             UNITErgebnis = bau.form21_werte1(9)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             kruemmer45_a = UNITErgebnis
@@ -431,7 +431,7 @@ Partial Public Module Module1
 
             ' Krümmer 90 - Austritt
             UNITErgebnis = bau.form21_werte1(10)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             kruemmer90_a = UNITErgebnis
@@ -439,14 +439,14 @@ Partial Public Module Module1
 
             ' Hosen Rohr - Austritt
             UNITErgebnis = bau.form21_werte1(11)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             hosen_a = UNITErgebnis
 
             ' Abzweig 90 - Austritt
             UNITErgebnis = bau.form21_werte1(12)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             abzweig90_a = UNITErgebnis
@@ -454,7 +454,7 @@ Partial Public Module Module1
 
             ' Einbauten - Austritt
             UNITErgebnis = bau.form21_werte1(13)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(21, 7, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             zeta_einbauten_a = UNITErgebnis
@@ -476,7 +476,7 @@ Partial Public Module Module1
                 UNITGruppe = 16
                 UNITEinheitNeu = 1
                 UNITRcode = UnitUmrechnen1("Module1.31:AllewerteAufbereiten", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, molmasse, MolaresNormvolumen, bez_rho_gas, scfm_faktor, ncmh_faktor)
-                If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+                If UNITErgebnis = MDEF Then UNITErgebnis = 0
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
                 UNITErgebnis = (UNITra)
                 qmerfblock = UNITErgebnis
@@ -485,7 +485,7 @@ Partial Public Module Module1
                 UNITGruppe = 7              'Gruppe
                 UNITEinheitNeu = 1
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-                If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+                If UNITErgebnis = MDEF Then UNITErgebnis = 0
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
                 UNITErgebnis = (UNITra)
                 qmerfblock = UNITErgebnis
@@ -501,7 +501,7 @@ Partial Public Module Module1
             ' therefore be stored in those units.
             UNITWert = bau.form27_qverfblock
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra)
             UNITErgebnis = (UNITra)
             qverfblock = UNITErgebnis

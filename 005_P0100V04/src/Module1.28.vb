@@ -62,7 +62,7 @@ Partial Public Module Module1
         w1 = bau.form2_QS_a0eff_mm2
         ' 3.0E+33F is the "no result" sentinel. The label is then left untouched and keeps
         ' whatever text it already had.
-        If w1 = 3.0E+33F Then
+        If w1 = MDEF Then
 
         Else
             Einheiten.UNITErgebnis = w1
@@ -73,7 +73,7 @@ Partial Public Module Module1
 
         '** Mindestaktivierungsquerschnitt   mm²
         w1 = bau.form2_QS_a0erf_mm2
-        If w1 = 3.0E+33F Then
+        If w1 = MDEF Then
 
         Else
             Einheiten.UNITErgebnis = w1
@@ -84,7 +84,7 @@ Partial Public Module Module1
 
         ' Durchmesser erforderlich   mm
         w1 = bau.form2_QS_d0erf_mm
-        If w1 = 3.0E+33F Then
+        If w1 = MDEF Then
 
         Else
             Einheiten.UNITErgebnis = w1
@@ -356,7 +356,7 @@ Partial Public Module Module1
 
         ' Without a volume flow (sentinel value) both reduced-flow lines are left out of the
         ' report.
-        If bau.form2_volumenstrom <> 3.0E+33F Then
+        If bau.form2_volumenstrom <> MDEF Then
             Aufbereiten_RStrom("RVS", w1, w2)
             w3 = MDIALOG(1, 105) '"Regelstrom (V-REDUZ.)    :  # *"
             UTILITYStringReplace("#", w1, w3)

@@ -26,7 +26,7 @@ Partial Module Module1
         If woher = "BAUBLANK" Then
             ' Only a caller passing "BAUBLANK" also clears a piece's identity (Vgwst, number, file
             ' and type). Any other woher keeps the identity and resets only the values below it.
-            bau.wstnr1_Vgwst = 3.0E+33F
+            bau.wstnr1_Vgwst = MDEF
             bau.wstnr1_MitVgwst = -1
             bau.wstnr1_Wstnr = ""
             bau.wstnr1_WstnrDatei = ""
@@ -35,9 +35,9 @@ Partial Module Module1
 
         ' This reset runs for every caller, so values that belong to a kept shaft-piece number are
         ' cleared as well.
-        bau.wstnr1_zmat = 3.0E+33F
-        bau.wstnr1_zmpt = 3.0E+33F
-        bau.wstnr1_zmpt20 = 3.0E+33F
+        bau.wstnr1_zmat = MDEF
+        bau.wstnr1_zmpt = MDEF
+        bau.wstnr1_zmpt20 = MDEF
         bau.wstnr1_dinkb = ""
         bau.wstnr1_wqull = ""
         bau.wstnr1_asmev = ""
@@ -45,50 +45,50 @@ Partial Module Module1
         bau.wstnr1_awdrp = 0
         bau.wstnr1_awdrm = 0
 
-        bau.wstnr1_rp2at = 3.0E+33F
-        bau.wstnr1_rp2rt = 3.0E+33F
-        bau.wstnr1_rp1at = 3.0E+33F
-        bau.wstnr1_rp1rt = 3.0E+33F
-        bau.wstnr1_rmat = 3.0E+33F
-        bau.wstnr1_rmrt = 3.0E+33F
-        bau.wstnr1_rpzt = 3.0E+33F
-        bau.wstnr1_rpeht = 3.0E+33F
-        bau.wstnr1_rmzt = 3.0E+33F
-        bau.wstnr1_rmeht = 3.0E+33F
-        bau.wstnr1_rmzht = 3.0E+33F
-        bau.wstnr1_sp2at = 3.0E+33F
-        bau.wstnr1_sp2rt = 3.0E+33F
-        bau.wstnr1_sp1at = 3.0E+33F
-        bau.wstnr1_sp1rt = 3.0E+33F
-        bau.wstnr1_smat = 3.0E+33F
-        bau.wstnr1_smrt = 3.0E+33F
-        bau.wstnr1_spzt = 3.0E+33F
-        bau.wstnr1_speht = 3.0E+33F
-        bau.wstnr1_smzt = 3.0E+33F
-        bau.wstnr1_smeht = 3.0E+33F
-        bau.wstnr1_smzht = 3.0E+33F
-        bau.wstnr1_sp2pt = 3.0E+33F
-        bau.wstnr1_sp1pt = 3.0E+33F
-        bau.wstnr1_emoat = 3.0E+33F
-        bau.wstnr1_emort = 3.0E+33F
-        bau.wstnr1_waedd = 3.0E+33F
-        bau.wstnr1_waedm = 3.0E+33F
-        bau.wstnr1_waelf = 3.0E+33F
-        bau.wstnr1_temlf = 3.0E+33F
+        bau.wstnr1_rp2at = MDEF
+        bau.wstnr1_rp2rt = MDEF
+        bau.wstnr1_rp1at = MDEF
+        bau.wstnr1_rp1rt = MDEF
+        bau.wstnr1_rmat = MDEF
+        bau.wstnr1_rmrt = MDEF
+        bau.wstnr1_rpzt = MDEF
+        bau.wstnr1_rpeht = MDEF
+        bau.wstnr1_rmzt = MDEF
+        bau.wstnr1_rmeht = MDEF
+        bau.wstnr1_rmzht = MDEF
+        bau.wstnr1_sp2at = MDEF
+        bau.wstnr1_sp2rt = MDEF
+        bau.wstnr1_sp1at = MDEF
+        bau.wstnr1_sp1rt = MDEF
+        bau.wstnr1_smat = MDEF
+        bau.wstnr1_smrt = MDEF
+        bau.wstnr1_spzt = MDEF
+        bau.wstnr1_speht = MDEF
+        bau.wstnr1_smzt = MDEF
+        bau.wstnr1_smeht = MDEF
+        bau.wstnr1_smzht = MDEF
+        bau.wstnr1_sp2pt = MDEF
+        bau.wstnr1_sp1pt = MDEF
+        bau.wstnr1_emoat = MDEF
+        bau.wstnr1_emort = MDEF
+        bau.wstnr1_waedd = MDEF
+        bau.wstnr1_waedm = MDEF
+        bau.wstnr1_waelf = MDEF
+        bau.wstnr1_temlf = MDEF
 
         'Für den Bereich Wst initialisieren
         ' Für den Bereich Wellenstückdaten initialisieren
         If woher = "BAUBLANK" Then
-            bau.wstnr2_Vgwst = 3.0E+33F
+            bau.wstnr2_Vgwst = MDEF
             bau.wstnr2_MitVgwst = -1
             bau.wstnr2_Wstnr = ""
             bau.wstnr2_WstnrDatei = ""
             bau.wstnr2_WstnrTyp = 1
         End If
 
-        bau.wstnr2_zmat = 3.0E+33F
-        bau.wstnr2_zmpt = 3.0E+33F
-        bau.wstnr2_zmpt20 = 3.0E+33F
+        bau.wstnr2_zmat = MDEF
+        bau.wstnr2_zmpt = MDEF
+        bau.wstnr2_zmpt20 = MDEF
         bau.wstnr2_dinkb = ""
         bau.wstnr2_wqull = ""
         bau.wstnr2_asmev = ""
@@ -96,51 +96,51 @@ Partial Module Module1
         bau.wstnr2_awdrp = 0
         bau.wstnr2_awdrm = 0
 
-        bau.wstnr2_rp2at = 3.0E+33F
-        bau.wstnr2_rp2rt = 3.0E+33F
-        bau.wstnr2_rp1at = 3.0E+33F
-        bau.wstnr2_rp1rt = 3.0E+33F
-        bau.wstnr2_rmat = 3.0E+33F
-        bau.wstnr2_rmrt = 3.0E+33F
-        bau.wstnr2_rpzt = 3.0E+33F
-        bau.wstnr2_rpeht = 3.0E+33F
-        bau.wstnr2_rmzt = 3.0E+33F
-        bau.wstnr2_rmeht = 3.0E+33F
-        bau.wstnr2_rmzht = 3.0E+33F
-        bau.wstnr2_sp2at = 3.0E+33F
-        bau.wstnr2_sp2rt = 3.0E+33F
-        bau.wstnr2_sp1at = 3.0E+33F
-        bau.wstnr2_sp1rt = 3.0E+33F
-        bau.wstnr2_smat = 3.0E+33F
-        bau.wstnr2_smrt = 3.0E+33F
-        bau.wstnr2_spzt = 3.0E+33F
-        bau.wstnr2_speht = 3.0E+33F
-        bau.wstnr2_smzt = 3.0E+33F
-        bau.wstnr2_smeht = 3.0E+33F
-        bau.wstnr2_smzht = 3.0E+33F
-        bau.wstnr2_sp2pt = 3.0E+33F
-        bau.wstnr2_sp1pt = 3.0E+33F
-        bau.wstnr2_emoat = 3.0E+33F
-        bau.wstnr2_emort = 3.0E+33F
-        bau.wstnr2_waedd = 3.0E+33F
-        bau.wstnr2_waedm = 3.0E+33F
-        bau.wstnr2_waelf = 3.0E+33F
-        bau.wstnr2_temlf = 3.0E+33F
+        bau.wstnr2_rp2at = MDEF
+        bau.wstnr2_rp2rt = MDEF
+        bau.wstnr2_rp1at = MDEF
+        bau.wstnr2_rp1rt = MDEF
+        bau.wstnr2_rmat = MDEF
+        bau.wstnr2_rmrt = MDEF
+        bau.wstnr2_rpzt = MDEF
+        bau.wstnr2_rpeht = MDEF
+        bau.wstnr2_rmzt = MDEF
+        bau.wstnr2_rmeht = MDEF
+        bau.wstnr2_rmzht = MDEF
+        bau.wstnr2_sp2at = MDEF
+        bau.wstnr2_sp2rt = MDEF
+        bau.wstnr2_sp1at = MDEF
+        bau.wstnr2_sp1rt = MDEF
+        bau.wstnr2_smat = MDEF
+        bau.wstnr2_smrt = MDEF
+        bau.wstnr2_spzt = MDEF
+        bau.wstnr2_speht = MDEF
+        bau.wstnr2_smzt = MDEF
+        bau.wstnr2_smeht = MDEF
+        bau.wstnr2_smzht = MDEF
+        bau.wstnr2_sp2pt = MDEF
+        bau.wstnr2_sp1pt = MDEF
+        bau.wstnr2_emoat = MDEF
+        bau.wstnr2_emort = MDEF
+        bau.wstnr2_waedd = MDEF
+        bau.wstnr2_waedm = MDEF
+        bau.wstnr2_waelf = MDEF
+        bau.wstnr2_temlf = MDEF
 
 
         'Für den Bereich Wst initialisieren
         ' Für den Bereich Wellenstückdaten initialisieren
         If woher = "BAUBLANK" Then
-            bau.wstnr3_Vgwst = 3.0E+33F
+            bau.wstnr3_Vgwst = MDEF
             bau.wstnr3_MitVgwst = -1
             bau.wstnr3_Wstnr = ""
             bau.wstnr3_WstnrDatei = ""
             bau.wstnr3_WstnrTyp = 1
         End If
 
-        bau.wstnr3_zmat = 3.0E+33F
-        bau.wstnr3_zmpt = 3.0E+33F
-        bau.wstnr3_zmpt20 = 3.0E+33F
+        bau.wstnr3_zmat = MDEF
+        bau.wstnr3_zmpt = MDEF
+        bau.wstnr3_zmpt20 = MDEF
         bau.wstnr3_dinkb = ""
         bau.wstnr3_wqull = ""
         bau.wstnr3_asmev = ""
@@ -148,51 +148,51 @@ Partial Module Module1
         bau.wstnr3_awdrp = 0
         bau.wstnr3_awdrm = 0
 
-        bau.wstnr3_rp2at = 3.0E+33F
-        bau.wstnr3_rp2rt = 3.0E+33F
-        bau.wstnr3_rp1at = 3.0E+33F
-        bau.wstnr3_rp1rt = 3.0E+33F
-        bau.wstnr3_rmat = 3.0E+33F
-        bau.wstnr3_rmrt = 3.0E+33F
-        bau.wstnr3_rpzt = 3.0E+33F
-        bau.wstnr3_rpeht = 3.0E+33F
-        bau.wstnr3_rmzt = 3.0E+33F
-        bau.wstnr3_rmeht = 3.0E+33F
-        bau.wstnr3_rmzht = 3.0E+33F
-        bau.wstnr3_sp2at = 3.0E+33F
-        bau.wstnr3_sp2rt = 3.0E+33F
-        bau.wstnr3_sp1at = 3.0E+33F
-        bau.wstnr3_sp1rt = 3.0E+33F
-        bau.wstnr3_smat = 3.0E+33F
-        bau.wstnr3_smrt = 3.0E+33F
-        bau.wstnr3_spzt = 3.0E+33F
-        bau.wstnr3_speht = 3.0E+33F
-        bau.wstnr3_smzt = 3.0E+33F
-        bau.wstnr3_smeht = 3.0E+33F
-        bau.wstnr3_smzht = 3.0E+33F
-        bau.wstnr3_sp2pt = 3.0E+33F
-        bau.wstnr3_sp1pt = 3.0E+33F
-        bau.wstnr3_emoat = 3.0E+33F
-        bau.wstnr3_emort = 3.0E+33F
-        bau.wstnr3_waedd = 3.0E+33F
-        bau.wstnr3_waedm = 3.0E+33F
-        bau.wstnr3_waelf = 3.0E+33F
-        bau.wstnr3_temlf = 3.0E+33F
+        bau.wstnr3_rp2at = MDEF
+        bau.wstnr3_rp2rt = MDEF
+        bau.wstnr3_rp1at = MDEF
+        bau.wstnr3_rp1rt = MDEF
+        bau.wstnr3_rmat = MDEF
+        bau.wstnr3_rmrt = MDEF
+        bau.wstnr3_rpzt = MDEF
+        bau.wstnr3_rpeht = MDEF
+        bau.wstnr3_rmzt = MDEF
+        bau.wstnr3_rmeht = MDEF
+        bau.wstnr3_rmzht = MDEF
+        bau.wstnr3_sp2at = MDEF
+        bau.wstnr3_sp2rt = MDEF
+        bau.wstnr3_sp1at = MDEF
+        bau.wstnr3_sp1rt = MDEF
+        bau.wstnr3_smat = MDEF
+        bau.wstnr3_smrt = MDEF
+        bau.wstnr3_spzt = MDEF
+        bau.wstnr3_speht = MDEF
+        bau.wstnr3_smzt = MDEF
+        bau.wstnr3_smeht = MDEF
+        bau.wstnr3_smzht = MDEF
+        bau.wstnr3_sp2pt = MDEF
+        bau.wstnr3_sp1pt = MDEF
+        bau.wstnr3_emoat = MDEF
+        bau.wstnr3_emort = MDEF
+        bau.wstnr3_waedd = MDEF
+        bau.wstnr3_waedm = MDEF
+        bau.wstnr3_waelf = MDEF
+        bau.wstnr3_temlf = MDEF
 
 
         'Für den Bereich Wst initialisieren
         ' Für den Bereich Wellenstückdaten initialisieren
         If woher = "BAUBLANK" Then
-            bau.wstnr4_Vgwst = 3.0E+33F
+            bau.wstnr4_Vgwst = MDEF
             bau.wstnr4_MitVgwst = -1
             bau.wstnr4_Wstnr = ""
             bau.wstnr4_WstnrDatei = ""
             bau.wstnr4_WstnrTyp = 1
         End If
 
-        bau.wstnr4_zmat = 3.0E+33F
-        bau.wstnr4_zmpt = 3.0E+33F
-        bau.wstnr4_zmpt20 = 3.0E+33F
+        bau.wstnr4_zmat = MDEF
+        bau.wstnr4_zmpt = MDEF
+        bau.wstnr4_zmpt20 = MDEF
         bau.wstnr4_dinkb = ""
         bau.wstnr4_wqull = ""
         bau.wstnr4_asmev = ""
@@ -200,51 +200,51 @@ Partial Module Module1
         bau.wstnr4_awdrp = 0
         bau.wstnr4_awdrm = 0
 
-        bau.wstnr4_rp2at = 3.0E+33F
-        bau.wstnr4_rp2rt = 3.0E+33F
-        bau.wstnr4_rp1at = 3.0E+33F
-        bau.wstnr4_rp1rt = 3.0E+33F
-        bau.wstnr4_rmat = 3.0E+33F
-        bau.wstnr4_rmrt = 3.0E+33F
-        bau.wstnr4_rpzt = 3.0E+33F
-        bau.wstnr4_rpeht = 3.0E+33F
-        bau.wstnr4_rmzt = 3.0E+33F
-        bau.wstnr4_rmeht = 3.0E+33F
-        bau.wstnr4_rmzht = 3.0E+33F
-        bau.wstnr4_sp2at = 3.0E+33F
-        bau.wstnr4_sp2rt = 3.0E+33F
-        bau.wstnr4_sp1at = 3.0E+33F
-        bau.wstnr4_sp1rt = 3.0E+33F
-        bau.wstnr4_smat = 3.0E+33F
-        bau.wstnr4_smrt = 3.0E+33F
-        bau.wstnr4_spzt = 3.0E+33F
-        bau.wstnr4_speht = 3.0E+33F
-        bau.wstnr4_smzt = 3.0E+33F
-        bau.wstnr4_smeht = 3.0E+33F
-        bau.wstnr4_smzht = 3.0E+33F
-        bau.wstnr4_sp2pt = 3.0E+33F
-        bau.wstnr4_sp1pt = 3.0E+33F
-        bau.wstnr4_emoat = 3.0E+33F
-        bau.wstnr4_emort = 3.0E+33F
-        bau.wstnr4_waedd = 3.0E+33F
-        bau.wstnr4_waedm = 3.0E+33F
-        bau.wstnr4_waelf = 3.0E+33F
-        bau.wstnr4_temlf = 3.0E+33F
+        bau.wstnr4_rp2at = MDEF
+        bau.wstnr4_rp2rt = MDEF
+        bau.wstnr4_rp1at = MDEF
+        bau.wstnr4_rp1rt = MDEF
+        bau.wstnr4_rmat = MDEF
+        bau.wstnr4_rmrt = MDEF
+        bau.wstnr4_rpzt = MDEF
+        bau.wstnr4_rpeht = MDEF
+        bau.wstnr4_rmzt = MDEF
+        bau.wstnr4_rmeht = MDEF
+        bau.wstnr4_rmzht = MDEF
+        bau.wstnr4_sp2at = MDEF
+        bau.wstnr4_sp2rt = MDEF
+        bau.wstnr4_sp1at = MDEF
+        bau.wstnr4_sp1rt = MDEF
+        bau.wstnr4_smat = MDEF
+        bau.wstnr4_smrt = MDEF
+        bau.wstnr4_spzt = MDEF
+        bau.wstnr4_speht = MDEF
+        bau.wstnr4_smzt = MDEF
+        bau.wstnr4_smeht = MDEF
+        bau.wstnr4_smzht = MDEF
+        bau.wstnr4_sp2pt = MDEF
+        bau.wstnr4_sp1pt = MDEF
+        bau.wstnr4_emoat = MDEF
+        bau.wstnr4_emort = MDEF
+        bau.wstnr4_waedd = MDEF
+        bau.wstnr4_waedm = MDEF
+        bau.wstnr4_waelf = MDEF
+        bau.wstnr4_temlf = MDEF
 
 
         'Für den Bereich Wst initialisieren
         ' Für den Bereich Wellenstückdaten initialisieren
         If woher = "BAUBLANK" Then
-            bau.wstnr5_Vgwst = 3.0E+33F
+            bau.wstnr5_Vgwst = MDEF
             bau.wstnr5_MitVgwst = -1
             bau.wstnr5_Wstnr = ""
             bau.wstnr5_WstnrDatei = ""
             bau.wstnr5_WstnrTyp = 1
         End If
 
-        bau.wstnr5_zmat = 3.0E+33F
-        bau.wstnr5_zmpt = 3.0E+33F
-        bau.wstnr5_zmpt20 = 3.0E+33F
+        bau.wstnr5_zmat = MDEF
+        bau.wstnr5_zmpt = MDEF
+        bau.wstnr5_zmpt20 = MDEF
         bau.wstnr5_dinkb = ""
         bau.wstnr5_wqull = ""
         bau.wstnr5_asmev = ""
@@ -252,36 +252,36 @@ Partial Module Module1
         bau.wstnr5_awdrp = 0
         bau.wstnr5_awdrm = 0
 
-        bau.wstnr5_rp2at = 3.0E+33F
-        bau.wstnr5_rp2rt = 3.0E+33F
-        bau.wstnr5_rp1at = 3.0E+33F
-        bau.wstnr5_rp1rt = 3.0E+33F
-        bau.wstnr5_rmat = 3.0E+33F
-        bau.wstnr5_rmrt = 3.0E+33F
-        bau.wstnr5_rpzt = 3.0E+33F
-        bau.wstnr5_rpeht = 3.0E+33F
-        bau.wstnr5_rmzt = 3.0E+33F
-        bau.wstnr5_rmeht = 3.0E+33F
-        bau.wstnr5_rmzht = 3.0E+33F
-        bau.wstnr5_sp2at = 3.0E+33F
-        bau.wstnr5_sp2rt = 3.0E+33F
-        bau.wstnr5_sp1at = 3.0E+33F
-        bau.wstnr5_sp1rt = 3.0E+33F
-        bau.wstnr5_smat = 3.0E+33F
-        bau.wstnr5_smrt = 3.0E+33F
-        bau.wstnr5_spzt = 3.0E+33F
-        bau.wstnr5_speht = 3.0E+33F
-        bau.wstnr5_smzt = 3.0E+33F
-        bau.wstnr5_smeht = 3.0E+33F
-        bau.wstnr5_smzht = 3.0E+33F
-        bau.wstnr5_sp2pt = 3.0E+33F
-        bau.wstnr5_sp1pt = 3.0E+33F
-        bau.wstnr5_emoat = 3.0E+33F
-        bau.wstnr5_emort = 3.0E+33F
-        bau.wstnr5_waedd = 3.0E+33F
-        bau.wstnr5_waedm = 3.0E+33F
-        bau.wstnr5_waelf = 3.0E+33F
-        bau.wstnr5_temlf = 3.0E+33F
+        bau.wstnr5_rp2at = MDEF
+        bau.wstnr5_rp2rt = MDEF
+        bau.wstnr5_rp1at = MDEF
+        bau.wstnr5_rp1rt = MDEF
+        bau.wstnr5_rmat = MDEF
+        bau.wstnr5_rmrt = MDEF
+        bau.wstnr5_rpzt = MDEF
+        bau.wstnr5_rpeht = MDEF
+        bau.wstnr5_rmzt = MDEF
+        bau.wstnr5_rmeht = MDEF
+        bau.wstnr5_rmzht = MDEF
+        bau.wstnr5_sp2at = MDEF
+        bau.wstnr5_sp2rt = MDEF
+        bau.wstnr5_sp1at = MDEF
+        bau.wstnr5_sp1rt = MDEF
+        bau.wstnr5_smat = MDEF
+        bau.wstnr5_smrt = MDEF
+        bau.wstnr5_spzt = MDEF
+        bau.wstnr5_speht = MDEF
+        bau.wstnr5_smzt = MDEF
+        bau.wstnr5_smeht = MDEF
+        bau.wstnr5_smzht = MDEF
+        bau.wstnr5_sp2pt = MDEF
+        bau.wstnr5_sp1pt = MDEF
+        bau.wstnr5_emoat = MDEF
+        bau.wstnr5_emort = MDEF
+        bau.wstnr5_waedd = MDEF
+        bau.wstnr5_waedm = MDEF
+        bau.wstnr5_waelf = MDEF
+        bau.wstnr5_temlf = MDEF
 
         'Für den Bereich Spezifikationen initialisieren
 
@@ -299,29 +299,29 @@ Partial Module Module1
         'Für den Bereich Dichtungsbezeichnung initialisieren
         bau.dicbez1_dicbez = ""
         ' From here to the end, the seal and Gewdat data are reset whatever woher holds.
-        bau.dicbez1_da = 3.0E+33F
-        bau.dicbez1_di = 3.0E+33F
+        bau.dicbez1_da = MDEF
+        bau.dicbez1_di = MDEF
 
         bau.dicbez1_dicart = 0
 
         bau.dicbez1_mitDa = -1
         bau.dicbez1_mitDi = -1
 
-        bau.dicbez1_m = 3.0E+33F
-        bau.dicbez1_Svu = 3.0E+33F
-        bau.dicbez1_dd = 3.0E+33F
-        bau.dicbez1_bd = 3.0E+33F
-        bau.dicbez1_my = 3.0E+33F
-        bau.dicbez1_rdummy1 = 3.0E+33F
-        bau.dicbez1_rdummy2 = 3.0E+33F
-        bau.dicbez1_rdummy3 = 3.0E+33F
-        bau.dicbez1_rdummy4 = 3.0E+33F
-        bau.dicbez1_rdummy5 = 3.0E+33F
-        bau.dicbez1_rdummy6 = 3.0E+33F
-        bau.dicbez1_rdummy7 = 3.0E+33F
-        bau.dicbez1_rdummy8 = 3.0E+33F
-        bau.dicbez1_rdummy9 = 3.0E+33F
-        bau.dicbez1_rdummy10 = 3.0E+33F
+        bau.dicbez1_m = MDEF
+        bau.dicbez1_Svu = MDEF
+        bau.dicbez1_dd = MDEF
+        bau.dicbez1_bd = MDEF
+        bau.dicbez1_my = MDEF
+        bau.dicbez1_rdummy1 = MDEF
+        bau.dicbez1_rdummy2 = MDEF
+        bau.dicbez1_rdummy3 = MDEF
+        bau.dicbez1_rdummy4 = MDEF
+        bau.dicbez1_rdummy5 = MDEF
+        bau.dicbez1_rdummy6 = MDEF
+        bau.dicbez1_rdummy7 = MDEF
+        bau.dicbez1_rdummy8 = MDEF
+        bau.dicbez1_rdummy9 = MDEF
+        bau.dicbez1_rdummy10 = MDEF
 
         bau.dicbez1_KNS = 0
         bau.dicbez1_idummy1 = 0
@@ -336,45 +336,45 @@ Partial Module Module1
 
         'Für den Bereich Gewdat initialisieren
 
-        bau.gewdat_p = 3.0E+33F
-        bau.gewdat_dfmmin = 3.0E+33F
-        bau.gewdat_dfmmax = 3.0E+33F
-        bau.gewdat_dkmmin = 3.0E+33F
-        bau.gewdat_dkmmax = 3.0E+33F
-        bau.gewdat_dabmax = 3.0E+33F
-        bau.gewdat_dabmin = 3.0E+33F
-        bau.gewdat_dfbmax = 3.0E+33F
-        bau.gewdat_dfbmin = 3.0E+33F
-        bau.gewdat_dkbmax = 3.0E+33F
-        bau.gewdat_dkbmin = 3.0E+33F
-        bau.gewdat_dami = 3.0E+33F
-        bau.gewdat_dama = 3.0E+33F
+        bau.gewdat_p = MDEF
+        bau.gewdat_dfmmin = MDEF
+        bau.gewdat_dfmmax = MDEF
+        bau.gewdat_dkmmin = MDEF
+        bau.gewdat_dkmmax = MDEF
+        bau.gewdat_dabmax = MDEF
+        bau.gewdat_dabmin = MDEF
+        bau.gewdat_dfbmax = MDEF
+        bau.gewdat_dfbmin = MDEF
+        bau.gewdat_dkbmax = MDEF
+        bau.gewdat_dkbmin = MDEF
+        bau.gewdat_dami = MDEF
+        bau.gewdat_dama = MDEF
 
-        bau.gewdat_ds = 3.0E+33F
-        bau.gewdat_df = 3.0E+33F
-        bau.gewdat_dkm = 3.0E+33F
-        bau.gewdat_dmin = 3.0E+33F
-        bau.gewdat_dspann = 3.0E+33F
-        bau.gewdat_phi = 3.0E+33F
-        bau.gewdat_rhos = 3.0E+33F
-        bau.gewdat_rho = 3.0E+33F
+        bau.gewdat_ds = MDEF
+        bau.gewdat_df = MDEF
+        bau.gewdat_dkm = MDEF
+        bau.gewdat_dmin = MDEF
+        bau.gewdat_dspann = MDEF
+        bau.gewdat_phi = MDEF
+        bau.gewdat_rhos = MDEF
+        bau.gewdat_rho = MDEF
 
-        bau.gewdat_hebel = 3.0E+33F
+        bau.gewdat_hebel = MDEF
 
-        bau.gewdat_schwm = 3.0E+33F
+        bau.gewdat_schwm = MDEF
 
-        bau.gewdat_din = 3.0E+33F
+        bau.gewdat_din = MDEF
 
-        bau.gewdat_din_schl = 3.0E+33F
+        bau.gewdat_din_schl = MDEF
 
-        bau.gewdat_eckm = 3.0E+33F
+        bau.gewdat_eckm = MDEF
 
-        bau.gewdat_ringsch = 3.0E+33F
-        bau.gewdat_stecksch = 3.0E+33F
+        bau.gewdat_ringsch = MDEF
+        bau.gewdat_stecksch = MDEF
 
-        bau.gewdat_bolzen_ds_b1 = 3.0E+33F
-        bau.gewdat_bolzen_ds_b3 = 3.0E+33F
-        bau.gewdat_bolzen_ss_e = 3.0E+33F
+        bau.gewdat_bolzen_ds_b1 = MDEF
+        bau.gewdat_bolzen_ds_b3 = MDEF
+        bau.gewdat_bolzen_ss_e = MDEF
 
 
     End Sub

@@ -379,8 +379,8 @@ Public Class sdaten1
         ' Any range other than 6 drops earlier cross-section results: the OK flag goes to 0 and
         ' the three values go to the "no value" marker.
         If bau.form1_iSortiment <> 6 Then
-            bau.form1_iQuerschnittBerechnet_OK = 0 : bau.form2_QS_a0eff_mm2 = 3.0E+33F
-            bau.form2_QS_a0erf_mm2 = 3.0E+33F : bau.form2_QS_d0erf_mm = 3.0E+33F
+            bau.form1_iQuerschnittBerechnet_OK = 0 : bau.form2_QS_a0eff_mm2 = MDEF
+            bau.form2_QS_a0erf_mm2 = MDEF : bau.form2_QS_d0erf_mm = MDEF
         End If
         ' The range sets its connection type and a default design code. The List1 selection
         ' overrides the design code below unless called with "LV1".
@@ -442,7 +442,7 @@ Public Class sdaten1
         ' 3.0E+33 is the "no value" marker that WertAuslesen sets for an empty box. A default is
         ' chosen by design code (21 for 2, 3 for 8, 10 for 1 and 3–7) and written back into the
         ' box so the user sees what is stored. A code outside 1 to 8 leaves the marker.
-        If bau.form2_ueberdruck = 3.0E+33F Then
+        If bau.form2_ueberdruck = MDEF Then
             If bau.form2_iregelwerk = 1 Then bau.form2_ueberdruck = 10
             If bau.form2_iregelwerk = 2 Then bau.form2_ueberdruck = 21
             If bau.form2_iregelwerk = 3 Then bau.form2_ueberdruck = 10
@@ -459,7 +459,7 @@ Public Class sdaten1
         ' For an empty minimum box the default is 0 for design code 2 and 0.1 for codes 1 and 3–8.
         ' The unit is also reset to the input default of group 17, so the default number and its
         ' unit belong together.
-        If bau.form2_ueberdruckbar = 3.0E+33F Then   ' min.Ansprechdruck => unterdruck
+        If bau.form2_ueberdruckbar = MDEF Then   ' min.Ansprechdruck => unterdruck
             If bau.form2_iregelwerk = 1 Then bau.form2_ueberdruckbar = 0.1
             If bau.form2_iregelwerk = 2 Then bau.form2_ueberdruckbar = 0
             If bau.form2_iregelwerk = 3 Then bau.form2_ueberdruckbar = 0.1
@@ -1040,7 +1040,7 @@ Public Class sdaten1
 
         ' Ergebnis und Initwerte
 
-        If wert <> 3.0E+33F Then
+        If wert <> MDEF Then
 
             UNITGruppe = Val(Mid(Efeld, 25, 2))
             UNITEinheitNeu = Val(Mid(Efeld, 28, 2))
@@ -1063,7 +1063,7 @@ Public Class sdaten1
         '*******************************************************************************************
 
         If C.Text = Space(Len(C.Text)) Then
-            wert = 3.0E+33F   ' intern soll nicht 0 stehen
+            wert = MDEF   ' intern soll nicht 0 stehen
         Else
             wert = CSng(C.Text)
         End If
@@ -1438,7 +1438,7 @@ Handled:
         If ftyp = 6 Then P1 = 10
         If ftyp = 7 Then P1 = 10
         If ftyp = 8 Then P1 = 3
-        If P1 <> 3.0E+33F Then
+        If P1 <> MDEF Then
             Call WertAufbereiten1(P1, efelder1(0), Text1_0)
         End If
 
@@ -1451,7 +1451,7 @@ Handled:
         If ftyp = 6 Then P1 = 0.1
         If ftyp = 7 Then P1 = 0.1
         If ftyp = 8 Then P1 = 0.1
-        If P1 <> 3.0E+33F Then
+        If P1 <> MDEF Then
             bau.form2_u_ueberdruckbar = Einheiten.EinheitEingabe(17)
             Mid(efelder1(1), 28, 2) = Format(bau.form2_u_ueberdruckbar, "00")
             Call UnitLabelBelegen(LabelUnit1_1, Utility.Utility_Sprache, 17, bau.form2_u_ueberdruckbar)

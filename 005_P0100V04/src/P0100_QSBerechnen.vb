@@ -188,11 +188,11 @@ Module P0100_QSBerechnen
             Utility_ErrPos = "02:QuerschnittBerechnen_P2"
             ' 3.0E+33 marks a missing value throughout, and a missing effective area is reported
             ' as 0.
-            If a0eff_mm2 = 3.0E+33F Then a0eff_mm2 = 0.0
-            a0erf_mm2 = 3.0E+33F
-            d0erf_mm = 3.0E+33F
+            If a0eff_mm2 = MDEF Then a0eff_mm2 = 0.0
+            a0erf_mm2 = MDEF
+            d0erf_mm = MDEF
             ' When alphawert is missing, both results stay at the 3.0E+33 marker.
-            If alphawert <> 3.0E+33F Then
+            If alphawert <> MDEF Then
                ' alphawert must not be 0, because Single division then gives Infinity or NaN
                ' instead of an error.
                a0erf_mm2 = a0eff_mm2 / alphawert

@@ -467,7 +467,7 @@ Partial Module P0100_SBerechnung
             UTILITYDebugAusgabe(TW, "Hubblockierung:ALPHA (hubblockierung = 1)", 0, 0, 0)
             BerechnenAllgemein.A_QM(TW, Info, "ALPHA", qmerfblock / anzahl_ventile, dummy1, dummy2, alpha_hub, dummy3, dummy4, dummy5, dummy6, dummy7, skb, kennung, regelwerk, sortiment, medium_art, dampfanteil, pv, g_fluess, visko, alphag, alphaf, a0api_zoll, a0api, kdg, kdf, a0ist_zoll, a0ist, pb, p0, pa, zeta_e, drohr_e, rho_fluess, molmasse, RealGasFaktor, isex, te, zeta_a, drohr_a, ventiltyp_nr, pansprech, pberechnen, peigengegendruck, peigengegendruck_status, formel, rechen_art_ad, rechenschalter, fehler, frei1, frei2)
             If fehler > 0 Then
-                BerechnenAllgemein.A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                BerechnenAllgemein.A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo END_VMEDIUM
             End If
 
@@ -502,7 +502,7 @@ Partial Module P0100_SBerechnung
                     UTILITYDebugAusgabe(TW, "Hubblockierung:QMRECH (hubblockierung = 1)(medium_art = 6)", 0, 0, 0)
                     BerechnenAllgemein.A_QM(TW, Info, "QMRECH", qmrech, dummy1, a0, alpharech, dummy10, dummy2, dummy3, dummy4, dummy8, skb, kennung, regelwerk, sortiment, medium_art, dampfanteil, pv, g_fluess, visko, alphag, alphaf, a0api_zoll, a0api, kdg, kdf, a0ist_zoll, a0ist, pb, p0, pa, zeta_e, drohr_e, rho_fluess, molmasse, RealGasFaktor, isex, te, zeta_a, drohr_a, ventiltyp_nr, pansprech, pberechnen, peigengegendruck, peigengegendruck_status, formel, rechen_art_ad, rechenschalter, fehler, frei1, frei2)
                     If fehler > 0 Then
-                        BerechnenAllgemein.A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        BerechnenAllgemein.A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                         GoTo END_VMEDIUM
                     End If
 
@@ -570,7 +570,7 @@ Partial Module P0100_SBerechnung
         UTILITYDebugAusgabe(TW, "Massenstroeme:QMRECH", 0, 0, 0)
         BerechnenAllgemein.A_QM(TW, Info, "QMRECH", qmrech, dummy1, a0, alpharech, dummy10, dummy2, dummy3, dummy4, dummy8, skb, kennung, regelwerk, sortiment, medium_art, dampfanteil, pv, g_fluess, visko, alphag, alphaf, a0api_zoll, a0api, kdg, kdf, a0ist_zoll, a0ist, pb, p0, pa, zeta_e, drohr_e, rho_fluess, molmasse, RealGasFaktor, isex, te, zeta_a, drohr_a, ventiltyp_nr, pansprech, pberechnen, peigengegendruck, peigengegendruck_status, formel, rechen_art_ad, rechenschalter, fehler, frei1, frei2)
         If fehler > 0 Then
-            BerechnenAllgemein.A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+            BerechnenAllgemein.A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
             GoTo END_VMEDIUM
         End If
 
@@ -584,7 +584,7 @@ Partial Module P0100_SBerechnung
                 qmrech = qmerf / anzahl_ventile
                 fehler = 1020
                 meldewert = abweichung_prozent
-                BerechnenAllgemein.A_MELD(TW, fehler, meldewert, 3.0E+33F, 3.0E+33F, "")
+                BerechnenAllgemein.A_MELD(TW, fehler, meldewert, MDEF, MDEF, "")
             End If
         End If
 
@@ -595,7 +595,7 @@ Partial Module P0100_SBerechnung
         BerechnenAllgemein.A_QM(TW, Info, "QMWIRK", qmwirk, dummy1, dummy2, alphawirk, pewirk, tn, pn, ta, pawirk, skb, kennung, regelwerk, sortiment, medium_art, dampfanteil, pv, g_fluess, visko, alphag, alphaf, a0api_zoll, a0api, kdg, kdf, a0ist_zoll, a0ist, pb, p0, pa, zeta_e, drohr_e, rho_fluess, molmasse, RealGasFaktor, isex, te, zeta_a, drohr_a, ventiltyp_nr, pansprech, pberechnen, peigengegendruck, peigengegendruck_status, formel, rechen_art_ad, rechenschalter, fehler, frei1, frei2)
         Info(3) = ""
         If fehler > 0 Then
-            BerechnenAllgemein.A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+            BerechnenAllgemein.A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
             GoTo END_VMEDIUM
         End If
 
@@ -629,7 +629,7 @@ Partial Module P0100_SBerechnung
             UTILITYDebugAusgabe(TW, "Erforderlicher Querschnitt:A0ERF (rechen_art = 1)", 0, 0, 0)
             BerechnenAllgemein.A_QM(TW, Info, "A0ERF", qm_basis / anzahl_ventile, a0erf_mm2, dummy1, dummy2, dummy3, dummy4, dummy5, dummy6, dummy7, skb, kennung, regelwerk, sortiment, medium_art, dampfanteil, pv, g_fluess, visko, alphag, alphaf, a0api_zoll, a0api, kdg, kdf, a0ist_zoll, a0ist, pb, p0, pa, zeta_e, drohr_e, rho_fluess, molmasse, RealGasFaktor, isex, te, zeta_a, drohr_a, ventiltyp_nr, pansprech, pberechnen, peigengegendruck, peigengegendruck_status, formel, rechen_art_ad, rechenschalter, fehler, frei1, frei2)
             If fehler > 0 Then
-                BerechnenAllgemein.A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                BerechnenAllgemein.A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo END_VMEDIUM
             End If
             ' The required area is never reported above a0.
@@ -640,7 +640,7 @@ Partial Module P0100_SBerechnung
             ' qmrech is already per valve, so it is not divided by anzahl_ventile here.
             BerechnenAllgemein.A_QM(TW, Info, "A0ERF", qmrech, a0erf_mm2, dummy1, dummy2, dummy3, dummy4, dummy5, dummy6, dummy7, skb, kennung, regelwerk, sortiment, medium_art, dampfanteil, pv, g_fluess, visko, alphag, alphaf, a0api_zoll, a0api, kdg, kdf, a0ist_zoll, a0ist, pb, p0, pa, zeta_e, drohr_e, rho_fluess, molmasse, RealGasFaktor, isex, te, zeta_a, drohr_a, ventiltyp_nr, pansprech, pberechnen, peigengegendruck, peigengegendruck_status, formel, rechen_art_ad, rechenschalter, fehler, frei1, frei2)
             If fehler > 0 Then
-                BerechnenAllgemein.A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                BerechnenAllgemein.A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                 GoTo END_VMEDIUM
             End If
             If a0erf_mm2 > a0 Then a0erf_mm2 = a0
@@ -726,7 +726,7 @@ ITERATION_START:
                     If zaehler > 5000 Then
                         UTILITYDebugAusgabe(TW, "Fehler : Keine Loesung der Iteration moeglich", 0, 0, 0)
                         fehler = 3013
-                        BerechnenAllgemein.A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                        BerechnenAllgemein.A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                         GoTo END_VMEDIUM
                     End If
                 Loop
@@ -853,7 +853,7 @@ ITERATION_START:
             If Mid(regelwerk, 1, 5) = "AD A2" Or Mid(regelwerk, 1, 7) = "TRD 421" Or Mid(regelwerk, 1, 7) = "EN 4126" Then
                 If zulassung = 0 Then
                     fehler = 1028
-                    BerechnenAllgemein.A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                    BerechnenAllgemein.A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     GoTo END_VMEDIUM
                 End If
             End If
@@ -866,12 +866,12 @@ ITERATION_START:
                 If pansprech < pmin Then
                     fehler = 1016
                     meldewert = pmin
-                    BerechnenAllgemein.A_MELD(TW, fehler, meldewert, 3.0E+33F, 3.0E+33F, "")
+                    BerechnenAllgemein.A_MELD(TW, fehler, meldewert, MDEF, MDEF, "")
                 End If
                 If pansprech > pmax Then
                     fehler = 1017
                     meldewert = pmax
-                    BerechnenAllgemein.A_MELD(TW, fehler, meldewert, 3.0E+33F, 3.0E+33F, "")
+                    BerechnenAllgemein.A_MELD(TW, fehler, meldewert, MDEF, MDEF, "")
                 End If
             End If
         End If

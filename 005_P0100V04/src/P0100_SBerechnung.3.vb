@@ -272,14 +272,14 @@ Partial Module P0100_SBerechnung
         If du_zu_p > 100 Then
             fehler = 3001
             A_MELD(TW, fehler, _
-                          3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                          MDEF, MDEF, MDEF, "")
             GoTo 99999
         End If
 
         If du_ab_p > 100 Then
             fehler = 3002
             A_MELD(TW, fehler, _
-                          3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                          MDEF, MDEF, MDEF, "")
             GoTo 99999
         End If
 
@@ -489,13 +489,13 @@ Partial Module P0100_SBerechnung
 
                         If du_zu_p > 100 Then
                             fehler = 3001
-                            A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                            A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                             GoTo 99999
                         End If
 
                         If du_ab_p > 100 Then
                             fehler = 3002
-                            A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                            A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                             GoTo 99999
                         End If
 
@@ -567,7 +567,7 @@ Partial Module P0100_SBerechnung
                                 fehler = 0
                                 ergQMWIRKIstKleiner = 19
                             Else
-                                A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                                A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                                 GoTo 99999
                             End If
                         End If
@@ -586,7 +586,7 @@ Partial Module P0100_SBerechnung
                                 fehler = 0
                                 ergQMWIRKIstKleiner = 19
                             Else
-                                A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                                A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                                 GoTo 99999
                             End If
                         End If

@@ -272,14 +272,14 @@ Partial Module P0100_SDBerechnen
         If du_zu_p > 100 Then
             fehler = 3001
             A_MELD(TW, fehler, _
-                          3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                          MDEF, MDEF, MDEF, "")
             GoTo 99999
         End If
 
         If du_ab_p > 100 Then
             fehler = 3002
             A_MELD(TW, fehler, _
-                          3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                          MDEF, MDEF, MDEF, "")
             GoTo 99999
         End If
 
@@ -496,13 +496,13 @@ Partial Module P0100_SDBerechnen
 
                         If du_zu_p > 100 Then
                             fehler = 3001
-                            A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                            A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                             GoTo 99999
                         End If
 
                         If du_ab_p > 100 Then
                             fehler = 3002
-                            A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                            A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                             GoTo 99999
                         End If
 
@@ -574,7 +574,7 @@ Partial Module P0100_SDBerechnen
                                 fehler = 0
                                 ergQMWIRKIstKleiner = 19
                             Else
-                                A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                                A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                                 GoTo 99999
                             End If
                         End If
@@ -593,7 +593,7 @@ Partial Module P0100_SDBerechnen
                                 fehler = 0
                                 ergQMWIRKIstKleiner = 19
                             Else
-                                A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                                A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                                 GoTo 99999
                             End If
                         End If

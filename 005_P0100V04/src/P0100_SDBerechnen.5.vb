@@ -446,11 +446,11 @@ Partial Module P0100_SDBerechnen
             cg = 4
             ' PMAXDIN_e is seeded with 3.0E+33 so that an unchanged value after the call can be
             ' recognised and turned into 0.
-            PMAXDIN_e = 3.0E+33F
+            PMAXDIN_e = MDEF
 
             i = UtilityENDruckstufen.ENDSBestimmen("P0100", cg, sWstNr_e, PMAXDIN_e, te_c, pa_param, pn_e, strdummy, _
                                      pa_dummy, pa_dummy, pa_dummy, pa_dummy, w_text_fin_e, n_param)
-            If PMAXDIN_e = 3.0E+33F Then PMAXDIN_e = 0
+            If PMAXDIN_e = MDEF Then PMAXDIN_e = 0
 
             ' A nonzero n_param gives THT_c = 0, so pemax is stored as -1 and the check below
             ' fails for any positive absolute pressure.
@@ -603,14 +603,14 @@ Partial Module P0100_SDBerechnen
                 w_text_fin_e = ""
                 n_param = 0
                 cg = 4
-                PMAXDIN_e = 3.0E+33F
+                PMAXDIN_e = MDEF
                 '-----------------------------------------------
                 i = UtilityENDruckstufen.ENDSBestimmen("P0100", cg, sWstNr_a, PMAXDIN_e, ta_c, pa_param, pn_a, strdummy, _
                                          pa_dummy, pa_dummy, pa_dummy, pa_dummy, w_text_fin_e, n_param)
                 ' ENDSBestimmen's return value is kept in cg, which the next pass resets to 4.
                 cg = i
 
-                If PMAXDIN_e = 3.0E+33F Then PMAXDIN_e = 0
+                If PMAXDIN_e = MDEF Then PMAXDIN_e = 0
                 pb_barg = PMAXDIN_e
 
                 ' fac is the short-term factor for the outlet material at ta_c and applies only to

@@ -103,7 +103,7 @@ Partial Module P0100_SDBerechnen
             Call SD_ANSI_PressureTemperatureRatingsForMaterials(TW, "Eintritt", "WC6", "06|", bemax_grdC, class_e, pb_barg, iKonTemp_e, sKonTempInfo_e)
             ' The lookup's 3.0E+33 result is replaced by 0 here, so it never reaches pemax_bara.
             ' Unless iKonTemp_e is -1, that leaves pemax_bara at 1.0 bara.
-            If pb_barg = 3.0E+33F Then
+            If pb_barg = MDEF Then
                 pb_barg = 0.0#
             End If
 
@@ -130,7 +130,7 @@ Partial Module P0100_SDBerechnen
             Call SD_ANSI_PressureTemperatureRatingsForMaterials(TW, "Austritt", "WC6", "06|", bamax_grdC, class_a, pb_barg, iKonTemp_a, sKonTempInfo_a)
             ' The same replacement applies on the outlet side, so pamax_bara is then 1.0 bara
             ' unless iKonTemp_a is -1.
-            If pb_barg = 3.0E+33F Then
+            If pb_barg = MDEF Then
                 pb_barg = 0.0#
             End If
 

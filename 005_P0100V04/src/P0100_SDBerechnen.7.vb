@@ -155,7 +155,7 @@ Partial Module P0100_SDBerechnen
 
         ' The value 3.0E+33 is taken as no allowed pressure. If entries is 0, the result is then 1
         ' bara.
-        If pmax_temp = 3.0E+33F Then pmax_temp = 0.0
+        If pmax_temp = MDEF Then pmax_temp = 0.0
 
         pn_e = pn_e
 
@@ -208,7 +208,7 @@ Partial Module P0100_SDBerechnen
                                             entries
                                             )
 
-        If pmax_temp = 3.0E+33F Then pmax_temp = 0.0
+        If pmax_temp = MDEF Then pmax_temp = 0.0
 
         pn_a = pn_a
 

@@ -171,13 +171,13 @@ Partial Module P0100_SEPBerechnen
 
 		If zeta_summe_e > 100 Then
 			fehler = 3001
-			Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+			Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
 			GoTo FEHLERSTOP
 		End If
 
 		If zeta_summe_a > 100 Then
 			fehler = 3002
-			Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+			Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
 			GoTo FEHLERSTOP
 		End If
 
@@ -340,13 +340,13 @@ Partial Module P0100_SEPBerechnen
 
 					If zeta_summe_e > 100 Then
 						fehler = 3001
-						Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+						Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
 						GoTo FEHLERSTOP
 					End If
 
 					If zeta_summe_a > 100 Then
 						fehler = 3002
-						Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+						Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
 						GoTo FEHLERSTOP
 					End If
 
@@ -385,7 +385,7 @@ Partial Module P0100_SEPBerechnen
 						fehler = 0
 						error_reset = 19
 					Else
-						Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+						Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
 						GoTo FEHLERSTOP
 					End If
 				End If
@@ -405,7 +405,7 @@ Partial Module P0100_SEPBerechnen
 						fehler = 0
 						error_reset = 19
 					Else
-						Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+						Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
 						GoTo FEHLERSTOP
 					End If
 				End If

@@ -485,7 +485,7 @@ verlassen:
         ' "Eintritt" selects the -29 °C lower limit inside the lookup.
         SEP_ANSI_PressureTemperatureRatingsForMaterials(TW, "Eintritt", "F91", "08|18|", te_design_GrdC_Ber, class_e, pb_barg, iKonTemp_e, sWert_e)
         ' A result exactly equal to 3.0E+33 is replaced by 0 before the 1 bar is added.
-        If pb_barg = 3.0E+33F Then pb_barg = 0 'Fehlermeldung abfangen
+        If pb_barg = MDEF Then pb_barg = 0 'Fehlermeldung abfangen
 
         ' Druck im Wasserraum des Entlastungsteils.
         If iKonTemp_e = -1 Then ' Fehler aufgetreten.
@@ -511,7 +511,7 @@ verlassen:
 
         B16_5_Text_a = "(aus SD_PMAX_B16_5 mit Table 2-1.15 , Wstnr=F91 und C12A mit ta=" & CStr(ta_design_GrdC_Ber) & " °C"
         SEP_ANSI_PressureTemperatureRatingsForMaterials(TW, "Austritt", "F91", "08|18|", ta_design_GrdC_Ber, class_a, pb_barg, iKonTemp_a, sWert_a)
-        If pb_barg = 3.0E+33F Then pb_barg = 0 'Fehlermeldung abfangen
+        If pb_barg = MDEF Then pb_barg = 0 'Fehlermeldung abfangen
 
         ' pb_barg was overwritten by the outlet lookup; this copy keeps the outlet gauge value for
         ' the trace.

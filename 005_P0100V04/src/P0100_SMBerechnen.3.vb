@@ -168,10 +168,10 @@ Partial Module P0100_SMBerechnen
             'nichts zu tun
         ElseIf zeta_e > 100 Then
             fehler = 3001
-            Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+            Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
         ElseIf zeta_a > 100 Then
             fehler = 3002
-            Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+            Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
         Else
 
             ventil_art = "SM "
@@ -321,7 +321,7 @@ Partial Module P0100_SMBerechnen
 
                         If zeta_e > 100 Or zeta_a > 100 Then
                             If zeta_e > 100 Then fehler = 3001 Else fehler = 3002
-                            Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                            Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                             GoTo 99999
                         End If
 
@@ -350,7 +350,7 @@ Partial Module P0100_SMBerechnen
 
                     If fehler > 0 Then
                         If fehler <> 3013 Then
-                            Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                            Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                             ' Any other A_QM error is reported and jumps to the end. The remaining
                             ' candidates and the whole selection step are skipped. Results already
                             ' stored for earlier candidates stay in VP_SM_C and VP_SM_B.
@@ -368,7 +368,7 @@ Partial Module P0100_SMBerechnen
 
                     If fehler > 0 Then
                         If fehler <> 3013 Then
-                            Call A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                            Call A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                             GoTo 99999
                         End If
                         fehler = 0

@@ -275,14 +275,14 @@ Partial Module P0100_SMBerechnen
             pmaxFaktor = 500
             meldung = ""
             ergebnis = 0
-            pb = 3.0E+33F
+            pb = MDEF
 
             ' pb is preset to 3.0E+33 as a marker. If it comes back unchanged, no permissible
             ' pressure was found, and it is treated as 0 below.
             result = ENDSBestimmen("P0100", 4, wstnr_e2_o, pb, te_c, pmaxFaktor, pn_e, sKvs, S_ii, S_ii, S_ii, S_ii, meldung, ergebnis)
 
             'Kein zulaessiger Druck ermittelt
-            If pb = 3.0E+33F Then
+            If pb = MDEF Then
                 pb = 0
             End If
 
@@ -366,12 +366,12 @@ Partial Module P0100_SMBerechnen
             pmaxFaktor = 500
             meldung = ""
             ergebnis = 0
-            pb = 3.0E+33F
+            pb = MDEF
 
             result = ENDSBestimmen("P0100", 4, wstnr_a2_o, pb, ta_c, pmaxFaktor, pn_a, sKvs, S_ii, S_ii, S_ii, S_ii, meldung, ergebnis)
 
             'Kein zulaessiger Druck ermittelt
-            If pb = 3.0E+33F Then
+            If pb = MDEF Then
                 pb = 0
             End If
             pmax_a2 = pb

@@ -205,7 +205,7 @@ Partial Module P0100_VSEBerechnen
                          peigengegendruck_status, formel, rechen_art_ad, ad_was, fehler, qford, oa)
                 End If
                 If fehler > 0 And fehler <> 3013 Then
-                    A_MELD(TW, fehler, 3.0E+33F, 3.0E+33F, 3.0E+33F, "")
+                    A_MELD(TW, fehler, MDEF, MDEF, MDEF, "")
                     Exit Sub
                 End If
 

@@ -247,10 +247,10 @@ Partial Public Class sdaten5
         index = -1
         ' An empty field holds 3.0E+33F, so each check below treats that value as missing input.
         ' Every failing check moves the focus, so the last failing field in this order keeps it.
-        If GlobalBufferV4.bau.form6_werte1(0) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(0) = MDEF Then
             index = 0 : Text1_0.Focus()
         End If
-        If GlobalBufferV4.bau.form6_werte1(14) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(14) = MDEF Then
             index = 0 : Text1_14.Focus()
         End If
         ' When Text1_14 is empty, Auslesen fills it from Text1_0. So this fires for a calculation
@@ -262,7 +262,7 @@ Partial Public Class sdaten5
             Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Information, Utility_Titel)
             index = 0 : Text1_14.Focus()
         End If
-        If GlobalBufferV4.bau.form6_werte1(1) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(1) = MDEF Then
             index = 0 : Text1_1.Focus()
         End If
         ' Auslesen copies form2_u_pansprech from form6_unit(0), so Auslesen must run before this
@@ -272,26 +272,26 @@ Partial Public Class sdaten5
                 index = 0 : Text1_1.Focus()
             End If
         End If
-        If GlobalBufferV4.bau.form6_werte1(2) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(2) = MDEF Then
             index = 0 : Text1_2.Focus()
         End If
-        If GlobalBufferV4.bau.form6_werte1(3) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(3) = MDEF Then
             index = 0 : Text1_3.Focus()
         End If
         ' Either flow value is enough. Only both empty is an error.
-        If GlobalBufferV4.bau.form6_werte1(4) = 3.0E+33F And GlobalBufferV4.bau.form6_werte1(5) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(4) = MDEF And GlobalBufferV4.bau.form6_werte1(5) = MDEF Then
             index = 0 : Text1_4.Focus()
         End If
         ' As with the flows, one of slots 6 and 7 is enough.
-        If GlobalBufferV4.bau.form6_werte1(6) = 3.0E+33F And GlobalBufferV4.bau.form6_werte1(7) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(6) = MDEF And GlobalBufferV4.bau.form6_werte1(7) = MDEF Then
             index = 0 : Text1_21.Focus()
         End If
-        If GlobalBufferV4.bau.form6_werte1(8) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(8) = MDEF Then
             index = 0 : Text1_23.Focus()
         End If
         ' Slot 9 is mandatory only when form2_SchallAktiviert is -1.
         If GlobalBufferV4.bau.form2_SchallAktiviert = -1 Then
-            If GlobalBufferV4.bau.form6_werte1(9) = 3.0E+33F Then
+            If GlobalBufferV4.bau.form6_werte1(9) = MDEF Then
                 index = 0 : Text1_20.Focus()
             End If
         End If
@@ -371,25 +371,25 @@ Partial Public Class sdaten5
         WertAuslesen(Text2_1, GlobalBufferV4.bau.form2_QSAlphawert)
         ' An empty constant back pressure becomes 0 in the field's unit and is written back to
         ' Text1_1. It therefore no longer counts as missing in EndKontrolle.
-        If GlobalBufferV4.bau.form6_werte1(1) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(1) = MDEF Then
             ' Verzögerungsschicht mit Ausgangseinheit
-            UNITRcode = UnitUmrechnen(0, GlobalBufferV4.bau.form6_unit(1), 1, 1, UNITErgebnis) : If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            UNITRcode = UnitUmrechnen(0, GlobalBufferV4.bau.form6_unit(1), 1, 1, UNITErgebnis) : If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             UNITErgebnis = UNITra
             GlobalBufferV4.bau.form6_werte1(1) = UNITErgebnis
             WertAufbereiten1(GlobalBufferV4.bau.form6_werte1(1), efelder1(1), Text1_1, 0)
         End If
         ' Same defaulting as above, for the variable back pressure in Text1_2.
-        If GlobalBufferV4.bau.form6_werte1(2) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(2) = MDEF Then
             ' Verzögerungsschicht mit Ausgangseinheit
-            UNITRcode = UnitUmrechnen(0, GlobalBufferV4.bau.form6_unit(2), 1, 1, UNITErgebnis) : If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            UNITRcode = UnitUmrechnen(0, GlobalBufferV4.bau.form6_unit(2), 1, 1, UNITErgebnis) : If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             UNITErgebnis = UNITra
             GlobalBufferV4.bau.form6_werte1(2) = UNITErgebnis
             WertAufbereiten1(GlobalBufferV4.bau.form6_werte1(2), efelder1(2), Text1_2, 0)
         End If
         ' An empty calculation pressure defaults to the set pressure, both value and text.
-        If GlobalBufferV4.bau.form6_werte1(14) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form6_werte1(14) = MDEF Then
             GlobalBufferV4.bau.form6_werte1(14) = GlobalBufferV4.bau.form6_werte1(0)
             Text1_14.Text = Text1_0.Text
         End If
@@ -432,7 +432,7 @@ Partial Public Class sdaten5
 
         ' Mass flow wins when both are given: 1 = mass, 2 = volume only, 0 = neither.
         GlobalBufferV4.bau.form27_m_oder_v = 0
-        If Not (GlobalBufferV4.bau.form2_massenstrom = 3.0E+33F) Then GlobalBufferV4.bau.form27_m_oder_v = 1 Else If Not (GlobalBufferV4.bau.form2_volumenstrom = 3.0E+33F) Then GlobalBufferV4.bau.form27_m_oder_v = 2
+        If Not (GlobalBufferV4.bau.form2_massenstrom = MDEF) Then GlobalBufferV4.bau.form27_m_oder_v = 1 Else If Not (GlobalBufferV4.bau.form2_volumenstrom = MDEF) Then GlobalBufferV4.bau.form27_m_oder_v = 2
 
     End Sub
 

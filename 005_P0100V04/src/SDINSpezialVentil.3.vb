@@ -359,7 +359,7 @@ Partial Public Class SDINSpezialVentil
             ' gives ".5".
             Suchtext1 = Format((bau.Geometrie_masse_lbs), "####.0")
             ' A weight of exactly 3.0E+33 is shown as blank instead of as a number.
-            If bau.Geometrie_masse_lbs = 3.0E+33F Then Suchtext1 = ""
+            If bau.Geometrie_masse_lbs = MDEF Then Suchtext1 = ""
             Text2_4.Text = Suchtext1
         End If
         If s54 <> "" Then

@@ -178,7 +178,7 @@ Partial Public Class smdaten1
                 UNITRcode = UnitUmrechnen(UNITWert1, UNITEinheitNeu, UNITGruppe, UNITEinheit, GEGEN_KON)
                 ' 3.0E+33 is treated as "no value" throughout. A missing back pressure counts as 0
                 ' so that the subtraction below stays meaningful.
-                If GEGEN_KON = 3.0E+33F Then GEGEN_KON = 0
+                If GEGEN_KON = MDEF Then GEGEN_KON = 0
                 GEGEN_KON = Math.Round(GEGEN_KON, 4)
             Else
                 UNITErgebnis = bau.form2_pansprech
@@ -190,7 +190,7 @@ Partial Public Class smdaten1
             If bau.form1_VentilHaube = "O" Or bau.form1_VentilHaube = "C" Then
                 GEGEN_KON = GEGEN_KON
                 ' Repeated here because the unconverted path never passed through the check above.
-                If GEGEN_KON = 3.0E+33F Then GEGEN_KON = 0
+                If GEGEN_KON = MDEF Then GEGEN_KON = 0
                 bau.form2_cold_diffUeberdruck = UNITErgebnis - GEGEN_KON
                 bau.form2_cold_diffUeberdruck_save = bau.form2_cold_diffUeberdruck
             Else
@@ -478,7 +478,7 @@ Partial Public Class smdaten1
         UNITEinheit = bau.form2_u_pansprech
         UNITWert = bau.form2_pansprech
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-        If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+        If UNITErgebnis = MDEF Then UNITErgebnis = 0
         Dim pa As Single = UNITErgebnis
 
         UNITGruppe = 2
@@ -486,7 +486,7 @@ Partial Public Class smdaten1
         UNITEinheit = bau.form2_u_temp
         UNITWert = bau.form2_temp
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-        If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+        If UNITErgebnis = MDEF Then UNITErgebnis = 0
         Dim te As Single = UNITErgebnis
 
         Call Ausdampfung_PA_TE(0, bau.EndAus_te_berechnet, bau.EndAus_pa_berechnet, pa, te)

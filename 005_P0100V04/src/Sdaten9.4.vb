@@ -76,9 +76,9 @@ Partial Public Class sdaten9
             ' form28_werte1(0) and (3) from the form2 values.
             If Bemethode = 4 Or Bemethode = 5 Then
                 If bau.form28_bmethodewas = 1 Then
-                    bau.form28_werte1(3) = 3.0E+33F
+                    bau.form28_werte1(3) = MDEF
                 ElseIf bau.form28_bmethodewas = 2 Then
-                    bau.form28_werte1(0) = 3.0E+33F
+                    bau.form28_werte1(0) = MDEF
                 End If
                 Auswerten()
             End If
@@ -100,10 +100,10 @@ Partial Public Class sdaten9
             akt_pos = 0
             ' Only the four inlet/outlet values decide this; 14 and 15 do not. If all four are
             ' empty, the group box collapses to its header and the checkbox is cleared.
-            If bau.form28_werte1(10) <> 3.0E+33F Then akt_pos = -1
-            If bau.form28_werte1(11) <> 3.0E+33F Then akt_pos = -1
-            If bau.form28_werte1(12) <> 3.0E+33F Then akt_pos = -1
-            If bau.form28_werte1(13) <> 3.0E+33F Then akt_pos = -1
+            If bau.form28_werte1(10) <> MDEF Then akt_pos = -1
+            If bau.form28_werte1(11) <> MDEF Then akt_pos = -1
+            If bau.form28_werte1(12) <> MDEF Then akt_pos = -1
+            If bau.form28_werte1(13) <> MDEF Then akt_pos = -1
             If akt_pos = 0 Then
                 GroupBox2.Height = 16
                 CBAuslegungsdaten.Checked = False
@@ -223,7 +223,7 @@ Partial Public Class sdaten9
         ra = ""
         ' 3.0E+33 marks "no value" throughout this form. Such a value is shown as an empty text
         ' box instead of being converted.
-        If wert <> 3.0E+33F Then
+        If wert <> MDEF Then
 
             ' Columns 25-26 hold the unit group and 28-29 the display unit. UnitAufbereiten
             ' formats the value into UNITra for that unit.
@@ -243,7 +243,7 @@ Partial Public Class sdaten9
         ' count as blank. Any other non-numeric text makes CType throw, and the decimal separator
         ' is taken from the current culture.
         If C.Text = Space(Len(C.Text)) Then
-            wert = 3.0E+33F
+            wert = MDEF
         Else
             wert = CType(C.Text, Single)
         End If
@@ -266,9 +266,9 @@ Partial Public Class sdaten9
 
         ' The results go back to the no-value sentinel, so anything that reads them sees "not
         ' calculated".
-        bau.form2_QS_a0eff_mm2 = 3.0E+33F
-        bau.form2_QS_a0erf_mm2 = 3.0E+33F
-        bau.form2_QS_d0erf_mm = 3.0E+33F
+        bau.form2_QS_a0eff_mm2 = MDEF
+        bau.form2_QS_a0erf_mm2 = MDEF
+        bau.form2_QS_d0erf_mm = MDEF
 
         Utility_ErrPos = "02:ErgebnisClear"
 

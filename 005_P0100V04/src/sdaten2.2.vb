@@ -314,12 +314,12 @@ Partial Public Class sdaten2
         fehler = -1
 
         ' 3.0E+33F is the marker this routine treats as not filled.
-        If GlobalBufferV4.bau.form3_werte1(0) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(0) = MDEF Then
             fehler = 0
             Text1_0.Focus()
         End If
 
-        If GlobalBufferV4.bau.form3_werte1(14) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(14) = MDEF Then
             fehler = 0
             Text1_14.Focus()
         End If
@@ -335,7 +335,7 @@ Partial Public Class sdaten2
             Text1_14.Focus()
         End If
 
-        If GlobalBufferV4.bau.form3_werte1(1) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(1) = MDEF Then
             fehler = 0
             Text1_1.Focus()
         End If
@@ -352,33 +352,33 @@ Partial Public Class sdaten2
             End If
         End If
 
-        If GlobalBufferV4.bau.form3_werte1(2) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(2) = MDEF Then
             fehler = 0
             Text1_2.Focus()
         End If
-        If GlobalBufferV4.bau.form3_werte1(3) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(3) = MDEF Then
             fehler = 0
             Text1_3.Focus()
         End If
 
         ' Only one value of each pair is required: mass or volume flow (4/5), and molar mass or
         ' density (6/7).
-        If GlobalBufferV4.bau.form3_werte1(4) = 3.0E+33F And GlobalBufferV4.bau.form3_werte1(5) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(4) = MDEF And GlobalBufferV4.bau.form3_werte1(5) = MDEF Then
             fehler = 0
             Text1_4.Focus()
         End If
 
-        If GlobalBufferV4.bau.form3_werte1(6) = 3.0E+33F And GlobalBufferV4.bau.form3_werte1(7) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(6) = MDEF And GlobalBufferV4.bau.form3_werte1(7) = MDEF Then
             fehler = 0
             Text1_6.Focus()
         End If
 
-        If GlobalBufferV4.bau.form3_werte1(8) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(8) = MDEF Then
             fehler = 0
             Text1_8.Focus()
         End If
 
-        If GlobalBufferV4.bau.form3_werte1(9) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(9) = MDEF Then
             fehler = 0
             Text1_9.Focus()
         End If
@@ -485,10 +485,10 @@ Partial Public Class sdaten2
 
 
         'kontrolle ob alle wert möglich sind, wenn nicht dann werte in einheiten übernehmen
-        If GlobalBufferV4.bau.form3_werte1(1) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(1) = MDEF Then
             UNITRcode = UnitUmrechnen(0, GlobalBufferV4.bau.form3_unit(1), 1, 1, UNITErgebnis)
 
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             UNITErgebnis = UNITra
 
@@ -496,10 +496,10 @@ Partial Public Class sdaten2
             WertAufbereiten1(GlobalBufferV4.bau.form3_werte1(1), efelder1(1), Text1_1, 0)
         End If
 
-        If GlobalBufferV4.bau.form3_werte1(2) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(2) = MDEF Then
             UNITRcode = UnitUmrechnen(0, GlobalBufferV4.bau.form3_unit(2), 1, 1, UNITErgebnis)
 
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             UNITErgebnis = UNITra
 
@@ -509,7 +509,7 @@ Partial Public Class sdaten2
 
 
         'werte in die globalen form2 variablen speichern
-        If GlobalBufferV4.bau.form3_werte1(14) = 3.0E+33F Then
+        If GlobalBufferV4.bau.form3_werte1(14) = MDEF Then
             GlobalBufferV4.bau.form3_werte1(14) = GlobalBufferV4.bau.form3_werte1(0)
             Text1_14.Text = Text1_0.Text
         End If
@@ -552,9 +552,9 @@ Partial Public Class sdaten2
         ' 1 when a mass flow is given, 2 when only a volume flow is given, 0 when neither is. Mass
         ' flow wins when both are filled.
         GlobalBufferV4.bau.form27_m_oder_v = 0
-        If GlobalBufferV4.bau.form2_massenstrom <> 3.0E+33F Then
+        If GlobalBufferV4.bau.form2_massenstrom <> MDEF Then
             GlobalBufferV4.bau.form27_m_oder_v = 1
-        ElseIf GlobalBufferV4.bau.form2_volumenstrom <> 3.0E+33F Then
+        ElseIf GlobalBufferV4.bau.form2_volumenstrom <> MDEF Then
             GlobalBufferV4.bau.form27_m_oder_v = 2
         End If
 

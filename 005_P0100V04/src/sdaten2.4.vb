@@ -80,10 +80,10 @@ Partial Class sdaten2
             bau.form3_unit(15) = bau.form2_u_peigengegendruck
 
             ' Auslegungsdaten aufgeklappt, sobald einer der vier Werte gesetzt ist
-            If bau.form3_werte1(10) <> 3.0E+33F Then iTemp = -1
-            If bau.form3_werte1(11) <> 3.0E+33F Then iTemp = -1
-            If bau.form3_werte1(12) <> 3.0E+33F Then iTemp = -1
-            If bau.form3_werte1(13) <> 3.0E+33F Then iTemp = -1
+            If bau.form3_werte1(10) <> MDEF Then iTemp = -1
+            If bau.form3_werte1(11) <> MDEF Then iTemp = -1
+            If bau.form3_werte1(12) <> MDEF Then iTemp = -1
+            If bau.form3_werte1(13) <> MDEF Then iTemp = -1
             If iTemp = 0 Then
                 GroupBox3.Height = 16
                 CBAuslegungsdaten.Checked = False
@@ -158,7 +158,7 @@ Partial Class sdaten2
     Private Sub WertAufbereiten1(ByVal wert As Single, ByVal Efeld As String, ByVal C As Control, Optional ByVal zusatznachkommastelle As Integer = 0)
         Dim result As String = ""
 
-        If wert <> 3.0E+33F Then
+        If wert <> MDEF Then
             UNITGruppe = Val(Mid(Efeld, 25, 2))
             UNITEinheitNeu = Val(Mid(Efeld, 28, 2))
             UNITErgebnis = wert
@@ -173,7 +173,7 @@ Partial Class sdaten2
     Private Sub WertAuslesen(ByVal C As Control, ByRef wert As Single)
         ' leer = 3.0E+33 (kein Wert)
         If C.Text = Space(Len(C.Text)) Then
-            wert = 3.0E+33F
+            wert = MDEF
         Else
             wert = C.Text
         End If
@@ -189,9 +189,9 @@ Partial Class sdaten2
         LabelQS2_0.Text = ""
         LabelQS2_1.Text = ""
         LabelQS2_2.Text = ""
-        bau.form2_QS_a0eff_mm2 = 3.0E+33F
-        bau.form2_QS_a0erf_mm2 = 3.0E+33F
-        bau.form2_QS_d0erf_mm = 3.0E+33F
+        bau.form2_QS_a0eff_mm2 = MDEF
+        bau.form2_QS_a0erf_mm2 = MDEF
+        bau.form2_QS_d0erf_mm = MDEF
 
         Utility_ErrPos = "02:ErgebnisClear"
         Global_FormModify = -1
@@ -266,7 +266,7 @@ Partial Class sdaten2
                              Wert26, Wert27, Wert28, Wert29, Wert30, Wert31, Wert32, Wert33, Wert34, Wert35,
                              Wert36, Wert37, Wert38, Wert39, Wert40, Wert41, Wert42)
 
-        If bau.form2_QSAlphawert = 3.0E+33F Then
+        If bau.form2_QSAlphawert = MDEF Then
             bau.form2_QSAlphawert = 1.0F
             Call WertAufbereiten1(bau.form2_QSAlphawert, efelder2(1), Text2_1)
         End If

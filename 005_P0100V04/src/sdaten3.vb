@@ -309,13 +309,13 @@ Public Class sdaten3
         BEnde = -1
 
 
-        If bau.form4_werte1(0) = 3.0E+33F Then
+        If bau.form4_werte1(0) = MDEF Then
             BEnde = 0
             Text1_0.Focus()
 
         End If
 
-        If bau.form4_werte1(14) = 3.0E+33F Then
+        If bau.form4_werte1(14) = MDEF Then
             BEnde = 0
             Text1_14.Focus()
         End If
@@ -334,7 +334,7 @@ Public Class sdaten3
         End If
 
 
-        If bau.form4_werte1(1) = 3.0E+33F Then
+        If bau.form4_werte1(1) = MDEF Then
             BEnde = 0
             Text1_1.Focus()
         End If
@@ -350,12 +350,12 @@ Public Class sdaten3
             End If
         End If
 
-        If bau.form4_werte1(2) = 3.0E+33F Then
+        If bau.form4_werte1(2) = MDEF Then
             BEnde = 0
             Text1_2.Focus()
         End If
 
-        If bau.form4_werte1(3) = 3.0E+33F Then
+        If bau.form4_werte1(3) = MDEF Then
             BEnde = 0
             Text1_3.Focus()
         End If
@@ -438,18 +438,18 @@ Public Class sdaten3
         WertAuslesen(Text2_1, bau.form2_QSAlphawert)
 
         '
-        If bau.form4_werte1(1) = 3.0E+33F Then
+        If bau.form4_werte1(1) = MDEF Then
             UNITRcode = UnitUmrechnen(0.0F, bau.form4_unit(1), 1, 1, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0.0F
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0.0F
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             UNITErgebnis = UNITra
             bau.form4_werte1(1) = UNITErgebnis
             WertAufbereiten1(bau.form4_werte1(1), efelder1(1), Text1_1)
         End If
         '
-        If bau.form4_werte1(2) = 3.0E+33F Then
+        If bau.form4_werte1(2) = MDEF Then
             UNITRcode = UnitUmrechnen(0.0F, bau.form4_unit(2), 1, 1, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0.0F
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0.0F
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             UNITErgebnis = UNITra
             bau.form4_werte1(2) = UNITErgebnis
@@ -458,7 +458,7 @@ Public Class sdaten3
 
         ' An empty calculation pressure takes the set pressure, both value and text. Because of
         ' this, it can only still be the sentinel when the set pressure is also empty.
-        If bau.form4_werte1(14) = 3.0E+33F Then
+        If bau.form4_werte1(14) = MDEF Then
             bau.form4_werte1(14) = bau.form4_werte1(0)
             Text1_14.Text = Text1_0.Text
         End If
@@ -492,7 +492,7 @@ Public Class sdaten3
         '
         bau.form27_m_oder_v = 0
         ' 1 when a mass flow was entered, 0 when the field is empty.
-        If bau.form2_massenstrom <> 3.0E+33F Then
+        If bau.form2_massenstrom <> MDEF Then
             bau.form27_m_oder_v = 1
         End If
 
@@ -559,10 +559,10 @@ Public Class sdaten3
             ' sentinel. GroupBox2.Height, 16 or 116, is the state that
             ' CBAuslegungsdaten_CheckedChanged tests, so these two numbers must stay the same in
             ' both places.
-            If bau.form4_werte1(10) <> 3.0E+33F Then iTemp = -1
-            If bau.form4_werte1(11) <> 3.0E+33F Then iTemp = -1
-            If bau.form4_werte1(12) <> 3.0E+33F Then iTemp = -1
-            If bau.form4_werte1(13) <> 3.0E+33F Then iTemp = -1
+            If bau.form4_werte1(10) <> MDEF Then iTemp = -1
+            If bau.form4_werte1(11) <> MDEF Then iTemp = -1
+            If bau.form4_werte1(12) <> MDEF Then iTemp = -1
+            If bau.form4_werte1(13) <> MDEF Then iTemp = -1
             If iTemp = 0 Then
                 GroupBox2.Height = 16
                 CBAuslegungsdaten.Checked = False
@@ -669,7 +669,7 @@ Public Class sdaten3
         Dim result As String = ""
 
         ' A sentinel value shows as an empty box.
-        If wert <> 3.0E+33F Then
+        If wert <> MDEF Then
             UNITGruppe = Val(Mid(Efeld, 25, 2))
             UNITEinheitNeu = Val(Mid(Efeld, 28, 2))
             UNITErgebnis = wert
@@ -687,7 +687,7 @@ Public Class sdaten3
         ' is "". Non-numeric text makes the implicit conversion below throw, and nothing here
         ' handles it.
         If C.Text = Space(Len(C.Text)) Then
-            wert = 3.0E+33F
+            wert = MDEF
         Else
             wert = C.Text
         End If
@@ -709,9 +709,9 @@ Public Class sdaten3
         LabelQS2_1.Text = ""
         LabelQS2_2.Text = ""
 
-        bau.form2_QS_a0eff_mm2 = 3.0E+33F
-        bau.form2_QS_a0erf_mm2 = 3.0E+33F
-        bau.form2_QS_d0erf_mm = 3.0E+33F
+        bau.form2_QS_a0eff_mm2 = MDEF
+        bau.form2_QS_a0erf_mm2 = MDEF
+        bau.form2_QS_d0erf_mm = MDEF
 
         Utility_ErrPos = "02:ErgebnisClear"
         '
@@ -1131,7 +1131,7 @@ Public Class sdaten3
 
 
         ' An empty alpha value is taken as 1.0 and shown in the box.
-        If bau.form2_QSAlphawert = 3.0E+33F Then
+        If bau.form2_QSAlphawert = MDEF Then
             bau.form2_QSAlphawert = 1.0F
             Call WertAufbereiten1(bau.form2_QSAlphawert, efelder2(1), Text2_1)
         End If

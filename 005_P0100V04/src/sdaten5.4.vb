@@ -66,7 +66,7 @@ Partial Public Class sdaten5
 				Text1_20.Enabled = False
 				' Without the sound option the vapour pressure is overwritten with "no value", so
 				' its field stays empty and a stored value is discarded.
-				bau.form2_dampfueberdruck = 3.0E+33F
+				bau.form2_dampfueberdruck = MDEF
 			End If
 			
 			'Mittel
@@ -96,10 +96,10 @@ Partial Public Class sdaten5
 			eunr = 0
 			' The design-data group box is expanded and ticked if any of fields 10 to 13 holds a
 			' value.
-			If bau.form6_werte1(10) <> 3.0E+33F Then eunr = -1
-			If bau.form6_werte1(11) <> 3.0E+33F Then eunr = -1
-			If bau.form6_werte1(12) <> 3.0E+33F Then eunr = -1
-			If bau.form6_werte1(13) <> 3.0E+33F Then eunr = -1
+			If bau.form6_werte1(10) <> MDEF Then eunr = -1
+			If bau.form6_werte1(11) <> MDEF Then eunr = -1
+			If bau.form6_werte1(12) <> MDEF Then eunr = -1
+			If bau.form6_werte1(13) <> MDEF Then eunr = -1
 			
 			If eunr = 0 Then
 				GroupBox3.Height = 16
@@ -221,7 +221,7 @@ Partial Public Class sdaten5
 		
 		' 3.0E+33 marks "no value" everywhere in this form; such a field is shown empty and no
 		' unit conversion is done.
-		If wert <> 3.0E+33F Then
+		If wert <> MDEF Then
 			'Einheitenumrechnung und Label belegen
 			UNITGruppe = CInt(Val(Mid(Efeld, 25, 2)))
 			UNITEinheitNeu = CInt(Val(Mid(Efeld, 28, 2)))
@@ -240,7 +240,7 @@ Partial Public Class sdaten5
 		If C.Text = Space(Len(C.Text)) Then
 			' Blank or all-space text, including an empty string, is stored as the 3.0E+33 "no
 			' value" marker rather than zero.
-			wert = 3.0E+33F
+			wert = MDEF
 		Else
 			' CSng follows the current culture and throws on text that is not a number, so callers
 			' must only pass text that has already been validated.
@@ -265,9 +265,9 @@ Partial Public Class sdaten5
 		LabelQS2_0.Text = ""
 		LabelQS2_1.Text = ""
 		LabelQS2_2.Text = ""
-		bau.form2_QS_a0eff_mm2 = 3.0E+33F
-		bau.form2_QS_a0erf_mm2 = 3.0E+33F
-		bau.form2_QS_d0erf_mm = 3.0E+33F
+		bau.form2_QS_a0eff_mm2 = MDEF
+		bau.form2_QS_a0erf_mm2 = MDEF
+		bau.form2_QS_d0erf_mm = MDEF
 		
 		'Hinweis:
 		'   form2_QSTyp?cDBe - nicht ueberschreiben!!!

@@ -348,7 +348,7 @@ Partial Public Class sdaten5
         '++++ Durchmesser muß berechnet werden, es erfolgen beide VDI Berechnungen 
 
         ' wenn kein Wert vorhanden
-        If bau.form2_QSAlphawert = 3.0E+33F Then
+        If bau.form2_QSAlphawert = MDEF Then
             bau.form2_QSAlphawert = 1
             WertAufbereiten1(bau.form2_QSAlphawert, efelder2(1), Text2_1, 0)
         End If

@@ -946,7 +946,7 @@ Partial Public Class sdaten7
             UNITRcode = UnitAufbereiten(21, 2, PmaxAnsiTeDesignGrdC, Utility_sdecimal, UNITra, 0)
             ' The exact Single value -3.0E+33 is shown as an empty field; the comparison is exact,
             ' so the marker must be the same Single constant wherever it is set.
-            If PmaxAnsiTeDesignGrdC = -3.0E+33F Then
+            If PmaxAnsiTeDesignGrdC = -MDEF Then
                 UNITra = ""
             End If
             Text1 = "      te_design (Eingabe)"
@@ -975,7 +975,7 @@ Partial Public Class sdaten7
                 AuswertenLVInfoBelegen(Text1, Text2, Text3, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
                 UNITRcode = UnitAufbereiten(21, 2, PmaxAnsiPeDesignBara, Utility_sdecimal, UNITra, 0)
-                If PmaxAnsiPeDesignBara = -3.0E+33F Then
+                If PmaxAnsiPeDesignBara = -MDEF Then
                     UNITra = ""
                 End If
                 Text1 = "      pe_design (Eingabe)"
@@ -1030,7 +1030,7 @@ Partial Public Class sdaten7
             AuswertenLVInfoBelegen(Text1, Text2, Text3, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
             UNITRcode = UnitAufbereiten(21, 2, PmaxAnsiTaDesignGrdC, Utility_sdecimal, UNITra, 0)
-            If PmaxAnsiTaDesignGrdC = -3.0E+33F Then
+            If PmaxAnsiTaDesignGrdC = -MDEF Then
                 UNITra = ""
             End If
             Text1 = "      ta_design (Eingabe)"
@@ -1068,7 +1068,7 @@ Partial Public Class sdaten7
                 AuswertenLVInfoBelegen(Text1, Text2, Text3, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
                 UNITRcode = UnitAufbereiten(21, 2, PmaxAnsiPaDesignBara, Utility_sdecimal, UNITra, 0)
-                If PmaxAnsiPaDesignBara = -3.0E+33F Then
+                If PmaxAnsiPaDesignBara = -MDEF Then
                     UNITra = ""
                 End If
                 Text1 = "      pa_design (Eingabe)"

@@ -266,7 +266,7 @@ Partial Public Class sdaten7
             ' The value -3.0E+33 marks a design value that was not entered. The row stays in the
             ' list but its value cell is left empty. Every design temperature and design pressure
             ' row repeats this test.
-            If einsatzkriterien_druckpemaxduese_dbl = -3.0E+33F Then
+            If einsatzkriterien_druckpemaxduese_dbl = -MDEF Then
                 UNITra = ""
             End If
 
@@ -280,7 +280,7 @@ Partial Public Class sdaten7
 
             UNITRcode = UnitAufbereiten(21, 2, einsatzkriterien_druckpemaxduese_ta_dbl, Utility_sdecimal, UNITra, 0)
 
-            If einsatzkriterien_druckpemaxduese_ta_dbl = -3.0E+33F Then
+            If einsatzkriterien_druckpemaxduese_ta_dbl = -MDEF Then
                 UNITra = ""
             End If
 
@@ -1462,7 +1462,7 @@ Partial Public Class sdaten7
                 ' together.
                 UNITRcode = UnitAufbereiten(21, 2, einsatzkriterien_druckpemaxduese_dbl, Utility_sdecimal, UNITra, 0)
 
-                If einsatzkriterien_druckpemaxduese_dbl = -3.0E+33F Then
+                If einsatzkriterien_druckpemaxduese_dbl = -MDEF Then
                     UNITra = ""
                 End If
 
@@ -1508,7 +1508,7 @@ Partial Public Class sdaten7
 
                     UNITRcode = UnitAufbereiten(21, 2, einsatzkriterien_druckpemaxduese_pe_design_dbl, Utility_sdecimal, UNITra, 0)
 
-                    If einsatzkriterien_druckpemaxduese_pe_design_dbl = -3.0E+33F Then
+                    If einsatzkriterien_druckpemaxduese_pe_design_dbl = -MDEF Then
                         UNITra = ""
                     End If
 
@@ -1664,7 +1664,7 @@ Partial Public Class sdaten7
 
                 UNITRcode = UnitAufbereiten(21, 2, einsatzkriterien_druckpemaxduese_ta_dbl, Utility_sdecimal, UNITra, 0)
 
-                If einsatzkriterien_druckpemaxduese_ta_dbl = -3.0E+33F Then
+                If einsatzkriterien_druckpemaxduese_ta_dbl = -MDEF Then
                     UNITra = ""
                 End If
 
@@ -1735,7 +1735,7 @@ Partial Public Class sdaten7
 
                     UNITRcode = UnitAufbereiten(21, 2, einsatzkriterien_druckpemaxduese_pa_design_dbl, Utility_sdecimal, UNITra, 0)
 
-                    If einsatzkriterien_druckpemaxduese_pa_design_dbl = -3.0E+33F Then
+                    If einsatzkriterien_druckpemaxduese_pa_design_dbl = -MDEF Then
                         UNITra = ""
                     End If
 
@@ -2426,7 +2426,7 @@ Partial Public Class sdaten7
 
                 ' A converted result of exactly 3.0E+33 is replaced by 0 before formatting, so
                 ' that number never appears in the text.
-                If UNITErgebnis = 3.0E+33F Then
+                If UNITErgebnis = MDEF Then
                     UNITErgebnis = 0
                 End If
 
@@ -2466,7 +2466,7 @@ Partial Public Class sdaten7
 
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
 
-                If UNITErgebnis = 3.0E+33F Then
+                If UNITErgebnis = MDEF Then
                     UNITErgebnis = 0
                 End If
 
@@ -2506,7 +2506,7 @@ Partial Public Class sdaten7
 
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
 
-                If UNITErgebnis = 3.0E+33F Then
+                If UNITErgebnis = MDEF Then
                     UNITErgebnis = 0
                 End If
 
@@ -2544,7 +2544,7 @@ Partial Public Class sdaten7
 
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
 
-                If UNITErgebnis = 3.0E+33F Then
+                If UNITErgebnis = MDEF Then
                     UNITErgebnis = 0
                 End If
 

@@ -135,13 +135,13 @@ Partial Public Class sdaten7
         Einheiten.UNITRcode = Einheiten.UnitAufbereiten(21, 2, te_design_grdC, Utility.Utility_sdecimal, Einheiten.UNITra, 0)
         ' A value of -3.0E+33 is shown as an empty field instead of a number. The same rule
         ' applies to every design value below.
-        If te_design_grdC = -3.0E+33F Then Einheiten.UNITra = ""
+        If te_design_grdC = -MDEF Then Einheiten.UNITra = ""
         sName = "   te_design (Eingabe Eintritt)"
         sWert = Einheiten.UNITra
         sEinheit = "°C"
         AuswertenLVInfoBelegen(sName, sWert, sEinheit, -1, "BLACK", "WHITE", "Courier New", 8.25F)
         Einheiten.UNITRcode = Einheiten.UnitAufbereiten(21, 2, ta_design_grdC, Utility.Utility_sdecimal, Einheiten.UNITra, 0)
-        If ta_design_grdC = -3.0E+33F Then Einheiten.UNITra = ""
+        If ta_design_grdC = -MDEF Then Einheiten.UNITra = ""
         sName = "   te_design (Eingabe Austritt)"
         sWert = Einheiten.UNITra
         sEinheit = "°C"
@@ -633,7 +633,7 @@ Partial Public Class sdaten7
                 sEinheit = "°C"
                 AuswertenLVInfoBelegen(sName, sWert, sEinheit, -1, "BLACK", "WHITE", "Courier New", 8.25F)
                 Einheiten.UNITRcode = Einheiten.UnitAufbereiten(21, 2, te_design_grdC, Utility.Utility_sdecimal, Einheiten.UNITra, 0)
-                If te_design_grdC = -3.0E+33F Then Einheiten.UNITra = ""
+                If te_design_grdC = -MDEF Then Einheiten.UNITra = ""
                 sName = "      te_design (Eingabe)"
                 sWert = Einheiten.UNITra
                 sEinheit = "°C"
@@ -658,7 +658,7 @@ Partial Public Class sdaten7
                     sEinheit = "bara"
                     AuswertenLVInfoBelegen(sName, sWert, sEinheit, -1, "BLACK", "WHITE", "Courier New", 8.25F)
                     Einheiten.UNITRcode = Einheiten.UnitAufbereiten(21, 2, pe_design_bara, Utility.Utility_sdecimal, Einheiten.UNITra, 0)
-                    If pe_design_bara = -3.0E+33F Then Einheiten.UNITra = ""
+                    If pe_design_bara = -MDEF Then Einheiten.UNITra = ""
                     sName = "      pe_design (Eingabe)"
                     sWert = Einheiten.UNITra
                     sEinheit = "bara"
@@ -719,7 +719,7 @@ Partial Public Class sdaten7
                 sEinheit = "°C"
                 AuswertenLVInfoBelegen(sName, sWert, sEinheit, -1, "BLACK", "WHITE", "Courier New", 8.25F)
                 Einheiten.UNITRcode = Einheiten.UnitAufbereiten(21, 2, ta_design_grdC, Utility.Utility_sdecimal, Einheiten.UNITra, 0)
-                If ta_design_grdC = -3.0E+33F Then Einheiten.UNITra = ""
+                If ta_design_grdC = -MDEF Then Einheiten.UNITra = ""
                 sName = "      ta_design (Eingabe)"
                 sWert = Einheiten.UNITra
                 sEinheit = "°C"
@@ -748,7 +748,7 @@ Partial Public Class sdaten7
                     sEinheit = "bara"
                     AuswertenLVInfoBelegen(sName, sWert, sEinheit, -1, "BLACK", "WHITE", "Courier New", 8.25F)
                     Einheiten.UNITRcode = Einheiten.UnitAufbereiten(21, 2, pa_design_bara, Utility.Utility_sdecimal, Einheiten.UNITra, 0)
-                    If pa_design_bara = -3.0E+33F Then Einheiten.UNITra = ""
+                    If pa_design_bara = -MDEF Then Einheiten.UNITra = ""
                     sName = "      pa_design (Eingabe)"
                     sWert = Einheiten.UNITra
                     sEinheit = "bara"
@@ -1014,7 +1014,7 @@ Partial Public Class sdaten7
             Einheiten.UNITWert = GlobalBufferV4.bau.form2_temp
             Einheiten.UNITRcode = Einheiten.UnitUmrechnen(Einheiten.UNITWert, Einheiten.UNITEinheitNeu, Einheiten.UNITGruppe, Einheiten.UNITEinheit, Einheiten.UNITErgebnis)
             ' A converted result of 3.0E+33 is printed as 0 instead of as that number.
-            If Einheiten.UNITErgebnis = 3.0E+33F Then Einheiten.UNITErgebnis = 0.0F
+            If Einheiten.UNITErgebnis = MDEF Then Einheiten.UNITErgebnis = 0.0F
             Einheiten.UNITRcode = Einheiten.UnitAufbereiten(Einheiten.UNITGruppe, Einheiten.UNITEinheitNeu, Einheiten.UNITErgebnis, Utility.Utility_sdecimal, Einheiten.UNITra, 0)
             txt2 = Einheiten.UNITra & " " & Einheiten.UNITText
             msg = [Global].BDIALOG(121)
@@ -1039,7 +1039,7 @@ Partial Public Class sdaten7
             Einheiten.UNITEinheit = GlobalBufferV4.bau.form2_u_temp
             Einheiten.UNITWert = GlobalBufferV4.bau.form2_temp
             Einheiten.UNITRcode = Einheiten.UnitUmrechnen(Einheiten.UNITWert, Einheiten.UNITEinheitNeu, Einheiten.UNITGruppe, Einheiten.UNITEinheit, Einheiten.UNITErgebnis)
-            If Einheiten.UNITErgebnis = 3.0E+33F Then Einheiten.UNITErgebnis = 0.0F
+            If Einheiten.UNITErgebnis = MDEF Then Einheiten.UNITErgebnis = 0.0F
             Einheiten.UNITRcode = Einheiten.UnitAufbereiten(Einheiten.UNITGruppe, Einheiten.UNITEinheitNeu, Einheiten.UNITErgebnis, Utility.Utility_sdecimal, Einheiten.UNITra, 0)
             txt2 = Einheiten.UNITra & " " & Einheiten.UNITText
             msg = [Global].BDIALOG(122)

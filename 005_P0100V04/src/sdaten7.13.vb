@@ -450,7 +450,7 @@ Partial Public Class sdaten7
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             ' A conversion result equal to 3.0E+33 is printed as 0 instead of the raw number. The
             ' same rule is repeated in the F22 block.
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0.0!
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0.0!
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             ' UNITText from the te_min_grdK step is reused. This only holds while both steps
             ' convert to group 2, unit 1.
@@ -482,7 +482,7 @@ Partial Public Class sdaten7
             UNITEinheit = bau.form2_u_temp
             UNITWert = bau.form2_temp
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0.0!
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0.0!
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             text2 = UNITra + " " + UNITText
 

@@ -251,18 +251,18 @@ Partial Public Class sdaten7
                                                 Ventil_Nr, _
                                                 VP_gewaehlt_SEP, _
                                                 VP_otemp_SEP, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
                                                 "", _
                                                 "", _
                                                 0, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F)
+                                                MDEF, MDEF, MDEF)
             ' Flush must come before Remove and Close so that buffered output reaches the file.
             ' The file also has to be closed here, before the cleanup further down deletes
             ' Global_SEP_AlleBerechnen. If the listener could not be created, E_Trace is Nothing,

@@ -941,7 +941,7 @@ Partial Public Class sdaten7
                 ' A design value of exactly -3.0E+33 is shown as an empty cell, not as a number.
                 ' The same test guards every design temperature and design pressure in both norm
                 ' sections.
-                If pmax_te_design_GrdC = -3.0E+33F Then UNITra = ""
+                If pmax_te_design_GrdC = -MDEF Then UNITra = ""
                 BB = "      te_design (Eingabe)"
                 Masseinheit1 = UNITra
                 Masseinheit2 = "°C"
@@ -967,7 +967,7 @@ Partial Public Class sdaten7
                     AuswertenLVInfoBelegen(BB, Masseinheit1, Masseinheit2, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
                     UNITRcode = UnitAufbereiten(21, 2, pmax_pe_design_bara, Utility_sdecimal, UNITra, 0)
-                    If pmax_pe_design_bara = -3.0E+33F Then UNITra = ""
+                    If pmax_pe_design_bara = -MDEF Then UNITra = ""
                     BB = "      pe_design (Eingabe)"
                     Masseinheit1 = UNITra
                     Masseinheit2 = "bara"
@@ -1019,7 +1019,7 @@ Partial Public Class sdaten7
                 AuswertenLVInfoBelegen(BB, Masseinheit1, Masseinheit2, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
                 UNITRcode = UnitAufbereiten(21, 2, pmax_ta_design_GrdC, Utility_sdecimal, UNITra, 0)
-                If pmax_ta_design_GrdC = -3.0E+33F Then UNITra = ""
+                If pmax_ta_design_GrdC = -MDEF Then UNITra = ""
                 BB = "      ta_design (Eingabe)"
                 Masseinheit1 = UNITra
                 Masseinheit2 = "°C"
@@ -1053,7 +1053,7 @@ Partial Public Class sdaten7
                     AuswertenLVInfoBelegen(BB, Masseinheit1, Masseinheit2, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
                     UNITRcode = UnitAufbereiten(21, 2, pmax_pa_design_bara, Utility_sdecimal, UNITra, 0)
-                    If pmax_pa_design_bara = -3.0E+33F Then UNITra = ""
+                    If pmax_pa_design_bara = -MDEF Then UNITra = ""
                     BB = "      pa_design (Eingabe)"
                     Masseinheit1 = UNITra
                     Masseinheit2 = "bara"
@@ -1170,7 +1170,7 @@ Partial Public Class sdaten7
                 AuswertenLVInfoBelegen(BB, Masseinheit1, Masseinheit2, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
                 UNITRcode = UnitAufbereiten(21, 2, pmax_te_design_GrdC, Utility_sdecimal, UNITra, 0)
-                If pmax_te_design_GrdC = -3.0E+33F Then UNITra = ""
+                If pmax_te_design_GrdC = -MDEF Then UNITra = ""
                 BB = "      te_design (Eingabe)"
                 Masseinheit1 = UNITra
                 Masseinheit2 = "°C"
@@ -1195,7 +1195,7 @@ Partial Public Class sdaten7
                     AuswertenLVInfoBelegen(BB, Masseinheit1, Masseinheit2, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
                     UNITRcode = UnitAufbereiten(21, 2, pmax_pe_design_bara, Utility_sdecimal, UNITra, 0)
-                    If pmax_pe_design_bara = -3.0E+33F Then UNITra = ""
+                    If pmax_pe_design_bara = -MDEF Then UNITra = ""
                     BB = "      pe_design (Eingabe)"
                     Masseinheit1 = UNITra
                     Masseinheit2 = "bara"
@@ -1245,7 +1245,7 @@ Partial Public Class sdaten7
                 AuswertenLVInfoBelegen(BB, Masseinheit1, Masseinheit2, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
                 UNITRcode = UnitAufbereiten(21, 2, pmax_ta_design_GrdC, Utility_sdecimal, UNITra, 0)
-                If pmax_ta_design_GrdC = -3.0E+33F Then UNITra = ""
+                If pmax_ta_design_GrdC = -MDEF Then UNITra = ""
                 BB = "      ta_design (Eingabe)"
                 Masseinheit1 = UNITra
                 Masseinheit2 = "°C"
@@ -1275,7 +1275,7 @@ Partial Public Class sdaten7
                     AuswertenLVInfoBelegen(BB, Masseinheit1, Masseinheit2, -1, "BLACK", "WHITE", "Courier New", 8.25F)
 
                     UNITRcode = UnitAufbereiten(21, 2, pmax_pa_design_bara, Utility_sdecimal, UNITra, 0)
-                    If pmax_pa_design_bara = -3.0E+33F Then UNITra = ""
+                    If pmax_pa_design_bara = -MDEF Then UNITra = ""
                     BB = "      pa_design (Eingabe)"
                     Masseinheit1 = UNITra
                     Masseinheit2 = "bara"
@@ -1794,7 +1794,7 @@ Partial Public Class sdaten7
             UNITWert = GlobalBufferV4.bau.form2_temp
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             ' A converted form2 temperature of exactly 3.0E+33 is shown as 0.
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             Masseinheit2 = UNITra & " " & UNITText
 
@@ -1829,7 +1829,7 @@ Partial Public Class sdaten7
             UNITWert = GlobalBufferV4.bau.form2_temp
             UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
 
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0
 
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             Masseinheit2 = UNITra & " " & UNITText

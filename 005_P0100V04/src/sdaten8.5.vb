@@ -273,7 +273,7 @@ Partial Public Class sdaten8
 
                 UNITWert1 = bau.form2_pgegen_kon
                 UNITRcode = UnitUmrechnen(UNITWert1, UNITEinheitNeu, UNITGruppe, UNITEinheit, wert2)
-                If wert2 = 3.0E+33F Then
+                If wert2 = MDEF Then
                     wert2 = 0
                 End If
                 wert2 = Math.Round(wert2, 4)
@@ -286,7 +286,7 @@ Partial Public Class sdaten8
                 wert2 = wert2
                 ' The unconverted branch can still carry the unset marker, so it is cleared here
                 ' too.
-                If wert2 = 3.0E+33F Then
+                If wert2 = MDEF Then
                     wert2 = 0
                 End If
                 ' For cap O or C the back pressure is subtracted, e.g. set 10 and back 2 give 8.
@@ -324,9 +324,9 @@ Partial Public Class sdaten8
             ' The lift-block values are reset to the unset marker before Berechnen2 runs, so it
             ' starts with them unset.
             bau.form1_iHubblock_OK = 0
-            bau.form27_qmerfblock = 3.0E+33F
-            bau.form27_qverfblock = 3.0E+33F
-            bau.form27_HubblockInMM = 3.0E+33F
+            bau.form27_qmerfblock = MDEF
+            bau.form27_qverfblock = MDEF
+            bau.form27_HubblockInMM = MDEF
             Call Berechnen2()
         End If
         '======================================================
@@ -369,7 +369,7 @@ Partial Public Class sdaten8
         'Einstellen Blowdown option1_1.Text
         Call SBlowdown("")
         s4 = MDIALOG(9, 5)
-        If bau.EndAus_blowdown <> 3.0E+33F Then
+        If bau.EndAus_blowdown <> MDEF Then
             UTILITYStringReplace("XX", bau.EndAus_blowdown, s4)
         Else
             UTILITYStringReplace("XX", "?", s4)
@@ -381,7 +381,7 @@ Partial Public Class sdaten8
         'Einstellen Blowdown option1_2.Text
         Call SBlowdown("L")
         s4 = MDIALOG(9, 6)
-        If bau.EndAus_blowdown <> 3.0E+33F Then
+        If bau.EndAus_blowdown <> MDEF Then
             UTILITYStringReplace("XX", bau.EndAus_blowdown, s4)
         Else
             UTILITYStringReplace("XX", "?", s4)
@@ -588,7 +588,7 @@ Partial Public Class sdaten8
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
         ' 3.0E+33 is the unset marker used throughout this file; here it becomes 0, so a missing
         ' pressure is tested as 0 against the seat range.
-        If UNITErgebnis = 3.0E+33F Then
+        If UNITErgebnis = MDEF Then
             UNITErgebnis = 0
         End If
         wert1 = UNITErgebnis
@@ -599,7 +599,7 @@ Partial Public Class sdaten8
         UNITEinheit = bau.form2_u_temp
         UNITWert = bau.form2_temp
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-        If UNITErgebnis = 3.0E+33F Then
+        If UNITErgebnis = MDEF Then
             UNITErgebnis = 0
         End If
         wert2 = UNITErgebnis

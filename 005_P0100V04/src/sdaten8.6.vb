@@ -36,7 +36,7 @@ Partial Public Class sdaten8
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
         ' A conversion result of exactly 3.0E+33 is not used as a value; pa or te then counts as
         ' 0, so the seat filter below compares against 0.
-        If (UNITErgebnis = 3.0E+33F) Then
+        If (UNITErgebnis = MDEF) Then
             UNITErgebnis = 0
         End If
         pa = UNITErgebnis
@@ -47,7 +47,7 @@ Partial Public Class sdaten8
         UNITEinheit = bau.form2_u_temp
         UNITWert = bau.form2_temp
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-        If (UNITErgebnis = 3.0E+33F) Then
+        If (UNITErgebnis = MDEF) Then
             UNITErgebnis = 0
         End If
         te = UNITErgebnis

@@ -214,7 +214,7 @@ Partial Public Class sdaten8
 
         Utility_ErrPos = "04:Berechnen2"
 
-        ' This call uses was2 = 3, so it only fills qmrech and qvrech. The 3.0E+33F literals and
+        ' This call uses was2 = 3, so it only fills qmrech and qvrech. The MDEF markers and
         ' empty strings sit in the result slots, so anything written there is dropped.
         Ergebnis = P0100_SBerechnung.SBerechnen(FDebug_Writer, S_Info, was2, bitmap_index, GlobalBufferV4.bau.form2_ZetaAktiviert, GlobalBufferV4.bau.form2_SchallAktiviert, GlobalBufferV4.bau.form2_schallnorm, GlobalBufferV4.bau.form2_schallnorm1, GlobalBufferV4.bau.form2_schallnorm2, GlobalBufferV4.bau.form2_schallnorm3, _
                                                 GlobalBufferV4.bau.form1_iSortiment, GlobalBufferV4.bau.form2_iregelwerk, GlobalBufferV4.bau.form2_imedium, rcode, bmethode, bmethodewas, _
@@ -227,23 +227,23 @@ Partial Public Class sdaten8
                                                 GlobalBufferV4.bau.form28_bmethode, GlobalBufferV4.bau.form28_bmethodewas, GlobalBufferV4.bau.form1_VentilMenge, _
                                                 GlobalBufferV4.bau.form1_VentilHaube, GlobalBufferV4.bau.form1_VentilDS, GlobalBufferV4.bau.form1_VentilSKB, GlobalBufferV4.bau.form1_Ventiliwahl, _
                                                 GlobalBufferV4.bau.form1_Ventilifeld, ventilrcode, rcodeGegendruck, a0api_zoll, a0ist_zoll, qmrech, qvrech, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                MDEF, MDEF, MDEF, MDEF, MDEF, _
                                                 "", "", "", "", "", "", "", "", _
-                                                0, 3.0E+33F, 3.0E+33F)
+                                                0, MDEF, MDEF)
 
         ' The second, full calculation runs only when the nameplate call does not return 1; with a
         ' result of 1 nothing is stored and both toolbar buttons stay disabled from the reset
@@ -255,7 +255,7 @@ Partial Public Class sdaten8
             molmasse = 28.96F
             ' 3.0E+33F is the "no value" marker used throughout; a conversion that yields it is
             ' turned into 0 below.
-            unitleer = 3.0E+33F
+            unitleer = MDEF
             molnormvolumen = GlobalBufferV4.bau.form2_MolaresNormvolumen
 
             ' The 10 % in these trace lines is literal text and is not read from the calculation.
@@ -275,7 +275,7 @@ Partial Public Class sdaten8
                 UNITEinheitNeu = 13
                 UNITWert = qmrech
                 UNITRcode = UnitUmrechnen1("Form12.05:Berechnen2", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, molmasse, molnormvolumen, unitleer, viko_, iex)
-                If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+                If UNITErgebnis = MDEF Then UNITErgebnis = 0
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
                 ' The stored value is the formatted text converted back to Single, so it carries
                 ' the rounding of the display format rather than the raw conversion result.
@@ -451,7 +451,7 @@ Partial Public Class sdaten8
             GlobalBufferV4.bau.Geometrie_baumass_a_m = erg_baumass_a_m
             ' This calculation returns no "as" dimension, so both its metric and text fields are
             ' always cleared to the no-value marker and an empty string.
-            GlobalBufferV4.bau.Geometrie_baumass_as_m = 3.0E+33F
+            GlobalBufferV4.bau.Geometrie_baumass_as_m = MDEF
             GlobalBufferV4.bau.Geometrie_baumass_b_m = erg_baumass_b_m
             GlobalBufferV4.bau.Geometrie_baumass_c_m = erg_baumass_c_m
             GlobalBufferV4.bau.Geometrie_baumass_s_m = erg_baumass_s_m

@@ -321,11 +321,11 @@ Partial Public Class sdaten9
             ' 3.0E+33F marks a value as not entered. Each failing check moves the focus, so the
             ' last failing check wins. For example, a missing ptrenn and a missing temp leave
             ' focus on Text1_3, and missing flows then move it on to Text1_4.
-            If bau.form28_werte1(0) = 3.0E+33F Then       'ptrenn
+            If bau.form28_werte1(0) = MDEF Then       'ptrenn
                 sicherzahler = 0
                 Text1_0.Focus()
             End If
-            If bau.form28_werte1(14) = 3.0E+33F Then      'pberechnen
+            If bau.form28_werte1(14) = MDEF Then      'pberechnen
                 sicherzahler = 0
                 Text1_14.Focus()
             End If
@@ -338,7 +338,7 @@ Partial Public Class sdaten9
                 Text1_14.Focus()
             End If
             '-------------------------------------------------------------------
-            If bau.form28_werte1(1) = 3.0E+33F Then       'pgegen
+            If bau.form28_werte1(1) = MDEF Then       'pgegen
                 sicherzahler = 0
                 Text1_1.Focus()
             End If
@@ -350,12 +350,12 @@ Partial Public Class sdaten9
                 End If
             End If
             '-------------------------------------------------------------------
-            If bau.form28_werte1(2) = 3.0E+33F Then       'pgegen
+            If bau.form28_werte1(2) = MDEF Then       'pgegen
                 sicherzahler = 0
                 Text1_2.Focus()
             End If
             '-------------------------------------------------------------------
-            If bau.form28_werte1(3) = 3.0E+33F Then       'temp
+            If bau.form28_werte1(3) = MDEF Then       'temp
                 sicherzahler = 0
                 Text1_3.Focus()
             End If
@@ -364,11 +364,11 @@ Partial Public Class sdaten9
         If bau.form28_bmethode = 4 Or bau.form28_bmethode = 5 Then
             If bau.form28_bmethodewas = 1 Then
 
-                If bau.form28_werte1(0) = 3.0E+33F Then       'ptrenn
+                If bau.form28_werte1(0) = MDEF Then       'ptrenn
                     sicherzahler = 0
                     Text1_0.Focus()
                 End If
-                If bau.form28_werte1(14) = 3.0E+33F Then      'pberechnen
+                If bau.form28_werte1(14) = MDEF Then      'pberechnen
                     sicherzahler = 0
                     Text1_14.Focus()
                 End If
@@ -381,7 +381,7 @@ Partial Public Class sdaten9
                     Text1_14.Focus()
                 End If
                 '---------------------------------------------------------------
-                If bau.form28_werte1(1) = 3.0E+33F Then       'pgegen
+                If bau.form28_werte1(1) = MDEF Then       'pgegen
                     sicherzahler = 0
                     Text1_1.Focus()
                 End If
@@ -392,7 +392,7 @@ Partial Public Class sdaten9
                     End If
                 End If
                 '---------------------------------------------------------------
-                If bau.form28_werte1(2) = 3.0E+33F Then       'pgegen
+                If bau.form28_werte1(2) = MDEF Then       'pgegen
                     sicherzahler = 0
                     Text1_2.Focus()
                 End If
@@ -401,7 +401,7 @@ Partial Public Class sdaten9
                 ' to 5 skip every pressure and temperature check, so only the flow check below
                 ' applies to them.
                 If bau.form28_bmethodewas = 2 Then
-                    If bau.form28_werte1(3) = 3.0E+33F Then       'temp
+                    If bau.form28_werte1(3) = MDEF Then       'temp
                         sicherzahler = 0
                         Text1_3.Focus()
                     End If
@@ -412,7 +412,7 @@ Partial Public Class sdaten9
         '^Situation Medium5 mit qsalpha=0 und qsfeuchte=0
         '-----------------------------------------------------------------------
         '-----------------------------------------------------------------------
-        If bau.form28_werte1(4) = 3.0E+33F And bau.form28_werte1(5) = 3.0E+33F Then
+        If bau.form28_werte1(4) = MDEF And bau.form28_werte1(5) = MDEF Then
             sicherzahler = 0
             Text1_4.Focus()
         End If
@@ -537,10 +537,10 @@ Partial Public Class sdaten9
         WertAuslesen(Text2_1, bau.form2_QSAlphawert) 'Qs-alpha-Wert
 
         '-----------------------------------------------------------------------
-        If bau.form28_werte1(1) = 3.0E+33F Then
+        If bau.form28_werte1(1) = MDEF Then
             UNITRcode = UnitUmrechnen(0, bau.form28_unit(1), 1, 1, UNITErgebnis) '=0 Bei Fehler
             'RUnit:bisherige Unit             Runit: auf welche Unit von P1 soll es umgerechnet werden
-            If UNITErgebnis = 3.0E+33F Then
+            If UNITErgebnis = MDEF Then
                 UNITErgebnis = 0
             End If
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0) '=0 bei Fehler
@@ -550,10 +550,10 @@ Partial Public Class sdaten9
             WertAufbereiten1(bau.form28_werte1(1), efelder1(1), Text1_1, 0)
         End If
         '-----------------------------------------------------------------------
-        If bau.form28_werte1(2) = 3.0E+33F Then
+        If bau.form28_werte1(2) = MDEF Then
             UNITRcode = UnitUmrechnen(0, bau.form28_unit(2), 1, 1, UNITErgebnis) '=0 Bei Fehler
             'RUnit:bisherige Unit             Runit: auf welche Unit von P1 soll es umgerechnet werden
-            If UNITErgebnis = 3.0E+33F Then
+            If UNITErgebnis = MDEF Then
                 UNITErgebnis = 0
             End If
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0) '=0 bei Fehler
@@ -565,7 +565,7 @@ Partial Public Class sdaten9
         '-----------------------------------------------------------------------
 
         '-----------------------------------------------------------------------
-        If bau.form28_werte1(14) = 3.0E+33F Then
+        If bau.form28_werte1(14) = MDEF Then
             ' An empty calculation pressure takes the separation pressure, both as value and as
             ' box text. The pberechnen comparisons in EndKontrolle then pass on equality; for
             ' example ptrenn 10 leaves pberechnen at 10.
@@ -608,10 +608,10 @@ Partial Public Class sdaten9
         ' Mass flow wins when both flows are given. Mass only or both gives 1, volume only gives
         ' 2, and neither leaves 0.
         bau.form27_m_oder_v = 0
-        If bau.form2_massenstrom <> 3.0E+33F Then
+        If bau.form2_massenstrom <> MDEF Then
             bau.form27_m_oder_v = 1
         Else
-            If bau.form2_volumenstrom <> 3.0E+33F Then
+            If bau.form2_volumenstrom <> MDEF Then
                 bau.form27_m_oder_v = 2
             End If
         End If

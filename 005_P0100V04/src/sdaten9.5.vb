@@ -383,7 +383,7 @@ Partial Public Class sdaten9
 
         ' The alpha value still holds 3.0E+33 when AlleWerteAufbereiten supplied none. It is then
         ' set to 1 and formatted into Text2_1 here, before QuerschnittBerechnen reads it.
-        If bau.form2_QSAlphawert = 3.0E+33F Then
+        If bau.form2_QSAlphawert = MDEF Then
             'Formatierung und Anzeige vornehmen, selbst durchfürhren
             bau.form2_QSAlphawert = 1
             Call WertAufbereiten1(bau.form2_QSAlphawert, efelder2(1), Text2_1, 0)

@@ -268,7 +268,7 @@ Partial Public Class sdindaten1
                 ' 3.0E+33 is the "no value" marker in this code. A back pressure carrying it is
                 ' treated as 0 so it does not distort the rounding or the subtraction below.
                 ' ergebnis3 is a Single, so the comparison against the Single literal is exact.
-                If ergebnis3 = 3.0E+33! Then ergebnis3 = 0.0!
+                If ergebnis3 = MDEF Then ergebnis3 = 0.0!
                 ergebnis3 = Math.Round(ergebnis3, 4)
 
             Else ' unit aus dem buffer
@@ -283,7 +283,7 @@ Partial Public Class sdindaten1
             If bau.form1_VentilHaube = "O" Or bau.form1_VentilHaube = "C" Then
                 ergebnis3 = ergebnis3
 
-                If ergebnis3 = 3.0E+33! Then ergebnis3 = 0.0!
+                If ergebnis3 = MDEF Then ergebnis3 = 0.0!
                 ' With bonnet "O" or "C", the cold differential is set minus back pressure. For
                 ' example, 10 minus 2 gives 8. Any other bonnet uses the full set pressure. The
                 ' _save field keeps a second copy of the same value.
@@ -321,9 +321,9 @@ Partial Public Class sdindaten1
             bau.form1_iHubblock_OK = CDbl(0)
             ' The lift-block results are reset to the "no value" marker and the flag to 0 before
             ' SDIN_Berechnen2 runs.
-            bau.form27_qmerfblock = 3.0E+33!
-            bau.form27_qverfblock = 3.0E+33!
-            bau.form27_HubblockInMM = 3.0E+33!
+            bau.form27_qmerfblock = MDEF
+            bau.form27_qverfblock = MDEF
+            bau.form27_HubblockInMM = MDEF
 
             'Sizing:
             '-------
@@ -441,7 +441,7 @@ Partial Public Class sdindaten1
         ' SDINBlowdown overwrites EndAus_blowdown on each call. The value must be read right after
         ' the "R" call and again after the "" call. The "no value" marker is shown as "?".
         ergebnis1 = MDIALOG(34, 5)
-        If bau.EndAus_blowdown <> 3.0E+33! Then
+        If bau.EndAus_blowdown <> MDEF Then
             UTILITYStringReplace("XX", CStr(bau.EndAus_blowdown), ergebnis1)
         Else
             UTILITYStringReplace("XX", "?", ergebnis1)
@@ -451,7 +451,7 @@ Partial Public Class sdindaten1
 
         Call SDINBlowdown("")
         ergebnis1 = MDIALOG(34, 6)
-        If bau.EndAus_blowdown <> 3.0E+33! Then
+        If bau.EndAus_blowdown <> MDEF Then
             UTILITYStringReplace("XX", CStr(bau.EndAus_blowdown), ergebnis1)
         Else
             UTILITYStringReplace("XX", "?", ergebnis1)

@@ -17,7 +17,7 @@ Partial Public Class sdindaten1
         UNITWert = bau.form2_pansprech
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
         ' A result of 3.0E+33 is replaced by 0, so pa continues as zero.
-        If UNITErgebnis = 3.0E+33F Then
+        If UNITErgebnis = MDEF Then
             UNITErgebnis = 0
         End If
         Dim pa As Single
@@ -28,7 +28,7 @@ Partial Public Class sdindaten1
         UNITEinheit = bau.form2_u_temp
         UNITWert = bau.form2_temp
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-        If UNITErgebnis = 3.0E+33F Then
+        If UNITErgebnis = MDEF Then
             UNITErgebnis = 0
         End If
         Dim te As Single
@@ -92,7 +92,7 @@ Partial Public Class sdindaten1
         UNITEinheit = bau.form2_u_pansprech
         UNITWert = bau.form2_pansprech
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-        If UNITErgebnis = 3.0E+33F Then
+        If UNITErgebnis = MDEF Then
             UNITErgebnis = 0
         End If
         Dim pa As Single
@@ -103,7 +103,7 @@ Partial Public Class sdindaten1
         UNITEinheit = bau.form2_u_temp
         UNITWert = bau.form2_temp
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-        If UNITErgebnis = 3.0E+33F Then
+        If UNITErgebnis = MDEF Then
             UNITErgebnis = 0
         End If
         Dim te As Single

@@ -263,15 +263,15 @@ Partial Public Class sdindaten1
          GlobalBufferV4.bau.form1_VentilMenge, GlobalBufferV4.bau.form1_VentilHaube, GlobalBufferV4.bau.form1_VentilDS, GlobalBufferV4.bau.form1_VentilSKB,
          GlobalBufferV4.bau.form1_Ventiliwahl, GlobalBufferV4.bau.form1_Ventilifeld,
          iStatus, iGegendruckStatus, a0api_zoll, a0ist_zoll, qmrech, qvrech,
-         3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-         3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-         3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-         3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-         3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-         3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-         3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-         3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-         "", "", 0, 3.0E+33F, 3.0E+33F)
+         MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+         MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+         MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+         MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+         MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+         MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+         MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+         MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+         "", "", 0, MDEF, MDEF)
         '
         If rc = 1 Then
         Else
@@ -283,7 +283,7 @@ Partial Public Class sdindaten1
             r_mluft = 28.96F
             ' This fills the one argument of UnitUmrechnen1 that carries no value here, using the
             ' same marker as the result check below.
-            r_nichts = 3.0E+33F
+            r_nichts = MDEF
             r_molnormvol = GlobalBufferV4.bau.form2_MolaresNormvolumen
             If GlobalBufferV4.bau.form2_imedium = 1 Or GlobalBufferV4.bau.form2_imedium = 2 Or GlobalBufferV4.bau.form2_imedium = 3 Then
                 UTILITYDebugAusgabe(myWriter2, "~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~", 0, 0, 0)
@@ -302,7 +302,7 @@ Partial Public Class sdindaten1
                 UNITWert = qmrech
                 UNITRcode = UnitUmrechnen1("Form13.05:SDIN_Berechnen2", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, r_mluft, r_molnormvol, r_nichts, r_dichte1, r_dichte2)
                 ' This keeps the 3.0E+33F marker off the nameplate.
-                If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+                If UNITErgebnis = MDEF Then UNITErgebnis = 0
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
                 UNITErgebnis = CSng(UNITra)
                 UNITText = "SCFM"

@@ -267,14 +267,14 @@ Partial Public Class sdinhubblock
         ' results in LabelQM and LabelQV. If both or neither are filled, qm_oder_hub keeps its
         ' previous value.
         If bau.form27_m_oder_v = 1 Then
-            If bau.form27_werte1(0) <> 3.0E+33F And
-               bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) <> MDEF And
+               bau.form27_werte1(2) = MDEF Then
                 bau.form27_qm_oder_hub = 1
                 bau.form27_qmerfblock = bau.form27_werte1(0)
                 bau.form27_qverfblock = bau.form27_werte1(1)
             End If
-            If bau.form27_werte1(0) = 3.0E+33F And
-               bau.form27_werte1(2) <> 3.0E+33F Then
+            If bau.form27_werte1(0) = MDEF And
+               bau.form27_werte1(2) <> MDEF Then
                 bau.form27_qm_oder_hub = 2
                 bau.form27_qmerfblock = LabelQM.Text
                 bau.form27_qverfblock = LabelQV.Text
@@ -282,14 +282,14 @@ Partial Public Class sdinhubblock
         Else
             ' Volume mode applies the same rule to fields 1 and 3.
             If bau.form27_m_oder_v = 2 Then
-                If bau.form27_werte1(1) <> 3.0E+33F And
-                bau.form27_werte1(3) = 3.0E+33F Then
+                If bau.form27_werte1(1) <> MDEF And
+                bau.form27_werte1(3) = MDEF Then
                     bau.form27_qm_oder_hub = 1
                     bau.form27_qmerfblock = bau.form27_werte1(0)
                     bau.form27_qverfblock = bau.form27_werte1(1)
                 End If
-                If bau.form27_werte1(1) = 3.0E+33F And
-                    bau.form27_werte1(3) <> 3.0E+33F Then
+                If bau.form27_werte1(1) = MDEF And
+                    bau.form27_werte1(3) <> MDEF Then
                     bau.form27_qm_oder_hub = 2
                     bau.form27_qmerfblock = LabelQM.Text
                     bau.form27_qverfblock = LabelQV.Text
@@ -340,30 +340,30 @@ Partial Public Class sdinhubblock
         ' Only the pair of the current mode is kept; the other pair is cleared. If neither flow
         ' nor stroke is set, the flow field starts with the required mass flow.
         If bau.form27_m_oder_v = 1 Then
-            If bau.form27_werte1(0) = 3.0E+33F And
-               bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) = MDEF And
+               bau.form27_werte1(2) = MDEF Then
                 bau.form27_werte1(0) = bau.form2_massenstrom
             End If
             bau.form27_werte1(1) = 3.0E+33
             bau.form27_werte1(3) = 3.0E+33
-            If bau.form27_werte1(0) <> 3.0E+33F And
-               bau.form27_werte1(2) = 3.0E+33F Then bau.form27_qm_oder_hub = 1
-            If bau.form27_werte1(0) = 3.0E+33F And
-               bau.form27_werte1(2) <> 3.0E+33F Then bau.form27_qm_oder_hub = 2
+            If bau.form27_werte1(0) <> MDEF And
+               bau.form27_werte1(2) = MDEF Then bau.form27_qm_oder_hub = 1
+            If bau.form27_werte1(0) = MDEF And
+               bau.form27_werte1(2) <> MDEF Then bau.form27_qm_oder_hub = 2
         Else
             ' Mirror of the mass case: the mass pair is cleared, and the volume field starts with
             ' the required volume flow when both are blank.
             If bau.form27_m_oder_v = 2 Then
                 bau.form27_werte1(0) = 3.0E+33
                 bau.form27_werte1(2) = 3.0E+33
-                If bau.form27_werte1(1) = 3.0E+33F And
-                   bau.form27_werte1(3) = 3.0E+33F Then
+                If bau.form27_werte1(1) = MDEF And
+                   bau.form27_werte1(3) = MDEF Then
                     bau.form27_werte1(1) = bau.form2_volumenstrom
                 End If
-                If bau.form27_werte1(1) <> 3.0E+33F And
-                bau.form27_werte1(3) = 3.0E+33F Then bau.form27_qm_oder_hub = 1
-                If bau.form27_werte1(1) = 3.0E+33F And
-                   bau.form27_werte1(3) <> 3.0E+33F Then bau.form27_qm_oder_hub = 2
+                If bau.form27_werte1(1) <> MDEF And
+                bau.form27_werte1(3) = MDEF Then bau.form27_qm_oder_hub = 1
+                If bau.form27_werte1(1) = MDEF And
+                   bau.form27_werte1(3) <> MDEF Then bau.form27_qm_oder_hub = 2
             End If
         End If
 
@@ -399,7 +399,7 @@ Partial Public Class sdinhubblock
             UNITEinheit = bau.form2_u_massenstrom
             UNITEinheitNeu = bau.form2_u_massenstrom
             UNITWert = bau.form2_massenstrom
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 If bau.form2_imedium = 1 Then
                     UNITRcode = UnitUmrechnen1("Form19.01:FormMitWertenBelegen", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, hmolmasse, hmolares_Normvolumen, hrho_n_gas, hman180max, voldr_alt)
                 Else
@@ -426,8 +426,8 @@ Partial Public Class sdinhubblock
             ' The calculated flow is multiplied by the valve count before display and before it
             ' becomes the upper bound.
             UNITWert = bau.form9_rechn_massenstrom
-            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then UNITWert = UNITWert * bau.form1_VentilMenge
+            If UNITWert <> MDEF Then
                 If bau.form2_imedium = 1 Then
                     UNITRcode = UnitUmrechnen1("Form19.02:FormMitWertenBelegen", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, hmolmasse, hmolares_Normvolumen, hrho_n_gas, hman180max, voldr_alt)
                 Else
@@ -480,7 +480,7 @@ Partial Public Class sdinhubblock
             UNITEinheit = bau.form2_u_volumenstrom
             UNITEinheitNeu = bau.form2_u_volumenstrom
             UNITWert = bau.form2_volumenstrom
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, utility_sdecimal, UNITra, 0)
                 Call UnitBestimmenText(utility_sprache, UNITGruppe, UNITEinheitNeu, UNITText, "")
@@ -495,8 +495,8 @@ Partial Public Class sdinhubblock
             UNITEinheit = 1
             UNITEinheitNeu = bau.form2_u_volumenstrom
             UNITWert = bau.form9_rechn_volumenstrom
-            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then UNITWert = UNITWert * bau.form1_VentilMenge
+            If UNITWert <> MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, utility_sdecimal, UNITra, 0)
                 Call UnitBestimmenText(utility_sprache, UNITGruppe, UNITEinheitNeu, UNITText, "")
@@ -605,7 +605,7 @@ Partial Public Class sdinhubblock
         Dim Anzeige As String = ""
 
         ' Wert umrechnen
-        If wert <> 3.0E+33F Then
+        If wert <> MDEF Then
 
             UNITGruppe = Val(Mid(Efeld, 25, 2))
             UNITEinheitNeu = Val(Mid(Efeld, 28, 2))

@@ -243,7 +243,7 @@ Partial Public Class sdinhubblock
             UNITWert = rechnMassenstrom
             ' 3.0E+33 is the "no value" marker. When the calculation returns it, the label shows
             ' an empty string instead of a converted number.
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 If bau.form2_imedium = 1 Then
                     UNITRcode = UnitUmrechnen1("Form19.04:SDIN_Berechnen3QausHub", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, grmassestr, rechn1, rechn2, eingabe13, eingabe14)
                 Else
@@ -269,7 +269,7 @@ Partial Public Class sdinhubblock
             UNITEinheit = 1
             UNITEinheitNeu = bau.form2_u_volumenstrom
             UNITWert = rechnVolumenstrom
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra1, 0)
                 Call UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, UNITText1, "")
@@ -438,7 +438,7 @@ Partial Public Class sdinhubblock
 
         'Ausgabe einer Warnung, wenn die Ventilhubeinstellung unter 30% der einstellbaren Maximalhubes liegt
         '********************************************************************************************************
-        bau.form27_Hubblock30ProzentinMM = 3.0E+33F
+        bau.form27_Hubblock30ProzentinMM = MDEF
         ' Only rule sets 4, 5 and 7 get a 30 % limit. All others keep the 3.0E+33 marker, which
         ' switches the warning off. Example: a maximum lift of 20 mm gives 20 / 100 * 30 = 6 mm.
         If bau.form2_iregelwerk = 4 Or bau.form2_iregelwerk = 5 Or bau.form2_iregelwerk = 7 Then bau.form27_Hubblock30ProzentinMM = bau.form27_HubblockInMM_Max / 100 * 30
@@ -446,7 +446,7 @@ Partial Public Class sdinhubblock
 
         If bau.form2_HubblockAktiviert = -1 Then
             ' This skips the check for rule sets without a 30 % limit.
-            If bau.form27_Hubblock30ProzentinMM <> 3.0E+33F Then
+            If bau.form27_Hubblock30ProzentinMM <> MDEF Then
                 ' The comparison is strict, so a lift of exactly 30 % of the maximum raises no
                 ' warning. With a 6 mm limit, 5.9 mm warns and 6.0 mm does not.
                 If bau.form27_HubblockInMM < bau.form27_Hubblock30ProzentinMM Then

@@ -76,11 +76,11 @@ Partial Public Class sdinhubblock
         '*****************************
         'Variable Initialisierungen
         '*****************************
-        bau.form27_HubblockInMM_Min = 3.0E+33F
+        bau.form27_HubblockInMM_Min = MDEF
         ' Both results start at 3.0E+33F. If a pass fails, the value it would have filled keeps
         ' this marker. A failed first pass leaves both at the marker.
-        bau.form27_HubblockInMM_Max = 3.0E+33F
-        bau.form27_Hubblock30ProzentinMM = 3.0E+33F
+        bau.form27_HubblockInMM_Max = MDEF
+        bau.form27_Hubblock30ProzentinMM = MDEF
 
         '*****************************************************
         'vorsorglich die energetischen Input-Werte aufheben
@@ -185,90 +185,90 @@ Partial Public Class sdinhubblock
         UTILITYDebugAusgabe(Utility_myWriter_SDIN, SD_Info(1), 1, 1, 0)
         ' Every output of SDBerechnen starts at the 3.0E+33F marker. The maximum pass resets all
         ' of them before its call.
-        Dim v57SvKr As Single = 3.0E+33F
-        Dim v10diametergleich As Single = 3.0E+33F
-        Dim v10egleichermitt As Single = 3.0E+33F
-        Dim v10adgleichkorrig As Single = 3.0E+33F
-        Dim v11_diffaktor As Single = 3.0E+33F
-        Dim v11_qmax As Single = 3.0E+33F                       'Huboptimaler Qmax-Wert bei der Maximalrechnung
-        Dim v11_Hub As Single = 3.0E+33F                        'Huboptimaler Hub
-        Dim phi1beiHub As Single = 3.0E+33F
-        Dim phi2beiHub As Single = 3.0E+33F
-        Dim xKrqDN25 As Single = 3.0E+33F
-        Dim xKrqDN50 As Single = 3.0E+33F
-        Dim xKrqDN80 As Single = 3.0E+33F
-        Dim xKrqDN100 As Single = 3.0E+33F
-        Dim xKrqDN150 As Single = 3.0E+33F
-        Dim xKrqDN200 As Single = 3.0E+33F
-        Dim Hub_dn25 As Single = 3.0E+33F
-        Dim Hub_dn50 As Single = 3.0E+33F
-        Dim Hub_dn80 As Single = 3.0E+33F
-        Dim Hub_dn100 As Single = 3.0E+33F
-        Dim Hub_dn150 As Single = 3.0E+33F
-        Dim Hub_dn200 As Single = 3.0E+33F
-        Dim v11_phi1 As Single = 3.0E+33F
-        Dim v11_phi2 As Single = 3.0E+33F
-        Dim v14_dpe_max_bar As Single = 3.0E+33F
-        Dim v14_hub_dpemax_mm As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_5 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_6 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_7 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_8 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_9 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_10 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_11 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_12 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_13 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_14 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_15 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_16 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_17 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_18 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_19 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_20 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_21 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_22 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_23 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_24 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_25 As Single = 3.0E+33F
-        Dim v14qmax_m3h_hub_26 As Single = 3.0E+33F
-        Dim v14qmax_m3h_gemittelt_1_3Hub As Single = 3.0E+33F
-        Dim v14qmax90Prozent As Single = 3.0E+33F
-        Dim vorgabeHub0 As Single = 3.0E+33F
-        Dim vorgabeHub1 As Single = 3.0E+33F
-        Dim vorgabeHub2 As Single = 3.0E+33F
-        Dim vorgabeHub3 As Single = 3.0E+33F
-        Dim vorgabeHub4 As Single = 3.0E+33F
-        Dim vorgabeHub5 As Single = 3.0E+33F
-        Dim vorgabeHub6 As Single = 3.0E+33F
-        Dim vorgabeHub7 As Single = 3.0E+33F
-        Dim vorgabeHub8 As Single = 3.0E+33F
-        Dim Hub_5_mmDN8 As Single = 3.0E+33F
-        Dim Hub_3_mmDN10 As Single = 3.0E+33F
-        Dim Hub_4_45_mmDN15 As Single = 3.0E+33F
-        Dim Hub_6_5_mmDN25 As Single = 3.0E+33F
-        Dim Hub_9_5_mmDN40 As Single = 3.0E+33F
-        Dim Hub_11_mmDN50 As Single = 3.0E+33F
-        Dim Hub_17_5_mmDN65 As Single = 3.0E+33F
-        Dim Hub_20_mmDN80 As Single = 3.0E+33F
-        Dim Hub_26_mmDN100 As Single = 3.0E+33F
-        Dim Hub_38_mmDn150 As Single = 3.0E+33F
-        Dim sdErgebnis01 As Single = 3.0E+33F
-        Dim sdErgebnis02 As Single = 3.0E+33F
-        Dim sdErgebnis03 As Single = 3.0E+33F
-        Dim sdErgebnis04 As Single = 3.0E+33F
-        Dim sdErgebnis05 As Single = 3.0E+33F
-        Dim sdErgebnis06 As Single = 3.0E+33F
-        Dim sdErgebnis07 As Single = 3.0E+33F
-        Dim sdErgebnis08 As Single = 3.0E+33F
-        Dim sdErgebnis09 As Single = 3.0E+33F
-        Dim sdErgebnis10 As Single = 3.0E+33F
-        Dim sdErgebnis11 As Single = 3.0E+33F
+        Dim v57SvKr As Single = MDEF
+        Dim v10diametergleich As Single = MDEF
+        Dim v10egleichermitt As Single = MDEF
+        Dim v10adgleichkorrig As Single = MDEF
+        Dim v11_diffaktor As Single = MDEF
+        Dim v11_qmax As Single = MDEF                       'Huboptimaler Qmax-Wert bei der Maximalrechnung
+        Dim v11_Hub As Single = MDEF                        'Huboptimaler Hub
+        Dim phi1beiHub As Single = MDEF
+        Dim phi2beiHub As Single = MDEF
+        Dim xKrqDN25 As Single = MDEF
+        Dim xKrqDN50 As Single = MDEF
+        Dim xKrqDN80 As Single = MDEF
+        Dim xKrqDN100 As Single = MDEF
+        Dim xKrqDN150 As Single = MDEF
+        Dim xKrqDN200 As Single = MDEF
+        Dim Hub_dn25 As Single = MDEF
+        Dim Hub_dn50 As Single = MDEF
+        Dim Hub_dn80 As Single = MDEF
+        Dim Hub_dn100 As Single = MDEF
+        Dim Hub_dn150 As Single = MDEF
+        Dim Hub_dn200 As Single = MDEF
+        Dim v11_phi1 As Single = MDEF
+        Dim v11_phi2 As Single = MDEF
+        Dim v14_dpe_max_bar As Single = MDEF
+        Dim v14_hub_dpemax_mm As Single = MDEF
+        Dim v14qmax_m3h_hub_5 As Single = MDEF
+        Dim v14qmax_m3h_hub_6 As Single = MDEF
+        Dim v14qmax_m3h_hub_7 As Single = MDEF
+        Dim v14qmax_m3h_hub_8 As Single = MDEF
+        Dim v14qmax_m3h_hub_9 As Single = MDEF
+        Dim v14qmax_m3h_hub_10 As Single = MDEF
+        Dim v14qmax_m3h_hub_11 As Single = MDEF
+        Dim v14qmax_m3h_hub_12 As Single = MDEF
+        Dim v14qmax_m3h_hub_13 As Single = MDEF
+        Dim v14qmax_m3h_hub_14 As Single = MDEF
+        Dim v14qmax_m3h_hub_15 As Single = MDEF
+        Dim v14qmax_m3h_hub_16 As Single = MDEF
+        Dim v14qmax_m3h_hub_17 As Single = MDEF
+        Dim v14qmax_m3h_hub_18 As Single = MDEF
+        Dim v14qmax_m3h_hub_19 As Single = MDEF
+        Dim v14qmax_m3h_hub_20 As Single = MDEF
+        Dim v14qmax_m3h_hub_21 As Single = MDEF
+        Dim v14qmax_m3h_hub_22 As Single = MDEF
+        Dim v14qmax_m3h_hub_23 As Single = MDEF
+        Dim v14qmax_m3h_hub_24 As Single = MDEF
+        Dim v14qmax_m3h_hub_25 As Single = MDEF
+        Dim v14qmax_m3h_hub_26 As Single = MDEF
+        Dim v14qmax_m3h_gemittelt_1_3Hub As Single = MDEF
+        Dim v14qmax90Prozent As Single = MDEF
+        Dim vorgabeHub0 As Single = MDEF
+        Dim vorgabeHub1 As Single = MDEF
+        Dim vorgabeHub2 As Single = MDEF
+        Dim vorgabeHub3 As Single = MDEF
+        Dim vorgabeHub4 As Single = MDEF
+        Dim vorgabeHub5 As Single = MDEF
+        Dim vorgabeHub6 As Single = MDEF
+        Dim vorgabeHub7 As Single = MDEF
+        Dim vorgabeHub8 As Single = MDEF
+        Dim Hub_5_mmDN8 As Single = MDEF
+        Dim Hub_3_mmDN10 As Single = MDEF
+        Dim Hub_4_45_mmDN15 As Single = MDEF
+        Dim Hub_6_5_mmDN25 As Single = MDEF
+        Dim Hub_9_5_mmDN40 As Single = MDEF
+        Dim Hub_11_mmDN50 As Single = MDEF
+        Dim Hub_17_5_mmDN65 As Single = MDEF
+        Dim Hub_20_mmDN80 As Single = MDEF
+        Dim Hub_26_mmDN100 As Single = MDEF
+        Dim Hub_38_mmDn150 As Single = MDEF
+        Dim sdErgebnis01 As Single = MDEF
+        Dim sdErgebnis02 As Single = MDEF
+        Dim sdErgebnis03 As Single = MDEF
+        Dim sdErgebnis04 As Single = MDEF
+        Dim sdErgebnis05 As Single = MDEF
+        Dim sdErgebnis06 As Single = MDEF
+        Dim sdErgebnis07 As Single = MDEF
+        Dim sdErgebnis08 As Single = MDEF
+        Dim sdErgebnis09 As Single = MDEF
+        Dim sdErgebnis10 As Single = MDEF
+        Dim sdErgebnis11 As Single = MDEF
         Dim typMsg As String = ""
         Dim meldeText As String = ""
         Dim meldeHMaxerreicht As Integer = 0
-        Dim Hub_100Prozent As Single = 3.0E+33F
-        Dim Qhalbe_m3h As Single = 3.0E+33F
+        Dim Hub_100Prozent As Single = MDEF
+        Dim Qhalbe_m3h As Single = MDEF
         ' The only difference between this call and the second one is the lift variable passed in.
         ' Hblockmin is given here, Hblockmax there.
         erg0 = P0100_SDBerechnen.SDBerechnen(myStream1, SD_Info, solltyp, HubIterationsZaehler,
@@ -367,26 +367,26 @@ Partial Public Class sdinhubblock
             UTILITYDebugAusgabe(Utility_myWriter_SDIN, SD_Info(1), 1, 1, 0)
             ' Resets every output from the minimum pass to the marker, so none of its values is
             ' handed into the maximum call.
-            v57SvKr = 3.0E+33F : v10diametergleich = 3.0E+33F : v10egleichermitt = 3.0E+33F : v10adgleichkorrig = 3.0E+33F
-            v11_diffaktor = 3.0E+33F : v11_qmax = 3.0E+33F : v11_Hub = 3.0E+33F : phi1beiHub = 3.0E+33F : phi2beiHub = 3.0E+33F
-            xKrqDN25 = 3.0E+33F : xKrqDN50 = 3.0E+33F : xKrqDN80 = 3.0E+33F : xKrqDN100 = 3.0E+33F : xKrqDN150 = 3.0E+33F : xKrqDN200 = 3.0E+33F
-            Hub_dn25 = 3.0E+33F : Hub_dn50 = 3.0E+33F : Hub_dn80 = 3.0E+33F : Hub_dn100 = 3.0E+33F : Hub_dn150 = 3.0E+33F : Hub_dn200 = 3.0E+33F
-            v11_phi1 = 3.0E+33F : v11_phi2 = 3.0E+33F : v14_dpe_max_bar = 3.0E+33F : v14_hub_dpemax_mm = 3.0E+33F
-            v14qmax_m3h_hub_5 = 3.0E+33F : v14qmax_m3h_hub_6 = 3.0E+33F : v14qmax_m3h_hub_7 = 3.0E+33F : v14qmax_m3h_hub_8 = 3.0E+33F
-            v14qmax_m3h_hub_9 = 3.0E+33F : v14qmax_m3h_hub_10 = 3.0E+33F : v14qmax_m3h_hub_11 = 3.0E+33F : v14qmax_m3h_hub_12 = 3.0E+33F
-            v14qmax_m3h_hub_13 = 3.0E+33F : v14qmax_m3h_hub_14 = 3.0E+33F : v14qmax_m3h_hub_15 = 3.0E+33F : v14qmax_m3h_hub_16 = 3.0E+33F
-            v14qmax_m3h_hub_17 = 3.0E+33F : v14qmax_m3h_hub_18 = 3.0E+33F : v14qmax_m3h_hub_19 = 3.0E+33F : v14qmax_m3h_hub_20 = 3.0E+33F
-            v14qmax_m3h_hub_21 = 3.0E+33F : v14qmax_m3h_hub_22 = 3.0E+33F : v14qmax_m3h_hub_23 = 3.0E+33F : v14qmax_m3h_hub_24 = 3.0E+33F
-            v14qmax_m3h_hub_25 = 3.0E+33F : v14qmax_m3h_hub_26 = 3.0E+33F : v14qmax_m3h_gemittelt_1_3Hub = 3.0E+33F : v14qmax90Prozent = 3.0E+33F
-            vorgabeHub0 = 3.0E+33F : vorgabeHub1 = 3.0E+33F : vorgabeHub2 = 3.0E+33F : vorgabeHub3 = 3.0E+33F : vorgabeHub4 = 3.0E+33F
-            vorgabeHub5 = 3.0E+33F : vorgabeHub6 = 3.0E+33F : vorgabeHub7 = 3.0E+33F : vorgabeHub8 = 3.0E+33F
-            Hub_5_mmDN8 = 3.0E+33F : Hub_3_mmDN10 = 3.0E+33F : Hub_4_45_mmDN15 = 3.0E+33F : Hub_6_5_mmDN25 = 3.0E+33F : Hub_9_5_mmDN40 = 3.0E+33F
-            Hub_11_mmDN50 = 3.0E+33F : Hub_17_5_mmDN65 = 3.0E+33F : Hub_20_mmDN80 = 3.0E+33F : Hub_26_mmDN100 = 3.0E+33F : Hub_38_mmDn150 = 3.0E+33F
-            sdErgebnis01 = 3.0E+33F : sdErgebnis02 = 3.0E+33F : sdErgebnis03 = 3.0E+33F : sdErgebnis04 = 3.0E+33F : sdErgebnis05 = 3.0E+33F : sdErgebnis06 = 3.0E+33F
-            sdErgebnis07 = 3.0E+33F : sdErgebnis08 = 3.0E+33F : sdErgebnis09 = 3.0E+33F : sdErgebnis10 = 3.0E+33F : sdErgebnis11 = 3.0E+33F
+            v57SvKr = MDEF : v10diametergleich = MDEF : v10egleichermitt = MDEF : v10adgleichkorrig = MDEF
+            v11_diffaktor = MDEF : v11_qmax = MDEF : v11_Hub = MDEF : phi1beiHub = MDEF : phi2beiHub = MDEF
+            xKrqDN25 = MDEF : xKrqDN50 = MDEF : xKrqDN80 = MDEF : xKrqDN100 = MDEF : xKrqDN150 = MDEF : xKrqDN200 = MDEF
+            Hub_dn25 = MDEF : Hub_dn50 = MDEF : Hub_dn80 = MDEF : Hub_dn100 = MDEF : Hub_dn150 = MDEF : Hub_dn200 = MDEF
+            v11_phi1 = MDEF : v11_phi2 = MDEF : v14_dpe_max_bar = MDEF : v14_hub_dpemax_mm = MDEF
+            v14qmax_m3h_hub_5 = MDEF : v14qmax_m3h_hub_6 = MDEF : v14qmax_m3h_hub_7 = MDEF : v14qmax_m3h_hub_8 = MDEF
+            v14qmax_m3h_hub_9 = MDEF : v14qmax_m3h_hub_10 = MDEF : v14qmax_m3h_hub_11 = MDEF : v14qmax_m3h_hub_12 = MDEF
+            v14qmax_m3h_hub_13 = MDEF : v14qmax_m3h_hub_14 = MDEF : v14qmax_m3h_hub_15 = MDEF : v14qmax_m3h_hub_16 = MDEF
+            v14qmax_m3h_hub_17 = MDEF : v14qmax_m3h_hub_18 = MDEF : v14qmax_m3h_hub_19 = MDEF : v14qmax_m3h_hub_20 = MDEF
+            v14qmax_m3h_hub_21 = MDEF : v14qmax_m3h_hub_22 = MDEF : v14qmax_m3h_hub_23 = MDEF : v14qmax_m3h_hub_24 = MDEF
+            v14qmax_m3h_hub_25 = MDEF : v14qmax_m3h_hub_26 = MDEF : v14qmax_m3h_gemittelt_1_3Hub = MDEF : v14qmax90Prozent = MDEF
+            vorgabeHub0 = MDEF : vorgabeHub1 = MDEF : vorgabeHub2 = MDEF : vorgabeHub3 = MDEF : vorgabeHub4 = MDEF
+            vorgabeHub5 = MDEF : vorgabeHub6 = MDEF : vorgabeHub7 = MDEF : vorgabeHub8 = MDEF
+            Hub_5_mmDN8 = MDEF : Hub_3_mmDN10 = MDEF : Hub_4_45_mmDN15 = MDEF : Hub_6_5_mmDN25 = MDEF : Hub_9_5_mmDN40 = MDEF
+            Hub_11_mmDN50 = MDEF : Hub_17_5_mmDN65 = MDEF : Hub_20_mmDN80 = MDEF : Hub_26_mmDN100 = MDEF : Hub_38_mmDn150 = MDEF
+            sdErgebnis01 = MDEF : sdErgebnis02 = MDEF : sdErgebnis03 = MDEF : sdErgebnis04 = MDEF : sdErgebnis05 = MDEF : sdErgebnis06 = MDEF
+            sdErgebnis07 = MDEF : sdErgebnis08 = MDEF : sdErgebnis09 = MDEF : sdErgebnis10 = MDEF : sdErgebnis11 = MDEF
             ' The message fields are cleared as well, so a text or flag from the first pass cannot
             ' show up as a result of the second.
-            typMsg = "" : meldeText = "" : meldeHMaxerreicht = 0 : Hub_100Prozent = 3.0E+33F : Qhalbe_m3h = 3.0E+33F
+            typMsg = "" : meldeText = "" : meldeHMaxerreicht = 0 : Hub_100Prozent = MDEF : Qhalbe_m3h = MDEF
             ' Same call as for the minimum, but the lift result is read from Hblockmax.
             erg0 = P0100_SDBerechnen.SDBerechnen(myStream1, SD_Info, solltyp, HubIterationsZaehler,
                                                          bau.form2_ZetaAktiviert, bau.form2_SchallAktiviert,
@@ -433,7 +433,7 @@ Partial Public Class sdinhubblock
                 bau.form27_HubblockInMM_Max = Hblockmax
                 ' Reset first, so rule sets other than 4, 5 and 7 get the marker instead of a
                 ' value from an earlier run.
-                bau.form27_Hubblock30ProzentinMM = 3.0E+33F
+                bau.form27_Hubblock30ProzentinMM = MDEF
                 If bau.form2_iregelwerk = 4 Or bau.form2_iregelwerk = 5 Or bau.form2_iregelwerk = 7 Then
                     ' Single division then multiplication. For example, a maximum of 12.5 mm gives
                     ' 12.5 / 100 * 30 = 3.75 mm.

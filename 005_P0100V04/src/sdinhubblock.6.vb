@@ -157,7 +157,7 @@ Partial Public Class sdinhubblock
             UTILITYDebugAusgabe(Utility.Utility_myWriter_SDIN, SD_Info(1), 1, 1, 0)
 
             ' The first pass (i_was = 4) is run only for the lift in r_hubblock_mm. Every
-            ' result slot gets a 3.0E+33F literal because no sizing results are wanted from
+            ' result slot gets MDEF because no sizing results are wanted from
             ' it.
             rueckg = SDBerechnen(myWriter, SD_Info, i_was, i_spalte, GlobalBufferV4.bau.form2_ZetaAktiviert, GlobalBufferV4.bau.form2_SchallAktiviert, GlobalBufferV4.bau.form2_schallnorm, _
                                  GlobalBufferV4.bau.form2_schallnorm1, GlobalBufferV4.bau.form2_schallnorm2, GlobalBufferV4.bau.form2_schallnorm3, GlobalBufferV4.bau.form1_iSortiment, _
@@ -166,15 +166,15 @@ Partial Public Class sdinhubblock
                                  m19, m20, m21, m22, m23, m24, m25, m26, m27, m28, m29, m30, m31, m32, m37, m38, GlobalBufferV4.bau.form28_bmethode, _
                                  GlobalBufferV4.bau.form28_bmethodewas, GlobalBufferV4.bau.form1_VentilMenge, GlobalBufferV4.bau.form1_VentilHaube, GlobalBufferV4.bau.form1_VentilDS, GlobalBufferV4.bau.form1_VentilSKB, _
                                  GlobalBufferV4.bau.form1_Ventiliwahl, GlobalBufferV4.bau.form1_Ventilifeld, m91, m102, mw1, mw2, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 "", "", 0, 3.0E+33F, 3.0E+33F)
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 "", "", 0, MDEF, MDEF)
 
             ' Only rueckg = 1 aborts. The jump skips storing results, the accessory list and
             ' the output, and goes straight to log cleanup and cursor restore.
@@ -210,15 +210,15 @@ Partial Public Class sdinhubblock
                                  GlobalBufferV4.bau.form28_bmethodewas, GlobalBufferV4.bau.form1_VentilMenge, GlobalBufferV4.bau.form1_VentilHaube, GlobalBufferV4.bau.form1_VentilDS, GlobalBufferV4.bau.form1_VentilSKB, _
                                  GlobalBufferV4.bau.form1_Ventiliwahl, GlobalBufferV4.bau.form1_Ventilifeld, m91, m102, mw1, mw2, _
                                  r_rechn_massenstrom, r_rechn_volumenstrom, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                 "", "", 0, 3.0E+33F, 3.0E+33F)
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                 "", "", 0, MDEF, MDEF)
 
             If (rueckg = 1) Then GoTo verlassefehler
 
@@ -230,7 +230,7 @@ Partial Public Class sdinhubblock
             Utility.Utility_ErrPos = "06:SDIN_Berechnen3"
 
             m_rechn_molmasse_norm = 28.96
-            m_rechn_bez_rho_gas_norm = 3.0E+33F            '' nicht unbedingt notwendig
+            m_rechn_bez_rho_gas_norm = MDEF            '' nicht unbedingt notwendig
 
             If GlobalBufferV4.bau.form2_imedium = 1 Then
                 UNITGruppe = 16
@@ -240,7 +240,7 @@ Partial Public Class sdinhubblock
                 UNITRcode = UnitUmrechnen1(("Form19.06:SDIN_Berechnen3"), UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, m_rechn_molmasse_norm, m_rechn_molvol_norm, m_rechn_bez_rho_gas_norm, m10, m11)
                 ' 3.0E+33F is the "no value" marker throughout this method. It is turned into
                 ' 0 here so the stored norm mass flow never carries the marker.
-                If UNITErgebnis = 3.0E+33F Then
+                If UNITErgebnis = MDEF Then
                     UNITErgebnis = 0
                 End If
                 ' The value is round-tripped through the formatted string UNITra, so the
@@ -334,7 +334,7 @@ Partial Public Class sdinhubblock
                     UNITEinheitNeu = GlobalBufferV4.bau.form2_u_massenstrom
                     UNITWert = r_rechn_massenstrom
                     ' A marker value prints as empty text rather than as 3E33.
-                    If UNITWert <> 3.0E+33F Then
+                    If UNITWert <> MDEF Then
                         If GlobalBufferV4.bau.form2_imedium = 1 Then            '' Eingabe von Medium 1=GAS
                             UNITRcode = UnitUmrechnen1(("Form19.08:SDIN_Berechnen3"), UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, m_rechn_molmasse_norm, m_rechn_molvol_norm, m_rechn_bez_rho_gas_norm, m10, m11)
                         Else
@@ -357,7 +357,7 @@ Partial Public Class sdinhubblock
                     UNITEinheit = 1             ''ist immer Vorgabe Einheit
                     UNITEinheitNeu = GlobalBufferV4.bau.form2_u_volumenstrom
                     UNITWert = r_rechn_volumenstrom
-                    If UNITWert <> 3.0E+33F Then
+                    If UNITWert <> MDEF Then
                         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                         UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra1, 0)
                         UnitBestimmenText(Utility.Utility_Sprache, UNITGruppe, UNITEinheitNeu, UNITText1, "")  ''liefert je nach Utility_Sprache den Text zurück
@@ -544,7 +544,7 @@ Partial Public Class sdinhubblock
 
                 '' Begutachtung der Hublock in mm:
                 '' Hubblock mm eingestellt sollte nach Regelwerk nicht kleiner als 30% des max. einstellbaren Hubblock mm sein , dann Hinweis
-                If GlobalBufferV4.bau.form27_Hubblock30ProzentinMM = 3.0E+33F Then
+                If GlobalBufferV4.bau.form27_Hubblock30ProzentinMM = MDEF Then
                     ''  Nichts machen
                 Else
                     ' The comparison is strict. If form27_Hubblock30ProzentinMM holds 3.0 mm

@@ -32,7 +32,7 @@ Partial Public Class sdinhubblock
         If bau.form27_m_oder_v = 1 Then
             ' If both still hold 3.0E+33F there is nothing to compute. The user gets message
             ' MDIALOG(27, 11) and focus returns to the box.
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) = MDEF Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(27, 11)
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
@@ -53,7 +53,7 @@ Partial Public Class sdinhubblock
         End If
 
         If bau.form27_m_oder_v = 2 Then
-            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
+            If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) = MDEF Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(27, 11)
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)

@@ -152,7 +152,7 @@ Partial Public Class sepdaten1
 			UNITWert = bau.EndAus_PneumatikDruck
 			UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis) 'Pneumatik
 			' A failed conversion gives the 3.0E+33 marker, which is stored as 0 here.
-			If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+			If UNITErgebnis = MDEF Then UNITErgebnis = 0
 			UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
 			' The stored pressure is the formatted text parsed back, so it holds the value in
 			' form2_u_pansprech units as UnitAufbereiten wrote it.
@@ -185,14 +185,14 @@ Partial Public Class sepdaten1
 				UNITErgebnis = Math.Round(UNITErgebnis, 4)
 				UNITWert1 = bau.form2_pgegen_kon
 				UNITRcode = UnitUmrechnen(UNITWert1, UNITEinheitNeu, UNITGruppe, UNITEinheit, mi1) 'GegenDruck konstant %
-				If mi1 = 3.0E+33F Then mi1 = 0
+				If mi1 = MDEF Then mi1 = 0
 				mi1 = Math.Round(mi1, 4)
 			Else
 				UNITErgebnis = bau.form2_pansprech
 				mi1 = bau.form2_pgegen_kon
 			End If
 			mi1 = mi1
-			If mi1 = 3.0E+33F Then mi1 = 0
+			If mi1 = MDEF Then mi1 = 0
 			' Cold differential overpressure is set pressure minus constant back pressure, with an
 			' unset back pressure counted as 0. For example, 10 and 2 give 8, and 10 with no back
 			' pressure gives 10.
@@ -202,9 +202,9 @@ Partial Public Class sepdaten1
 			bau.form1_iHubblock_OK = 0
 			' The hub-block values are reset to the 3.0E+33 marker, and iHubblock_OK to 0, before
 			' SEP_Berechnen2 runs.
-			bau.form27_qmerfblock = 3.0E+33F
-			bau.form27_qverfblock = 3.0E+33F
-			bau.form27_HubblockInMM = 3.0E+33F
+			bau.form27_qmerfblock = MDEF
+			bau.form27_qverfblock = MDEF
+			bau.form27_HubblockInMM = MDEF
 			SEP_Berechnen2()
 			
 			' This is set before the checkbox block below, so a fresh design always opens with
@@ -324,7 +324,7 @@ Partial Public Class sepdaten1
 		
 		' The blowdown value replaces the XX placeholder in the text, and a missing value shows
 		' "?".
-		If bau.EndAus_blowdown <> 3.0E+33F Then
+		If bau.EndAus_blowdown <> MDEF Then
 			UTILITYStringReplace("XX", CStr(bau.EndAus_blowdown), ToolTipBez)
 		Else
 			UTILITYStringReplace("XX", "?", ToolTipBez)
@@ -373,7 +373,7 @@ Partial Public Class sepdaten1
 		
 		' 3.0E+33 marks a missing value, and the control is left empty instead of showing a
 		' number.
-		If Not wert = 3.0E+33F Then
+		If Not wert = MDEF Then
 			' Efeld is a fixed-width spec. Characters 25-26 give the unit group and 28-29 the
 			' unit, so the padding in efelder3 must keep those columns. For efelder3(0) that is
 			' group 1 with unit form2_u_pansprech, and for efelder3(1) it is group 21 with unit 2.
@@ -393,7 +393,7 @@ Partial Public Class sepdaten1
 		' Empty text, or text of only spaces, counts as no value and yields the 3.0E+33 marker.
 		' Any other text goes through CSng, which throws if the text is not a number.
 		If C.Text = Space(Len(C.Text)) Then
-			wert = 3.0E+33F
+			wert = MDEF
 		Else
 			wert = CSng(C.Text)
 		End If

@@ -125,15 +125,15 @@ Partial Public Class sepdaten1
             GlobalBufferV4.bau.form1_VentilHaube, GlobalBufferV4.bau.form1_VentilDS, GlobalBufferV4.bau.form1_VentilDSa,
             GlobalBufferV4.bau.form1_VentilSKB, GlobalBufferV4.bau.form1_Ventiliwahl, GlobalBufferV4.bau.form1_Ventilifeld,
             i_dummy, peigen_status, doub_a0api_zoll, doub_a0ist_zoll, doub_massenstrom, doub_volumenstrom,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            "", "", 0, 3.0E+33F, 3.0E+33F, 3.0E+33F)
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            "", "", 0, MDEF, MDEF, MDEF)
 
         ' A result of 1 from the first run skips the conversion, the second run and all result
         ' storage. The buttons stay disabled and the previous contents of GlobalBufferV4.bau

@@ -442,8 +442,8 @@ Partial Public Class sepdaten1
         Dim felder() As String
         Dim pAnsprech As Single
         Dim pLuft As Single
-        Dim pDiff As Single = 3.0E+33F
-        Dim dkBerechnet As Single = 3.0E+33F
+        Dim pDiff As Single = MDEF
+        Dim dkBerechnet As Single = MDEF
         Dim gefunden As String = ""
         Dim groesste As String = ""
         Dim dkGroesste As Single = -1
@@ -451,11 +451,11 @@ Partial Public Class sepdaten1
         Utility_ErrPos = "01:Pneumatik_Berechnen"
         woher = woher.ToUpper
 
-        If bau.form2_pansprech <> 3.0E+33F And bau.EndAus_PneumatikDruck <> 3.0E+33F And bau.EndAus_PneumatikDruckProzent <> 3.0E+33F Then
+        If bau.form2_pansprech <> MDEF And bau.EndAus_PneumatikDruck <> MDEF And bau.EndAus_PneumatikDruckProzent <> MDEF Then
             UNITRcode = UnitUmrechnen(bau.form2_pansprech, 1, 1, bau.form2_u_pansprech, pAnsprech)
             UNITRcode = UnitUmrechnen(bau.EndAus_PneumatikDruck, 1, 1, bau.form2_u_pansprech, pLuft)
             pDiff = CSng(pAnsprech * bau.EndAus_PneumatikDruckProzent / 100)
-            If pLuft > 0 And bau.form9_vorh_querschnitt <> 3.0E+33F Then
+            If pLuft > 0 And bau.form9_vorh_querschnitt <> MDEF Then
                 dkBerechnet = CSng(Math.Sqrt(4 * pDiff * bau.form9_vorh_querschnitt * 1000000.0F / (Math.PI * pLuft)))
             End If
         End If
@@ -469,7 +469,7 @@ Partial Public Class sepdaten1
                         dkGroesste = CSng(Val(felder(4)))
                         groesste = Trim(felder(0))
                     End If
-                    If gefunden = "" And dkBerechnet <> 3.0E+33F And Val(felder(4)) >= dkBerechnet Then
+                    If gefunden = "" And dkBerechnet <> MDEF And Val(felder(4)) >= dkBerechnet Then
                         gefunden = Trim(felder(0))
                     End If
                 End If

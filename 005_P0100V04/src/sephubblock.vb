@@ -271,12 +271,12 @@ Public Class sephubblock
         If bau.form27_m_oder_v = 1 Then
             ' Einerseits qm etwas vorhanden, andereseits der Hub
             '****************************************************
-            If bau.form27_werte1(0) <> 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) <> MDEF And bau.form27_werte1(2) = MDEF Then
                 bau.form27_qm_oder_hub = 1
                 bau.form27_qmerfblock = bau.form27_werte1(0)
                 bau.form27_qverfblock = bau.form27_werte1(1)
             End If
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) <> 3.0E+33F Then
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) <> MDEF Then
                 ' Lift given: the flows come from LabelQM and LabelQV, holding the last lift-based
                 ' result or "3E33".
                 bau.form27_qm_oder_hub = 2
@@ -290,12 +290,12 @@ Public Class sephubblock
             If bau.form27_m_oder_v = 2 Then
                 ' Einerseits qm etwas vorhanden, andereseits der Hub
                 '****************************************************
-                If bau.form27_werte1(1) <> 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
+                If bau.form27_werte1(1) <> MDEF And bau.form27_werte1(3) = MDEF Then
                     bau.form27_qm_oder_hub = 1
                     bau.form27_qmerfblock = bau.form27_werte1(0)
                     bau.form27_qverfblock = bau.form27_werte1(1)
                 End If
-                If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) <> 3.0E+33F Then
+                If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) <> MDEF Then
                     bau.form27_qm_oder_hub = 2
                     ' Berechnete Stoffstrom !
                     '************************
@@ -347,11 +347,11 @@ Public Class sephubblock
         If bau.form27_m_oder_v = 1 Then
             ' Wenn qmerfblock und hub = 3E33 dann hier qmerfblock eintragen !
             '*****************************************************************
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then bau.form27_werte1(0) = bau.form2_massenstrom
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) = MDEF Then bau.form27_werte1(0) = bau.form2_massenstrom
             bau.form27_werte1(1) = 3.0E+33 : bau.form27_werte1(3) = 3.0E+33
             ' When both flow and lift are set, qm_oder_hub keeps its stored value.
-            If bau.form27_werte1(0) <> 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then bau.form27_qm_oder_hub = 1
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) <> 3.0E+33F Then bau.form27_qm_oder_hub = 2
+            If bau.form27_werte1(0) <> MDEF And bau.form27_werte1(2) = MDEF Then bau.form27_qm_oder_hub = 1
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) <> MDEF Then bau.form27_qm_oder_hub = 2
         Else
             ' Volume mode mirrors this: the mass inputs are cleared and an empty pair is prefilled
             ' with the sizing volume flow.
@@ -359,9 +359,9 @@ Public Class sephubblock
                 bau.form27_werte1(0) = 3.0E+33 : bau.form27_werte1(2) = 3.0E+33
                 ' Wenn qverfblock und hub = 3E33 dann hier qmerfblock eintragen !
                 '*****************************************************************
-                If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then bau.form27_werte1(1) = bau.form2_volumenstrom
-                If bau.form27_werte1(1) <> 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then bau.form27_qm_oder_hub = 1
-                If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) <> 3.0E+33F Then bau.form27_qm_oder_hub = 2
+                If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) = MDEF Then bau.form27_werte1(1) = bau.form2_volumenstrom
+                If bau.form27_werte1(1) <> MDEF And bau.form27_werte1(3) = MDEF Then bau.form27_qm_oder_hub = 1
+                If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) <> MDEF Then bau.form27_qm_oder_hub = 2
             End If
         End If
         ' Variablen Werte übertragen und wenn 3.0E+33 ein Space gendommen
@@ -391,7 +391,7 @@ Public Class sephubblock
             ' Source and target unit are the same here, so this step only applies the medium
             ' conversion and formats for display.
             UNITEinheit = bau.form2_u_massenstrom : UNITEinheitNeu = bau.form2_u_massenstrom : UNITWert = bau.form2_massenstrom
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 If bau.form2_imedium = 1 Then
                     UNITRcode = UnitUmrechnen1("Form25.01:FormMitWertenBelegen", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, molmasse, molarenormvolumen, bez_rho_gas, bez_rho_gas_s, frei)
                 Else
@@ -413,8 +413,8 @@ Public Class sephubblock
             ' converted from unit 1. For example, 1500 per valve with 2 valves gives 3000 before
             ' conversion.
             UNITEinheit = 1 : UNITEinheitNeu = bau.form2_u_massenstrom : UNITWert = bau.form9_rechn_massenstrom
-            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then UNITWert = UNITWert * bau.form1_VentilMenge
+            If UNITWert <> MDEF Then
                 If bau.form2_imedium = 1 Then
                     UNITRcode = UnitUmrechnen1("Form25.02:FormMitWertenBelegen", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, molmasse, molarenormvolumen, bez_rho_gas, bez_rho_gas_s, frei)
                 Else
@@ -451,7 +451,7 @@ Public Class sephubblock
             '*************
             UNITGruppe = 8
             UNITEinheit = bau.form2_u_volumenstrom : UNITEinheitNeu = bau.form2_u_volumenstrom : UNITWert = bau.form2_volumenstrom
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
                 Call UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, UNITText, "")
@@ -462,8 +462,8 @@ Public Class sephubblock
             Label1_14.Text = UNITText
             UNITGruppe = 8
             UNITEinheit = 1 : UNITEinheitNeu = bau.form2_u_volumenstrom : UNITWert = bau.form9_rechn_volumenstrom
-            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then UNITWert = UNITWert * bau.form1_VentilMenge
+            If UNITWert <> MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
                 Call UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, UNITText, "")
@@ -536,7 +536,7 @@ Public Class sephubblock
     ''' </summary>
     Private Sub WertAufbereiten1(ByVal wert As Single, ByVal Efeld As String, ByVal C As Control, Optional ByVal zusatznachkommastelle As Integer = 0)
         Dim t As String = ""
-        If wert <> 3.0E+33F Then
+        If wert <> MDEF Then
             UNITGruppe = CInt(Val(Mid(Efeld, 25, 2)))
             UNITEinheitNeu = CInt(Val(Mid(Efeld, 28, 2)))
             UNITErgebnis = wert
@@ -680,7 +680,7 @@ Public Class sephubblock
             ' Medium 1 goes through UnitUmrechnen1 with molar mass, molar norm volume and relative
             ' gas density.
             UNITEinheit = 1 : UNITEinheitNeu = bau.form2_u_massenstrom : UNITWert = qmrech
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 If bau.form2_imedium = 1 Then
                     UNITRcode = UnitUmrechnen1("Form25.04:Berechnen3QausHub", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, unit_molmasse, unit_molarenormvolumen, unit_bezrhogas, wert13, wert14)
                 Else
@@ -701,7 +701,7 @@ Public Class sephubblock
         If bau.form27_m_oder_v = 2 Then
             UNITGruppe = 8
             UNITEinheit = 1 : UNITEinheitNeu = bau.form2_u_volumenstrom : UNITWert = qvrech
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra1, 0)
                 Call UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, UNITText1, "")
@@ -837,7 +837,7 @@ Public Class sephubblock
             bau.form27_Hubblock30ProzentinMM = bau.form27_HubblockInMM_Max / 100.0! * 30.0!
         End If
         If bau.form2_HubblockAktiviert = True Then
-            If bau.form27_Hubblock30ProzentinMM <> 3.0E+33F Then
+            If bau.form27_Hubblock30ProzentinMM <> MDEF Then
                 ' The warning only appears when the chosen lift is below the threshold. The
                 ' message box additionally needs text in Bemerkung8.
                 If bau.form27_HubblockInMM < bau.form27_Hubblock30ProzentinMM Then
@@ -1150,7 +1150,7 @@ ende:
             UNITGruppe = 16 : UNITEinheit = 1 : UNITEinheitNeu = 13 : UNITWert = qmrech
             UNITRcode = UnitUmrechnen1("Form25.06:Berechnen3", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, unit_molmasse, unit_molarenormvolumen, unit_bezrhogas, wert13, wert14)
             ' A marker result is stored as 0, so the formatted norm value is always a number.
-            If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0.0!
+            If UNITErgebnis = MDEF Then UNITErgebnis = 0.0!
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
             ' UNITra is converted back to a number, so the stored norm mass flow carries the
             ' rounding of the formatted text.
@@ -1217,7 +1217,7 @@ ende:
                     UNITGruppe = 7
                 End If
                 UNITEinheit = 1 : UNITEinheitNeu = bau.form2_u_massenstrom : UNITWert = qmrech
-                If UNITWert <> 3.0E+33F Then
+                If UNITWert <> MDEF Then
                     If bau.form2_imedium = 1 Then
                         UNITRcode = UnitUmrechnen1("Form25.08:Berechnen3", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, unit_molmasse, unit_molarenormvolumen, unit_bezrhogas, wert13, wert14)
                     Else
@@ -1232,7 +1232,7 @@ ende:
             End If
             If bau.form27_m_oder_v = 2 Then
                 UNITGruppe = 8 : UNITEinheit = 1 : UNITEinheitNeu = bau.form2_u_volumenstrom : UNITWert = qvrech
-                If UNITWert <> 3.0E+33F Then
+                If UNITWert <> MDEF Then
                     UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                     UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra1, 0)
                     Call UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, UNITText1, "")
@@ -1361,7 +1361,7 @@ ende:
             RTB1.SelectedText = seh1 & vbCr
             ' Prüfung Hubblockierung kleiner 30%
             '*************************************
-            If bau.form27_Hubblock30ProzentinMM <> 3.0E+33F Then
+            If bau.form27_Hubblock30ProzentinMM <> MDEF Then
                 If bau.form27_HubblockInMM < bau.form27_Hubblock30ProzentinMM Then
                     UTILITYDebugAusgabe(mykv, "/////////////////////////////////////////////", 0, 0, 0)
                     UTILITYDebugAusgabe(mykv, "Siehe AD 2000-Merkblatt A 2 , Ausg.07.2012 , Seite 12  Pos 10.3", 0, 0, 0)
@@ -1442,7 +1442,7 @@ ENDE:
         If bau.form27_m_oder_v = 1 Then
             ' With neither a required flow nor a lift, an error is shown and focus goes to the
             ' flow box.
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) = MDEF Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(25, 11)
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
@@ -1461,7 +1461,7 @@ ENDE:
             End If
         End If
         If bau.form27_m_oder_v = 2 Then
-            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
+            If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) = MDEF Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(25, 11)
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)

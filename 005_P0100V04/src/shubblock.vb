@@ -141,12 +141,12 @@ Public Class shubblock
         ' With the limit switched off, all entries and required flows go back to 3E33 and the
         ' direction to 1. This way no stale lift or flow stays in bau.
         If bau.form2_HubblockAktiviert = 0 Then
-            bau.form27_werte1(0) = 3.0E+33F
-            bau.form27_werte1(1) = 3.0E+33F
-            bau.form27_werte1(2) = 3.0E+33F
-            bau.form27_werte1(3) = 3.0E+33F
-            bau.form27_qmerfblock = 3.0E+33F
-            bau.form27_qverfblock = 3.0E+33F
+            bau.form27_werte1(0) = MDEF
+            bau.form27_werte1(1) = MDEF
+            bau.form27_werte1(2) = MDEF
+            bau.form27_werte1(3) = MDEF
+            bau.form27_qmerfblock = MDEF
+            bau.form27_qverfblock = MDEF
             bau.form27_qm_oder_hub = 1
         End If
         ' All four boxes are checked even after one has failed, so several messages can appear in
@@ -286,12 +286,12 @@ Public Class shubblock
             ' the flow. A lift with an empty flow gives direction 2, which computes the flow from
             ' the lift. If both are filled or both are empty, qm_oder_hub and the required flows
             ' keep their earlier values.
-            If bau.form27_werte1(0) <> 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) <> MDEF And bau.form27_werte1(2) = MDEF Then
                 bau.form27_qm_oder_hub = 1
                 bau.form27_qmerfblock = bau.form27_werte1(0)
                 bau.form27_qverfblock = bau.form27_werte1(1)
             End If
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) <> 3.0E+33F Then
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) <> MDEF Then
                 bau.form27_qm_oder_hub = 2
                 ' The computed flow comes from the hidden LabelQM and LabelQV. They hold either
                 ' the last result of Berechnen3QausHub or the text "3E33". That text converts to
@@ -302,12 +302,12 @@ Public Class shubblock
         End If
         If bau.form27_m_oder_v = 2 Then
             ' Volume mode follows the same rule, with Text1_1 and Text1_3.
-            If bau.form27_werte1(1) <> 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
+            If bau.form27_werte1(1) <> MDEF And bau.form27_werte1(3) = MDEF Then
                 bau.form27_qm_oder_hub = 1
                 bau.form27_qmerfblock = bau.form27_werte1(0)
                 bau.form27_qverfblock = bau.form27_werte1(1)
             End If
-            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) <> 3.0E+33F Then
+            If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) <> MDEF Then
                 bau.form27_qm_oder_hub = 2
                 bau.form27_qmerfblock = LabelQM.Text
                 bau.form27_qverfblock = LabelQV.Text
@@ -363,26 +363,26 @@ Public Class shubblock
         If bau.form27_m_oder_v = 1 Then
             ' The first time in mass mode, the flow box is preset with the required mass flow. The
             ' volume entries are cleared because only one mode is in use.
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) = MDEF Then
                 bau.form27_werte1(0) = bau.form2_massenstrom
             End If
-            bau.form27_werte1(1) = 3.0E+33F
-            bau.form27_werte1(3) = 3.0E+33F
+            bau.form27_werte1(1) = MDEF
+            bau.form27_werte1(3) = MDEF
             ' Which box holds a value decides the direction: 1 computes the lift from the flow, 2
             ' computes the flow from the lift.
-            If bau.form27_werte1(0) <> 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then bau.form27_qm_oder_hub = 1
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) <> 3.0E+33F Then bau.form27_qm_oder_hub = 2
+            If bau.form27_werte1(0) <> MDEF And bau.form27_werte1(2) = MDEF Then bau.form27_qm_oder_hub = 1
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) <> MDEF Then bau.form27_qm_oder_hub = 2
         End If
         If bau.form27_m_oder_v = 2 Then
-            bau.form27_werte1(0) = 3.0E+33F
-            bau.form27_werte1(2) = 3.0E+33F
+            bau.form27_werte1(0) = MDEF
+            bau.form27_werte1(2) = MDEF
             ' The first time in volume mode, the flow box is preset with the required volume flow.
             ' The mass entries are cleared.
-            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
+            If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) = MDEF Then
                 bau.form27_werte1(1) = bau.form2_volumenstrom
             End If
-            If bau.form27_werte1(1) <> 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then bau.form27_qm_oder_hub = 1
-            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) <> 3.0E+33F Then bau.form27_qm_oder_hub = 2
+            If bau.form27_werte1(1) <> MDEF And bau.form27_werte1(3) = MDEF Then bau.form27_qm_oder_hub = 1
+            If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) <> MDEF Then bau.form27_qm_oder_hub = 2
         End If
 
         WertAufbereiten1(bau.form27_werte1(0), efelder1(0), Text1_0)
@@ -415,7 +415,7 @@ Public Class shubblock
             ' The required mass flow is shown in Label1_6. Source and target unit are both
             ' form2_u_massenstrom.
             UNITWert = bau.form2_massenstrom
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 If bau.form2_imedium = 1 Then        ' Dampf   
                     UNITRcode = UnitUmrechnen1("Form7.01:FormMitWertenBelegen", _
                     UNITWert, UNITEinheitNeu, UNITGruppe, _
@@ -446,8 +446,8 @@ Public Class shubblock
             ' valves, converted from unit 1 to the user's unit. Example: 2 valves at 1500 give
             ' 3000 before conversion.
             UNITWert = bau.form9_rechn_massenstrom
-            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then UNITWert = UNITWert * bau.form1_VentilMenge
+            If UNITWert <> MDEF Then
                 If bau.form2_imedium = 1 Then        ' Dampf   
                     UNITRcode = UnitUmrechnen1("Form7.02:FormMitWertenBelegen", _
                     UNITWert, UNITEinheitNeu, UNITGruppe, _
@@ -501,7 +501,7 @@ Public Class shubblock
             UNITEinheit = bau.form2_u_volumenstrom
             UNITEinheitNeu = bau.form2_u_volumenstrom
             UNITWert = bau.form2_volumenstrom
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, _
                 UNITEinheitNeu, UNITGruppe, _
                 UNITEinheit, UNITErgebnis)
@@ -520,8 +520,8 @@ Public Class shubblock
             UNITEinheitNeu = bau.form2_u_volumenstrom
             ' Same as the mass case, for the volume flow: per-valve flow times VentilMenge.
             UNITWert = bau.form9_rechn_volumenstrom
-            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then UNITWert = UNITWert * bau.form1_VentilMenge
+            If UNITWert <> MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, _
                 UNITEinheitNeu, UNITGruppe, _
                 UNITEinheit, UNITErgebnis)
@@ -617,7 +617,7 @@ Public Class shubblock
         Dim vorgabe As String = ""
 
         'wenn der wert 3E33 ist dann nix
-        If wert = 3.0E+33F Then
+        If wert = MDEF Then
         Else
             UNITGruppe = Val(Mid(Efeld, 25, 2))
             UNITEinheitNeu = Val(Mid(Efeld, 28, 2))
@@ -638,7 +638,7 @@ Public Class shubblock
         ' Documen: ok
 
         If C.Text = Space(Len(C.Text)) Then
-            wert = 3.0E+33F
+            wert = MDEF
         Else
             wert = C.Text
         End If
@@ -807,7 +807,7 @@ Public Class shubblock
                 UNITEinheit = 1
                 UNITEinheitNeu = bau.form2_u_massenstrom
                 UNITWert = rechn_massenstrom
-                If UNITWert <> 3.0E+33F Then
+                If UNITWert <> MDEF Then
                     If bau.form2_imedium = 1 Then        ' Dampf   
                         UNITRcode = UnitUmrechnen1("Form7.04:Berechnen3QausHub", _
                         UNITWert, UNITEinheitNeu, UNITGruppe, _
@@ -837,7 +837,7 @@ Public Class shubblock
                 UNITEinheit = 1
                 UNITEinheitNeu = bau.form2_u_volumenstrom
                 UNITWert = rechn_volumenstrom
-                If UNITWert <> 3.0E+33F Then
+                If UNITWert <> MDEF Then
                     UNITRcode = UnitUmrechnen(UNITWert, _
                     UNITEinheitNeu, UNITGruppe, _
                     UNITEinheit, UNITErgebnis)
@@ -936,7 +936,7 @@ Public Class shubblock
             bau.Geometrie_iclass_e = iclass_e
             bau.Geometrie_iclass_a = iclass_a
             bau.Geometrie_baumass_a_m = baumass_a_m
-            bau.Geometrie_baumass_as_m = 3.0E+33F
+            bau.Geometrie_baumass_as_m = MDEF
             bau.Geometrie_baumass_b_m = baumass_b_m
             bau.Geometrie_baumass_c_m = baumass_c_m
             bau.Geometrie_baumass_s_m = baumass_s_m
@@ -987,14 +987,14 @@ Public Class shubblock
 
             End If
 
-            bau.form27_Hubblock30ProzentinMM = 3.0E+33F
+            bau.form27_Hubblock30ProzentinMM = MDEF
             ' The 30 % limit is recomputed here from the maximum lift, with the same regelwerk
             ' rule as in Berechnen3MinMaxHub.
             If bau.form2_iregelwerk = 4 Or bau.form2_iregelwerk = 5 Or bau.form2_iregelwerk = 7 Then
                 bau.form27_Hubblock30ProzentinMM = bau.form27_HubblockInMM_Max / 100 * 30
             End If
             If bau.form2_HubblockAktiviert = True Then
-                If bau.form27_Hubblock30ProzentinMM <> 3.0E+33F Then
+                If bau.form27_Hubblock30ProzentinMM <> MDEF Then
                     If bau.form27_HubblockInMM < bau.form27_Hubblock30ProzentinMM Then
                         UTILITYDebugAusgabe(MyWriter, "/////////////////////////////////////////////", 0, 0, 0)
                         UTILITYDebugAusgabe(MyWriter, "Siehe AD 2000-Merkblatt A 2 , Ausg.07.2012 , Seite 12  Pos 10.3", 0, 0, 0)
@@ -1101,9 +1101,9 @@ SR_TEXTFELDER_ENDE:
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         ' Both limits start as 3E33, so a failing SBerechnen leaves "no value" and not the limits
         ' of an earlier run. If the first call fails, the maximum is not computed either.
-        bau.form27_HubblockInMM_Min = 3.0E+33F
-        bau.form27_HubblockInMM_Max = 3.0E+33F
-        bau.form27_Hubblock30ProzentinMM = 3.0E+33F
+        bau.form27_HubblockInMM_Min = MDEF
+        bau.form27_HubblockInMM_Max = MDEF
+        bau.form27_Hubblock30ProzentinMM = MDEF
 
         Utility_ErrPos = "01:Berechnen3MinMaxHub"
         ' The label flows sit in qmerfblock and qverfblock only while AlleWerteAufbereiten runs,
@@ -1151,16 +1151,16 @@ SR_TEXTFELDER_ENDE:
                 bau.form1_VentilDS, bau.form1_VentilSKB, _
                 bau.form1_Ventiliwahl, bau.form1_Ventilifeld, _
                 warnstatus, p_eigengegendruck_status, A0DN_API_Zoll, A0ist_DN_Zoll, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
                 "", "", "", "", "", "", "", "", _
-                0, 3.0E+33F, 3.0E+33F)
+                0, MDEF, MDEF)
 
 
         ' rcode 1 means the call failed. The jump skips the 30 % line below, so that value stays
@@ -1215,16 +1215,16 @@ SR_TEXTFELDER_ENDE:
                 bau.form1_VentilDS, bau.form1_VentilSKB, _
                 bau.form1_Ventiliwahl, bau.form1_Ventilifeld, _
                 warnstatus, p_eigengegendruck_status, A0DN_API_Zoll, A0ist_DN_Zoll, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
                 "", "", "", "", "", "", "", "", _
-                0, 3.0E+33F, 3.0E+33F)
+                0, MDEF, MDEF)
 
         If rcode = 1 Then
             GoTo BERECHNEN3MINMAXHUB_ENDE
@@ -1236,7 +1236,7 @@ SR_TEXTFELDER_ENDE:
         ' 3E33 and no low-lift warning appears. Example: a maximum of 8 mm gives 8 / 100 * 30 =
         ' 2.4 mm. Berechnen3 uses this value without recomputing it, so this method must run
         ' before it.
-        bau.form27_Hubblock30ProzentinMM = 3.0E+33F
+        bau.form27_Hubblock30ProzentinMM = MDEF
         If bau.form2_iregelwerk = 4 Or bau.form2_iregelwerk = 5 Or bau.form2_iregelwerk = 7 Then
             bau.form27_Hubblock30ProzentinMM = bau.form27_HubblockInMM_Max / 100 * 30
         End If
@@ -1374,16 +1374,16 @@ BERECHNEN3MINMAXHUB_ENDE:
                     bau.form1_VentilDS, _
                     bau.form1_VentilSKB, bau.form1_Ventiliwahl, bau.form1_Ventilifeld, _
                     warnstatus, p_eigengegendruck_status, A0DN_API_Zoll, A0ist_DN_Zoll, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
                     "", "", "", "", "", "", "", "", _
-                    0, 3.0E+33F, 3.0E+33F)
+                    0, MDEF, MDEF)
 
 
             If rcode = 1 Then
@@ -1420,16 +1420,16 @@ BERECHNEN3MINMAXHUB_ENDE:
                     bau.form1_VentilSKB, bau.form1_Ventiliwahl, bau.form1_Ventilifeld, _
                     warnstatus, p_eigengegendruck_status, A0DN_API_Zoll, A0ist_DN_Zoll, _
                     rechn_massenstrom, rechn_volumenstrom, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                    3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                    MDEF, MDEF, MDEF, MDEF, MDEF, _
                     "", "", "", "", "", "", "", "", _
-                    0, 3.0E+33F, 3.0E+33F)
+                    0, MDEF, MDEF)
 
 
             If rcode = 1 Then
@@ -1439,7 +1439,7 @@ BERECHNEN3MINMAXHUB_ENDE:
 
             Utility_ErrPos = "06:Berechnen3"
             x1 = 28.96 'Luftmolmasse
-            x3 = 3.0E+33F
+            x3 = MDEF
             ' Only one norm field is written per medium: the mass field for media 1 to 3, the
             ' volume field for 4 to 6. The other field keeps its earlier value, and any other
             ' medium changes neither.
@@ -1452,7 +1452,7 @@ BERECHNEN3MINMAXHUB_ENDE:
                 UNITWert, UNITEinheitNeu, UNITGruppe, _
                 UNITEinheit, UNITErgebnis, x1, x2, x3, awert13, awert14)
                 ' A missing result is stored as 0 rather than 3E33.
-                If UNITErgebnis = 3.0E+33F Then
+                If UNITErgebnis = MDEF Then
                     UNITErgebnis = 0
                 End If
 
@@ -1564,7 +1564,7 @@ BERECHNEN3MINMAXHUB_ENDE:
                     UNITEinheit = 1
                     UNITEinheitNeu = bau.form2_u_massenstrom
                     UNITWert = rechn_massenstrom
-                    If UNITWert <> 3.0E+33F Then
+                    If UNITWert <> MDEF Then
                         If bau.form2_imedium = 1 Then        ' Dampf   
                             UNITRcode = UnitUmrechnen1("Form7.08:Berechnen3", _
                             UNITWert, UNITEinheitNeu, UNITGruppe, _
@@ -1589,7 +1589,7 @@ BERECHNEN3MINMAXHUB_ENDE:
                     UNITEinheit = 1
                     UNITEinheitNeu = bau.form2_u_volumenstrom
                     UNITWert = rechn_volumenstrom
-                    If UNITWert <> 3.0E+33F Then
+                    If UNITWert <> MDEF Then
                         UNITRcode = UnitUmrechnen(UNITWert, _
                         UNITEinheitNeu, UNITGruppe, _
                         UNITEinheit, UNITErgebnis)
@@ -1686,7 +1686,7 @@ BERECHNEN3MINMAXHUB_ENDE:
             bau.Geometrie_iclass_e = iclass_e
             bau.Geometrie_iclass_a = iclass_a
             bau.Geometrie_baumass_a_m = baumass_a_m
-            bau.Geometrie_baumass_as_m = 3.0E+33F
+            bau.Geometrie_baumass_as_m = MDEF
             bau.Geometrie_baumass_b_m = baumass_b_m
             bau.Geometrie_baumass_c_m = baumass_c_m
             bau.Geometrie_baumass_s_m = baumass_s_m
@@ -1735,7 +1735,7 @@ BERECHNEN3MINMAXHUB_ENDE:
                 RTB1.SelectedText = text & Chr(13)
 
                 'berechnung Hubblockierung nach regelwerk min 30% von Xq
-                If bau.form27_Hubblock30ProzentinMM = 3.0E+33F Then
+                If bau.form27_Hubblock30ProzentinMM = MDEF Then
                 Else
                     If bau.form27_HubblockInMM < bau.form27_Hubblock30ProzentinMM Then
                         UTILITYDebugAusgabe(MyWriter, "/////////////////////////////////////////////", 0, 0, 0)
@@ -1839,7 +1839,7 @@ BERECHNEN3_ENDE:
         Auslesen("BUTTON1")
         If bau.form27_m_oder_v = 1 Then
             ' Neither a flow nor a lift was given, so there is nothing to compute.
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) = MDEF Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(27, 11) ' hubblockierung durchfluss fehler
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Utility_Titel)
@@ -1859,7 +1859,7 @@ BERECHNEN3_ENDE:
         End If
 
         If bau.form27_m_oder_v = 2 Then
-            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
+            If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) = MDEF Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(27, 11) ' hubblockierung durchfluss fehler
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Utility_Titel)

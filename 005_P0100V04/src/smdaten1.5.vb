@@ -27,7 +27,7 @@ Partial Public Class smdaten1
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
         ' A result of 3.0E+33 is turned into 0, so a failed temperature conversion filters the
         ' seats against 0.
-        If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+        If UNITErgebnis = MDEF Then UNITErgebnis = 0
         hWert = UNITErgebnis
 
         UNITGruppe = 2
@@ -35,7 +35,7 @@ Partial Public Class smdaten1
         UNITEinheit = bau.form2_u_temp
         UNITWert = bau.form2_temp
         UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
-        If UNITErgebnis = 3.0E+33F Then UNITErgebnis = 0
+        If UNITErgebnis = MDEF Then UNITErgebnis = 0
         nWert = UNITErgebnis
 
         ' Runs after both conversions, so it gets the set pressure and temperature already in unit

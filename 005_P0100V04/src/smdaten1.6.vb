@@ -79,8 +79,8 @@ Partial Public Class smdaten1
         ToolBarButton3.Enabled = CBool(GlobalBufferV4.bau.form1_iEndauslegung_OK)
         ToolBarButton4.Enabled = CBool(GlobalBufferV4.bau.form1_iEndauslegung_OK)
 
-        ' Pass 1 (was = 3) only needs qmrech and qvrech. All other result slots get 3.0E+33F,
-        ' empty strings or 0 as literals, so nothing from this pass lands in the local result
+        ' Pass 1 (was = 3) only needs qmrech and qvrech. All other result slots get MDEF,
+        ' empty strings or 0, so nothing from this pass lands in the local result
         ' variables.
         was = 3
         unterfall = 0
@@ -100,12 +100,12 @@ Partial Public Class smdaten1
             wert01, wert02, wert03, wert04, wert05, wert06, wert07, wert08, wert09, wert10, wert11, wert12, wert13, wert14, wert15, wert16, wert17, wert18, wert19, wert20, wert21, wert22, wert23, wert24, wert25, wert26, wert27, wert28, wert29, wert30, wert31, wert32, wert33, wert34, wert35, wert36,
             GlobalBufferV4.bau.form28_bmethode, GlobalBufferV4.bau.form28_bmethodewas, GlobalBufferV4.bau.form1_VentilMenge, GlobalBufferV4.bau.form1_VentilHaube, GlobalBufferV4.bau.form1_VentilDS, GlobalBufferV4.bau.form1_VentilSKB, GlobalBufferV4.bau.form1_Ventiliwahl, GlobalBufferV4.bau.form1_Ventilifeld,
             status_rueckgabe, peigengegendruck_status, a0api_zoll, a0ist_zoll, qmrech, qvrech,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            "", "", "", "", "", "", "", "", 0, 3.0E+33F, 3.0E+33F)
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            "", "", "", "", "", "", "", "", 0, MDEF, MDEF)
 
         ' A return of 1 from pass 1 skips conversion, pass 2 and storage. The buttons then stay
         ' disabled.
@@ -115,7 +115,7 @@ Partial Public Class smdaten1
             ' conversion together with wert13 and wert14.
             molmasse_luft = 28.96F
             ' 3.0E+33F is used throughout as the no-value marker for Single results.
-            unbelegt = 3.0E+33F
+            unbelegt = MDEF
             molares_normvolumen = GlobalBufferV4.bau.form2_MolaresNormvolumen
 
             If GlobalBufferV4.bau.form2_imedium = 1 Or GlobalBufferV4.bau.form2_imedium = 2 Or GlobalBufferV4.bau.form2_imedium = 3 Then
@@ -135,7 +135,7 @@ Partial Public Class smdaten1
                 Einheiten.UNITWert = qmrech
                 Einheiten.UNITRcode = Einheiten.UnitUmrechnen1("Form14.05:SM_Berechnen2", Einheiten.UNITWert, Einheiten.UNITEinheitNeu, Einheiten.UNITGruppe, Einheiten.UNITEinheit, Einheiten.UNITErgebnis, molmasse_luft, molares_normvolumen, unbelegt, wert13, wert14)
                 ' A no-value result is shown as 0 rather than as 3.0E+33.
-                If Einheiten.UNITErgebnis = 3.0E+33F Then Einheiten.UNITErgebnis = 0
+                If Einheiten.UNITErgebnis = MDEF Then Einheiten.UNITErgebnis = 0
                 ' The value is formatted to Utility_sdecimal decimals and read back with CSng. The
                 ' stored value is therefore rounded to the displayed precision, and the read-back
                 ' uses the current culture's number format.
@@ -290,7 +290,7 @@ Partial Public Class smdaten1
             GlobalBufferV4.bau.Geometrie_baumass_a_m = baumass_a
             ' Dimension "as" is not computed here. It is set to the no-value marker and an empty
             ' text so no value from a previous valve remains.
-            GlobalBufferV4.bau.Geometrie_baumass_as_m = 3.0E+33F
+            GlobalBufferV4.bau.Geometrie_baumass_as_m = MDEF
             GlobalBufferV4.bau.Geometrie_baumass_b_m = baumass_b
             GlobalBufferV4.bau.Geometrie_baumass_c_m = baumass_c
             GlobalBufferV4.bau.Geometrie_baumass_s_m = baumass_s

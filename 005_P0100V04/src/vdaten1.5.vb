@@ -321,7 +321,7 @@ Partial Public Class vdaten1
                                           vWert)
 
                 'No Data = gleich als keinen GEgendruck  =0 siehe 3e+33
-                If vWert = 3.0E+33F Then vWert = 0
+                If vWert = MDEF Then vWert = 0
                 vWert = CSng(System.Math.Round(vWert, 4))
             Else
                 ' Units other than the five listed are used unconverted.
@@ -339,7 +339,7 @@ Partial Public Class vdaten1
             Else
                 vWert = vWert
                 'No Data = gleich als keinen GEgendruck  =0 siehe 3e+33
-                If vWert = 3.0E+33F Then vWert = 0
+                If vWert = MDEF Then vWert = 0
                 bau.form2_cold_diffUeberdruck = UNITErgebnis - vWert
                 bau.form2_cold_diffUeberdruck_save = bau.form2_cold_diffUeberdruck
             End If
@@ -456,7 +456,7 @@ Partial Public Class vdaten1
         ' EndAus_blowdown is overwritten by each VSEBlowdown call, so it is read right after the
         ' "R" call and again after the "E" call. The no-data value prints as "?".
         etempLetzte = MDIALOG(39, 5) 'Blowdown ="XX %"
-        If Not bau.EndAus_blowdown = 3.0E+33F Then
+        If Not bau.EndAus_blowdown = MDEF Then
 			UTILITYStringReplace("XX", CStr(bau.EndAus_blowdown), etempLetzte)
 		Else
 			UTILITYStringReplace("XX", "?", etempLetzte)
@@ -466,7 +466,7 @@ Partial Public Class vdaten1
 		option1_0.Text = option1_0.Text & " , " & etempLetzte
 		Call VSEBlowdown("E")
 		etempLetzte = MDIALOG(39, 6) 'Blowdown ="XX %"
-		If Not bau.EndAus_blowdown = 3.0E+33F Then
+		If Not bau.EndAus_blowdown = MDEF Then
 			UTILITYStringReplace("XX", CStr(bau.EndAus_blowdown), etempLetzte)
 		Else
 			UTILITYStringReplace("XX", "?", etempLetzte)

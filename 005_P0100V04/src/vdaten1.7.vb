@@ -134,8 +134,8 @@ Partial Public Class vdaten1
         Utility.Utility_ErrPos = "04:VSE_Berechnen2"
 
         ' First pass with was = 3. Only a0api_zoll, a0ist_zoll, istqm and istqv are taken from it.
-        ' Every other result slot gets a 3.0E+33F literal or an empty string, so nothing the call
-        ' writes there is kept. 3.0E+33F is the same no-value marker that the SCFM conversion
+        ' Every other result slot gets MDEF or an empty string, so nothing the call
+        ' writes there is kept. MDEF is the same no-value marker that the SCFM conversion
         ' below turns into 0.
         es_gab_probleme = P0100_VSEBerechnen.VSEBerechnen(objListener, VSE_Info, was, index, _
                                                           GlobalBufferV4.bau.form2_ZetaAktiviert, _
@@ -163,16 +163,16 @@ Partial Public Class vdaten1
                                                           GlobalBufferV4.bau.form1_Ventilifeld, _
                                                           fehler_dimensionierung, ipeigengegendruck_status, _
                                                           a0api_zoll, a0ist_zoll, istqm, istqv, _
-                                                          3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                          3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                          3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                          3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                          3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                          3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
+                                                          MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                          MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                          MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                          MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                          MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                          MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
                                                           "", _
-                                                          3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                          3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                                                          "", "", 0, 3.0E+33F, 3.0E+33F)
+                                                          MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                          MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                                                          "", "", 0, MDEF, MDEF)
 
         ' A value of 1 skips the nameplate conversion and the final design completely. No form9 or
         ' Geometrie field is written, and the toolbar buttons stay disabled from the reset above.
@@ -184,7 +184,7 @@ Partial Public Class vdaten1
             ' UnitUmrechnen1 turn a mass flow into standard cubic feet per minute. The extra value
             ' is set to the no-value marker.
             aMolmasse = 28.96F
-            aZusatzwert = 3.0E+33F
+            aZusatzwert = MDEF
             aMolvolumen = GlobalBufferV4.bau.form2_MolaresNormvolumen
             ' This header and the closing line below are written only for media 1 to 3, matching
             ' the mass-flow branches. The 10.0F is only printed in the log text and takes no part
@@ -206,7 +206,7 @@ Partial Public Class vdaten1
                 Einheiten.UNITRcode = Einheiten.UnitUmrechnen1("Form15.05:VSE_Berechnen2", Einheiten.UNITWert, Einheiten.UNITEinheitNeu, Einheiten.UNITGruppe, Einheiten.UNITEinheit, Einheiten.UNITErgebnis, aMolmasse, aMolvolumen, aZusatzwert, aEin13, aEin14)
                 ' A conversion that returns the no-value marker is stored as 0. This keeps 3.0E+33
                 ' off the nameplate.
-                If Einheiten.UNITErgebnis = 3.0E+33F Then Einheiten.UNITErgebnis = 0
+                If Einheiten.UNITErgebnis = MDEF Then Einheiten.UNITErgebnis = 0
                 ' The SCFM result is formatted with Utility_sdecimal decimals into UNITra, then
                 ' parsed back with CSng. The stored nameplate value is therefore the formatted
                 ' number, and CSng reads it using the current culture's decimal separator.

@@ -76,13 +76,13 @@ Partial Public Class vsehubblock
         If bau.form2_HubblockAktiviert = 0 Then
             'Ergebnisvariablen löschen = NULL Zustand herstellen = was in den Textboxen als +3e33 erkannt wird
             'und dies einer NULL VARIABLEN entspricht
-            bau.form27_werte1(0) = 3.0E+33F
-            bau.form27_werte1(1) = 3.0E+33F
-            bau.form27_werte1(2) = 3.0E+33F
-            bau.form27_werte1(3) = 3.0E+33F
+            bau.form27_werte1(0) = MDEF
+            bau.form27_werte1(1) = MDEF
+            bau.form27_werte1(2) = MDEF
+            bau.form27_werte1(3) = MDEF
 
-            bau.form27_qmerfblock = 3.0E+33F
-            bau.form27_qverfblock = 3.0E+33F
+            bau.form27_qmerfblock = MDEF
+            bau.form27_qverfblock = MDEF
             bau.form27_qm_oder_hub = 1
         End If
 
@@ -238,12 +238,12 @@ Partial Public Class vsehubblock
         ' neither, form27_qm_oder_hub keeps its previous value. 1 leads to VSE_Berechnen3, 2 to
         ' VSE_Berechnen3QausHub.
         If bau.form27_m_oder_v = 1 Then
-            If bau.form27_werte1(0) <> 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) <> MDEF And bau.form27_werte1(2) = MDEF Then
                 bau.form27_qm_oder_hub = 1
                 bau.form27_qmerfblock = bau.form27_werte1(0)
                 bau.form27_qverfblock = bau.form27_werte1(1)
             End If
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) <> 3.0E+33F Then
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) <> MDEF Then
                 bau.form27_qm_oder_hub = 2
                 ' With a stroke entered, the flows come from LabelQM and LabelQV. CSng raises on
                 ' empty or non-numeric label text, and On Error Resume Next then keeps the
@@ -255,12 +255,12 @@ Partial Public Class vsehubblock
 
 
         If bau.form27_m_oder_v = 2 Then
-            If bau.form27_werte1(1) <> 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
+            If bau.form27_werte1(1) <> MDEF And bau.form27_werte1(3) = MDEF Then
                 bau.form27_qm_oder_hub = 1
                 bau.form27_qmerfblock = bau.form27_werte1(0)
                 bau.form27_qverfblock = bau.form27_werte1(1)
             End If
-            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) <> 3.0E+33F Then
+            If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) <> MDEF Then
                 bau.form27_qm_oder_hub = 2
                 bau.form27_qmerfblock = CSng(LabelQM.Text)
                 bau.form27_qverfblock = CSng(LabelQV.Text)
@@ -309,18 +309,18 @@ Partial Public Class vsehubblock
         If bau.form27_m_oder_v = 1 Then
             ' Mass mode clears the volume-side entries 1 and 3. If both mass entries are empty,
             ' form2_massenstrom is prefilled, so the dialog starts in direction 1.
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then bau.form27_werte1(0) = bau.form2_massenstrom
-            bau.form27_werte1(1) = 3.0E+33F
-            bau.form27_werte1(3) = 3.0E+33F
-            If bau.form27_werte1(0) <> 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then bau.form27_qm_oder_hub = 1
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) <> 3.0E+33F Then bau.form27_qm_oder_hub = 2
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) = MDEF Then bau.form27_werte1(0) = bau.form2_massenstrom
+            bau.form27_werte1(1) = MDEF
+            bau.form27_werte1(3) = MDEF
+            If bau.form27_werte1(0) <> MDEF And bau.form27_werte1(2) = MDEF Then bau.form27_qm_oder_hub = 1
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) <> MDEF Then bau.form27_qm_oder_hub = 2
         ElseIf bau.form27_m_oder_v = 2 Then
             ' Volume mode mirrors this by clearing the mass-side entries 0 and 2.
-            bau.form27_werte1(0) = 3.0E+33F
-            bau.form27_werte1(2) = 3.0E+33F
-            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then bau.form27_werte1(1) = bau.form2_volumenstrom
-            If bau.form27_werte1(1) <> 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then bau.form27_qm_oder_hub = 1
-            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) <> 3.0E+33F Then bau.form27_qm_oder_hub = 2
+            bau.form27_werte1(0) = MDEF
+            bau.form27_werte1(2) = MDEF
+            If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) = MDEF Then bau.form27_werte1(1) = bau.form2_volumenstrom
+            If bau.form27_werte1(1) <> MDEF And bau.form27_werte1(3) = MDEF Then bau.form27_qm_oder_hub = 1
+            If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) <> MDEF Then bau.form27_qm_oder_hub = 2
         End If
 
         'Aufbereitung der StützWerte
@@ -350,7 +350,7 @@ Partial Public Class vsehubblock
             UNITEinheitNeu = bau.form2_u_massenstrom
             UNITWert = bau.form2_massenstrom
 
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 If bau.form2_imedium = 1 Then
                     UNITRcode = UnitUmrechnen1("Form23.01:FormMitWertenBelegen", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, _dichte, _viskositaet, _rhond, _def, _ndef)
                 Else
@@ -378,9 +378,9 @@ Partial Public Class vsehubblock
             UNITEinheit = 1
             UNITEinheitNeu = bau.form2_u_massenstrom
             UNITWert = bau.form9_rechn_massenstrom
-            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
+            If UNITWert <> MDEF Then UNITWert = UNITWert * bau.form1_VentilMenge
 
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 If bau.form2_imedium = 1 Then
                     UNITRcode = UnitUmrechnen1("Form23.02:FormMitWertenBelegen", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, _dichte, _viskositaet, _rhond, _def, _ndef)
                 Else
@@ -441,7 +441,7 @@ Partial Public Class vsehubblock
             UNITEinheitNeu = bau.form2_u_volumenstrom
             UNITWert = bau.form2_volumenstrom
 
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
 
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
@@ -464,9 +464,9 @@ Partial Public Class vsehubblock
             UNITEinheit = 1
             UNITEinheitNeu = bau.form2_u_volumenstrom
             UNITWert = bau.form9_rechn_volumenstrom
-            If UNITWert <> 3.0E+33F Then UNITWert = UNITWert * bau.form1_VentilMenge
+            If UNITWert <> MDEF Then UNITWert = UNITWert * bau.form1_VentilMenge
 
-            If UNITWert <> 3.0E+33F Then
+            If UNITWert <> MDEF Then
                 UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
 
                 UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, UNITra, 0)
@@ -581,7 +581,7 @@ Partial Public Class vsehubblock
     Private Sub WertAufbereiten1(ByVal wert As Single, ByVal Efeld As String, ByVal C As Control, Optional ByVal zusatznachkommastelle As Integer = 0)
         Dim _txt As String = ""
 
-        If wert <> 3.0E+33F Then
+        If wert <> MDEF Then
             UNITGruppe = CInt(Val(Mid(Efeld, 25, 2)))
             UNITEinheitNeu = CInt(Val(Mid(Efeld, 28, 2)))
             UNITErgebnis = wert
@@ -599,7 +599,7 @@ Partial Public Class vsehubblock
     ''' </summary>
     Private Sub WertAuslesen(ByVal C As Control, ByRef wert As Single)
         If C.Text = Space(Len(C.Text)) Then
-            wert = 3.0E+33F
+            wert = MDEF
         Else
             wert = CSng(C.Text)
         End If

@@ -98,7 +98,7 @@ Partial Public Class vsehubblock
                     Einheiten.UNITWert = rechnMassenstrom
                     ' A flow of exactly 3.0E+33F is not converted. The label and the "#" text in
                     ' the report are then left empty.
-                    If Einheiten.UNITWert <> 3.0E+33F Then
+                    If Einheiten.UNITWert <> MDEF Then
                         ' For imedium 1 the conversion needs molar mass, molar normal volume, gas
                         ' density, aufb13 and aufb14. The other media use the plain conversion
                         ' without these.
@@ -128,7 +128,7 @@ Partial Public Class vsehubblock
                     Einheiten.UNITEinheit = 1
                     Einheiten.UNITEinheitNeu = GlobalBufferV4.bau.form2_u_volumenstrom
                     Einheiten.UNITWert = rechnVolumenstrom
-                    If Einheiten.UNITWert <> 3.0E+33F Then
+                    If Einheiten.UNITWert <> MDEF Then
                         Einheiten.UNITRcode = Einheiten.UnitUmrechnen(Einheiten.UNITWert, Einheiten.UNITEinheitNeu, Einheiten.UNITGruppe, Einheiten.UNITEinheit, Einheiten.UNITErgebnis)
                         Einheiten.UNITRcode = Einheiten.UnitAufbereiten(Einheiten.UNITGruppe, Einheiten.UNITEinheitNeu, Einheiten.UNITErgebnis, Utility.Utility_sdecimal, Einheiten.UNITra1, 0)
                         Einheiten.UnitBestimmenText(Utility.Utility_Sprache, Einheiten.UNITGruppe, Einheiten.UNITEinheitNeu, Einheiten.UNITText1, "")
@@ -271,13 +271,13 @@ Partial Public Class vsehubblock
                 End If
                 ' The value is reset before every run, so a threshold from a previous regelwerk is
                 ' never reused.
-                GlobalBufferV4.bau.form27_Hubblock30ProzentinMM = 3.0E+33F
+                GlobalBufferV4.bau.form27_Hubblock30ProzentinMM = MDEF
                 ' The 30% threshold applies only for regelwerk 4, 5 and 7. Example:
                 ' HubblockInMM_Max = 12.5 mm gives 12.5 / 100 * 30 = 3.75 mm. For any other
                 ' regelwerk the value stays 3.0E+33F, so the check below is skipped.
                 If GlobalBufferV4.bau.form2_iregelwerk = 4 Or GlobalBufferV4.bau.form2_iregelwerk = 5 Or GlobalBufferV4.bau.form2_iregelwerk = 7 Then GlobalBufferV4.bau.form27_Hubblock30ProzentinMM = GlobalBufferV4.bau.form27_HubblockInMM_Max / 100.0F * 30.0F
                 If GlobalBufferV4.bau.form2_HubblockAktiviert = -1 Then
-                    If GlobalBufferV4.bau.form27_Hubblock30ProzentinMM <> 3.0E+33F Then
+                    If GlobalBufferV4.bau.form27_Hubblock30ProzentinMM <> MDEF Then
                         ' The comparison uses the stored form27_HubblockInMM, which is hubInMM as
                         ' it stands after VSEBerechnen, not the raw hubEingabe.
                         If GlobalBufferV4.bau.form27_HubblockInMM < GlobalBufferV4.bau.form27_Hubblock30ProzentinMM Then

@@ -54,12 +54,12 @@ Partial Public Class vsehubblock
 
         'bis auf weiteres...
         ' Undefinierter Wert = 3E+33
-        bau.form27_HubblockInMM_Min = 3.0E+33F
+        bau.form27_HubblockInMM_Min = MDEF
 
         ' Both limits start at the undefined marker so that a failed run leaves them at 3E+33
         ' instead of a stale stroke value.
-        bau.form27_HubblockInMM_Max = 3.0E+33F
-        bau.form27_Hubblock30ProzentinMM = 3.0E+33F
+        bau.form27_HubblockInMM_Max = MDEF
+        bau.form27_Hubblock30ProzentinMM = MDEF
 
         Utility.Utility_ErrPos = "01:VSE_Berechnen3MinMaxHub"
 
@@ -110,17 +110,17 @@ Partial Public Class vsehubblock
         Dim cErg As Integer = P0100_VSEBerechnen.VSEBerechnen(cDbgTrc, VSE_Info, isel, iselSub, bau.form2_ZetaAktiviert, bau.form2_SchallAktiviert, bau.form2_schallnorm, bau.form2_schallnorm1, bau.form2_schallnorm2, bau.form2_schallnorm3, bau.form1_iSortiment, bau.form2_iregelwerk, bau.form2_imedium, iFehler, iAgenda, ikonstante, fdrr, bau.form2_u_visco, BetaInPrecent, Beta_Actual, Pe_Auslegung, uh,
             qin, qVin, uein, wert04, wert05, wert06, wert07, wert08, uein_c, wert10, wert11, wert12, wert13, wert14, wert15, wert16, iSortiment, uaus, iSonderantrieb, iLiefertoleranz, rho_DichteImMedium, imedium_hydraulisches_medium, wert23, wert24, wert25, wert26, wert27, wert28, wert29, wert30, wert31, wert32, wert33, wert34, wert35, wert36,
             bau.form28_bmethode, bau.form28_bmethodewas, bau.form1_VentilMenge, bau.form1_VentilHaube, bau.form1_VentilDS, bau.form1_VentilSKB, bau.form1_Ventiliwahl, bau.form1_Ventilifeld, i57, i58, fventhub_min, fventhub_max,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF,
             "",
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            "", "", 0, 3.0E+33F, 3.0E+33F)
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            "", "", 0, MDEF, MDEF)
 
         ' On cErg = 1 everything up to Lende is skipped, so the minimum and maximum both stay at
         ' the 3E+33 marker, like the 30 % value.
@@ -172,17 +172,17 @@ Partial Public Class vsehubblock
         cErg = P0100_VSEBerechnen.VSEBerechnen(cDbgTrc, VSE_Info, isel, iselSub, bau.form2_ZetaAktiviert, bau.form2_SchallAktiviert, bau.form2_schallnorm, bau.form2_schallnorm1, bau.form2_schallnorm2, bau.form2_schallnorm3, bau.form1_iSortiment, bau.form2_iregelwerk, bau.form2_imedium, iFehler, iAgenda, ikonstante, fdrr, bau.form2_u_visco, BetaInPrecent, Beta_Actual, Pe_Auslegung, uh,
             qin, qVin, uein, wert04, wert05, wert06, wert07, wert08, uein_c, wert10, wert11, wert12, wert13, wert14, wert15, wert16, iSortiment, uaus, iSonderantrieb, iLiefertoleranz, rho_DichteImMedium, imedium_hydraulisches_medium, wert23, wert24, wert25, wert26, wert27, wert28, wert29, wert30, wert31, wert32, wert33, wert34, wert35, wert36,
             bau.form28_bmethode, bau.form28_bmethodewas, bau.form1_VentilMenge, bau.form1_VentilHaube, bau.form1_VentilDS, bau.form1_VentilSKB, bau.form1_Ventiliwahl, bau.form1_Ventilifeld, i57, i58, fventhub_min, fventhub_max,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF,
             "",
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F,
-            "", "", 0, 3.0E+33F, 3.0E+33F)
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF,
+            "", "", 0, MDEF, MDEF)
 
         ' A failure here keeps the minimum already found and leaves the maximum at 3E+33.
         If cErg = 1 Then
@@ -195,7 +195,7 @@ Partial Public Class vsehubblock
         bau.form27_HubblockInMM_Max = fdrr 'mm
 
         ' für schaltplan holindex, 30 % hubblockierung als default mit übernehmen
-        bau.form27_Hubblock30ProzentinMM = 3.0E+33F
+        bau.form27_Hubblock30ProzentinMM = MDEF
         ' Only rule sets 4, 5 and 7 get a default; for all others the 30 % value stays at 3E+33.
         ' Example: a maximum of 12 mm gives 12 / 100 * 30 = 3.6 mm.
         If bau.form2_iregelwerk = 4 Or bau.form2_iregelwerk = 5 Or bau.form2_iregelwerk = 7 Then

@@ -277,7 +277,7 @@ Partial Public Class vsehubblock
         Utility_ErrPos = "03:VSE_Berechnen3"
 
         ' First pass (index 4). hubblock1 goes in as 0 and is read back afterwards as the lift in
-        ' mm. The trailing 3.0E+33F and "" literals fill output positions that this pass does not
+        ' mm. The trailing MDEF and "" arguments fill output positions that this pass does not
         ' read.
         VSEBerechnen = P0100_VSEBerechnen.VSEBerechnen(log, VSE_Info, _
                    index, _
@@ -299,21 +299,21 @@ Partial Public Class vsehubblock
                    devision, _
                    hubblock16_as_single, _
                    hubblock17_as_single, _
-                   3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                   3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                   3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                   3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                   3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                   3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                   3.0E+33F, 3.0E+33F, _
+                   MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                   MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                   MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                   MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                   MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                   MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                   MDEF, MDEF, _
                    "", _
-                   3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                   3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
+                   MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                   MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
                    "", _
                    "", _
                    0, _
-                   3.0E+33F, _
-                   3.0E+33F)
+                   MDEF, _
+                   MDEF)
 
         ' A return value of 1 ends the run before anything is written to bau.
         If VSEBerechnen = 1 Then
@@ -368,20 +368,20 @@ Partial Public Class vsehubblock
                   hubblock17_as_single, _
                   hubblock30_as_single, _
                   hubblock31_as_single, _
-                  3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                  3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                  3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                  3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                  3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                  3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
+                  MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                  MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                  MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                  MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                  MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                  MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
                   "", _
-                  3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
-                  3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, 3.0E+33F, _
+                  MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
+                  MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, MDEF, _
                   "", _
                   "", _
                   0, _
-                  3.0E+33F, _
-                  3.0E+33F)
+                  MDEF, _
+                  MDEF)
 
         ' A return value of 1 from the nameplate pass ends the run. The lift saved just above
         ' stays in bau.form27_HubblockInMM.
@@ -410,7 +410,7 @@ Partial Public Class vsehubblock
                              hubblock25_as_single, as_as_single, by_as_single)
             ' The marker 3.0E+33F means no value. It is set to 0 so that the formatting step
             ' prints a number instead of the marker.
-            If UNITErgebnis = 3.0E+33F Then
+            If UNITErgebnis = MDEF Then
                 UNITErgebnis = 0
             End If
             '
@@ -626,7 +626,7 @@ Partial Public Class vsehubblock
                 UNITWert = hubblock30_as_single
                 ' A flow still holding the marker produces an empty value and unit in the message
                 ' instead of a converted figure.
-                If UNITWert <> 3.0E+33F Then
+                If UNITWert <> MDEF Then
                     If GlobalBufferV4.bau.form2_imedium = 1 Then ' Luft
                         UNITRcode = UnitUmrechnen1("Form23.08:VSE_Berechnen3", UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis, _
                                                     hubblock23_as_single, hubblock24_as_single, _
@@ -648,7 +648,7 @@ Partial Public Class vsehubblock
                 UNITEinheit = 1
                 UNITEinheitNeu = GlobalBufferV4.bau.form2_u_volumenstrom 'norm
                 UNITWert = hubblock31_as_single
-                If UNITWert <> 3.0E+33F Then
+                If UNITWert <> MDEF Then
                     UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
                     UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, _
                                            Utility_sdecimal, UNITra1, 0)
@@ -826,7 +826,7 @@ Partial Public Class vsehubblock
             '//////////////////////////////////////////////////////////////////
             '//////////////////////////////////////////////////////////////////
             '  Flansch tauschen  
-            If bau.form27_Hubblock30ProzentinMM <> 3.0E+33F Then
+            If bau.form27_Hubblock30ProzentinMM <> MDEF Then
                 If bau.form27_HubblockInMM < bau.form27_Hubblock30ProzentinMM Then
                     Call UTILITYDebugAusgabe(log, "/////////////////////////////////////////////", 0, 0, 0)
                     Call UTILITYDebugAusgabe(log, "Siehe AD 2000-Merkblatt A 2 , Ausg.07.2012 , Seite 12  Pos 10.3", 0, 0, 0)

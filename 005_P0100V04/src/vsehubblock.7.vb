@@ -51,7 +51,7 @@ Partial Public Class vsehubblock
         If bau.form27_m_oder_v = 1 Then
             ' The calculation stops only if both values equal 3.0E+33F; one of them is enough to
             ' go on.
-            If bau.form27_werte1(0) = 3.0E+33F And bau.form27_werte1(2) = 3.0E+33F Then
+            If bau.form27_werte1(0) = MDEF And bau.form27_werte1(2) = MDEF Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(27, 11)
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
@@ -65,7 +65,7 @@ Partial Public Class vsehubblock
             If bau.form27_qm_oder_hub = 1 Then deh = "HUB" : Text1_2.Text = ""
         End If
         If bau.form27_m_oder_v = 2 Then
-            If bau.form27_werte1(1) = 3.0E+33F And bau.form27_werte1(3) = 3.0E+33F Then
+            If bau.form27_werte1(1) = MDEF And bau.form27_werte1(3) = MDEF Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(27, 11)
                 Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)

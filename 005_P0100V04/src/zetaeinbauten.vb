@@ -204,10 +204,10 @@ Public Class zetaeinbauten
 
 
         Dim negativ As Int32 = -1
-        If bau.form21_werte1(0) = 3.0E+33F Then
+        If bau.form21_werte1(0) = MDEF Then
             negativ = 0
         End If
-        If bau.form21_werte1(7) = 3.0E+33F Then
+        If bau.form21_werte1(7) = MDEF Then
             negativ = 0
         End If
         If negativ = 0 Then
@@ -390,7 +390,7 @@ Public Class zetaeinbauten
         Dim ergebnis As String = ""
         ' 3.0E+33 marks "no value" and is shown as an empty box. It is the same marker
         ' WertAuslesen writes for blank input.
-        If wert <> 3.0E+33F Then
+        If wert <> MDEF Then
             ' Example: for "N-      0.00-         1-03-05", Mid(…, 25, 2) gives group 3 and Mid(…,
             ' 28, 2) gives unit 5.
             UNITGruppe = Val(Mid(Efeld, 25, 2))
