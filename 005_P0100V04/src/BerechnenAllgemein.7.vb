@@ -98,10 +98,9 @@ Partial Module BerechnenAllgemein
 
         infotext = "(" & modus & ")"
 
-        ' 3.0E+33 marks "no own back pressure entered". The literal is cast to Single because the
-        ' parameter is a Single, and the Double literal would not match its rounded value. Without
+        ' MDEF marks "no own back pressure entered" (the parameter is a Single, like MDEF). Without
         ' an entry peigengegendruck_aufbereitet stays 0 and is only read behind this same test.
-        If peigengegendruck <> CSng(3.0E+33) Then
+        If peigengegendruck <> MDEF Then
             Utility.UTILITYDebugAusgabe(TW, "peigengegendruck             [bar abs]: " & Utility.UTILITYMyFormat(peigengegendruck, 20) & " |Eingabe", 4, 4, 0)
             ' Adds the two overpressures above 1 bar and turns the sum back into an absolute
             ' pressure, i.e. pgegen + peigengegendruck - 1. Example: pgegen 2 and peigengegendruck
@@ -155,7 +154,7 @@ Partial Module BerechnenAllgemein
             ' peigengegendruck_status stays 0 on this path even when an own back pressure was
             ' entered.
             If zeta_a = 0 Then
-                If peigengegendruck <> CSng(3.0E+33) Then
+                If peigengegendruck <> MDEF Then
                     ' Here the combined own back pressure takes the place of pgegen as the lower
                     ' limit.
                     pn = Math.Max(pnschall, peigengegendruck_aufbereitet)
@@ -348,7 +347,7 @@ Partial Module BerechnenAllgemein
                 Utility.UTILITYDebugAusgabe(TW, "ta               [GrdK   ]: " & Utility.UTILITYMyFormat(ta, 20) & " |ta = tn * (1 - (isex1 - 1) / (isex1 + 1) * ma ^ 2) / (1 - (isex1 - 1) / (isex1 + 1) * mn ^ 2)", 4, 4, 0)
                 Utility.UTILITYDebugAusgabe(TW, "ta               [GrdC   ]: " & Utility.UTILITYMyFormat((ta - 273.15), 20) & " |", 4, 4, 0)
 
-                If peigengegendruck <> CSng(3.0E+33) Then     ' wenn eine echte Eingabe vom Eigengegendruck vorliegt
+                If peigengegendruck <> MDEF Then     ' wenn eine echte Eingabe vom Eigengegendruck vorliegt
                     ' With an own back pressure, pa is never returned below the combined value. A
                     ' higher pa only raises the warning flag, and a lower or equal one is
                     ' replaced.
@@ -380,7 +379,7 @@ Partial Module BerechnenAllgemein
             Utility.UTILITYDebugAusgabe(TW, "pa               [bar abs]: " & Utility.UTILITYMyFormat(pa, 20) & " |pgegen + (zeta_a * qm ^ 2 * (1 / rho_fluess) / (2 * (drohr_a ^ 2 * PI / 4 * 0.000001) ^ 2 * 100000.0))", 4, 4, 0)
             Utility.UTILITYDebugAusgabe(TW, "ta               [GrdK   ]: " & Utility.UTILITYMyFormat(ta, 20) & " |ta = te", 4, 4, 0)
 
-            If peigengegendruck <> CSng(3.0E+33) Then     ' wenn eine echte Eingabe vom Eigengegendruck vorliegt
+            If peigengegendruck <> MDEF Then     ' wenn eine echte Eingabe vom Eigengegendruck vorliegt
                 ' Same own back pressure rule as on the gas path.
                 If pa > peigengegendruck_aufbereitet Then
                     peigengegendruck_status = 1
