@@ -723,7 +723,7 @@ Ende:
             If sGurkeV3.form2_peigengegendruck = 0 Then
                 ' The value 3E+33 is stored as is and copied into slot 15 of the value arrays of
                 ' forms 3, 4, 5, 6 and 28.
-                sGurkeV3.form2_peigengegendruck = 3.00000000000000000000000000000000E+33
+                sGurkeV3.form2_peigengegendruck = 3.0E+33
                 sGurkeV3.form3_werte1(15) = sGurkeV3.form2_peigengegendruck
                 sGurkeV3.form4_werte1(15) = sGurkeV3.form2_peigengegendruck
                 sGurkeV3.form5_werte1(15) = sGurkeV3.form2_peigengegendruck
