@@ -198,7 +198,7 @@ Partial Public Class daten1
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
             Utility_Meldung = UDIALOG(0, 84) & Utility_NL
             Utility_Meldung = Utility_Meldung & SEdat
-            Utility_Antwort = MsgBox(Utility_Meldung, 16 + 0, Utility_Titel)
+            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
             fehler = 10000
             GoTo ERROR_Exit
         End If
@@ -252,7 +252,7 @@ ERROR_Renamed:
         Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
         Utility_Meldung = UDIALOG(0, 9) & Utility_NL
         Utility_Meldung = Utility_Meldung & LTrim(Str$(Err.Number)) & " : " & ErrorToString(Err.Number)
-        Utility_Antwort = MsgBox(Utility_Meldung, 16 + 0, Utility_Titel)
+        Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
         Resume ERROR_Exit
     End Sub
 
@@ -299,7 +299,7 @@ ERROR_Renamed:
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
             Utility_Meldung = UDIALOG(0, 84) & Utility_NL
             Utility_Meldung = Utility_Meldung & SEdat
-            Utility_Antwort = MsgBox(Utility_Meldung, 16 + 0, Utility_Titel)
+            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
             fehler = 10000
             GoTo ERROR_Exit
         End If
@@ -344,7 +344,7 @@ ERROR_Renamed:
         Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
         Utility_Meldung = UDIALOG(0, 9) & Utility_NL
         Utility_Meldung = Utility_Meldung & LTrim(Str$(Err.Number)) & " : " & ErrorToString(Err.Number)
-        Utility_Antwort = MsgBox(Utility_Meldung, 16 + 0, Utility_Titel)
+        Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
         Resume ERROR_Exit
     End Sub
     Private Sub ErgBelegenAttribute()
@@ -432,7 +432,7 @@ ERROR_Renamed:
         If bau.form2_Betriebstemp = 3.0E+33F Then
             Utility_Titel = UDIALOG(0, 0)
             Utility_Meldung = MDIALOG(2, 21)
-            Utility_Antwort = MsgBox(Utility_Meldung, 16 + 0, Utility_Titel)
+            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
             Exit Sub
 
         End If
@@ -440,7 +440,7 @@ ERROR_Renamed:
         If bau.form2_Betriebsdruck = 3.0E+33F Then
             Utility_Titel = UDIALOG(0, 0)
             Utility_Meldung = MDIALOG(2, 23)
-            Utility_Antwort = MsgBox(Utility_Meldung, 16 + 0, Utility_Titel)
+            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
             Exit Sub
         End If
 

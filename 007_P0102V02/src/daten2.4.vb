@@ -305,7 +305,7 @@ FehlerBehandlung:
         Utility_Titel = UDIALOG(0, 0) + " [" + Utility_ErrPos + "]"
         Utility_Meldung = UDIALOG(0, 9) + Utility_NL
         Utility_Meldung = Utility_Meldung + LTrim(Str(Err.Number)) + " : " + ErrorToString(Err.Number)
-        Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+        Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
         Resume Next
     End Sub
 
@@ -326,7 +326,7 @@ FehlerBehandlung:
                 If GlobalBufferV2.bau.form7_werte1_8 = 3.0E+33F Then
                     Utility_Titel = UDIALOG(0, 0)
                     Utility_Meldung = MDIALOG(7, 50)
-                    Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+                    Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
                     fehler = 1
                 Else
                     Einheit = GlobalBufferV2.bau.form7_unit_8
@@ -343,7 +343,7 @@ FehlerBehandlung:
         Utility_Titel = UDIALOG(0, 0) + " [" + Utility_ErrPos + "]"
         Utility_Meldung = UDIALOG(0, 9) + Utility_NL
         Utility_Meldung = Utility_Meldung + LTrim(Str(Err.Number)) + " : " + ErrorToString(Err.Number)
-        Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+        Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
         Resume Next
     End Sub
 
@@ -369,7 +369,7 @@ FehlerBehandlung:
         If GlobalBufferV2.bau.form7_werte1_0 = 3.0E+33F Then
             Utility_Titel = UDIALOG(0, 0)
             Utility_Meldung = MDIALOG(7, 44)
-            Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
             fehler = 1
         Else
             Einheit = GlobalBufferV2.bau.form7_unit_0
@@ -379,7 +379,7 @@ FehlerBehandlung:
             If GlobalBufferV2.bau.form7_werte1_1 = 3.0E+33F Then
                 Utility_Titel = UDIALOG(0, 0)
                 Utility_Meldung = MDIALOG(7, 45)
-                Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+                Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
                 fehler = 2
             Else
                 Einheit = GlobalBufferV2.bau.form7_unit_1
@@ -389,7 +389,7 @@ FehlerBehandlung:
                 If GlobalBufferV2.bau.form7_werte1_2 = 3.0E+33F Then
                     Utility_Titel = UDIALOG(0, 0)
                     Utility_Meldung = MDIALOG(7, 46)
-                    Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+                    Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
                     fehler = 3
                 Else
                     Einheit = GlobalBufferV2.bau.form7_unit_2
@@ -399,7 +399,7 @@ FehlerBehandlung:
                     If GlobalBufferV2.bau.form7_werte1_3 = 3.0E+33F Then
                         Utility_Titel = UDIALOG(0, 0)
                         Utility_Meldung = MDIALOG(7, 47)
-                        Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+                        Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
                         fehler = 4
                     Else
                         Einheit = GlobalBufferV2.bau.form7_unit_3
@@ -409,7 +409,7 @@ FehlerBehandlung:
                         If GlobalBufferV2.bau.form7_werte1_4 = 3.0E+33F Then
                             Utility_Titel = UDIALOG(0, 0)
                             Utility_Meldung = MDIALOG(7, 48)
-                            Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+                            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
                             fehler = 5
                         Else
                             Einheit = GlobalBufferV2.bau.form7_unit_4
@@ -419,7 +419,7 @@ FehlerBehandlung:
                             If GlobalBufferV2.bau.form7_werte1_5 = 3.0E+33F Then
                                 Utility_Titel = UDIALOG(0, 0)
                                 Utility_Meldung = MDIALOG(7, 49)
-                                Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+                                Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
                                 fehler = 6
                             Else
                                 Einheit = GlobalBufferV2.bau.form7_unit_5
@@ -438,7 +438,7 @@ FehlerBehandlung:
         Utility_Titel = UDIALOG(0, 0) + " [" + Utility_ErrPos + "]"
         Utility_Meldung = UDIALOG(0, 9) + Utility_NL
         Utility_Meldung = Utility_Meldung + LTrim(Str(Err.Number)) + " : " + ErrorToString(Err.Number)
-        Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+        Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
         Resume Next
     End Sub
 
@@ -475,13 +475,13 @@ FehlerBehandlung:
             NochmalRangeKontrolle = False
             Utility_Titel = UDIALOG(0, 0)
             Utility_Meldung = Meldung
-            Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
         End If
         If Fehlernr = 2 Then
             NochmalRangeKontrolle = False
             Utility_Titel = UDIALOG(0, 0)
             Utility_Meldung = Meldung
-            Utility_Antwort = MsgBox(Utility_Meldung, 16, Utility_Titel)
+            Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
         End If
     End Function
 
