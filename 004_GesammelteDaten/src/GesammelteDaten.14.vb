@@ -363,7 +363,7 @@ Partial Public Class GesammelteDaten
         ' OpenMode.Output creates the file or empties an existing one. OpenShare.LockWrite stops
         ' other processes from writing while the file is open, but they can still read it partly
         ' written.
-        FileOpen(VendatAusgabeDatei, VentilDatenbank, CType(OpenMode.Output, OpenMode), CType(OpenAccess.Write, OpenAccess), CType(OpenShare.LockWrite, OpenShare))
+        FileOpen(VendatAusgabeDatei, VentilDatenbank, OpenMode.Output, OpenAccess.Write, OpenShare.LockWrite)
 
         '****************************************************************************************************************************
         'Schreiben der Headerdaten
