@@ -134,7 +134,7 @@ Public Class ModulEinheiten
         ' MARKIERE DEN AKTUELLEN WERT AUS DEN EINHEITENDATEIEN
         Call Einheiten.UnitListboxMarkieren(Me.LB1, akt_Einheit)
         ' LESE DEREN TEXT
-        Bezeichnung = CType(Me.LB1.SelectedItem.ToString, String)
+        Bezeichnung = Me.LB1.SelectedItem.ToString
         LabelGewaehlt.Text = Bezeichnung
         ' Kept because the loop below moves the LB1 selection through every item.
         MarkierterIndex = Me.LB1.SelectedIndex
@@ -143,7 +143,7 @@ Public Class ModulEinheiten
             ' Selecting each item only to read its text; LabelGewaehlt is not changed because
             ' NichtAusfuehren is still True.
             LB1.SelectedIndex = Index
-            Bezeichnung = CType(LB1.SelectedItem.ToString, String)
+            Bezeichnung = LB1.SelectedItem.ToString
             Einheiten.UnitBestimmenIndex(Bezeichnung, neu_Einheit)
             Einheiten.UnitBestimmenText(Utility_Sprache, akt_Gruppe, neu_Einheit, Einheiten.UNITText, Einheiten.UNITBemerkung)
 

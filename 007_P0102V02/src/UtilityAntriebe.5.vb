@@ -64,37 +64,37 @@ Partial Module UtilityAntriebe
             ' adding or moving a line shifts every value after it. A missing line or a non-numeric
             ' entry in a numeric line ends in the handler below with result 1.
             FileOpen(FileNr, EDatenbank, OpenMode.Input, OpenAccess.Read)
-            EDatentexte = Trim(CStr(LineInput(FileNr)))
-            AntriebFilename = Trim(CStr(LineInput(FileNr)))
-            Antriebsautor = Trim(CStr(LineInput(FileNr)))
-            G21Filename = Trim(CStr(LineInput(FileNr)))
-            AntriebBezeichnung = Trim(CStr(LineInput(FileNr)))
+            EDatentexte = Trim(LineInput(FileNr))
+            AntriebFilename = Trim(LineInput(FileNr))
+            Antriebsautor = Trim(LineInput(FileNr))
+            G21Filename = Trim(LineInput(FileNr))
+            AntriebBezeichnung = Trim(LineInput(FileNr))
             AnzahlAntriebspaarungen = CInt(LineInput(FileNr))
-            Drehrichtung = CStr(LineInput(FileNr))
+            Drehrichtung = LineInput(FileNr)
             G35xMB_UB1 = CSng(LineInput(FileNr))
             G35xMB_UB2 = CSng(LineInput(FileNr))
-            G35xMB_UBF = Trim(CStr(LineInput(FileNr)))
+            G35xMB_UBF = Trim(LineInput(FileNr))
             G35xMB_UBFR = CInt(LineInput(FileNr))
             G35xIB_ZB1 = CSng(LineInput(FileNr))
             G35xIB_ZB2 = CSng(LineInput(FileNr))
             G35xMBr_UB1 = CSng(LineInput(FileNr))
             G35xMBr_UB2 = CSng(LineInput(FileNr))
-            G35xIBr_ZB1 = Trim(CStr(LineInput(FileNr)))
+            G35xIBr_ZB1 = Trim(LineInput(FileNr))
             G35xIBr_ZB1K = CInt(LineInput(FileNr))
-            G35xIBr_ZB2 = Trim(CStr(LineInput(FileNr)))
+            G35xIBr_ZB2 = Trim(LineInput(FileNr))
             G35xIBr_ZB2K = CInt(LineInput(FileNr))
             G35xMBi_UB1 = CSng(LineInput(FileNr))
             G35xMBi_UB2 = CSng(LineInput(FileNr))
             G35xMBi_UB3 = CSng(LineInput(FileNr))
-            G35xMBi_UBF = Trim(CStr(LineInput(FileNr)))
+            G35xMBi_UBF = Trim(LineInput(FileNr))
             G35xMBi_UBFK = CInt(LineInput(FileNr))
-            G35xII_ZB1 = Trim(CStr(LineInput(FileNr)))
+            G35xII_ZB1 = Trim(LineInput(FileNr))
             G35xII_ZB1K = CInt(LineInput(FileNr))
-            G35xII_ZB2 = Trim(CStr(LineInput(FileNr)))
+            G35xII_ZB2 = Trim(LineInput(FileNr))
             G35xII_ZB2K = CInt(LineInput(FileNr))
-            G35xK2_ZB1 = Trim(CStr(LineInput(FileNr)))
+            G35xK2_ZB1 = Trim(LineInput(FileNr))
             G35xK2_ZB1K = CInt(LineInput(FileNr))
-            G35xK2_ZB2 = Trim(CStr(LineInput(FileNr)))
+            G35xK2_ZB2 = Trim(LineInput(FileNr))
             G35xK2_ZB2K = CInt(LineInput(FileNr))
             FileClose(FileNr)
         Catch ex As Exception
@@ -269,9 +269,9 @@ Partial Module UtilityAntriebe
                     ' compared on exactly 19 characters from the start of the trimmed line. If no
                     ' header matches, the loop stops at end of file, the following reads fail, and
                     ' result is set to 4.
-                    WW_AT = CStr(Mid(Drehrichtung, 4, 4))
+                    WW_AT = Mid(Drehrichtung, 4, 4)
                     Do
-                        neueZeile = Trim(CStr(LineInput(FileNr)))
+                        neueZeile = Trim(LineInput(FileNr))
                     Loop Until Mid(neueZeile, 1, 19) = "**********CLASS" + WW_AT Or EOF(FileNr)
                 Catch ex As Exception
                     result = 3
@@ -286,7 +286,7 @@ Partial Module UtilityAntriebe
                     ' Skips the eight lines after the section header. The eighth stays in
                     ' neueZeile and is the load header parsed below.
                     For KI = 1 To 8
-                        neueZeile = Trim(CStr(LineInput(FileNr)))
+                        neueZeile = Trim(LineInput(FileNr))
                     Next KI
                 Catch ex As Exception
                     result = 4
@@ -325,11 +325,11 @@ Partial Module UtilityAntriebe
                 ' Skips the one line between the load header and the first data row. ZP1 and DP1
                 ' then hold two consecutive data rows.
                 For KI = 1 To 1
-                    neueZeile = Trim(CStr(LineInput(FileNr)))
+                    neueZeile = Trim(LineInput(FileNr))
                 Next KI
 
-                ZP1 = Trim(CStr(LineInput(FileNr)))
-                DP1 = Trim(CStr(LineInput(FileNr)))
+                ZP1 = Trim(LineInput(FileNr))
+                DP1 = Trim(LineInput(FileNr))
                 'Werte Zeile Punkt 1
 
                 For KI = 1 To 1
@@ -358,7 +358,7 @@ Partial Module UtilityAntriebe
                 ' read before it.
                 Do While Klein_klein < XI_max And InStr(DP1, "max.") = 0 And Not EOF(FileNr)
                     ZP1 = DP1
-                    DP1 = Trim(CStr(LineInput(FileNr)))
+                    DP1 = Trim(LineInput(FileNr))
 
                     'Reset Programmfelder
                     For KI = 1 To 1
@@ -602,7 +602,7 @@ Partial Module UtilityAntriebe
                     PrintLine(FileNr, Trim(G32x_AzEA))
                     PrintLine(FileNr, CStr(G32x_FAnzahl))
                     PrintLine(FileNr, Trim(G35xK2_Gewinde))
-                    PrintLine(FileNr, CStr(0.0#))
+                    PrintLine(FileNr, "0")
                     PrintLine(FileNr, CStr(DatenWert12))
                     PrintLine(FileNr, CStr(G35x_HubHK))
                     PrintLine(FileNr, CStr(G35x_KurbelradiusA))
@@ -610,8 +610,8 @@ Partial Module UtilityAntriebe
                     PrintLine(FileNr, CStr(G35xI_ZB1_SmaxSchdmiz1))
                     PrintLine(FileNr, CStr(G35xMB_HertzscheP))
                     PrintLine(FileNr, CStr(G35xMB_Kges))
-                    PrintLine(FileNr, CStr(0.0#))
-                    PrintLine(FileNr, CStr(0.0#))
+                    PrintLine(FileNr, "0")
+                    PrintLine(FileNr, "0")
                     PrintLine(FileNr, Trim(G35xIB_UmschlingungsK1))
                     PrintLine(FileNr, Trim(G35xIB_UmschlingungsK2))
                     PrintLine(FileNr, CStr(G35xIB_FF_Anfangsknicken))

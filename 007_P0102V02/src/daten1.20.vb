@@ -242,11 +242,11 @@ Exit_TYPAUFBEREITEN_PNorCL_KON:
 
         ' These are fixed-width columns: values are padded with spaces or cut to 10 characters (4
         ' for the flags), e.g. "16" becomes "16" plus 8 spaces.
-        t1 = Mid$(CStr(t1) + Space(10), 1, 10)
-        t2 = Mid$(CStr(t2) + Space(4), 1, 4)
-        t3 = Mid$(CStr(t3) + Space(10), 1, 10)
-        t4 = Mid$(CStr(t4) + Space(4), 1, 4)
-        t5 = Mid$(CStr(t5) + Space(10), 1, 10)
+        t1 = Mid$(t1 + Space(10), 1, 10)
+        t2 = Mid$(t2 + Space(4), 1, 4)
+        t3 = Mid$(t3 + Space(10), 1, 10)
+        t4 = Mid$(t4 + Space(4), 1, 4)
+        t5 = Mid$(t5 + Space(10), 1, 10)
 
     End Sub
 
