@@ -469,7 +469,7 @@ Partial Module Module1
         Dialog.LabelEinheit.Text = EinheitAlt
         ' 3.0E+33 is the "not entered" marker set by the reset routine above, so it is shown as an
         ' empty field.
-        If EingabeWert = CSng(3.0E+33) Then
+        If EingabeWert = 3.0E+33F Then
             Dialog.LabelWert.Text = ""
         Else
             Dialog.LabelWert.Text = EingabeWert

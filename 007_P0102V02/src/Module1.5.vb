@@ -71,10 +71,10 @@ Partial Module Module1
         ' A value of exactly 3.0E+33 skips conversion, and the placeholder pair receives "~".
         If UNITWert <> 3.0E+33F Then
             ' UnitUmrechnen must run first: UnitAufbereiten formats UNITErgebnis, which it sets.
-            UNITRcode = UnitUmrechnen(UNITWert, CInt(UNITEinheitNeu), UNITGruppe, UNITEinheit, UNITErgebnis)
-            UNITRcode = UnitAufbereiten(UNITGruppe, CInt(UNITEinheitNeu), UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
+            UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
+            UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
             ' The unit text is looked up for the output unit, not the entered unit.
-            UnitBestimmenText(Utility_Sprache, UNITGruppe, CInt(UNITEinheitNeu), Dummy, "")
+            UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, Dummy, "")
         End If
         UTILITYFestFormat("I05.00", DruckAusgabe)
         WORDErsetzen(DOCVentil, DruckAusgabe, "#ta#", 0, 8, 0, 0, 0)
@@ -87,9 +87,9 @@ Partial Module Module1
         UNITEinheitNeu = CInt(bau.AusgabeUnit(UNITGruppe))
         UNITWert = bau.form7_werte1_1
         If UNITWert <> 3.0E+33F Then
-            UNITRcode = UnitUmrechnen(UNITWert, CInt(UNITEinheitNeu), UNITGruppe, UNITEinheit, UNITErgebnis)
-            UNITRcode = UnitAufbereiten(UNITGruppe, CInt(UNITEinheitNeu), UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
-            UnitBestimmenText(Utility_Sprache, UNITGruppe, CInt(UNITEinheitNeu), Dummy, "")
+            UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
+            UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
+            UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, Dummy, "")
         End If
         UTILITYFestFormat("F06.00", DruckAusgabe)
         WORDErsetzen(DOCVentil, DruckAusgabe, "#pa#", 0, 8, 0, 0, 0)
@@ -102,9 +102,9 @@ Partial Module Module1
         UNITEinheitNeu = CInt(bau.AusgabeUnit(UNITGruppe))
         UNITWert = bau.form7_werte1_2
         If UNITWert <> 3.0E+33F Then
-            UNITRcode = UnitUmrechnen(UNITWert, CInt(UNITEinheitNeu), UNITGruppe, UNITEinheit, UNITErgebnis)
-            UNITRcode = UnitAufbereiten(UNITGruppe, CInt(UNITEinheitNeu), UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
-            UnitBestimmenText(Utility_Sprache, UNITGruppe, CInt(UNITEinheitNeu), Dummy, "")
+            UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
+            UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
+            UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, Dummy, "")
         End If
         UTILITYFestFormat("F06.00", DruckAusgabe)
         WORDErsetzen(DOCVentil, DruckAusgabe, "#pbs#", 0, 8, 0, 0, 0)
@@ -117,9 +117,9 @@ Partial Module Module1
         UNITEinheitNeu = CInt(bau.AusgabeUnit(UNITGruppe))
         UNITWert = bau.form7_werte1_3
         If UNITWert <> 3.0E+33F Then
-            UNITRcode = UnitUmrechnen(UNITWert, CInt(UNITEinheitNeu), UNITGruppe, UNITEinheit, UNITErgebnis)
-            UNITRcode = UnitAufbereiten(UNITGruppe, CInt(UNITEinheitNeu), UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
-            UnitBestimmenText(Utility_Sprache, UNITGruppe, CInt(UNITEinheitNeu), Dummy, "")
+            UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
+            UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
+            UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, Dummy, "")
         End If
         UTILITYFestFormat("F06.00", DruckAusgabe)
         WORDErsetzen(DOCVentil, DruckAusgabe, "#pbo#", 0, 8, 0, 0, 0)
@@ -132,11 +132,11 @@ Partial Module Module1
         UNITEinheitNeu = CInt(bau.AusgabeUnit(UNITGruppe))
         UNITWert = bau.form7_werte1_4
         If UNITWert <> 3.0E+33F Then
-            UNITRcode = UnitUmrechnen(UNITWert, CInt(UNITEinheitNeu), UNITGruppe, UNITEinheit, UNITErgebnis)
+            UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
             ' The pressure-difference blocks pass 1 as the last UnitAufbereiten argument, while
             ' the other blocks pass 0.
-            UNITRcode = UnitAufbereiten(UNITGruppe, CInt(UNITEinheitNeu), UNITErgebnis, Utility_sdecimal, DruckAusgabe, 1)
-            UnitBestimmenText(Utility_Sprache, UNITGruppe, CInt(UNITEinheitNeu), Dummy, "")
+            UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, DruckAusgabe, 1)
+            UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, Dummy, "")
         End If
         UTILITYFestFormat("F06.00", DruckAusgabe)
         WORDErsetzen(DOCVentil, DruckAusgabe, "#dps#", 0, 8, 0, 0, 0)
@@ -149,9 +149,9 @@ Partial Module Module1
         UNITEinheitNeu = CInt(bau.AusgabeUnit(UNITGruppe))
         UNITWert = bau.form7_werte1_5
         If UNITWert <> 3.0E+33F Then
-            UNITRcode = UnitUmrechnen(UNITWert, CInt(UNITEinheitNeu), UNITGruppe, UNITEinheit, UNITErgebnis)
-            UNITRcode = UnitAufbereiten(UNITGruppe, CInt(UNITEinheitNeu), UNITErgebnis, Utility_sdecimal, DruckAusgabe, 1)
-            UnitBestimmenText(Utility_Sprache, UNITGruppe, CInt(UNITEinheitNeu), Dummy, "")
+            UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
+            UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, DruckAusgabe, 1)
+            UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, Dummy, "")
         End If
         UTILITYFestFormat("F06.00", DruckAusgabe)
         WORDErsetzen(DOCVentil, DruckAusgabe, "#dpo#", 0, 8, 0, 0, 0)
@@ -179,8 +179,8 @@ Partial Module Module1
             UNITEinheitNeu = 1
             UNITWert = bau.form7_werte1_6
             If UNITWert <> 3.0E+33F Then
-                UNITRcode = UnitUmrechnen(UNITWert, CInt(UNITEinheitNeu), UNITGruppe, UNITEinheit, UNITErgebnis)
-                UNITRcode = UnitAufbereiten(UNITGruppe, CInt(UNITEinheitNeu), UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
+                UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
+                UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
                 Dummy = "s"
             End If
             UTILITYFestFormat("F06.00", DruckAusgabe)
@@ -204,8 +204,8 @@ Partial Module Module1
             UNITEinheitNeu = 9
             UNITWert = bau.form7_werte1_7
             If UNITWert <> 3.0E+33F Then
-                UNITRcode = UnitUmrechnen(UNITWert, CInt(UNITEinheitNeu), UNITGruppe, UNITEinheit, UNITErgebnis)
-                UNITRcode = UnitAufbereiten(UNITGruppe, CInt(UNITEinheitNeu), UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
+                UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
+                UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
                 Dummy = "%"
             End If
             UTILITYFestFormat("F06.00", DruckAusgabe)
@@ -252,9 +252,9 @@ Partial Module Module1
                 UNITEinheitNeu = CInt(bau.AusgabeUnit(UNITGruppe))
                 UNITWert = bau.form7_werte1_8
                 If UNITWert <> 3.0E+33F Then
-                    UNITRcode = UnitUmrechnen(UNITWert, CInt(UNITEinheitNeu), UNITGruppe, UNITEinheit, UNITErgebnis)
-                    UNITRcode = UnitAufbereiten(UNITGruppe, CInt(UNITEinheitNeu), UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
-                    UnitBestimmenText(Utility_Sprache, UNITGruppe, CInt(UNITEinheitNeu), Dummy, "")
+                    UNITRcode = UnitUmrechnen(UNITWert, UNITEinheitNeu, UNITGruppe, UNITEinheit, UNITErgebnis)
+                    UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility_sdecimal, DruckAusgabe, 0)
+                    UnitBestimmenText(Utility_Sprache, UNITGruppe, UNITEinheitNeu, Dummy, "")
                 End If
                 UTILITYFestFormat("I05.00", DruckAusgabe)
                 WORDErsetzen(DOCVentil, DruckAusgabe, "#fhmax#", 0, 8, 0, 0, 0)

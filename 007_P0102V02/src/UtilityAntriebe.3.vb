@@ -661,7 +661,7 @@ Partial Module UtilityAntriebe
         UTILITYDebugAusgabe(TW, "--------------------------", myModulDebug, 1, 0)
         UTILITYDebugAusgabe(TW, "-- Berechnen Schliessen --", myModulDebug, 1, 0)
         UTILITYDebugAusgabe(TW, "--------------------------", myModulDebug, 1, 0)
-        UTILITYDebugAusgabe(TW, "Faltenbalg                               :" & UTILITYMyFormat(CBool(myFaltenbalg <> 0), 20) & " |", myModulDebug, 1, 0)
+        UTILITYDebugAusgabe(TW, "Faltenbalg                               :" & UTILITYMyFormat(myFaltenbalg <> 0, 20) & " |", myModulDebug, 1, 0)
         UTILITYDebugAusgabe(TW, "dm                           [mm        ]:" & UTILITYMyFormat(mydm, 20) & " |mittlerer Sitz", myModulDebug, 1, 0)
         ' Only -1 prints dw and only 0 prints dPi. Any other nonzero flag uses dw for Aauf but
         ' prints neither line.
@@ -699,7 +699,7 @@ Partial Module UtilityAntriebe
         UTILITYDebugAusgabe(TW, "--------------------------", myModulDebug, 1, 0)
         UTILITYDebugAusgabe(TW, "-- Berechnen Oeffnen    --", myModulDebug, 1, 0)
         UTILITYDebugAusgabe(TW, "--------------------------", myModulDebug, 1, 0)
-        UTILITYDebugAusgabe(TW, "Faltenbalg                               :" & UTILITYMyFormat(CBool(myFaltenbalg <> 0), 20) & " |", myModulDebug, 1, 0)
+        UTILITYDebugAusgabe(TW, "Faltenbalg                               :" & UTILITYMyFormat(myFaltenbalg <> 0, 20) & " |", myModulDebug, 1, 0)
         UTILITYDebugAusgabe(TW, "dm                           [mm        ]:" & UTILITYMyFormat(mydm, 20) & " |mittlerer Sitz", myModulDebug, 1, 0)
         If myFaltenbalg = -1 Then UTILITYDebugAusgabe(TW, "dw                           [mm        ]:" & UTILITYMyFormat(mydw, 20) & " |Faltenbalgdurchmesser", myModulDebug, 1, 0)
         If myFaltenbalg = 0 Then UTILITYDebugAusgabe(TW, "dPi                          [mm        ]:" & UTILITYMyFormat(mydPi, 20) & " |Packungsdurchmesser Innen", myModulDebug, 1, 0)

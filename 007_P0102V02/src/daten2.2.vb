@@ -114,7 +114,7 @@ Partial Public Class daten2
             ' an error.
             UNITGruppe = CInt(Val(Mid$(Efeld, 25, 2)))
             UNITEinheitNeu = CInt(Val(Mid$(Efeld, 28, 2)))
-            UNITErgebnis = CSng(wert)
+            UNITErgebnis = wert
             ' zusatznachkommastelle asks the unit formatter for extra decimal places; fields 4 and
             ' 5 pass 1, all others show the default precision.
             UNITRcode = UnitAufbereiten(UNITGruppe, UNITEinheitNeu, UNITErgebnis, Utility.Utility_sdecimal, UNITra, zusatznachkommastelle)
