@@ -20,7 +20,6 @@ Module VersionKonvert
         Cursor.Current = Cursors.WaitCursor
 
         BauteilbufferKonvert = True
-        Dim erg As Boolean
         Dim quelldatei As String
         Dim version As String
 
@@ -52,10 +51,7 @@ Module VersionKonvert
         Utility_ErrPos = "03:BauteilbufferKonvert"
         ' Only version 1 has a converter. Any other version not above the current one, including 0
         ' from an unreadable extension, leaves bau untouched and the function still returns True.
-        If vs = 1 Then
-            erg = BauteilbufferKonvert_V1_auf_Aktuell("", quelldatei)
-            BauteilbufferKonvert = erg
-        End If
+        If vs = 1 Then BauteilbufferKonvert = BauteilbufferKonvert_V1_auf_Aktuell("", quelldatei)
 
 Ende:
         Utility_ErrPos = "99:BauteilbufferKonvert"
