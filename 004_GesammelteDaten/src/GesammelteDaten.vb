@@ -13,7 +13,6 @@ Partial Public Class GesammelteDaten
     ''' reader runs, and an unknown code runs none.
     ''' </summary>
     Public Function LeseArmaturenDaten(ByVal was As String, ByVal DialogSprache As Integer, ByVal Datei As String, ByVal Ordner As String, ByVal ModulVersionIntern As String, ByRef Fehler As Integer) As Integer
-        Dim functionReturnValue As Integer
         Dim i1 As Integer
         Dim i2 As Integer
         Dim i3 As Integer
@@ -63,7 +62,6 @@ Partial Public Class GesammelteDaten
 
         ' Fehler is cleared first; the reader that runs sets it to its error number, and the
         ' return value carries the same number. An unknown code runs no reader and gives 0.
-        functionReturnValue = 0
         Fehler = 0
 
         ' Upper-casing lets the code match regardless of case, e.g. "maxeb1" selects MAXEB1. A
@@ -254,8 +252,7 @@ Partial Public Class GesammelteDaten
             OriVendat_A1402(xmlDatei, ModulVersionIntern, Fehler)
         End If
 
-        functionReturnValue = Fehler
-        Return functionReturnValue
+        Return Fehler
     End Function
 
 #End Region
