@@ -318,8 +318,8 @@ Exit_TYPAUFBEREITEN_PNorCL_KON:
         End If
 
         If vg_docinnen <> 3.0E+33F Then
-            ' 0.78539816 is pi/4, so vg_A is the circle area for the diameter.
-            vg_A = (vg_docinnen ^ 2) * 0.78539816F '[cm2]
+            ' PI4 is pi/4, so vg_A is the circle area for the diameter.
+            vg_A = (vg_docinnen ^ 2) * PI4 '[cm2]
             ' 0.0036 = 3600 s/h x 1e-6, which gives m/s for mass flow in kg/h, rho in kg/m3 and a
             ' diameter in mm. Example: d 100, rho 1000, mass flow 36000 gives 36000 / (1000 x
             ' 7853.98 x 0.0036) = 1.273.
@@ -393,7 +393,7 @@ L0:
             ' items.
             vg_docinnen = CDbl(Temperg_8.Items(i).ToString)
 
-            vg_A = (vg_docinnen ^ 2) * 0.78539816F '[cm2]
+            vg_A = (vg_docinnen ^ 2) * PI4 '[cm2]
 
             ' A zero diameter yields infinity rather than an error, because this is floating-point
             ' division.
