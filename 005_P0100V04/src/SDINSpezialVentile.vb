@@ -75,13 +75,13 @@ Partial Public Class SDINSpezialVentil
 
         If NichtAusfuehren Then Exit Sub
 
-        xx = CType(sender, System.Object).name
+        xx = sender.name
         xx = xx.ToUpper
 
         ' A blank or whitespace-only field gets "-" when focus leaves it. That raises TextChanged,
         ' so a code field then looks up "-" in its list.
-        If Trim(CType(sender, System.Object).text) = "" Then
-            CType(sender, System.Object).text = "-"
+        If Trim(sender.text) = "" Then
+            sender.text = "-"
         End If
 
     End Sub
@@ -99,7 +99,7 @@ Partial Public Class SDINSpezialVentil
 
         If NichtAusfuehren Then Exit Sub
 
-        xx = CType(sender, System.Object).name
+        xx = sender.name
         xx = xx.ToUpper
 
         If xx = "TEXT1_4" Then
@@ -148,7 +148,7 @@ Partial Public Class SDINSpezialVentil
 
         Call Auslesen("")
 
-        xx = CType(sender, System.Object).name
+        xx = sender.name
         xx = xx.ToUpper
 
         ' Combo2 feeds only the inlet fields (str1) and Combo3 only the outlet fields (str2). Both
@@ -180,7 +180,7 @@ Partial Public Class SDINSpezialVentil
         If NichtAusfuehren Then Exit Sub
 
         Dim xx As String
-        xx = CType(sender, System.Object).name
+        xx = sender.name
         xx = xx.ToUpper
 
         ErgebnisClear("")
@@ -195,7 +195,7 @@ Partial Public Class SDINSpezialVentil
 
         If NichtAusfuehren Then Exit Sub
 
-        xx = CType(sender, System.Object).name
+        xx = sender.name
         xx = xx.ToUpper
 
         If xx = "COMBO4" Then
@@ -233,13 +233,13 @@ Partial Public Class SDINSpezialVentil
 
         If NichtAusfuehren Then Exit Sub
 
-        xx = CType(sender, System.Object).name
+        xx = sender.name
         xx = xx.ToUpper
 
-        If Trim(CType(sender, System.Object).text) = "" Then
+        If Trim(sender.text) = "" Then
             ' Same dash rule as for the text boxes. Combo4 to Combo7 are never left blank after
             ' focus moves on.
-            CType(sender, System.Object).text = "-"
+            sender.text = "-"
         End If
 
 

@@ -533,7 +533,7 @@ Partial Public Class sdaten8
         If NichtAusfuehren Then Exit Sub
         ' The name is read late-bound, which needs Option Strict Off, and compared in upper case,
         ' so the casing of the control names does not matter.
-        kontrollname = CType(eventSender, Object).name
+        kontrollname = eventSender.name
         kontrollname = kontrollname.ToUpper
 
         If kontrollname = "OPTION1_0" Then

@@ -568,7 +568,7 @@ Partial Public Class sdindaten1
         If NichtAusfuehren = True Then Exit Sub
         ' Name is read late-bound through Object. ToUpper makes the compare independent of how the
         ' control name is cased.
-        was = CType(sender, Object).name
+        was = sender.name
         was = was.ToUpper
         If was = "OPTION1_0" Then
             ' "R" marks the adjusting ring as chosen. An empty string means no ring, for both the

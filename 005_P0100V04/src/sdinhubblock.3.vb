@@ -211,8 +211,8 @@ Partial Public Class sdinhubblock
         Dim ErrFlag As String = ""
 
         ' This is late-bound access under Option Strict Off; sender must expose name and text.
-        tfeldname = CType(sender, Object).name
-        tfeldinhalt = CType(sender, Object).text
+        tfeldname = sender.name
+        tfeldinhalt = sender.text
 
         'Efeld ermitteln
         Dim stelle1 As Integer

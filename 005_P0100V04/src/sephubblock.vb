@@ -233,8 +233,8 @@ Public Class sephubblock
         '**********
         On Error Resume Next
         NochmalRangeKontrolle = True
-        sbuffer = CType(sender, Object).name
-        wert = CType(sender, Object).text
+        sbuffer = sender.name
+        wert = sender.text
         Call DatenZurTextboxErmitteln("EFELDER", sbuffer, efeld, zusatz)
         ' Range prüfen
         '*************
@@ -1546,7 +1546,7 @@ ENDE:
     End Sub
     Private Sub Text1_0_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Text1_2.KeyDown, Text1_1.KeyDown, Text1_3.KeyDown, Text1_0.KeyDown
         Dim seh As String = ""
-        seh = CType(eventSender, Object).name : seh = seh.ToUpper()
+        seh = eventSender.name : seh = seh.ToUpper()
         ' Delete does not raise KeyPress, so the partner box is emptied here. Flow and lift of the
         ' same mode exclude each other.
         If eventArgs.KeyCode = System.Windows.Forms.Keys.Delete Then
@@ -1577,7 +1577,7 @@ ENDE:
         Else
             ' Erlaubte Zeichen - Stelle
             '**************************
-            Call DatenZurTextboxErmitteln("EFELDER", CType(eventSender, Object).name, wert, ZusatzNachkommanStelle)
+            Call DatenZurTextboxErmitteln("EFELDER", eventSender.name, wert, ZusatzNachkommanStelle)
             seh1 = Mid(wert, 1, 1)
             ' Only numeric specs swap the separator; a typed "." becomes "," when the locale
             ' separator is a comma.
@@ -1591,7 +1591,7 @@ ENDE:
                     eventArgs.KeyChar = CChar(Utility_sdecimal)
                 End If
             End If
-            sbuffer = CType(eventSender, Object).name : sbuffer = sbuffer.ToUpper()
+            sbuffer = eventSender.name : sbuffer = sbuffer.ToUpper()
             Call DatenZurTextboxErmitteln("ERLAUBT", sbuffer, wert, ZusatzNachkommanStelle)
             ' Keys not in the allowed list beep and are dropped. Backspace is in the list.
             If wert <> "" Then
@@ -1611,8 +1611,8 @@ fertig:
     End Sub
     Private Sub Text1_0_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text1_2.Enter, Text1_1.Enter, Text1_3.Enter, Text1_0.Enter
         ' Selecting the whole text lets the next key replace it.
-        CType(sender, Object).SelectionStart = 0
-        CType(sender, Object).SelectionLength = Len(CType(sender, Object).Text)
+        sender.SelectionStart = 0
+        sender.SelectionLength = Len(sender.Text)
     End Sub
     Private Sub Text1_0_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Text1_2.Validating, Text1_1.Validating, Text1_3.Validating, Text1_0.Validating
         Dim meldung As String = ""
@@ -1620,13 +1620,13 @@ fertig:
         Dim efeld As String = ""
         Dim fehler As Integer : Dim wert As String = "" : Dim erlaubt As String = ""
         Dim zusatz As Integer
-        sbuffer = CType(eventSender, Object).name : sbuffer = sbuffer.ToUpper()
+        sbuffer = eventSender.name : sbuffer = sbuffer.ToUpper()
         Call DatenZurTextboxErmitteln("EFELDER", sbuffer, efeld, zusatz)
-        wert = CType(eventSender, Object).Text
+        wert = eventSender.Text
         Call Module1.EingabeKontrolle(fehler, meldung, efeld, wert, erlaubt, zusatz, 0)
         ' Fehler 1 empties the box and keeps focus there.
         If fehler = 1 Then
-            CType(eventSender, Object).Text = ""
+            eventSender.Text = ""
             eventArgs.Cancel = True
             Utility_Titel = UDIALOG(0, 0)
             Utility_Meldung = meldung
@@ -1641,7 +1641,7 @@ fertig:
             Else
                 ' On success the text is replaced by the erlaubt output of EingabeKontrolle,
                 ' right-trimmed.
-                CType(eventSender, Object).Text = RTrim(erlaubt)
+                eventSender.Text = RTrim(erlaubt)
             End If
         End If
 
