@@ -66,7 +66,7 @@ Partial Public Module Module1
         Dim oWordApp As Object
         Dim i_versionN As String
         Dim Systemversion As String
-        Dim Systemsprache As String
+        Dim HilfsText As String
         Dim iWordVersion As Single
         Dim p_titel1 As String
         Dim Pfad As String
@@ -189,66 +189,66 @@ Partial Public Module Module1
             '-----------------------------------------
             Utility.Utility_ErrPos = "06:WordDokumentErstellen"
 
-            ' Systemsprache serves as scratch text for every step below and keeps the value of the
+            ' HilfsText serves as scratch text for every step below and keeps the value of the
             ' last step that set it.
-            Systemsprache = Utility.Utility_Benutzer(0)
+            HilfsText = Utility.Utility_Benutzer(0)
 
 
             ' Both branches add the NWUser tag; only the SN flag differs. Example:
             ' Utility_Benutzer(0) followed by "[SN=False][NWUser=...]".
             If Utility.Utility_WelvenorNetz Then
-                Systemsprache = Systemsprache & "[SN=True]"
-                Systemsprache = Systemsprache & "[NWUser=" & Utility_NWUserName & "]"
+                HilfsText = HilfsText & "[SN=True]"
+                HilfsText = HilfsText & "[NWUser=" & Utility_NWUserName & "]"
             Else
-                Systemsprache = Systemsprache & "[SN=False]"
-                Systemsprache = Systemsprache & "[NWUser=" & Utility_NWUserName & "]"
+                HilfsText = HilfsText & "[SN=False]"
+                HilfsText = HilfsText & "[NWUser=" & Utility_NWUserName & "]"
             End If
 
 
             ' The Author property goes to the report, which has been active since the Activate
             ' above.
-            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertyAuthor) = Systemsprache
+            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertyAuthor) = HilfsText
 
             '---------------------------------
             Utility.Utility_ErrPos = "07:WordDokumentErstellen"
             ' UserName, UserInitials and UserAddress are set on the Word application, not on the
             ' report document.
-            oWordApp.Application.UserName = Systemsprache
+            oWordApp.Application.UserName = HilfsText
             '-----
             Utility.Utility_ErrPos = "08:WordDokumentErstellen"
             oWordApp.Application.UserInitials = "-/-"
             '-----
             Utility.Utility_ErrPos = "09:WordDokumentErstellen"
             ' Chr(13) separates the five address parts, which gives a five-line address.
-            Systemsprache = Utility.Utility_Adress(0) & Chr(13)
-            Systemsprache = Systemsprache & Utility.Utility_Adress(1) & Chr(13)
-            Systemsprache = Systemsprache & Utility.Utility_Adress(2) & Chr(13)
-            Systemsprache = Systemsprache & Utility.Utility_Adress(3) & Chr(13)
-            Systemsprache = Systemsprache & Utility.Utility_Adress(4)
-            oWordApp.Application.UserAddress = Systemsprache
+            HilfsText = Utility.Utility_Adress(0) & Chr(13)
+            HilfsText = HilfsText & Utility.Utility_Adress(1) & Chr(13)
+            HilfsText = HilfsText & Utility.Utility_Adress(2) & Chr(13)
+            HilfsText = HilfsText & Utility.Utility_Adress(3) & Chr(13)
+            HilfsText = HilfsText & Utility.Utility_Adress(4)
+            oWordApp.Application.UserAddress = HilfsText
             '-----
             Utility.Utility_ErrPos = "10:WordDokumentErstellen"
-            Systemsprache = Utility.Utility_Firma
-            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertyCompany) = Systemsprache
+            HilfsText = Utility.Utility_Firma
+            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertyCompany) = HilfsText
             '-----
             Utility.Utility_ErrPos = "11:WordDokumentErstellen"
-            Systemsprache = Utility.Utility_ModulTitel & "[" & Utility.Utility_ModulTitel1 & "]"
-            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertyTitle) = Systemsprache
+            HilfsText = Utility.Utility_ModulTitel & "[" & Utility.Utility_ModulTitel1 & "]"
+            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertyTitle) = HilfsText
             '-----
             Utility.Utility_ErrPos = "12:WordDokumentErstellen"
-            Systemsprache = "[ProgName:" & Utility.Utility_ProgName & "]"
-            Systemsprache = Systemsprache & "[ProgVersion:" & Utility.Utility_ModulVersionIntern & "]"
-            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertyComments) = Systemsprache
+            HilfsText = "[ProgName:" & Utility.Utility_ProgName & "]"
+            HilfsText = HilfsText & "[ProgVersion:" & Utility.Utility_ModulVersionIntern & "]"
+            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertyComments) = HilfsText
             '-----
             Utility.Utility_ErrPos = "13:WordDokumentErstellen"
-            Systemsprache = "[Sprache=" & Utility.Utility_DruckSpracheVorlageGewaehlt & "]"
-            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertyCategory) = Systemsprache
+            HilfsText = "[Sprache=" & Utility.Utility_DruckSpracheVorlageGewaehlt & "]"
+            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertyCategory) = HilfsText
 
             '------
 
             Utility.Utility_ErrPos = "14:WordDokumentErstellen"
-            Systemsprache = "FestigkeitsBererechnung"
-            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertySubject) = Systemsprache
+            HilfsText = "FestigkeitsBererechnung"
+            oWordApp.ActiveDocument.BuiltInDocumentProperties(VBwdm.WdBuiltInProperty.wdPropertySubject) = HilfsText
             '-----
             Utility.Utility_ErrPos = "15:WordDokumentErstellen"
             ' Paired with the "ZURUECKSETZEN" call before the final save, and both take
@@ -309,13 +309,13 @@ Partial Public Module Module1
             ' Registry value WORD/FensterStatus, default "MIN". It is compared trimmed and
             ' upper-cased, and any value other than MAX or MIN leaves the window state unchanged.
             ' Word is made visible afterwards, minimized by default.
-            Call UTILITYLeseVBREG("", "WORD", "FensterStatus", "MIN", Systemsprache)
-            Systemsprache = UCase(Trim(Systemsprache))
+            Call UTILITYLeseVBREG("", "WORD", "FensterStatus", "MIN", HilfsText)
+            HilfsText = UCase(Trim(HilfsText))
 
-            If Systemsprache = "MAX" Then
+            If HilfsText = "MAX" Then
                 oWordApp.Application.WindowState = VBwdm.WdWindowState.wdWindowStateMaximize
             End If
-            If Systemsprache = "MIN" Then
+            If HilfsText = "MIN" Then
                 oWordApp.Application.WindowState = VBwdm.WdWindowState.wdWindowStateMinimize
             End If
 
@@ -361,34 +361,34 @@ Partial Public Module Module1
 
             '--------------
             Utility.Utility_ErrPos = "107.00:WordDokumentErstellen"
-            Call UTILITYWORDModulBezAlle(Systemsprache)
-            Call WORDErsetzen(oWordApp, Systemsprache, "#titel#", -1, 10, 0, 0)
+            Call UTILITYWORDModulBezAlle(HilfsText)
+            Call WORDErsetzen(oWordApp, HilfsText, "#titel#", -1, 10, 0, 0)
             '----
             Utility.Utility_ErrPos = "108.00:WordDokumentErstellen"
             Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung1_Unicode, bau.form1_Bemerkung1)
-            Systemsprache = bau.form1_Bemerkung1
+            HilfsText = bau.form1_Bemerkung1
             ' A blank remark is passed as "~", the same value used below for placeholders that get
             ' no text.
-            If Trim(Systemsprache) = "" Then Systemsprache = "~"
-            Call WORDErsetzen(oWordApp, Systemsprache, "#bemerk1#", 0, 8, 0, 0)
+            If Trim(HilfsText) = "" Then HilfsText = "~"
+            Call WORDErsetzen(oWordApp, HilfsText, "#bemerk1#", 0, 8, 0, 0)
             '----
             Utility.Utility_ErrPos = "109.00:WordDokumentErstellen"
             Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung2_Unicode, bau.form1_Bemerkung2)
-            Systemsprache = bau.form1_Bemerkung2
-            If Trim(Systemsprache) = "" Then Systemsprache = "~"
-            Call WORDErsetzen(oWordApp, Systemsprache, "#bemerk2#", 0, 8, 0, 0)
+            HilfsText = bau.form1_Bemerkung2
+            If Trim(HilfsText) = "" Then HilfsText = "~"
+            Call WORDErsetzen(oWordApp, HilfsText, "#bemerk2#", 0, 8, 0, 0)
             '----
             Utility.Utility_ErrPos = "110.00:WordDokumentErstellen"
             Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung3_Unicode, bau.form1_Bemerkung3)
-            Systemsprache = bau.form1_Bemerkung3
-            If Trim(Systemsprache) = "" Then Systemsprache = "~"
-            Call WORDErsetzen(oWordApp, Systemsprache, "#bemerk3#", 0, 8, 0, 0)
+            HilfsText = bau.form1_Bemerkung3
+            If Trim(HilfsText) = "" Then HilfsText = "~"
+            Call WORDErsetzen(oWordApp, HilfsText, "#bemerk3#", 0, 8, 0, 0)
             '----
             Utility.Utility_ErrPos = "111.00:WordDokumentErstellen"
             Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung4_Unicode, bau.form1_Bemerkung4)
-            Systemsprache = bau.form1_Bemerkung4
-            If Trim(Systemsprache) = "" Then Systemsprache = "~"
-            Call WORDErsetzen(oWordApp, Systemsprache, "#bemerk4#", 0, 8, 0, 0)
+            HilfsText = bau.form1_Bemerkung4
+            If Trim(HilfsText) = "" Then HilfsText = "~"
+            Call WORDErsetzen(oWordApp, HilfsText, "#bemerk4#", 0, 8, 0, 0)
 
             '********************* 
             'Rohrweite berechnung
@@ -400,34 +400,34 @@ Partial Public Module Module1
             ' processed twice and two blocks are inserted.
             If Trim(bau.form2_Norm) = "DIN" Then
                 If bau.form2_iausleg(0) = -1 Then
-                    Systemsprache = UCase(Trim("TAB_00020"))
+                    HilfsText = UCase(Trim("TAB_00020"))
                     p_titel1 = "#TAB_00000#"
                     Call WORDErsetzen(oWordApp, "~", p_titel1, -1, 8, 0, 0)
-                    oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=Systemsprache, ConfirmConversions:=False, Link:=False, Attachment:=False)
+                    oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=HilfsText, ConfirmConversions:=False, Link:=False, Attachment:=False)
                 End If
 
                 If bau.form2_iausleg(1) = -1 Then
-                    Systemsprache = UCase(Trim("TAB_00021"))
+                    HilfsText = UCase(Trim("TAB_00021"))
                     p_titel1 = "#TAB_00000#"
                     Call WORDErsetzen(oWordApp, "~", p_titel1, -1, 8, 0, 0)
-                    oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=Systemsprache, ConfirmConversions:=False, Link:=False, Attachment:=False)
+                    oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=HilfsText, ConfirmConversions:=False, Link:=False, Attachment:=False)
                 End If
             End If
             '---
             Utility.Utility_ErrPos = "113.00:WordDokumentErstellen"
             If Trim(bau.form2_Norm) = "ASTM" Then
                 If bau.form2_iausleg(0) = -1 Then
-                    Systemsprache = UCase(Trim("TAB_00022"))
+                    HilfsText = UCase(Trim("TAB_00022"))
                     p_titel1 = "#TAB_00000#"
                     Call WORDErsetzen(oWordApp, "~", p_titel1, -1, 8, 0, 0)
-                    oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=Systemsprache, ConfirmConversions:=False, Link:=False, Attachment:=False)
+                    oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=HilfsText, ConfirmConversions:=False, Link:=False, Attachment:=False)
                 End If
 
                 If bau.form2_iausleg(1) = -1 Then
-                    Systemsprache = UCase(Trim("TAB_00023"))
+                    HilfsText = UCase(Trim("TAB_00023"))
                     p_titel1 = "#TAB_00000#"
                     Call WORDErsetzen(oWordApp, "~", p_titel1, -1, 8, 0, 0)
-                    oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=Systemsprache, ConfirmConversions:=False, Link:=False, Attachment:=False)
+                    oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=HilfsText, ConfirmConversions:=False, Link:=False, Attachment:=False)
                 End If
             End If
 
@@ -435,45 +435,45 @@ Partial Public Module Module1
             'Anschluss links 
             '*****************
             Utility.Utility_ErrPos = "114.00:WordDokumentErstellen"
-            ' The flags are checked in order and each match overwrites Systemsprache, so with
+            ' The flags are checked in order and each match overwrites HilfsText, so with
             ' several left flags set the last one wins. The name chosen here is the bookmark that
             ' InsertFile reads from VorlageBausteine, so every TAB_ name must exist there as a
             ' bookmark.
             If bau.form2_ianschlussL(0) = -1 Then
-                Systemsprache = UCase(Trim("TAB_00001"))
+                HilfsText = UCase(Trim("TAB_00001"))
                 p_titel1 = "#TAB_00001#"
                 ' The first character of form2_erganschlusskon governs the left side and the
                 ' second character the right side. iausleg(1) = -1 forces the same variant.
                 ' Example: "IA" selects TAB_00003 on the left and TAB_00002 on the right when
                 ' iausleg(1) is not -1.
                 If Mid(bau.form2_erganschlusskon, 1, 1) = "I" Then
-                    Systemsprache = UCase(Trim("TAB_00003"))
+                    HilfsText = UCase(Trim("TAB_00003"))
                 End If
                 If bau.form2_iausleg(1) = -1 Then
-                    Systemsprache = UCase(Trim("TAB_00003"))
+                    HilfsText = UCase(Trim("TAB_00003"))
                 End If
             End If
 
             If bau.form2_ianschlussL(1) = -1 Then
-                Systemsprache = UCase(Trim("TAB_00005"))
+                HilfsText = UCase(Trim("TAB_00005"))
                 p_titel1 = "#TAB_00001#"
             End If
 
             If bau.form2_ianschlussL(2) = -1 Then
-                Systemsprache = UCase(Trim("TAB_00011"))
+                HilfsText = UCase(Trim("TAB_00011"))
                 p_titel1 = "#TAB_00001#"
                 If bau.form2_iausleg(1) = -1 Then
-                    Systemsprache = UCase(Trim("TAB_00013"))
+                    HilfsText = UCase(Trim("TAB_00013"))
                 End If
             End If
 
             If bau.form2_ianschlussL(3) = -1 Then
-                Systemsprache = UCase(Trim("TAB_00009"))
+                HilfsText = UCase(Trim("TAB_00009"))
                 p_titel1 = "#TAB_00001#"
             End If
 
             If bau.form2_ianschlussL(4) = -1 Then
-                Systemsprache = UCase(Trim("TAB_00007"))
+                HilfsText = UCase(Trim("TAB_00007"))
                 p_titel1 = "#TAB_00001#"
             End If
 
@@ -483,7 +483,7 @@ Partial Public Module Module1
             ' InsertFile inserts at the current Selection, so the block lands wherever the
             ' selection is after this replace. Keep the two calls in this order.
             Call WORDErsetzen(oWordApp, "~", p_titel1, -1, 8, 0, 0)
-            oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=Systemsprache, ConfirmConversions:=False, Link:=False, Attachment:=False)
+            oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=HilfsText, ConfirmConversions:=False, Link:=False, Attachment:=False)
 
             '******************
             'Anschluss rechts
@@ -495,34 +495,34 @@ Partial Public Module Module1
             ' R(1) is 0. The output block for the right connection further down repeats these
             ' conditions and must be changed together with them.
             If (bau.form2_ianschlussR(6) = -1 And bau.form2_ianschlussL(0) = -1) Or bau.form2_ianschlussR(0) = -1 Then
-                Systemsprache = UCase(Trim("TAB_00002"))
+                HilfsText = UCase(Trim("TAB_00002"))
                 p_titel1 = "#TAB_00002#"
-                If Mid(bau.form2_erganschlusskon, 2, 1) = "I" Then Systemsprache = UCase(Trim("TAB_00004"))
+                If Mid(bau.form2_erganschlusskon, 2, 1) = "I" Then HilfsText = UCase(Trim("TAB_00004"))
                 If bau.form2_iausleg(1) = -1 Then
-                    Systemsprache = UCase(Trim("TAB_00004"))
+                    HilfsText = UCase(Trim("TAB_00004"))
                 End If
             End If
 
             If (bau.form2_ianschlussR(6) = -1 And bau.form2_ianschlussL(1) = -1) Or bau.form2_ianschlussR(1) = -1 Then
-                Systemsprache = UCase(Trim("TAB_00006"))
+                HilfsText = UCase(Trim("TAB_00006"))
                 p_titel1 = "#TAB_00002#"
             End If
 
             If (bau.form2_ianschlussR(6) = -1 And bau.form2_ianschlussL(2) = -1) Or bau.form2_ianschlussR(2) = -1 Then
-                Systemsprache = UCase(Trim("TAB_00012"))
+                HilfsText = UCase(Trim("TAB_00012"))
                 p_titel1 = "#TAB_00002#"
                 If bau.form2_iausleg(1) = -1 Then
-                    Systemsprache = UCase(Trim("TAB_00014"))
+                    HilfsText = UCase(Trim("TAB_00014"))
                 End If
             End If
 
             If (bau.form2_ianschlussR(6) = -1 And bau.form2_ianschlussL(3) = -1) Or bau.form2_ianschlussR(3) = -1 Then
-                Systemsprache = UCase(Trim("TAB_00010"))
+                HilfsText = UCase(Trim("TAB_00010"))
                 p_titel1 = "#TAB_00002#"
             End If
 
             If (bau.form2_ianschlussR(6) = -1 And bau.form2_ianschlussL(4) = -1) Or bau.form2_ianschlussR(4) = -1 Then
-                Systemsprache = UCase(Trim("TAB_00008"))
+                HilfsText = UCase(Trim("TAB_00008"))
                 p_titel1 = "#TAB_00002#"
             End If
 
@@ -530,7 +530,7 @@ Partial Public Module Module1
             End If
 
             Call WORDErsetzen(oWordApp, "~", p_titel1, -1, 8, 0, 0)
-            oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=Systemsprache, ConfirmConversions:=False, Link:=False, Attachment:=False)
+            oWordApp.Selection.InsertFile(FileName:=VorlageBausteine, Range:=HilfsText, ConfirmConversions:=False, Link:=False, Attachment:=False)
 
             '********************
             'weitere allg infos
@@ -563,8 +563,8 @@ Partial Public Module Module1
                     If bau.form2_itabtyp = 0 Then p_titel1 = " STD"
                     If bau.form2_itabtyp = 1 Then p_titel1 = " SPL"
                     If bau.form2_itabtyp = 2 Then p_titel1 = " LTD"
-                    Systemsprache = "CL " & Trim(ASME_Druckstufe_SE_Eintritt) & " " & p_titel1
-                    Call WORDErsetzen(oWordApp, Systemsprache, "#berpn1#", 0, 8, 0, 0)
+                    HilfsText = "CL " & Trim(ASME_Druckstufe_SE_Eintritt) & " " & p_titel1
+                    Call WORDErsetzen(oWordApp, HilfsText, "#berpn1#", 0, 8, 0, 0)
                 End If
             End If
             If bau.form2_ianschlussL(1) = -1 Then
@@ -600,8 +600,8 @@ Partial Public Module Module1
                     If bau.form2_itabtyp = 0 Then p_titel1 = " STD"
                     If bau.form2_itabtyp = 1 Then p_titel1 = " SPL"
                     If bau.form2_itabtyp = 2 Then p_titel1 = " LTD"
-                    Systemsprache = "CL " & Trim(ASME_Druckstufe_SE_Austritt) & " " & p_titel1
-                    Call WORDErsetzen(oWordApp, Systemsprache, "#berpn1#", 0, 8, 0, 0)
+                    HilfsText = "CL " & Trim(ASME_Druckstufe_SE_Austritt) & " " & p_titel1
+                    Call WORDErsetzen(oWordApp, HilfsText, "#berpn1#", 0, 8, 0, 0)
                 End If
             End If
             If (bau.form2_ianschlussR(6) = -1 And bau.form2_ianschlussL(1) = -1) Or bau.form2_ianschlussR(1) = -1 Then
@@ -662,29 +662,29 @@ Partial Public Module Module1
 
             Utility.Utility_ErrPos = "123.00:WordDokumentErstellen"
             Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung5_Unicode, bau.form1_Bemerkung5)
-            Systemsprache = bau.form1_Bemerkung5
-            If Trim(Systemsprache) = "" Then Systemsprache = "~"
+            HilfsText = bau.form1_Bemerkung5
+            If Trim(HilfsText) = "" Then HilfsText = "~"
             ' The tags "#b1#" to "#b4#" are used again on the second template. Each set is filled
             ' while its own template is active.
-            Call WORDErsetzen(oWordApp, Systemsprache, "#b1#", 0, 8, 0, 0)
+            Call WORDErsetzen(oWordApp, HilfsText, "#b1#", 0, 8, 0, 0)
             '----
             Utility.Utility_ErrPos = "109.00:WordDokumentErstellen"
             Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung6_Unicode, bau.form1_Bemerkung6)
-            Systemsprache = bau.form1_Bemerkung6
-            If Trim(Systemsprache) = "" Then Systemsprache = "~"
-            Call WORDErsetzen(oWordApp, Systemsprache, "#b2#", 0, 8, 0, 0)
+            HilfsText = bau.form1_Bemerkung6
+            If Trim(HilfsText) = "" Then HilfsText = "~"
+            Call WORDErsetzen(oWordApp, HilfsText, "#b2#", 0, 8, 0, 0)
             '----
             Utility.Utility_ErrPos = "110.00:WordDokumentErstellen"
             Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung7_Unicode, bau.form1_Bemerkung7)
-            Systemsprache = bau.form1_Bemerkung7
-            If Trim(Systemsprache) = "" Then Systemsprache = "~"
-            Call WORDErsetzen(oWordApp, Systemsprache, "#b3#", 0, 8, 0, 0)
+            HilfsText = bau.form1_Bemerkung7
+            If Trim(HilfsText) = "" Then HilfsText = "~"
+            Call WORDErsetzen(oWordApp, HilfsText, "#b3#", 0, 8, 0, 0)
             '----
             Utility.Utility_ErrPos = "111.00:WordDokumentErstellen"
             Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung8_Unicode, bau.form1_Bemerkung8)
-            Systemsprache = bau.form1_Bemerkung8
-            If Trim(Systemsprache) = "" Then Systemsprache = "~"
-            Call WORDErsetzen(oWordApp, Systemsprache, "#b4#", 0, 8, 0, 0)
+            HilfsText = bau.form1_Bemerkung8
+            If Trim(HilfsText) = "" Then HilfsText = "~"
+            Call WORDErsetzen(oWordApp, HilfsText, "#b4#", 0, 8, 0, 0)
 
             Utility.Utility_ErrPos = "199:WordDokumentErstellen"
             Call WORDFusszeilen(oWordApp, 1, WordDatei, datum, iWordJahrzahl)
@@ -697,24 +697,24 @@ Partial Public Module Module1
                 oWordApp.ActiveWindow.ActivePane.View.Zoom.Percentage = 100
                 '-----------
                 Utility.Utility_ErrPos = "201.00:WordDokumentErstellen"
-                Systemsprache = Utility.Utility_ModulTitel_Ausdruck
+                HilfsText = Utility.Utility_ModulTitel_Ausdruck
                 ' Compares the first five characters upper-cased, so "va500..." also matches. Any
                 ' other type gets the title alone.
                 If UCase(Mid(bau.form2_armaturintern, 1, 5)) = "VA500" Then
-                    Systemsprache = Systemsprache & " " & DRUCKDIALOG(9)
+                    HilfsText = HilfsText & " " & DRUCKDIALOG(9)
                 End If
 
                 If UCase(Mid(bau.form2_armaturintern, 1, 5)) = "VA510" Then
-                    Systemsprache = Systemsprache & " " & DRUCKDIALOG(10)
+                    HilfsText = HilfsText & " " & DRUCKDIALOG(10)
                 End If
 
 
-                Call WORDErsetzen(oWordApp, Systemsprache, "#modul#", -1, 12, 0, 0)
+                Call WORDErsetzen(oWordApp, HilfsText, "#modul#", -1, 12, 0, 0)
                 '----
                 Utility.Utility_ErrPos = "202.00:WordDokumentErstellen"
-                Systemsprache = DRUCKDIALOG(11)
-                If Trim(Systemsprache) = "" Then Systemsprache = "~"
-                Call WORDErsetzen(oWordApp, Systemsprache, "#modul1#", -1, 10, 0, 0)
+                HilfsText = DRUCKDIALOG(11)
+                If Trim(HilfsText) = "" Then HilfsText = "~"
+                Call WORDErsetzen(oWordApp, HilfsText, "#modul1#", -1, 10, 0, 0)
                 '------------------------------
                 Utility.Utility_ErrPos = "203.00:WordDokumentErstellen"
                 Call Ausgabe_antreingabe(oWordApp)
@@ -736,24 +736,24 @@ Partial Public Module Module1
                 'Beméekung
                 Utility.Utility_ErrPos = "205.00:WordDokumentErstellen"
                 Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung9_Unicode, bau.form1_Bemerkung9)
-                Systemsprache = bau.form1_Bemerkung9
-                If Trim(Systemsprache) = "" Then Systemsprache = "~"
-                Call WORDErsetzen(oWordApp, Systemsprache, "#b1#", 0, 8, 0, 0)
+                HilfsText = bau.form1_Bemerkung9
+                If Trim(HilfsText) = "" Then HilfsText = "~"
+                Call WORDErsetzen(oWordApp, HilfsText, "#b1#", 0, 8, 0, 0)
                 Utility.Utility_ErrPos = "206.00:WordDokumentErstellen"
                 Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung10_Unicode, bau.form1_Bemerkung10)
-                Systemsprache = bau.form1_Bemerkung10
-                If Trim(Systemsprache) = "" Then Systemsprache = "~"
-                Call WORDErsetzen(oWordApp, Systemsprache, "#b2#", 0, 8, 0, 0)
+                HilfsText = bau.form1_Bemerkung10
+                If Trim(HilfsText) = "" Then HilfsText = "~"
+                Call WORDErsetzen(oWordApp, HilfsText, "#b2#", 0, 8, 0, 0)
                 Utility.Utility_ErrPos = "207.00:WordDokumentErstellen"
                 Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung11_Unicode, bau.form1_Bemerkung11)
-                Systemsprache = bau.form1_Bemerkung11
-                If Trim(Systemsprache) = "" Then Systemsprache = "~"
-                Call WORDErsetzen(oWordApp, Systemsprache, "#b3#", 0, 8, 0, 0)
+                HilfsText = bau.form1_Bemerkung11
+                If Trim(HilfsText) = "" Then HilfsText = "~"
+                Call WORDErsetzen(oWordApp, HilfsText, "#b3#", 0, 8, 0, 0)
                 Utility.Utility_ErrPos = "208.00:WordDokumentErstellen"
                 Call Utility.UTILITYUnicode_AufString(bau.form1_Bemerkung12_Unicode, bau.form1_Bemerkung12)
-                Systemsprache = bau.form1_Bemerkung12
-                If Trim(Systemsprache) = "" Then Systemsprache = "~"
-                Call WORDErsetzen(oWordApp, Systemsprache, "#b4#", 0, 8, 0, 0)
+                HilfsText = bau.form1_Bemerkung12
+                If Trim(HilfsText) = "" Then HilfsText = "~"
+                Call WORDErsetzen(oWordApp, HilfsText, "#b4#", 0, 8, 0, 0)
                 '------------------------------------------
                 Utility.Utility_ErrPos = "299:WordDokumentErstellen"
                 Call WORDFusszeilen(oWordApp, 2, WordDatei, datum, iWordJahrzahl)
@@ -825,11 +825,11 @@ Partial Public Module Module1
             Utility.Utility_ErrPos = "998:WordDokumentErstellen"
             ' Pipe-separated text: Utility_Firma, ModulTitel, ModulTitel1, then "ProgName:..." and
             ' "ProgVersion:...", ending with "|". It is stored in FIRST_CREATE01.
-            Systemsprache = Utility.Utility_Firma & "|" & Utility.Utility_ModulTitel & "|" & Utility.Utility_ModulTitel1 & "|ProgName:" & Utility.Utility_ProgName & "|" & "ProgVersion:" & Utility.Utility_ModulVersionIntern & "|"
+            HilfsText = Utility.Utility_Firma & "|" & Utility.Utility_ModulTitel & "|" & Utility.Utility_ModulTitel1 & "|ProgName:" & Utility.Utility_ProgName & "|" & "ProgVersion:" & Utility.Utility_ModulVersionIntern & "|"
             ' Now and LokalerPC are joined with no separator. FIRST_CREATE02 to FIRST_CREATE10 all
             ' receive "<leer>".
             Call WORDSchreibeVariable(oWordApp, "FIRST_CREATE00", ("VariCreate=" & Now() & Trim(bau.LokalerPC)), "FALSE")
-            Call WORDSchreibeVariable(oWordApp, "FIRST_CREATE01", Systemsprache, "FALSE")
+            Call WORDSchreibeVariable(oWordApp, "FIRST_CREATE01", HilfsText, "FALSE")
             Call WORDSchreibeVariable(oWordApp, "FIRST_CREATE02", "<leer>", "FALSE")
             Call WORDSchreibeVariable(oWordApp, "FIRST_CREATE03", "<leer>", "FALSE")
             Call WORDSchreibeVariable(oWordApp, "FIRST_CREATE04", "<leer>", "FALSE")
