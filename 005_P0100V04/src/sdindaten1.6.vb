@@ -107,7 +107,7 @@ Partial Public Class sdindaten1
                 ' When iAnsi is -1, VentilDS is shown directly. Otherwise the class is left-padded
                 ' to three digits, so "5" gives "005" and "25" gives "025". An empty class or one
                 ' longer than three characters leaves the label text unchanged.
-                If iAnsi = CDbl(-1) Then
+                If iAnsi = -1 Then
                     LabelDS.Text = bau.form1_VentilDS
                 Else
                     If Len(Trim(bau.form1_VentilClass_E)) = 1 Then
@@ -138,7 +138,7 @@ Partial Public Class sdindaten1
         ToolBarButton4.Visible = False
         ' The special-valve button is hidden by default and shown only when form2_BereichSpezial
         ' is -1.
-        If bau.form2_BereichSpezial = CDbl(-1) Then ToolBarButton4.Visible = True
+        If bau.form2_BereichSpezial = -1 Then ToolBarButton4.Visible = True
         ' An unknown status leaves the previous image in place. Image.FromFile throws if the
         ' bitmap file is missing.
         If bau.form1_VentilStatus = "ERROR" Then
@@ -170,7 +170,7 @@ Partial Public Class sdindaten1
 
         'Tooltip:
         '--------
-        If iAnsi = CDbl(-1) Then
+        If iAnsi = -1 Then
             ' Val gives 0 for non-numeric text, so such a class reads sdin_ds(0). Characters 5 to
             ' 7 of the entry are appended. The two branches differ only in the MDIALOG(8, ...)
             ' text.
@@ -229,7 +229,7 @@ Partial Public Class sdindaten1
         'Neueinstellung eines Vorhandenen Ventils:
         'große Labels
         '=========================================
-        If bau.form1_iEndauslegung_OK = CDbl(0) Then
+        If bau.form1_iEndauslegung_OK = 0 Then
 
             ' An existing valve starts from its stored material code and the default seat, cap and
             ' flange. These values are copied before the labels and the belegen calls read them.
@@ -318,7 +318,7 @@ Partial Public Class sdindaten1
 
             'Berechnungsvariable löschen:
             '----------------------------
-            bau.form1_iHubblock_OK = CDbl(0)
+            bau.form1_iHubblock_OK = 0
             ' The lift-block results are reset to the "no value" marker and the flag to 0 before
             ' SDIN_Berechnen2 runs.
             bau.form27_qmerfblock = MDEF
@@ -393,7 +393,7 @@ Partial Public Class sdindaten1
 
         ' A manually entered material code locks List2_0 and shows LabelMatCodeM instead of
         ' LabelMatCode. Only the unlocked list is owner-drawn.
-        If bau.EndAus_MatcodeEingabe = CDbl(-1) Then
+        If bau.EndAus_MatcodeEingabe = -1 Then
             Check2.Checked = True
             List2_0.Enabled = False
 
@@ -411,7 +411,7 @@ Partial Public Class sdindaten1
             List2_0.DrawMode = DrawMode.OwnerDrawFixed
         End If 'materialcode
 
-        If bau.EndAus_MatcodeMark = CDbl(-1) Then
+        If bau.EndAus_MatcodeMark = -1 Then
             LabelMatcodeMark.Text = "X"
             Check1.Checked = True
         Else
@@ -559,7 +559,7 @@ Partial Public Class sdindaten1
 
         Else
 
-            If bau.EndAus_SpezialVentilAktiviert = CDbl(-1) Then
+            If bau.EndAus_SpezialVentilAktiviert = -1 Then
 
                 LabelSpezialVentilX.Visible = True
 
@@ -583,7 +583,7 @@ Partial Public Class sdindaten1
 
             End If
 
-            If bau.EndAus_SpezialVentilAktiviert = CDbl(-1) Then
+            If bau.EndAus_SpezialVentilAktiviert = -1 Then
 
                 RTB2.SelectedText = vbCr
                 UTILITYBitmapEinfuegen(RTB2, Utility_Lokal_Babsy32TempDir + "INFO.BMP")
@@ -652,19 +652,19 @@ Partial Public Class sdindaten1
         '-----------------------------------
         Utility.Utility_ErrPos = "02:ErgebnisClear"
         ' The form is flagged as modified on every call, whatever the source.
-        Global_FormModify = CDbl(-1)
+        Global_FormModify = -1
 
         Dim tmp As Integer = 0
 
-        If Woher = "LIST1_0" Then tmp = CDbl(-1)
-        If Woher = "LIST1_1" Then tmp = CDbl(-1)
-        If Woher = "LIST1_2" Then tmp = CDbl(-1)
-        If Woher = "LIST2_1" Then tmp = CDbl(-1)
-        If Woher = "OPTION1_0" Then tmp = CDbl(-1)
-        If Woher = "OPTION1_1" Then tmp = CDbl(-1)
+        If Woher = "LIST1_0" Then tmp = -1
+        If Woher = "LIST1_1" Then tmp = -1
+        If Woher = "LIST1_2" Then tmp = -1
+        If Woher = "LIST2_1" Then tmp = -1
+        If Woher = "OPTION1_0" Then tmp = -1
+        If Woher = "OPTION1_1" Then tmp = -1
 
         ' The special-valve data is blanked only for the six list and option sources named above.
-        If tmp = CDbl(-1) Then
+        If tmp = -1 Then
             BauBlank("SPEZIALVENTIL")
         End If
 
