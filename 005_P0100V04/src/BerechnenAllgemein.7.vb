@@ -481,7 +481,7 @@ A_PA_END:
                 ' abs. This also keeps the square root above away from negative arguments. If
                 ' wert2 is NaN, neither test holds and pe keeps the caller's value.
                 If wert1 <= wert2 Then
-                    pe = CSng(1.2)
+                    pe = 1.2
                 End If
 
                 Utility.UTILITYDebugAusgabe(TW, "zeta_e           [       ]: " & Utility.UTILITYMyFormat(zeta_e, 20) & " |", 4, 4, 0)
@@ -525,7 +525,7 @@ A_PA_END:
                 ' Same 1.2 bar abs fallback as for gas when the loss is not smaller than
                 ' pansprechwirk.
                 If wert1 <= wert2 Then
-                    pe = CSng(1.2)
+                    pe = 1.2
                 End If
 
                 Utility.UTILITYDebugAusgabe(TW, "zeta_e           [       ]: " & Utility.UTILITYMyFormat(zeta_e, 20) & " |", 4, 4, 0)

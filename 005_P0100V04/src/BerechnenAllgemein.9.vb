@@ -52,8 +52,8 @@ Partial Module BerechnenAllgemein
             Case Else
                 ' Log mode interpolates linearly in log10(y) and raises 10 to the result, so y1
                 ' and y2 must be positive. Example: y1 = 100, y2 = 1 and factor 0.5 give 10.
-                logx1 = System.Math.Log(CDbl(y2)) / System.Math.Log(CDbl(10))
-                Interpolation = System.Math.Pow(CDbl(10), logx1 + (System.Math.Log(CDbl(y1)) / System.Math.Log(CDbl(10)) - logx1) * if1)
+                logx1 = System.Math.Log(CDbl(y2)) / System.Math.Log(10)
+                Interpolation = System.Math.Pow(10, logx1 + (System.Math.Log(CDbl(y1)) / System.Math.Log(10) - logx1) * if1)
         End Select
 
     End Function
