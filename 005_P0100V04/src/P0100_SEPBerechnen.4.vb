@@ -327,7 +327,7 @@ Partial Module P0100_SEPBerechnen
                         ' The text is cut or padded to exactly 80 columns before the '|' part is
                         ' added. This way the flag part always starts at column 81, whatever the
                         ' text length.
-                        tempstr = Mid(CStr(sep_sonderheitALLE(i)) & Space(80), 1, 80) + CStr(tempstr)
+                        tempstr = Mid(sep_sonderheitALLE(i) & Space(80), 1, 80) + tempstr
                         sep_sonderheit(j) = tempstr
                     End If
                 End If

@@ -459,8 +459,8 @@ verlassen:
 
         ' VP_SEP(1) receives the design-limited outlet temperature, not the raw one.
         [Global].VP_SEP(1).ta_grdK = [Global].Global_Ta_GrdK
-        [Global].VP_SEP(1).ta_grdC = CSng(ta_design_GrdC_Ber)
-        [Global].VP_SEP(1).pmax_ansi_ta_GrdC = CSng(ta_design_GrdC_Ber)
+        [Global].VP_SEP(1).ta_grdC = ta_design_GrdC_Ber
+        [Global].VP_SEP(1).pmax_ansi_ta_GrdC = ta_design_GrdC_Ber
 
         ' Reset before the range check, so an early exit returns 0 for both pressures and leaves
         ' B16_5_Text_e and B16_5_Text_a unchanged.

@@ -870,7 +870,7 @@ Partial Public Module Utility
         ' This check must stay after every German assignment, because the English routine
         ' overwrites slots that were filled above. Any slot the English routine does not set keeps
         ' its German text.
-        If CInt(Sprache) = 2 Then
+        If Sprache = 2 Then
             UTILITYDialogBelegen_ENG()
         End If
     End Sub
