@@ -223,13 +223,13 @@ Partial Public Class sdaten8
         ' The label sits 4 pixels below LabelSerie, so Top 100 and Height 20 give 124.
         LabelInfo2.Top = LabelSerie.Top + LabelSerie.Height + 4
 
-        ' This runs after AutoScroll is set, so the scroll bar state is known. GetSystemMetrics(2)
+        ' This runs after AutoScroll is set, so the scroll bar state is known. GetSystemMetrics(SM_CXVSCROLL)
         ' is the width of a vertical scroll bar, added so the bar does not cover content.
         If Me.VerticalScroll.Visible = True Then
             If Not Utility.UTILITYCheckForSmallFonts("P0109", 0, 0) Then
                 Dim a As Integer
                 'Keine kleinen Fonts voreingestellt oder ADS
-                a = GetSystemMetrics(2)
+                a = GetSystemMetrics(SM_CXVSCROLL)
                 Size.Width += a
                 Size.Height = Size.Height
                 ' MaximumSize is raised first, otherwise the wider Size would be cut back to the

@@ -178,9 +178,9 @@ Partial Public Class vdaten1
             Dim pVersion As Integer = 0
             Dim pBuild As Integer = 0
             If UTILITYCheckForSmallFonts(pMid, pVersion, pBuild) = False Then
-                ' GetSystemMetrics index 2 is SM_CXVSCROLL, the width of a vertical scroll bar.
+                ' GetSystemMetrics(SM_CXVSCROLL) is the width of a vertical scroll bar.
                 ' MaximumSize is raised before Size because a form caps its Size at MaximumSize.
-                Dim Deltaw As Integer = GetSystemMetrics(2)
+                Dim Deltaw As Integer = GetSystemMetrics(SM_CXVSCROLL)
                 f_groesse.Width += Deltaw
                 f_groesse.Height = f_groesse.Height
                 Me.MaximumSize = f_groesse
