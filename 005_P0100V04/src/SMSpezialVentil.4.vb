@@ -246,7 +246,7 @@ Partial Public Class SMSpezialVentil
             If Position > 0 Then
                 ' Only the text after the first "|" counts, trimmed, so "abc | XF" yields
                 ' "XF".
-                Muster = Trim(CStr(Mid(Text, Position + 1)))
+                Muster = Trim(Mid(Text, Position + 1))
                 If Muster = bau.SP_Massbild Then
                     Exit For
                 End If
