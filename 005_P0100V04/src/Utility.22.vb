@@ -125,6 +125,7 @@ Partial Public Module Utility
 
     Public Enum FILEOPERATIONFLAGS
         FOF_ALLOWUNDO = &H40
+        FOF_NOCONFIRMATION = &H10
     End Enum
 
     ''' <summary>

@@ -470,7 +470,7 @@ EndOfSub:
 				'
 				If AllowUndo Then fo.fFlags = FILEOPERATIONFLAGS.FOF_ALLOWUNDO
 				' This ORs onto the flags, so an undo flag set above is kept.
-				If Not Confirmation Then fo.fFlags = fo.fFlags Or WORDGray
+				If Not Confirmation Then fo.fFlags = fo.fFlags Or FILEOPERATIONFLAGS.FOF_NOCONFIRMATION
 				'
 				'
 				fo.wFunc = FILEOPERATIONS.FO_DELETE
