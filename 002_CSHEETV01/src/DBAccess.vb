@@ -897,7 +897,7 @@ Public Module DBAccess
         End Property
         Friend ReadOnly Property DBopen() As Boolean
             Get
-                If CLSDbCon.State = ConnectionState.Open Then
+                If CLSDbCon IsNot Nothing AndAlso CLSDbCon.State = ConnectionState.Open Then
                     Return True
                 Else
                     Return False

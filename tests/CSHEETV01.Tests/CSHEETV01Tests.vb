@@ -147,6 +147,14 @@ Public Class CSHEETV01Tests
         End Using
     End Sub
 
+    '-- die DocMan-Datenbankprüfung ohne Verbindung (Initialisierung nicht gelungen) meldet "nicht verbunden"
+    <Fact>
+    Public Sub DBXCheckDbOk_OhneVerbindungMeldetNichtVerbunden()
+        Dim Meldung As String = ""
+        Assert.False(DBXCheckDbOk(New DMXClass_DbAccess, Meldung))
+        Assert.Equal("Database not connected", Meldung)
+    End Sub
+
     '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
