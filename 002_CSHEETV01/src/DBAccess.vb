@@ -885,7 +885,7 @@ Public Module DBAccess
         Friend ReadOnly Property DBConnected() As Boolean
             Get
                 If CLSDbCon Is Nothing = False Then
-                    If CLSDbCon.State = ConnectionState.Closed Then
+                    If CLSDbCon.State = ConnectionState.Open Then
                         Return True
                     Else
                         Return False
