@@ -478,6 +478,8 @@ Partial Public Module Module1
             End If
 
             If bau.form2_ianschlussL(5) = -1 Then
+                HilfsText = UCase(Trim("TAB_00015"))
+                p_titel1 = "#TAB_00001#"
             End If
 
             ' InsertFile inserts at the current Selection, so the block lands wherever the
