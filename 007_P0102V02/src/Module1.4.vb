@@ -529,6 +529,8 @@ Partial Public Module Module1
             End If
 
             If (bau.form2_ianschlussR(6) = -1 And bau.form2_ianschlussL(5) = -1) Or bau.form2_ianschlussR(5) = -1 Then
+                HilfsText = UCase(Trim("TAB_00016"))
+                p_titel1 = "#TAB_00002#"
             End If
 
             Call WORDErsetzen(oWordApp, "~", p_titel1, -1, 8, 0, 0)

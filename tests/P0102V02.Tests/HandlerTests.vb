@@ -385,6 +385,24 @@ Public Class HandlerTests
         Assert.DoesNotMatch("#\w+#", Text.Substring(0, Fuss))
     End Sub
 
+    '-- ein berechneter Datensatz mit Gewinde am Eintritt und Austritt wie Eintritt (wie ihn eine Datei mit diesem Anschluss
+    '-- bringt): Word neu setzt für beide Seiten den Baustein Gewinde ein, nicht einen früheren Baustein oder den Bemerkungstext
+    <Fact>
+    Public Sub WordNeu_GewindeAnEinUndAustritt_SchreibtGewindeBausteine()
+        Using s As New START
+            s.Show()
+            Application.DoEvents()
+            Groessenbestimmung(s)
+            bau.form2_ianschlussL(0) = 0
+            bau.form2_ianschlussL(5) = -1
+            SpeichernUndWordNeu(s, Ordner & "GEWINDE." & Utility_DatenDateiEndung)
+            UTILITYDatenUndWORDDateiENTSperren("")
+        End Using
+        Dim Dokument As String = Ordner & "GEWINDE_" & Utility_DatenDateiEndung & ".DOC"
+        Assert.True(File.Exists(Dokument), String.Join(" / ", d.Meldungen))
+        Assert.Matches("Eintritt: .*Gewinde.*\nAustritt: .*Gewinde", File.ReadAllText(Dokument))
+    End Sub
+
     '-- Schritt 1 nach Druckstufe (RB2_1) mit PN 40 und 1.0460: BerechGlobal1 prüft die Ventile gegen die gegebene Stufe
     '-- (ohne Auslegungstemperatur), findet ohne Meldung ein VA500; sein Word-Dokument zeigt die Stufe und die zulässige
     '-- Stufe des Ventils und hält vor der Fußzeile keine Marke #...# offen
