@@ -29,7 +29,7 @@ Module VersionKonvert
         bBuffer = True
 
         woher = Trim(UCase(woher))
-        DatenDatei = Trim(UCase(Datei))
+        DatenDatei = Trim(UTILITYPfadUCase(Datei))
         DatenDateiEx = Path.GetExtension(DatenDatei)
         ' GetExtension keeps the leading dot, so positions 8 and 9 are the seventh and eighth
         ' characters after it. For an extension ".ABCDEF03", Mid gives "03" and Val gives 3. An
@@ -127,7 +127,7 @@ Ende:
         bBuffer = True
         '
         woher = Trim(UCase(woher))
-        DatenDatei = Trim(UCase(DatenDatei))
+        DatenDatei = Trim(UTILITYPfadUCase(DatenDatei))
         '
         Utility.Utility_ErrPos = "02:BauteilbufferKonvert_V1_auf_V2"
         Try
@@ -390,7 +390,7 @@ Ende:
         bBuffer = True
         '
         woher = Trim(UCase(woher))
-        DatenDatei = Trim(UCase(DatenDatei))
+        DatenDatei = Trim(UTILITYPfadUCase(DatenDatei))
         '
         Utility.Utility_ErrPos = "02:BauteilbufferKonvert_V2_auf_V3"
         Try
@@ -655,7 +655,7 @@ Ende:
         woher = Trim(UCase(woher))
         ' DatenDatei is either the original file (version 3) or the temporary file of the V2-to-V3
         ' step.
-        DatenDatei = Trim(UCase(DatenDatei))
+        DatenDatei = Trim(UTILITYPfadUCase(DatenDatei))
         '
         Utility.Utility_ErrPos = "02:BauteilbufferKonvert_V3_auf_Aktuell"
         Try
