@@ -1013,8 +1013,9 @@ Public Module DBAccess
                                         End If
                                     Next
                                     ' If the value holds only blanks, the loop ends with pRetCode
-                                    ' = 0 and Left gives "". The check is therefore always met.
-                                    If pRetCode >= 0 Then
+                                    ' = 0 and Left gives "". A value without trailing blanks is not
+                                    ' written back, so its row stays unchanged.
+                                    If pRetCode < pIndex Then
                                         pDbDataRow(pColIndex) = Left(pDbDataRow(pColIndex), pRetCode)
                                     End If
                                 End If
@@ -1030,7 +1031,8 @@ Public Module DBAccess
         ''' <summary>
         ''' Called before every Update. Strings are trimmed and then replaced by Nothing when empty,
         ''' and dates at or below DateTime.MinValue are written as NULL. Zeros and False filled in
-        ''' by DeCompressDataTable are not turned back into NULL.
+        ''' by DeCompressDataTable for a NULL read are turned back into NULL, and a row that then
+        ''' holds the values it was read with is reset to them, so Update does not write it.
         ''' </summary>
         Public Function CompressDataTable(ByRef pDataTable As DataTable) As Integer
             ' Bei Compress werden die Blanks am Ende von STRING-Feldern rechts angefügt
@@ -1046,6 +1048,12 @@ Public Module DBAccess
             '
             Dim pColTypStrString As String = GetType(String).ToString
             Dim pColTypStrDate As String = GetType(Date).ToString
+            Dim pColTypStrBool As String = GetType(Boolean).ToString
+            Dim pColTypStrByte As String = GetType(Byte).ToString
+            Dim pColTypStrInt16 As String = GetType(Int16).ToString
+            Dim pColTypStrInt32 As String = GetType(Int32).ToString
+            Dim pColTypStrInt64 As String = GetType(Int64).ToString
+            Dim pRowUnchanged As Boolean
 
             If pDataTable Is Nothing Then
                 Exit Function
@@ -1057,6 +1065,7 @@ Public Module DBAccess
                 For pRowIndex = 0 To pDataTable.Rows.Count - 1
                     pDbDataRow = pDataTable.Rows(pRowIndex)
                     If pDbDataRow.RowState <> DataRowState.Deleted Then
+                        pRowUnchanged = True
                         For pColIndex = 0 To pDataTable.Columns.Count - 1
                             pDbDataColumn = pDataTable.Columns(pColIndex)
                             pColTypStr = pDbDataColumn.DataType.ToString
@@ -1086,7 +1095,24 @@ Public Module DBAccess
                                         End If
                                 End Select
                             End If
+                            If pDbDataRow.RowState = DataRowState.Modified Then
+                                ' NULL read, False or 0 filled in by DeCompressDataTable: NULL again
+                                If pDbDataRow.IsNull(pDbDataColumn, DataRowVersion.Original) And pDbDataRow.IsNull(pColIndex) = False Then
+                                    Select Case pColTypStr
+                                        Case pColTypStrBool, pColTypStrByte, pColTypStrInt16, pColTypStrInt32, pColTypStrInt64
+                                            If pDbDataRow(pColIndex) = 0 Then pDbDataRow(pColIndex) = DBNull.Value
+                                    End Select
+                                End If
+                                ' strings compare without trailing blanks, NULL as ""
+                                If pColTypStr = pColTypStrString Then
+                                    If RTrim(pDbDataRow(pColIndex, DataRowVersion.Original) & "") <> pDbDataRow(pColIndex) & "" Then pRowUnchanged = False
+                                ElseIf pDbDataRow(pColIndex, DataRowVersion.Original).Equals(pDbDataRow(pColIndex)) = False Then
+                                    pRowUnchanged = False
+                                End If
+                            End If
                         Next pColIndex
+                        ' a row changed by DeCompressDataTable alone gets its read values back
+                        If pRowUnchanged And pDbDataRow.RowState = DataRowState.Modified Then pDbDataRow.RejectChanges()
                     End If
                 Next pRowIndex
             Catch ex As Exception

@@ -155,6 +155,28 @@ Public Class CSHEETV01Tests
         Assert.Equal("Database not connected", Meldung)
     End Sub
 
+    '-- DocMan-Tabelle: Gelesenes, das niemand ändert, wird nicht zurückgeschrieben; ein NULL bleibt NULL
+    <Fact>
+    Public Sub DMXClass_DbAccess_GelesenesBleibtUnveraendertNULLBleibtNULL()
+        Dim Db As New DMXClass_DbAccess
+        Dim t As New DataTable("ZVLogfile")
+        t.Columns.Add("Zeinr", GetType(String))
+        t.Columns.Add("LogId", GetType(Integer))
+        t.Columns.Add("LogText", GetType(String))
+        t.Rows.Add("12345678", 1, "Freigabe")
+        t.Rows.Add("12345679", 2, "Freigabe  ")
+        t.Rows.Add("12345680", DBNull.Value, "Entwurf")
+        t.AcceptChanges()   '-- so hinterlässt Fill die gelesenen Zeilen
+        Db.DeCompressDataTable(t)
+        Assert.Equal(DataRowState.Unchanged, t.Rows(0).RowState)
+        Assert.Equal("Freigabe", t.Rows(1)("LogText"))
+        Assert.Equal(0, CInt(t.Rows(2)("LogId")))
+        t.Rows(2)("LogText") = "Freigabe"
+        Db.CompressDataTable(t)   '-- wie UpdateDataTable vor dem Update
+        Assert.Equal(1, t.GetChanges().Rows.Count)
+        Assert.True(t.Rows(2).IsNull("LogId"))
+    End Sub
+
     '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
