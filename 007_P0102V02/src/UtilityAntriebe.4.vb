@@ -56,7 +56,7 @@ Partial Module UtilityAntriebe
             SoftwareStand = "V 1.00"
         End If
 
-        ' If HoleVonTyp matches no branch, no routine runs and the result stays 0.
+        ' If HoleVonTyp matches no branch (GA15x has no routine), no routine runs and the result is 1.
         Dim Fehler As Integer
 
         '27.03.2019
@@ -78,6 +78,8 @@ Partial Module UtilityAntriebe
                 ALLEAntriebe = 1
             Else
             End If
+        Else
+            ALLEAntriebe = 1
         End If
 
     End Function

@@ -96,6 +96,12 @@ Public Class P0102V02Tests
         Assert.Equal("300", klass)
         Assert.Equal(3, ASMEDSBestimmen("P0102", 2, "1.1A", 40.0F, 600.0F, klass, vorher, inter, w, w, m, code, w, w, w, w, w))
     End Sub
+    '-- die Antriebsauslegung des Typs GA1 hat keine Rechenroutine: ALLEAntriebe meldet den Fehler statt Erfolg
+    <Fact>
+    Public Sub ALLEAntriebe_GA1_MeldetFehler()
+        Assert.Equal(1, ALLEAntriebe(Nothing, "P0102V02.EXE", "", "GA1", Ordner & "GA1_E.DAT", Ordner & "GA1_A.DAT", ""))
+    End Sub
+
     '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
