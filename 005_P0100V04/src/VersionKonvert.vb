@@ -678,7 +678,7 @@ Ende:
         ReDim Preserve sGurkeV3.form3_unit(30)
         ' As in the V2 step, these calls set the arrays to 31 elements (0 to 30). This must come
         ' before the corrections, which write slots 14 and 15. It must also come before the copy
-        ' into bau, whose form28 loops run to the bound of these arrays.
+        ' into bau, whose form21 and form28 loops run to the bound of these arrays.
         ReDim Preserve sGurkeV3.form3_werte1(30)
 
         ReDim Preserve sGurkeV3.form4_unit(30)
@@ -921,6 +921,13 @@ Ende:
                 bau.form6_werte1(i) = sGurkeV3.form6_werte1(i)
             Next
 
+            bau.form21_stutzeneintritt = sGurkeV3.form21_stutzeneintritt
+            For i = 0 To UBound(sGurkeV3.form21_unit)
+                bau.form21_unit(i) = sGurkeV3.form21_unit(i)
+            Next
+            For i = 0 To UBound(sGurkeV3.form21_werte1)
+                bau.form21_werte1(i) = sGurkeV3.form21_werte1(i)
+            Next
 
             ' Here the bound comes from sGurkeV3 (index 30), so bau's form28 arrays must hold at
             ' least 31 elements.

@@ -116,6 +116,28 @@ Public Class P0100V04Tests
         Assert.Empty(d.Meldungen)
     End Sub
 
+    '-- ein Satz der Version 3 kommt mit den Ein- und Austrittsrohren (form21) in den aktuellen Satz
+    <Fact>
+    Public Sub VersionKonvert_SatzDerVersion3_BehaeltDieRohre()
+        Dim alt As New GlobalBufferV3.gurkeV3
+        alt.Initialize()
+        alt.form1_Kunde = "Stadtwerke"
+        alt.form21_stutzeneintritt = 2
+        alt.form21_werte1(0) = 50.0F                                                           '-- Eintrittsrohr 50 mm
+        alt.form21_unit(0) = 3
+        Dim Datei As String = Ordner & "ALT.P0100V03"
+        Dim fn As Integer = FreeFile()
+        FileOpen(fn, Datei, OpenMode.Binary)
+        FilePut(fn, alt)
+        FileClose(fn)
+
+        Assert.True(BauteilbufferKonvert("", Datei), String.Join(" / ", d.Meldungen))
+        Assert.Equal("Stadtwerke", bau.form1_Kunde)
+        Assert.Equal(2, bau.form21_stutzeneintritt)
+        Assert.Equal(50.0F, bau.form21_werte1(0))
+        Assert.Equal(3, bau.form21_unit(0))
+    End Sub
+
     '-- der erste Start eines Moduls trägt es in die Benutzer-INI des Datenordners ein (PROG_STATISTIK);
     '-- die Zeilen, die BABSY32 dort geschrieben hat, bleiben, wie sie sind
     <Fact>
