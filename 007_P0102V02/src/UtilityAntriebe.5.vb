@@ -427,7 +427,8 @@ Partial Module UtilityAntriebe
                         ' Single values are compared for exact equality, and if several columns
                         ' match, the last one wins. GA354 designs search columns 8 to 14 and all
                         ' others columns 1 to 7, so each table row holds two groups of seven
-                        ' values.
+                        ' values. If no column matches, result 4 ends the run as a header line
+                        ' that cannot be read does.
                         If SMomente(KI) = DatenWert1 Then Spalte = KI
                     Next KI
                 End If
@@ -435,6 +436,11 @@ Partial Module UtilityAntriebe
                     For KI = 8 To 14
                         If SMomente(KI) = DatenWert1 Then Spalte = KI
                     Next KI
+                End If
+                If Spalte = 0 Then
+                    result = 4
+                    FileClose(FileNr)
+                    GoTo Fehler
                 End If
 
                 WertOben = FP1(Spalte)

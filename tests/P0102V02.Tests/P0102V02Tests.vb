@@ -102,6 +102,21 @@ Public Class P0102V02Tests
         Assert.Equal(1, ALLEAntriebe(Nothing, "P0102V02.EXE", "", "GA1", Ordner & "GA1_E.DAT", Ordner & "GA1_A.DAT", ""))
     End Sub
 
+    '-- GA3: der lichte Durchmesser 25 der Armatur steht in keiner Lastspalte der Tabelle (10 ... 140); statt mit der
+    '-- leeren Spalte 0 (Pressung 0, jede Festigkeitsprüfung bestanden) zu rechnen, endet die Auslegung mit Fehler
+    <Fact>
+    Public Sub ALLEAntriebe_GA3_OhnePassendeLastspalte_MeldetFehler()
+        File.WriteAllLines(Ordner & "GA3.ADA", {"{KONSTRUKTION}", "[XXX0001]", "K1=25", "B1=TR40X7", "B2="})
+        File.WriteAllLines(Ordner & "GA3.LST", {"**********CLASS0001", "1", "2", "3", "4", "5", "6", "7",
+                           "x;x;10;20;30;40;50;60;70;80;90;100;110;120;130;140;", "-", "r;5" & String.Concat(Enumerable.Repeat(";1", 14)) & ";",
+                           "r;50" & String.Concat(Enumerable.Repeat(";2", 14)) & ";"})
+        File.WriteAllLines(Ordner & "GA3_E.DAT", {Ordner & "GA3.ADA", Ordner & "GA3.LST", "x", "x", "GA352", "1", "XXX0001", "1", "1", "x", "0",
+                           "10", "10", "10", "10", "x", "5", "x", "0", "1", "1", "1", "x", "0", "x", "0", "x", "0", "x", "0", "x", "0"})
+        Using TW As New Diagnostics.TextWriterTraceListener(New StringWriter)
+            Assert.Equal(1, ALLEAntriebe(TW, "P0102V02.EXE", "", "GA3", Ordner & "GA3_E.DAT", Ordner & "GA3_A.DAT", ""))
+        End Using
+    End Sub
+
     '-- jede Form des Teils baut sich mit ihren Ressourcen (.resx) auf
     <Fact>
     Public Sub JedeFormLaesstSichBauen()
