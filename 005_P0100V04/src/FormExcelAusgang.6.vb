@@ -3,8 +3,8 @@ Partial Public Class FormExcelAusgang
 
     ''' <summary>
     ''' Writes the header labels and every checked LV1 row into sheet "T1" of TempDatei, then saves
-    ''' and closes the workbook. Returns -1 when connecting, opening, the header and the rows all
-    ''' succeed, and 0 after any of those fails; a failed save or close leaves the result unchanged.
+    ''' and closes the workbook. Returns -1 when connecting, opening, the header, the rows and the
+    ''' save all succeed, and 0 after any of those fails; a failed close leaves the result unchanged.
     ''' </summary>
     Private Function EXCEL_ListenBelegung_Starten(ByVal TempDatei As String) As Integer
         ' Declared without a type, so this is Object and every Excel call below is late-bound;
@@ -591,12 +591,14 @@ Partial Public Class FormExcelAusgang
             ExcelAppXL_T.ActiveWorkbook.save()
 
         Catch ex As Exception
-            ' This message is built but not shown, so a failed save is silent and does not change
-            ' the return value.
+            ' A failed save is shown and returns 0; after an earlier error, which has already
+            ' shown its message, no second message follows.
             Utility_Titel = UDIALOG(0, 0) & " [" & Utility_ErrPos & "]"
             Utility_Meldung = UDIALOG(0, 64) & Utility_NL
             Utility_Meldung = Utility_Meldung & LTrim(Str(Err.Number)) & " : " & ErrorToString(Err.Number) & Utility_NL
             Utility_Meldung = Utility_Meldung & ex.Message
+            If rtc <> 0 Then Utility_Antwort = MsgBox(Utility_Meldung, MsgBoxStyle.Critical, Utility_Titel)
+            rtc = 0
         End Try
 
         Utility_ErrPos = "99.01:EXCEL_ListenBelegung_Starten"

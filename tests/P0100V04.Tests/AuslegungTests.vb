@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 Imports P0100V04
@@ -190,6 +191,18 @@ Public Class AuslegungTests
             f.Close()
         End Using
         Assert.Equal({"sdaten1", "sdaten3", "sdaten7", "sdindaten1", "DruckOptionen", "sdaten1", "zetaeinbauten", "sdaten2", "sdaten7", "sdaten8", "DruckOptionen", "FormExcelAusgang"}, b.Geoeffnet)
+    End Sub
+
+    '-- die EXCEL-Liste lässt sich nicht speichern (ihre Datei ist noch anderweitig geöffnet): das
+    '-- Füllen meldet den Fehler und gibt keinen Erfolg zurück
+    <Fact>
+    Public Sub ExcelListe_DateiNochOffen_SpeichernMeldetFehler()
+        Dim Liste As String = Ordner & "P0100V04_ERGEBNISLISTEN.XLS"
+        File.Copy(Utility_ProgPfadSystemVorlagen & "P0100V04_ERGEBNISLISTEN.XLS", Liste)
+        Using f As New FormExcelAusgang, Offen As New FileStream(Liste, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.Equal(0, GetType(FormExcelAusgang).GetMethod("EXCEL_ListenBelegung_Starten", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Liste}))
+        End Using
+        Assert.True(d.Meldungen.Count = 1 AndAlso d.Meldungen(0).StartsWith(UDIALOG(0, 64)), String.Join(" / ", d.Meldungen))
     End Sub
 
     '-- nach ButtonClear geht eine neue Auslegung aus der Endauslegung vorwärts zu den
