@@ -56,7 +56,8 @@ Partial Module UtilityAntriebe
             SoftwareStand = "V 1.00"
         End If
 
-        ' If HoleVonTyp matches no branch (GA15x has no routine), no routine runs and the result is 1.
+        ' GA15x has no routine, so GA1 returns 1. Any other HoleVonTyp that matches no branch runs
+        ' no routine and the result stays 0.
         Dim Fehler As Integer
 
         '27.03.2019
@@ -78,7 +79,7 @@ Partial Module UtilityAntriebe
                 ALLEAntriebe = 1
             Else
             End If
-        Else
+        ElseIf HoleVonTyp = "GA15x" Then
             ALLEAntriebe = 1
         End If
 
