@@ -429,8 +429,8 @@ Arch_ExitSub:
 	
 	
 	''' <summary>
-	''' Builds TreeView2 from the data folders. Called from bgw_DoWork, it passes status text to
-	''' ReportProgress as "INFO00|path" and "INFO01|text".
+	''' Builds TreeView2 from the data folders on the window's thread: bgw_DoWork hands it there and
+	''' waits. It passes status text to ReportProgress as "INFO00|path" and "INFO01|text".
 	''' </summary>
 	Private Sub VorhandeneDatenDirs_BGW()
 		
@@ -795,7 +795,8 @@ Exit_ES21:
 	
 	Private Sub bgw_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BGW.DoWork
 		
-		Call VorhandeneDatenDirs_BGW()
+		' Not Invoke: under Mono it runs the call on this thread while START_Load has not returned.
+		Me.EndInvoke(Me.BeginInvoke(New MethodInvoker(AddressOf VorhandeneDatenDirs_BGW)))
 		
 		' ReportProgress(100) marks the tree as complete after VorhandeneDatenDirs_BGW returns.
 		BGW.ReportProgress(100)

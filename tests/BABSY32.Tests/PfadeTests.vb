@@ -37,7 +37,7 @@ Public Class PfadeTests
 
     '-- wie Sub Main bis START; der Datenordner Name (mit einem Deckblatt) liegt im Datenordner des Programms.
     '-- Ist der Ordnerbaum gefüllt, zeigt "Aktualisieren" (ContextMenu3) alle Datenordner.
-    Private Function Gestartet() As START
+    Private Function Gestartet(Optional ByVal VorDemZeigen As Action(Of START) = Nothing) As START
         Dim LizenzNummer As String = "", Abgelaufen As String = ""
         MyWait = New WAIT
         UTILITYVorbelegung()
@@ -46,6 +46,7 @@ Public Class PfadeTests
         Directory.CreateDirectory(Ordner)
         BABSY32Tests.Deckblatt(Ordner & "A.CSHEETV01", "", "Kunde Beta")
         Dim f As New START
+        If VorDemZeigen IsNot Nothing Then VorDemZeigen(f)
         f.Show()
         f.TabControlBABSY.SelectedTab = f.TabPageVorhandeneDaten
         Do While f.BGW.IsBusy
@@ -62,6 +63,20 @@ Public Class PfadeTests
         Ausloesen(f.TreeView2, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, p.X, p.Y, 0))
         Return k
     End Function
+
+    '-- beim Start füllt der Hintergrund-Thread (BGW) den Ordnerbaum: dessen Knoten und Breite (Anzeigemodus
+    '-- LASTAKTIV) setzt der Thread des Fensters, und Label1_0 nennt danach den Anzeigemodus
+    <Fact>
+    Public Sub Start_fuelltDenOrdnerbaumImThreadDesFensters()
+        Dim Fenster As Threading.Thread = Threading.Thread.CurrentThread, Fremd As New List(Of Boolean), Modus As String = ""
+        Using d As New Dialoge, f As START = Gestartet(Sub(g)
+                                                          AddHandler g.TreeView2.SizeChanged, Sub() Fremd.Add(Threading.Thread.CurrentThread IsNot Fenster)
+                                                          AddHandler g.BGW.RunWorkerCompleted, Sub() Modus = g.Label1_0.Text
+                                                      End Sub)
+            Assert.Equal({False}, Fremd.Distinct())
+            Assert.Equal(MDIALOG(1, 189) & "LASTAKTIV", Modus)
+        End Using
+    End Sub
 
     <Fact>
     Public Sub Datenordner_wechselnListetSeineDaten()
